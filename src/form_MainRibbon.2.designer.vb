@@ -1,0 +1,61 @@
+Partial Class form_MainRibbon
+    Inherits C1.Win.C1Ribbon.C1RibbonForm
+
+    Friend WithEvents ribMain As C1.Win.C1Ribbon.C1Ribbon
+    Friend WithEvents ramMain As C1.Win.C1Ribbon.RibbonApplicationMenu
+    Friend WithEvents rtbConfig As C1.Win.C1Ribbon.RibbonConfigToolBar
+    Friend WithEvents qatMain As C1.Win.C1Ribbon.RibbonQat
+    Friend WithEvents splBottom As System.Windows.Forms.Splitter
+    Friend WithEvents rbbMinimizeRibbon As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbmConfigHelp As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents rbbHelpUpdate As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbsHelpUpdate As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents rbbHelpHelpTopics As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbHelpInformationLibrary As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbsHelpInformationLibrary As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents rbbHelpAbout As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbHomeNewSampleOrder As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbHomeImportLabResult As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbHomeNewInterpretation As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbHomeNewRecommendation As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbHomeNewReport As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbHomeReviewOfData As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbtHome As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents rbgSampleOrders As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbHomeModifySampleOrder As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgLabResult As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbgInterpretation As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbHomeModifyInterpretation As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgRecommendation As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbHomeModifyRecommendation As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgReport As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbHomeModifyReport As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgData As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbtView As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents rbgWindow As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbViewShowMainMenu As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbViewMaximizeAll As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbViewMinimizeAll As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbViewCloseAll As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgStyle As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbgViewStyle As C1.Win.C1Ribbon.RibbonGallery
+    Friend WithEvents rbgViewRibbonStyleOffice2007Black As C1.Win.C1Ribbon.RibbonGalleryItem
+    Friend WithEvents rbgViewRibbonStyleOffice2007Blue As C1.Win.C1Ribbon.RibbonGalleryItem
+    Friend WithEvents rbgViewRibbonStyleOffice2007Sliver As C1.Win.C1Ribbon.RibbonGalleryItem
+    Friend WithEvents rbgShowHide As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbcViewMainMenu As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents rbcViewLiveUpdate As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents rbtAction As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents rbgTask As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbtTools As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents rbgBarcode As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbToolsDownloadBarcodes As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgDatabase As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbToolsBackupRestore As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbToolsUploadDatabase As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbToolsDownloadDatabase As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgApplication As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbToolsLiveUpdate As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbToolsWebImport As C1.Win.C1Ribbon.RibbonButton
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class form_MainRibbon
+    Inherits C1.Win.C1Ribbon.C1RibbonForm
+
+    Friend WithEvents rbbToolsGetAppComments As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbToolsGetTimingComments As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbtReport As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents rbgAdviserGraphics As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbReportsDealerBitmap1 As C1.Win.C1Ribbon.RibbonSplitButton
+    Friend WithEvents rbbReportsDealerBitmap1Clear As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbReportsDealerBitmap2 As C1.Win.C1Ribbon.RibbonSplitButton
+    Friend WithEvents rbbReportsDealerBitmap2Clear As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbReportsDealerBitmap3 As C1.Win.C1Ribbon.RibbonSplitButton
+    Friend WithEvents rbbReportsDealerBitmap3Clear As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgGeneration As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbReportsPrintBatchRecommendation As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbReportsFertilizerSummary As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbReportsPaddockPlan As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbReportsRecommendationLabTestCount As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbtData As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents rbgMerge As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbDataMergeExport As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbDataMergeImport As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgTrendToExcel As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbDataExportToExcel As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgSoilMateToAdviser As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbDataExportToAdviser As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgOtherProducts As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbDataExportOtherProducts As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbDataImportOtherProducts As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgAdviserComments As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbDataExportAdviserComments As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbDataImportAdviserComments As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgEvalModelParameter As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbDataExportEvalModelParameter As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbbDataImportEvalModelParameter As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgNAS As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbDataImportNasExport As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbgTradingName As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbbDataImportTradingName As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents rbtFormat As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents rbgGraphColours As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents rbmFormatSoilHealth As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents rbbFormatSoilHealth1 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbbFormatSoilHealth2 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbbFormatSoilHealth3 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbbFormatSoilHealth4 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbbFormatSoilHealth5 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbmFormatNutrient As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents rbbFormatNutrient1 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbbFormatNutrient2 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbbFormatNutrient3 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbbFormatNutrient4 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbbFormatNutrient5 As C1.Win.C1Ribbon.RibbonColorPicker
+    Friend WithEvents rbmFormatAnalyteStatus As C1.Win.C1Ribbon.RibbonMenu
+End Class

@@ -1,0 +1,61 @@
+Partial Class frmDetailLabTestPrelogged2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents combo_millbyproduct As System.Windows.Forms.ComboBox
+    Friend WithEvents lblAppRate As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents button_DeselectPaddock As System.Windows.Forms.Button
+    Friend WithEvents button_SelectPaddock As System.Windows.Forms.Button
+    Friend WithEvents lbxSelectedPaddocks As System.Windows.Forms.ListBox
+    Friend WithEvents lbxPaddocks As System.Windows.Forms.ListBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents label_LongitudeGPS As System.Windows.Forms.Label
+    Friend WithEvents text_LongitudeGPS As System.Windows.Forms.TextBox
+    Friend WithEvents text_LatitudeGPS As System.Windows.Forms.TextBox
+    Friend WithEvents label_LatitudeGPS As System.Windows.Forms.Label
+    Friend WithEvents text_GrainTargetProteinHigh As System.Windows.Forms.TextBox
+    Friend WithEvents text_GrainTargetYieldHigh As System.Windows.Forms.TextBox
+    Friend WithEvents text_GrainTargetProteinLow As System.Windows.Forms.TextBox
+    Friend WithEvents text_GrainTargetYieldLow As System.Windows.Forms.TextBox
+    Friend WithEvents label_GrainTargetYield As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents btnPrintSIFSOF As System.Windows.Forms.Button
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents button_SamplesDown As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents button_samplesUP As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents grid_Samples As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents label_Format As System.Windows.Forms.Label
+    Friend WithEvents text_Format As System.Windows.Forms.TextBox
+    Friend WithEvents label_Datum As System.Windows.Forms.Label
+    Friend WithEvents text_Datum As System.Windows.Forms.TextBox
+    Friend WithEvents label_Grid As System.Windows.Forms.Label
+    Friend WithEvents text_Grid As System.Windows.Forms.TextBox
+    Friend WithEvents label_EastingNorthingZone As System.Windows.Forms.Label
+    Friend WithEvents text_EastingNorthingZone As System.Windows.Forms.TextBox
+    Friend WithEvents group_Evaluation As System.Windows.Forms.GroupBox
+    Friend WithEvents text_Location As System.Windows.Forms.TextBox
+    Friend WithEvents button_LocationSelect As System.Windows.Forms.Button
+    Friend WithEvents combo_LocationSoil As System.Windows.Forms.ComboBox
+    Friend WithEvents label_SoilType As System.Windows.Forms.Label
+    Friend WithEvents label_Location As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents grid_SurfaceSample As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents txtCropInfo As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents chkFavorites As System.Windows.Forms.CheckBox
+    Friend WithEvents lblCropInfo As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+
+    Friend WithEvents ExplorerBar As DevComponents.DotNetBar.ExplorerBar
+    Friend WithEvents ebgPrinting As DevComponents.DotNetBar.ExplorerBarGroupItem
+    Friend WithEvents btnSaveDraft As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents button_Print As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnSaveUpload As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCloseForm As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents group_LabResults As System.Windows.Forms.GroupBox
+End Class

@@ -1,0 +1,57 @@
+Partial Public Class rptWABAcreGrain
+    Inherits DataDynamics.ActiveReports.ActiveReport3
+    Private Label As DataDynamics.ActiveReports.Label
+    Friend WithEvents text_Paddock As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_Address As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_Phone As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_Barcode As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_Evaluation As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents Shape1 As DataDynamics.ActiveReports.Shape
+    Friend WithEvents Line1 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Line2 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Line4 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Label19 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Label20 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Label21 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Label22 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Label25 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Label27 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Label28 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Label33 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Label34 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Line3 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Line5 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Line6 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Line7 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Line9 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Line8 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Line10 As DataDynamics.ActiveReports.Line
+    Friend WithEvents text_PRateModelLow As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_KRateModelLow As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_SRateModelLow As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_PRateRemovalLow As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_KRateRemovalLow As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_PRateModelHigh As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_KRateModelHigh As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_SRateModelHigh As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_PRateRemovalHigh As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_KRateRemovalHigh As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_SRateRemovalLow As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_SRateRemovalHigh As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_TargetYieldLow As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_TargetYieldHigh As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents Label30 As DataDynamics.ActiveReports.Label
+    Friend WithEvents text_SampleDate As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_AdviserName As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents Label38 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Label39 As DataDynamics.ActiveReports.Label
+    Friend WithEvents text_InterpretationDate As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents Label40 As DataDynamics.ActiveReports.Label
+    Friend WithEvents text_AdvisierPhone As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents text_Description As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents Label41 As DataDynamics.ActiveReports.Label
+    Friend WithEvents Line11 As DataDynamics.ActiveReports.Line
+    Friend WithEvents Label4 As DataDynamics.ActiveReports.Label
+    Friend WithEvents txtPBI As DataDynamics.ActiveReports.TextBox
+    Friend WithEvents Label26 As DataDynamics.ActiveReports.Label
+End Class
