@@ -27,7 +27,6 @@ Partial Public Class form_CottonPetioleExportWizard
     End Class
 
 
-    Private Const PLOT_INCROPN_COL_START As Int32 = 15
     ''' <summary>
     ''' Each call appends one series and styles it so only a coloured trendline shows. For "petiole
     ''' nitrate-n" the incoming index is a point count, not a series position: X comes from column 8

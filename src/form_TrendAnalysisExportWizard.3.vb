@@ -233,4 +233,51 @@ Partial Class form_TrendAnalysisExportWizard
         setListCheck(list_SelectAnalytes, False)
     End Sub
 
+    Private Sub wpage_SelectAnalaytes_NextButtonClick(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles wpage_SelectAnalaytes.NextButtonClick
+
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            ' The analyte lists are rebuilt on every Next, so going back and changing the ticks
+            ' leaves no stale analytes. Each ticked item's Tag holds its Ref_Analyte.
+            m_analyteIDCollection = New List(Of Integer)
+            m_analyteCollection = New List(Of SoilMate.Linq.Ref_Analyte)
+            For Each lvi As ListViewItem In list_SelectAnalytes.CheckedItems
+                Dim analyte As SoilMate.Linq.Ref_Analyte = CType(lvi.Tag, SoilMate.Linq.Ref_Analyte)
+                m_analyteIDCollection.Add(analyte.AnalyteID)
+                m_analyteCollection.Add(analyte)
+            Next
+
+            If m_analyteIDCollection.Count = 0 Then
+                MessageBox.Show("No analytes selected for Trend Analysis!", ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                e.Cancel = True
+                Exit Sub
+            End If
+
+            ' The next page lists the licensed soil evaluations. Its Tag is True because that page
+            ' is always shown after this one.
+            list_SelectEvaluation.Items.Clear()
+            With New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
+                Dim bdb As List(Of String) = (g_currentUserLicenceDetail.LicencedEnterprises.Split(",")).ToList
+                Dim evaluations = From Evaluation In .Evaluations Join EvaluationEnterprise In .EvaluationEnterprises On
+                                  Evaluation.EvaluationID Equals EvaluationEnterprise.EvaluationID
+                                  Where Evaluation.Active = True And Evaluation.IsDevelopment = False And Evaluation.IsTemplate = False And
+                                  bdb.Contains(CStr(EvaluationEnterprise.EnterpriseID)) And Evaluation.SampleTypeID = 1
+                                  Order By Evaluation.EvaluationName Ascending
+                                  Select Evaluation.EvaluationID, Evaluation.EvaluationName Distinct
+                For Each evaluation In evaluations
+                    Dim lvi As New ListViewItem(evaluation.EvaluationName)
+                    lvi.Tag = evaluation.EvaluationID
+                    list_SelectEvaluation.Items.Add(lvi)
+                Next
+            End With
+            wpage_SelectEvaluation.Tag = True
+
+        Catch ex As Exception
+            MessageBox.Show("Unhandled error selecting Evaluations - " & ex.ToString, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            e.Cancel = True
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
 End Class

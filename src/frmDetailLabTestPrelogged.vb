@@ -19,13 +19,13 @@ Partial Public Class frmDetailLabTestPrelogged
     ''' entities from this one. It is not thread-safe, so use it only from the thread that runs this
     ''' form. It is also disposable.
     ''' </summary>
-    Private _smDB As Linq.SoilMate_LinqDataContext
+    Private _smDB As New Linq.SoilMate_LinqDataContext(g_connectionString)
     Private m_labTestPreloggedUtil As LabTest.LabTestPreloggedUtil
     ''' <summary>
-    ''' Declared without a size, this array is Nothing, not empty, until it is assigned. Check for
-    ''' Nothing before reading Length or looping over it.
+    ''' Ten fixed slots, indices 0 to 9. The constructor copies the existing children in collection
+    ''' order and then pads the rest with new objects, so no slot is Nothing after construction.
     ''' </summary>
-    Private m_labTestPreloggedChild() As LabTest.LabTestPreloggedChild
+    Private m_labTestPreloggedChild(9) As LabTest.LabTestPreloggedChild
 
     ''' <summary>
     ''' These entity fields are Nothing until set. Code that reads a nested property must check each
@@ -69,7 +69,7 @@ Partial Public Class frmDetailLabTestPrelogged
     ''' </summary>
     Private m_gap As Double
 
-    Private m_dataUtil As SoilMate.Data.DataUtil
+    Private m_dataUtil As New SoilMate.Data.DataUtil
 
     Private m_lastPO As String
     ''' <summary>

@@ -13,7 +13,6 @@ Partial Public Class frmDetailLabTestPrelogged1
 
 #Region "Property Code..."
 
-    Public Property PaddockID() As Long?
 
 #End Region
 

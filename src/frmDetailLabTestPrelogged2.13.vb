@@ -74,7 +74,6 @@ Partial Public Class frmDetailLabTestPrelogged2
 #End Region
 
 #Region "Properties"
-    Public Property PaddockID() As Long?
 
 #End Region
 

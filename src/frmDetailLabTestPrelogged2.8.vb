@@ -1,7 +1,6 @@
 Partial Public Class frmDetailLabTestPrelogged2
     Inherits System.Windows.Forms.Form
 
-    Public Property PaddockID As Long?
 
     Private Sub saveDetaiLocation(ByVal LabTestPrelogged As Data.LabTestPrelogged)
         Dim locationID As Integer? = Nothing

@@ -7,7 +7,6 @@ Partial Public Class frmDetailLabTestPrelogged4
     Inherits System.Windows.Forms.Form
 
 
-    Public Property PaddockID As Nullable(Of Long)
 
 #Region "evaluation"
     Private Sub setMainEvaluation(Row As Row, isSurface As Boolean, e As C1.Win.C1FlexGrid.RowColEventArgs)

@@ -306,7 +306,7 @@ Partial Public Class frmDetailLabTestPrelogged4
         End If
     End Sub
 
-    Private Sub displayGPS(Optional ByVal pPOItem As PurchaseOrder.PurchaseOrderItem = Nothing)
+    Private Sub displayGPS(Optional ByVal pPOItem As Data.PurchaseOrder.PurchaseOrderItem = Nothing)
 
         Dim lLab As Data.LabTest = Nothing
         GPSHelper.GetGPSCoordinateSystem(lLab, m_GPSDatumItem, m_GPSGridItem, m_GPSFormatItem)

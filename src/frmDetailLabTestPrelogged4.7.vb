@@ -4,9 +4,6 @@ Partial Public Class frmDetailLabTestPrelogged4
 
 #Region " --- PROPERTIES --- "
 
-    Private Property EditMode As Integer
-    Public Property PurchaseOrderNo As String
-    Public Property PaddockID As Nullable(Of Long)
 
 #End Region
 

@@ -82,7 +82,7 @@ Partial Public Class frmDetailLabTestPrelogged4
     Dim m_sampleTypeID As Nullable(Of Integer)
 
     Dim m_PO As PurchaseOrder
-    Dim m_POItem As PurchaseOrder.PurchaseOrderItem
+    Dim m_POItem As Data.PurchaseOrder.PurchaseOrderItem
     Dim m_GrainData As GrainNData
     Dim m_CotNData As CotNData
     Dim m_SugarData As SugarcaneData

@@ -173,6 +173,6 @@ Partial Public Class frmEvaluationParameter2
     ''' compare with a tolerance, not with =.
     ''' </summary>
     Public MillByProductAppRate As Double?
-    Private mPOItem As PurchaseOrder.PurchaseOrderItem
+    Private mPOItem As Data.PurchaseOrder.PurchaseOrderItem
 #End Region
 End Class

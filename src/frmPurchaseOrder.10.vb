@@ -2,8 +2,6 @@ Imports SoilMate.Data
 Partial Public Class frmPurchaseOrder
     Inherits System.Windows.Forms.Form
 
-    Public Property frmPOList As frmPOSearch1
-    Public Property PaddockID As Long?
 
     ''' <summary>
     ''' Checks run in a fixed order and stop at the first failure. The first failing check sets

@@ -14,10 +14,8 @@ Partial Public Class frmPurchaseOrder
     Inherits System.Windows.Forms.Form
 
 #Region "Member"
-    Public Property frmPOList As frmPOSearch1
 
 
-    Public Property PaddockID As Long?
 
 
 #End Region

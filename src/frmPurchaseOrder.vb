@@ -45,7 +45,7 @@ Partial Public Class frmPurchaseOrder
     Private m_sampleTypeID As Integer?
 
     Private m_PO As PurchaseOrder
-    Private m_POItem As PurchaseOrder.PurchaseOrderItem
+    Private m_POItem As Data.PurchaseOrder.PurchaseOrderItem
 
     Private m_GrainData As GrainNData
     Private m_CotNData As CotNData

@@ -41,7 +41,7 @@ Public Class frmPurchaseOrder1
     Private m_sampleTypeID As Integer? = Nothing
     Private m_PurchaseOrderNo As String = ""
     Private m_PO As PurchaseOrder
-    Private m_POItem As PurchaseOrder.PurchaseOrderItem
+    Private m_POItem As Data.PurchaseOrder.PurchaseOrderItem
     Private m_GrainData As GrainNData
     Private m_CotNData As CotNData
     Private m_SugarData As SugarcaneData
@@ -664,7 +664,7 @@ Public Class frmPurchaseOrder1
     ''' an item whose barcode is already in the order replaces the old one; otherwise it is added.
     ''' Sequences are then renumbered and the PO number is locked.
     ''' </summary>
-    Public Sub viewOrderDetail(ByVal pEditMode As Boolean, Optional ByVal pOrderItem As PurchaseOrder.PurchaseOrderItem = Nothing)
+    Public Sub viewOrderDetail(ByVal pEditMode As Boolean, Optional ByVal pOrderItem As Data.PurchaseOrder.PurchaseOrderItem = Nothing)
         Me.m_PO.LabID = m_LabID.Value
         Dim fOrderDetail As New frmPurchaseOrderDetail(pOrderItem, m_PO)
 

@@ -60,11 +60,11 @@ Partial Public Class frmPurchaseOrderDetail
     End Property
 
 
-    Public Property POItem() As PurchaseOrder.PurchaseOrderItem
+    Public Property POItem() As Data.PurchaseOrder.PurchaseOrderItem
         Get
             Return m_POItem
         End Get
-        Set(ByVal value As PurchaseOrder.PurchaseOrderItem)
+        Set(ByVal value As Data.PurchaseOrder.PurchaseOrderItem)
             m_POItem = value
         End Set
     End Property
@@ -74,7 +74,7 @@ Partial Public Class frmPurchaseOrderDetail
     ''' m_PO is read before InitializeComponent, so pPO must not be Nothing. LabID is copied from
     ''' the order at construction, and later changes to the order do not reach it.
     ''' </summary>
-    Public Sub New(ByVal pOrderItem As PurchaseOrder.PurchaseOrderItem, ByVal pPO As SoilMate.Data.PurchaseOrder)
+    Public Sub New(ByVal pOrderItem As Data.PurchaseOrder.PurchaseOrderItem, ByVal pPO As SoilMate.Data.PurchaseOrder)
 
         ' This call is required by the Windows Form Designer.
         Me.m_POItem = pOrderItem

@@ -3,7 +3,6 @@ Imports SoilMate.Data
 Partial Public Class frmPurchaseOrderDetail
     Inherits System.Windows.Forms.Form
 
-    Public Property PaddockID() As Long?
 
 #Region "Cotton"
 

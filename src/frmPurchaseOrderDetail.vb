@@ -79,7 +79,7 @@ Partial Public Class frmPurchaseOrderDetail
     Private m_sampleTypeID As Integer?
 
     Private m_PO As PurchaseOrder
-    Private m_POItem As PurchaseOrder.PurchaseOrderItem
+    Private m_POItem As Data.PurchaseOrder.PurchaseOrderItem
     Private m_GrainData As GrainNData
     Private m_CotNData As CotNData
     Private m_SugarData As SugarcaneData

@@ -23,7 +23,7 @@ Partial Public Class frmWizardEvaluationSoilMate
         '------------------------------------------------------------------------------------
         'Get Detail components
         '------------------------------------------------------------------------------------
-        Dim labTestDetail As Data.LabTest = New Data.LabTest(Data.LabTest.ResultSources.available, Data.LabTest.KeyCols.LabTestPrelogged, m_labTestPreloggedUtil.LabTestPrelogged.LabTestID)
+        Dim labTestDetail As Data.LabTest = New Data.LabTest(Data.LabTest.ResultSources.SoilMate, Data.LabTest.KeyCols.LabTestID, m_labTestPreloggedUtil.LabTestPrelogged.LabTestID)
         ' The detail must be loaded before the soil texture and analyte results below are read
         ' from it.
         labTestDetail.loadDetail(EditModes.View, m_labTestPreloggedUtil.LabTestPrelogged.LabTestID)

@@ -86,4 +86,11 @@ Partial Public Class rptSugar_NutrientCredits
 
 #End Region
 
+    ''' <summary>
+    ''' Handles the header's Format event. It does nothing, so the header prints as laid out.
+    ''' </summary>
+    Private Sub ReportHeader_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReportHeader.Format
+
+    End Sub
+
 End Class

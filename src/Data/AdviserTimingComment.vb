@@ -395,7 +395,7 @@ Namespace Data
         '
         ' Returns:      nil
         '----------------------------------------------------------------------------------------------
-        Public Overrides Function updateDetail(Optional transaction As SqlClient.SqlTransaction = Nothing) As Boolean
+        Public Overrides Function updateDetail(Optional transaction As System.Data.SqlClient.SqlTransaction = Nothing) As Boolean
 
             ' Add uses the _Add procedure and Edit the _Update procedure. Any other mode fails
             ' before validation.
@@ -516,7 +516,7 @@ Namespace Data
         '
         ' Returns:      True/False
         '----------------------------------------------------------------------------------------------
-        Public Overrides Function deleteDetail(ByVal IDCollection As List(Of Integer), Optional transaction As SqlClient.SqlTransaction = Nothing) As Boolean
+        Public Overrides Function deleteDetail(ByVal IDCollection As List(Of Integer), Optional transaction As System.Data.SqlClient.SqlTransaction = Nothing) As Boolean
 
             '  Check the list of collections
             For Each ID As Integer In IDCollection

@@ -453,7 +453,7 @@ Public Class AdviserFPD_Blend
         Call InitialisePopupMenuItems()
     End Sub
     Public Sub New(ByVal KeyCol As KeyCols, ByVal KeyID As Int64 _
-                    , ByVal applicationType As Recommendation.BlendApplicationTypes)
+                    , ByVal applicationType As SoilMate.Recommendation.BlendApplicationTypes)
         ' The application type is assigned before KeyColumn, and this setter throws on an
         ' undefined value before any key or menu is set up. It also uses m_dataUtil, which must
         ' already exist.

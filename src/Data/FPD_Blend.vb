@@ -13,14 +13,14 @@ Public Class FPD_Blend
     'Per record propertys loaded by getDetail
     Dim m_FPDBlendID As Long
     Dim m_blendName As String
-    Dim m_applicationType As Recommendation.BlendApplicationTypes
+    Dim m_applicationType As SoilMate.Recommendation.BlendApplicationTypes
     Dim m_applicationTypeText As String = ""
 
     Public Sub New()
 
         InitialisePopupMenuItems()
     End Sub
-    Public Sub New(ByVal applicationType As Recommendation.BlendApplicationTypes)
+    Public Sub New(ByVal applicationType As SoilMate.Recommendation.BlendApplicationTypes)
 
         ' Setting the property here also makes FPDApplicationTypeID the key filter for every later
         ' list query on this instance, and it throws if the value is not a declared application
@@ -418,11 +418,11 @@ Public Class FPD_Blend
 
     End Sub
 
-    Public Property ApplicationType() As Recommendation.BlendApplicationTypes Implements IBlendSelection.ApplicationType
+    Public Property ApplicationType() As SoilMate.Recommendation.BlendApplicationTypes Implements IBlendSelection.ApplicationType
         Get
             Return m_applicationType
         End Get
-        Set(ByVal value As Recommendation.BlendApplicationTypes)
+        Set(ByVal value As SoilMate.Recommendation.BlendApplicationTypes)
 
             ' The text is cleared before validation, so a rejected value leaves
             ' ApplicationTypeText empty.

@@ -20,7 +20,9 @@ Partial Public Class LabTest
     Shadows Enum KeyCols
         LabTestGroupID = 1
         PaddockSectionID = 2
+        LabTestID = 3
     End Enum
+    Protected m_keyCol As KeyCols
 
     ''' <summary>
     ''' Default list order is newest first. updateSortColumn does nothing, so this never changes.

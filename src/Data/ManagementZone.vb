@@ -567,7 +567,7 @@ Namespace Data
 
         End Sub
 
-        Public Function mergeDetail(ByVal editMode As Data.EditModes, ByVal nodeID As Long, PaddockID As Long, SeasonYearID As Long, ByVal ManagementZone As LinqDB.XMLData.FarmData.MergeDocumentOrganisationFarmPaddockManagementZone) As Boolean
+        Public Function mergeDetail(ByVal editMode As Data.EditModes, ByVal nodeID As Long, PaddockID As Long, SeasonYearID As Long, ByVal ManagementZone As MergeDocumentOrganisationFarmPaddockManagementZone) As Boolean
 
             ' merge a ManagementZone group
             ' NB called when updating groups data from past corner post snapshots

@@ -29,7 +29,7 @@ Namespace Data
         Protected m_uniqueRefLocal As Guid
 
         Protected m_isTestType As Boolean
-        Protected m_applicationType As Recommendation.BlendApplicationTypes
+        Protected m_applicationType As SoilMate.Recommendation.BlendApplicationTypes
         Protected m_applicationTypeText As String
         Protected m_FPDSupplierID As Nullable(Of Integer)
 
@@ -37,7 +37,7 @@ Namespace Data
             m_applicationTypeText = ""
             InitialisePopupMenuItems()
         End Sub
-        Public Sub New(ByVal ApplicationType As Recommendation.BlendApplicationTypes)
+        Public Sub New(ByVal ApplicationType As SoilMate.Recommendation.BlendApplicationTypes)
             Me.ApplicationType = ApplicationType
             InitialisePopupMenuItems()
         End Sub
@@ -457,11 +457,11 @@ Namespace Data
 
         End Sub
 
-        Public Property ApplicationType() As Recommendation.BlendApplicationTypes Implements IBlendSelection.ApplicationType
+        Public Property ApplicationType() As SoilMate.Recommendation.BlendApplicationTypes Implements IBlendSelection.ApplicationType
             Get
                 Return m_applicationType
             End Get
-            Set(value As Recommendation.BlendApplicationTypes)
+            Set(value As SoilMate.Recommendation.BlendApplicationTypes)
                 ' The text is cleared before the check, so a rejected value leaves
                 ' ApplicationTypeText empty while ApplicationType keeps its old value.
                 m_applicationTypeText = ""

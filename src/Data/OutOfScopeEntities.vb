@@ -454,7 +454,7 @@ Public Class LabTestAnalyte
     ''' <param name="labTestAnalyte">Lab Test Analyte result information object</param>
     ''' <returns>True is operation successful</returns>
     Public Function mergeDetail(ByVal editMode As EditModes, ByVal nodeID As Long, ByVal LabTestID As Long,
-                                ByVal LabTestAnalyte As SoilMate.Data.MergeDocumentLabTestGroupLabTestLabTestAnalyte) As Boolean
+                                ByVal LabTestAnalyte As SoilMate.MergeDocumentLabTestGroupLabTestLabTestAnalyte) As Boolean
         m_editMode = editMode
         m_labTestAnalyteID = nodeID
 

@@ -619,7 +619,7 @@ Public Class Paddock
     End Property
 
 
-    Public Overrides Function getChildNode(ByVal nodeID As Long) As SoilMate.Explorer
+    Public Overrides Function getChildNode(ByVal nodeID As Long) As Explorer
 
         Select Case m_keyCol
             Case KeyCols.FarmID

@@ -59,6 +59,7 @@ Namespace Data
          SeasonYearID_PaddockID
          LabTestID
          RecommendationGroupID
+         PaddockID
       End Enum
 
       'Public methods
@@ -880,7 +881,7 @@ Namespace Data
                filter = filter & " AND " & Season_COL_SEASONYEARID & " = " & m_keySeasonYearID & _
                   " AND " & Paddock_COL_PADDOCKID & " = " & m_keyPaddockID
 
-            Case KeyCols.LabTestID
+            Case KeyCols.LabTestID, KeyCols.PaddockID
                tableName = "vw_" & Recommendation_TABLE & "_List_LabTest"
                If m_keyColumn <> "" Then filter = filter & " AND " & m_keyColumn & " = " & m_keyID
 

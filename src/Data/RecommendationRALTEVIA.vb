@@ -539,15 +539,15 @@ Namespace Data
             Return ""
         End Function
 
-        Public Overrides Function defaultListColumns() As SoilMate.Controls.ExplorerListColumnCollection
+        Public Overrides Function defaultListColumns() As ExplorerListColumnCollection
             Return Nothing
         End Function
 
-        Public Overrides Function getListRowsColumns() As SoilMate.Controls.ExplorerListColumnCollection
+        Public Overrides Function getListRowsColumns() As ExplorerListColumnCollection
             Return defaultListColumns()
         End Function
 
-        Public Overrides Sub updateListColumns(columns As SoilMate.Controls.ExplorerListColumnCollection)
+        Public Overrides Sub updateListColumns(columns As ExplorerListColumnCollection)
         End Sub
 
         Public Overrides Function getListRows(Optional ExplorerFilter As ExplorerFilter = Nothing) As DataTable
@@ -557,7 +557,7 @@ Namespace Data
         Public Overrides Sub updateSortColumn(sortColumn As String, sortSequence As SortSequences)
         End Sub
 
-        Public Function MergeDetail(editMode As EditModes, nodeID As Long, RecommendationID As Long, RecommendationCBSP As Data.MergeDocumentRecommendationRecommendationRALTEVIA) As Boolean
+        Public Function MergeDetail(editMode As EditModes, nodeID As Long, RecommendationID As Long, RecommendationCBSP As SoilMate.MergeDocumentRecommendationRecommendationRALTEVIA) As Boolean
             m_editMode = editMode
             m_recommendationID = RecommendationID
 

@@ -6,7 +6,7 @@ Namespace Data
 ''' loaded, added, updated and deleted through stored procedures keyed on RecommendationSoilMateID.
 ''' </summary>
 Public Class RecommendationSoilMate
-    Inherits SoilMate.Explorer
+    Inherits Explorer
 
     ''' <summary>
     ''' RecommendationID is the only key column. It starts at 1, so the default value 0 is not a
@@ -2837,7 +2837,7 @@ Public Class RecommendationSoilMate
         Return dt
 
     End Function
-    Public Overrides Sub updateSortColumn(ByVal sortColumn As String, ByVal sortSequence As SoilMateService.SortSequences)
+    Public Overrides Sub updateSortColumn(ByVal sortColumn As String, ByVal sortSequence As SortSequences)
     End Sub
 
     ''' <summary>

@@ -90,7 +90,7 @@ Err_:
     End Sub
 
 
-    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements SoilMate.EvaluationModel.IEvaluationModel.updateAnalyte
+    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements IEvaluationModel.updateAnalyte
         With m_localRecommendationEvaluationScenario
             ' Statuses are read from the model object, so they reflect the loaded values only
             ' after calculateModel has run. Every row carries the barley model ID; a copy for
@@ -105,7 +105,7 @@ Err_:
         End With
     End Sub
 
-    Public Function objectEvalModel() As Object Implements SoilMate.EvaluationModel.IEvaluationModel.objectEvalModel
+    Public Function objectEvalModel() As Object Implements IEvaluationModel.objectEvalModel
         Return m_CSBPPTBarleyYEBs
     End Function
 

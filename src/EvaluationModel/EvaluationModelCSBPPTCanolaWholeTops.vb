@@ -7,7 +7,7 @@ Namespace EvaluationModel
 ''' back. Call loadResults, then calculateModel, then updateAnalyte.
 ''' </summary>
 Public Class EvaluationModelCSBPPTCanolaWholeTops
-    Implements SoilMate.EvaluationModel.IEvaluationModel
+    Implements IEvaluationModel
     Private m_localRecommendationEvaluationScenario As SoilMate.Recommendation.localRecommendationEvaluationScenario
     Private m_PlantWeight As Double
     Private m_AnalyteResultN As Double
@@ -123,7 +123,7 @@ Public Class EvaluationModelCSBPPTCanolaWholeTops
             Return m_AnalyteResultNO3
         End Get
     End Property
-    Public Sub calculateModel() Implements SoilMate.EvaluationModel.IEvaluationModel.calculateModel
+    Public Sub calculateModel() Implements IEvaluationModel.calculateModel
         ' Resume Next continues after any failed assignment, so a rejected input skips only
         ' itself. The message can show once per failure.
         On Error GoTo Err_
@@ -156,7 +156,7 @@ Err_:
         MsgBox("Unacceptable Data - PTCanolaWholeTops")
         Resume Next
     End Sub
-    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements SoilMate.EvaluationModel.IEvaluationModel.updateAnalyte
+    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements IEvaluationModel.updateAnalyte
         With m_localRecommendationEvaluationScenario
             ' Statuses are read from the model object, so they reflect the loaded values only
             ' after calculateModel has run.

@@ -133,7 +133,7 @@ Public Class EvaluationModelCSBPPTOatsWholeTops
         Return m_dataUtil.getRefText("Ref_RALTEVIAZone", m_RALTEVIAZoneID)
     End Function
 
-    Public Sub calculateModel() Implements EvaluationModel.IEvaluationModel.calculateModel
+    Public Sub calculateModel() Implements IEvaluationModel.calculateModel
         ' If an assignment throws, the handler shows a message and Resume Next continues with the
         ' following assignment, so the other inputs are still copied. Each failing input raises
         ' its own message box.
@@ -164,7 +164,7 @@ L0:
         Resume Next
     End Sub
 
-    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements EvaluationModel.IEvaluationModel.updateAnalyte
+    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements IEvaluationModel.updateAnalyte
         With m_localRecommendationEvaluationScenario
             ' Every status is filed under the same model key that getAnalyteValue reads with. The
             ' update mode is passed through unchanged.
@@ -192,7 +192,7 @@ L0:
         End With
     End Sub
 
-    Public Function objectEvalModel() As Object Implements EvaluationModel.IEvaluationModel.objectEvalModel
+    Public Function objectEvalModel() As Object Implements IEvaluationModel.objectEvalModel
         Return m_CSBPPTOatsWholeTops
     End Function
 
@@ -201,7 +201,7 @@ L0:
     ''' reads never fail here because getAnalyteValue catches its own errors, so a True result can
     ''' still carry zeros.
     ''' </summary>
-    Public Function loadResults() As Boolean Implements EvaluationModel.IEvaluationModel.loadResults
+    Public Function loadResults() As Boolean Implements IEvaluationModel.loadResults
         Try
             With m_localRecommendationEvaluationScenario
                 Dim localLabTest As SoilMate.Data.LabTest = .localRecommendationEvaluation.LabTest

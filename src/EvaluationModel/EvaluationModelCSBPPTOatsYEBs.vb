@@ -64,7 +64,7 @@ Public Class EvaluationModelCSBPPTOatsYEBs
     End Property
 
 
-    Public Sub calculateModel() Implements EvaluationModel.IEvaluationModel.calculateModel
+    Public Sub calculateModel() Implements IEvaluationModel.calculateModel
         ' A failing assignment shows a message and Resume Next moves on to the next input, so the
         ' remaining inputs are still copied.
         On Error GoTo L0
@@ -87,7 +87,7 @@ L0:
     ''' Only the seven statuses are written back here; unlike the whole-tops adapter, no N:S ratio
     ''' is written.
     ''' </summary>
-    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements EvaluationModel.IEvaluationModel.updateAnalyte
+    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements IEvaluationModel.updateAnalyte
         'update analyte
         With m_localRecommendationEvaluationScenario
             .updateAnalyteEvalModel(analyteUpdateMode, Recommendation.EvalModels.RALTEVIA_PTOatsYEBs, Recommendation.EvalModelParameters.N_LAB, m_CSBPPTOatsYEBs.N_STATUS)
@@ -100,7 +100,7 @@ L0:
         End With
     End Sub
 
-    Public Function objectEvalModel() As Object Implements EvaluationModel.IEvaluationModel.objectEvalModel
+    Public Function objectEvalModel() As Object Implements IEvaluationModel.objectEvalModel
         Return m_CSBPPTOatsYEBs
     End Function
 
@@ -108,7 +108,7 @@ L0:
     ''' Always returns True: getAnalyteValue catches every exception and the assignments to Double
     ''' fields cannot throw, so the Catch here is never reached.
     ''' </summary>
-    Public Function loadResults() As Boolean Implements EvaluationModel.IEvaluationModel.loadResults
+    Public Function loadResults() As Boolean Implements IEvaluationModel.loadResults
         Try
             m_AnalyteResultN = getAnalyteValue(Recommendation.EvalModelParameters.N_LAB)
             m_AnalyteResultP = getAnalyteValue(Recommendation.EvalModelParameters.P_LAB)

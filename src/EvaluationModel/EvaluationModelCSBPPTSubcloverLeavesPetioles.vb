@@ -74,7 +74,7 @@ Public Class EvaluationModelCSBPPTSubcloverLeavesPetioles
     Public Function ZoneText() As String
         Return m_dataUtil.getRefText("Ref_RALTEVIAZone", m_RALTEVIAZoneID)
     End Function
-    Public Sub calculateModel() Implements EvaluationModel.IEvaluationModel.calculateModel
+    Public Sub calculateModel() Implements IEvaluationModel.calculateModel
         ' A failing assignment shows a message and Resume Next carries on with the following
         ' input, so month, zone and analytes are copied independently.
         On Error GoTo L0
@@ -95,7 +95,7 @@ L0:
         Resume Next
     End Sub
 
-    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements EvaluationModel.IEvaluationModel.updateAnalyte
+    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements IEvaluationModel.updateAnalyte
         'update analyte
         With m_localRecommendationEvaluationScenario
             ' Each status is filed under this model's key, matching the key getAnalyteValue reads
@@ -110,14 +110,14 @@ L0:
         End With
     End Sub
 
-    Public Function objectEvalModel() As Object Implements EvaluationModel.IEvaluationModel.objectEvalModel
+    Public Function objectEvalModel() As Object Implements IEvaluationModel.objectEvalModel
         Return m_CSBPPTSubcloverLeavesPetioles
     End Function
 
     ''' <summary>
     ''' Returns False only when the month or zone read throws; analyte reads catch their own errors.
     ''' </summary>
-    Public Function loadResults() As Boolean Implements EvaluationModel.IEvaluationModel.loadResults
+    Public Function loadResults() As Boolean Implements IEvaluationModel.loadResults
         Try
             With m_localRecommendationEvaluationScenario
                 Dim localLabTest As SoilMate.Data.LabTest = .localRecommendationEvaluation.LabTest

@@ -6,7 +6,7 @@ Namespace EvaluationModel
 ''' and ESP/EMP status back to the evaluation scenario.
 ''' </summary>
 Public Class EvaluationModelRALTEVIAGypsum
-    Implements SoilMate.EvaluationModel.IEvaluationModel
+    Implements IEvaluationModel
 
 
     Private m_localRecommendationEvaluationScenario As localRecommendationEvaluationScenario

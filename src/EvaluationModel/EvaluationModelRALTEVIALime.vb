@@ -6,7 +6,7 @@ Namespace EvaluationModel
 ''' for pHDesired.
 ''' </summary>
 Public Class EvaluationModelRALTEVIALime
-    Implements SoilMate.EvaluationModel.IEvaluationModel
+    Implements IEvaluationModel
 
 
     Private m_localRecommendationEvaluationScenario As localRecommendationEvaluationScenario

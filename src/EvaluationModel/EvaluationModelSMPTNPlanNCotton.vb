@@ -166,7 +166,7 @@ L0:
         Resume Next
     End Sub
 
-    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements EvaluationModel.IEvaluationModel.updateAnalyte
+    Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements IEvaluationModel.updateAnalyte
 
         ' The day count is only filled in when the model has none yet, so a value already set by
         ' calculateModel is kept.
@@ -205,7 +205,7 @@ L0:
         Return m_CotNPT
     End Function
 
-    Public Function loadResults() As Boolean Implements EvaluationModel.IEvaluationModel.loadResults
+    Public Function loadResults() As Boolean Implements IEvaluationModel.loadResults
         Try
             ' The sample date used below comes from the lab test, while calculateModel reads it
             ' from the recommendation record. Because getProperties runs calculateModel, the later

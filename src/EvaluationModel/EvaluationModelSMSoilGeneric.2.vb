@@ -4,7 +4,7 @@ Imports SoilMate.Linq
 Namespace EvaluationModel
 
     Partial Public Class EvaluationModelSMSoilGeneric
-        Implements EvaluationModel.IEvaluationModel
+        Implements IEvaluationModel
 
 #Region "Generic"
         ''' <summary>

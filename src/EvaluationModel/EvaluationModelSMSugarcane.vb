@@ -185,7 +185,7 @@ Namespace EvaluationModel
         ''' This only recalculates. The rates reach storage only when updateAnalyte is called
         ''' afterwards.
         ''' </summary>
-        Public Sub calculateModel() Implements ModelInterfaces.IEvaluationModel.calculateModel
+        Public Sub calculateModel() Implements IEvaluationModel.calculateModel
             doCalculate()
         End Sub
 
@@ -194,7 +194,7 @@ Namespace EvaluationModel
         ''' results stay Nothing when absent, while grower inputs are flattened to 0 or False.
         ''' Always returns True.
         ''' </summary>
-        Public Function loadResults() As Boolean Implements ModelInterfaces.IEvaluationModel.loadResults
+        Public Function loadResults() As Boolean Implements IEvaluationModel.loadResults
             ' Get analyte results from tblAnalyteResult for each analyte
             '
             m_analyteResultNH4 = m_localRecommendationEvaluation.getAnalyteValue(EvalModels.SoilMate_Sugarcane, EvalModelParameters.NH4_LAB, Nothing)
@@ -250,7 +250,7 @@ Namespace EvaluationModel
 
         End Function
 
-        Public Function objectEvalModel() As Object Implements ModelInterfaces.IEvaluationModel.objectEvalModel
+        Public Function objectEvalModel() As Object Implements IEvaluationModel.objectEvalModel
             Return Nothing
         End Function
 
@@ -258,7 +258,7 @@ Namespace EvaluationModel
         ''' Saves the rounded rates for each nutrient whose calculator exists. A nutrient with no
         ''' calculator leaves its stored rows untouched by this call.
         ''' </summary>
-        Public Sub updateAnalyte(ByVal analyteUpdateMode As AnalyteUpdateModes) Implements ModelInterfaces.IEvaluationModel.updateAnalyte
+        Public Sub updateAnalyte(ByVal analyteUpdateMode As AnalyteUpdateModes) Implements IEvaluationModel.updateAnalyte
             ' Model specifc analyte transferal
             If m_N_Calculator IsNot Nothing Then
                 ' The plant row is written with the caller's mode and no index. Ratoons 1 to 4 are

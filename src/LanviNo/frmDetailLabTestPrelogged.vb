@@ -1,31 +1,12 @@
 Imports SoilMate
-Imports LanviNo.LabTest
-Imports LanviNo.Data
-Imports LanviNo.Data.DataUtil
-Imports LanviNo.Linq
+Imports SoilMate.LabTest
+Imports SoilMate.Data
+Imports SoilMate.Data.DataUtil
+Imports SoilMate.Linq
 
 
-Namespace Global.LanviNo
 Partial Public Class frmDetailLabTestPrelogged
     Inherits System.Windows.Forms.Form
-
-    Private WithEvents _smDB As New LanviNo_LinqDataContext(g_connectionString) 'LinqtoSQL db connector
-
-    Private m_labTestPreloggedUtil As LabTestPreloggedUtil
-    ''' <summary>
-    ''' Ten fixed slots, indices 0 to 9. The constructor copies the existing children in collection
-    ''' order and then pads the rest with new objects, so no slot is Nothing after construction.
-    ''' </summary>
-    Private m_labTestPreloggedChild(9) As LabTestPreloggedChild
-    Private m_dataUtil As New Data.DataUtil
-
-    Private m_GPSCoords As Boolean = False
-
-    Private m_lastPO As String
-    Private m_lastLabID As Integer
-    Private m_lastTestTypeID As Integer
-
-    Private m_gap As Integer
 
 #Region "Form Handling"
 
@@ -548,4 +529,4 @@ Partial Public Class frmDetailLabTestPrelogged
 #End Region
 
 End Class
-End Namespace
+

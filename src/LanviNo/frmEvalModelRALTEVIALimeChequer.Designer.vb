@@ -14,8 +14,8 @@ Partial Class frmEvalModelRALTEVIALimeChequer
         End If
         MyBase.Dispose(disposing)
     End Sub
-    Friend WithEvents LimeChequer1 As LanviNo.ctlLimeChequer
-    Friend WithEvents LimeChequer2 As LanviNo.ctlLimeChequer
+    Friend WithEvents LimeChequer1 As SoilMate.ctlLimeChequer
+    Friend WithEvents LimeChequer2 As SoilMate.ctlLimeChequer
     Friend WithEvents ExplorerBar As DevComponents.DotNetBar.ExplorerBar
     Friend WithEvents ebgActions As DevComponents.DotNetBar.ExplorerBarGroupItem
     Friend WithEvents btnSave As DevComponents.DotNetBar.ButtonItem
@@ -34,8 +34,8 @@ Partial Class frmEvalModelRALTEVIALimeChequer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmEvalModelRALTEVIALimeChequer))
-        Me.LimeChequer1 = New LanviNo.ctlLimeChequer
-        Me.LimeChequer2 = New LanviNo.ctlLimeChequer
+        Me.LimeChequer1 = New SoilMate.ctlLimeChequer
+        Me.LimeChequer2 = New SoilMate.ctlLimeChequer
         Me.ExplorerBar = New DevComponents.DotNetBar.ExplorerBar
         Me.ebgActions = New DevComponents.DotNetBar.ExplorerBarGroupItem
         Me.btnNew = New DevComponents.DotNetBar.ButtonItem

@@ -85,6 +85,13 @@ Namespace My.Resources
             End Get
         End Property
         
+        Friend ReadOnly Property CalriVan_LogoOnly() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("CalriVan_LogoOnly", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
         Friend ReadOnly Property cancel_icon() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("cancel_icon", resourceCulture)

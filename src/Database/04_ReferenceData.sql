@@ -1,0 +1,415 @@
+-- SoilMate database: reference rows the program names by ID, and DBVersion row 1.
+-- The reference download replaces these tables wholesale; these rows are the plainest working set.
+
+-- DBVersion row 1 at dbUpgradeUtil.c_currentVersion (47), so a fresh database needs no upgrade.
+SET IDENTITY_INSERT [DBVersion] ON
+INSERT INTO [DBVersion] ([DBVersionID], [Version], [LastUpdateScript], [LastUpdateReferenceData], [DateCreated], [DateModified]) VALUES (1, 47, getdate(), getdate(), getdate(), getdate())
+SET IDENTITY_INSERT [DBVersion] OFF
+GO
+
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (1, 'Copper', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (2, 'Zinc', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (3, 'Boron', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (4, 'Nitrogen', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (5, 'Sulfur', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (6, 'Phosphorus', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (7, 'Potassium', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (8, 'Calcium', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (9, 'Magnesium', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (10, 'Iron', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (11, 'Manganese', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (12, 'Molybdenum', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (13, 'Selenium', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (14, 'Silicon', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (15, 'Gypsum', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (16, 'Lime', 'kg/ha', 1)
+INSERT INTO [Ref_Nutrient] ([NutrientID], [NutrientName], [ApplyUnit], [Active]) VALUES (17, 'Cobalt', 'kg/ha', 1)
+GO
+
+INSERT INTO [Ref_AnalyteType] ([AnalyteTypeID], [Description]) VALUES (1, 'Calculated')
+INSERT INTO [Ref_AnalyteType] ([AnalyteTypeID], [Description]) VALUES (2, 'Descriptive')
+INSERT INTO [Ref_AnalyteType] ([AnalyteTypeID], [Description]) VALUES (3, 'Nutrient')
+GO
+
+INSERT INTO [Ref_Season] ([SeasonID], [Description]) VALUES (1, 'Summer')
+INSERT INTO [Ref_Season] ([SeasonID], [Description]) VALUES (2, 'Autumn')
+INSERT INTO [Ref_Season] ([SeasonID], [Description]) VALUES (3, 'Winter')
+INSERT INTO [Ref_Season] ([SeasonID], [Description]) VALUES (4, 'Spring')
+GO
+
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (0, 'Invalid')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (1, 'RALTEVIA_BNSModel_V1')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (2, 'PFNPTWheatWholeTops')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (3, 'Lime')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (4, 'Gypsum')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (5, 'RALTEVIA plant test model 5')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (6, 'RALTEVIA plant test model 6')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (7, 'RALTEVIA plant test model 7')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (8, 'RALTEVIA plant test model 8')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (9, 'RALTEVIA plant test model 9')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (10, 'RALTEVIA plant test model 10')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (11, 'RALTEVIA plant test model 11')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (12, 'RALTEVIA plant test model 12')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (13, 'RALTEVIA plant test model 13')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (14, 'RALTEVIA plant test model 14')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (15, 'RALTEVIA plant test model 15')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (16, 'BNSModel_V2')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (17, 'SoilMate_NPlanNGrain')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (18, 'NPlanNCotton')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (19, 'SoilAmendments')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (20, 'Sugarcane')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (21, 'SoilGenericLookup')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (22, 'NPlanNCottonPT')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (23, 'WABAcreGrain')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (24, 'WABAcrePasture')
+GO
+
+INSERT INTO [Ref_EvalModelIOMode] ([EvalModelIOModeID], [Description]) VALUES (1, 'Input')
+INSERT INTO [Ref_EvalModelIOMode] ([EvalModelIOModeID], [Description]) VALUES (2, 'IO')
+INSERT INTO [Ref_EvalModelIOMode] ([EvalModelIOModeID], [Description]) VALUES (3, 'Output')
+GO
+
+INSERT INTO [FPD_ApplicationType] ([FPDApplicationTypeID], [ApplicationTypeName]) VALUES (1, 'Solid dry')
+INSERT INTO [FPD_ApplicationType] ([FPDApplicationTypeID], [ApplicationTypeName]) VALUES (2, 'Solid soluble')
+INSERT INTO [FPD_ApplicationType] ([FPDApplicationTypeID], [ApplicationTypeName]) VALUES (3, 'Liquid')
+GO
+
+INSERT INTO [Ref_CropType] ([CropTypeID], [Description], [Active]) VALUES (2, 'Winter cereal', 1)
+INSERT INTO [Ref_CropType] ([CropTypeID], [Description], [Active]) VALUES (5, 'Horticulture', 1)
+INSERT INTO [Ref_CropType] ([CropTypeID], [Description], [Active]) VALUES (6, 'Pasture', 1)
+INSERT INTO [Ref_CropType] ([CropTypeID], [Description], [Active]) VALUES (7, 'Other', 1)
+INSERT INTO [Ref_CropType] ([CropTypeID], [Description], [Active]) VALUES (8, 'Summer cereal', 1)
+INSERT INTO [Ref_CropType] ([CropTypeID], [Description], [Active]) VALUES (9, 'Sugar', 1)
+INSERT INTO [Ref_CropType] ([CropTypeID], [Description], [Active]) VALUES (10, 'Legume/Oilseed/Fibre', 1)
+INSERT INTO [Ref_CropType] ([CropTypeID], [Description], [Active]) VALUES (11, 'Horticulture tree crop', 1)
+GO
+
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (1, 'Wheat', 2, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (2, 'Barley', 2, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (3, 'Oats', 2, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (4, 'Pasture', 6, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (5, 'Sorghum', 8, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (6, 'Canola', 10, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (7, 'Cotton', 10, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (8, 'Sugarcane', 9, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (9, 'Vegetables', 5, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (10, 'Citrus', 11, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (11, 'Other', 7, 1)
+INSERT INTO [Ref_Crop] ([CropID], [Description], [CropTypeID], [Active]) VALUES (252, 'Sunflower', 10, 1)
+GO
+
+INSERT INTO [Ref_GrowthStage] ([GrowthStageID], [Description], [Active]) VALUES (1, 'Not specified', 1)
+GO
+
+INSERT INTO [Ref_SampleType] ([SampleTypeID], [Description], [Active]) VALUES (1, 'Soil', 1)
+INSERT INTO [Ref_SampleType] ([SampleTypeID], [Description], [Active]) VALUES (2, 'Plant', 1)
+INSERT INTO [Ref_SampleType] ([SampleTypeID], [Description], [Active]) VALUES (3, 'Petiole', 1)
+GO
+
+INSERT INTO [Ref_ResultSource] ([ResultSourceID], [Description], [Active]) VALUES (0, 'RALTEVIA', 1)
+INSERT INTO [Ref_ResultSource] ([ResultSourceID], [Description], [Active]) VALUES (1, 'Vendor', 1)
+INSERT INTO [Ref_ResultSource] ([ResultSourceID], [Description], [Active]) VALUES (2, 'SoilMate', 1)
+GO
+
+INSERT INTO [Ref_RecommendationStatus] ([RecommendationStatusID], [Description]) VALUES (1, 'Draft')
+INSERT INTO [Ref_RecommendationStatus] ([RecommendationStatusID], [Description]) VALUES (2, 'Current')
+GO
+
+INSERT INTO [Ref_GraphType] ([GraphTypeID], [Description]) VALUES (1, 'Nutrient')
+INSERT INTO [Ref_GraphType] ([GraphTypeID], [Description]) VALUES (2, 'Soil health')
+GO
+
+INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description]) VALUES (1, 'Standard')
+INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description]) VALUES (2, 'Narrow')
+INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description]) VALUES (3, 'Wide')
+GO
+
+INSERT INTO [Ref_Cotton_ProductionType] ([Cotton_ProductionTypeID], [Description]) VALUES (1, 'Irrigated')
+INSERT INTO [Ref_Cotton_ProductionType] ([Cotton_ProductionTypeID], [Description]) VALUES (2, 'Dryland')
+GO
+
+INSERT INTO [Ref_Sugar_CropClass] ([Sugar_CropClassID], [Description]) VALUES (1, 'Replant')
+INSERT INTO [Ref_Sugar_CropClass] ([Sugar_CropClassID], [Description]) VALUES (2, 'Ratoon')
+INSERT INTO [Ref_Sugar_CropClass] ([Sugar_CropClassID], [Description]) VALUES (3, 'Plant')
+GO
+
+INSERT INTO [Ref_Sugar_LegumeCrop] ([Sugar_LegumeCropID], [Description]) VALUES (1, 'Soybean')
+INSERT INTO [Ref_Sugar_LegumeCrop] ([Sugar_LegumeCropID], [Description]) VALUES (2, 'Peanut')
+INSERT INTO [Ref_Sugar_LegumeCrop] ([Sugar_LegumeCropID], [Description]) VALUES (3, 'Cowpea')
+INSERT INTO [Ref_Sugar_LegumeCrop] ([Sugar_LegumeCropID], [Description]) VALUES (4, 'Lablab')
+GO
+
+INSERT INTO [Ref_Sugar_PlantType] ([Sugar_PlantTypeID], [Description]) VALUES (1, 'Grass')
+INSERT INTO [Ref_Sugar_PlantType] ([Sugar_PlantTypeID], [Description]) VALUES (2, 'Legume')
+INSERT INTO [Ref_Sugar_PlantType] ([Sugar_PlantTypeID], [Description]) VALUES (3, 'Horticulture')
+GO
+
+INSERT INTO [Ref_Sugar_CropCycle] ([Sugar_CropCycleID], [Description]) VALUES (1, 'Plant')
+INSERT INTO [Ref_Sugar_CropCycle] ([Sugar_CropCycleID], [Description]) VALUES (2, 'Ratoon 1')
+INSERT INTO [Ref_Sugar_CropCycle] ([Sugar_CropCycleID], [Description]) VALUES (3, 'Ratoon 2')
+INSERT INTO [Ref_Sugar_CropCycle] ([Sugar_CropCycleID], [Description]) VALUES (4, 'Ratoon 3')
+INSERT INTO [Ref_Sugar_CropCycle] ([Sugar_CropCycleID], [Description]) VALUES (5, 'Ratoon 4')
+GO
+
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (0, 'Unknown', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (1, 'Wheat', 1)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (2, 'Barley', 2)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (3, 'Oats', 3)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (4, 'Lupins', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (5, 'Canola', 6)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (6, 'Subclover', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (7, 'Medic', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (8, 'Ryegrass', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (9, 'Lucerne', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (10, 'Kikuyu', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (11, 'Serradella', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (12, 'Tagasaste', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (13, 'Field pea', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (14, 'Chickpea', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (15, 'Faba bean', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (16, 'Maize', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (17, 'Sorghum', 5)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (18, 'Lentils', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (19, 'Hay', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (20, 'Straw', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (21, 'Other', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (22, 'Volunteer pasture', 11)
+INSERT INTO [Ref_RALTEVIABacreCrop] ([RALTEVIABacreCropID], [Description], [cropID]) VALUES (23, 'Fallow', 11)
+GO
+
+INSERT INTO [Ref_RALTEVIASoilGrazing] ([RALTEVIASoilGrazingID], [Description]) VALUES (0, 'Unknown')
+INSERT INTO [Ref_RALTEVIASoilGrazing] ([RALTEVIASoilGrazingID], [Description]) VALUES (1, 'Dairy')
+INSERT INTO [Ref_RALTEVIASoilGrazing] ([RALTEVIASoilGrazingID], [Description]) VALUES (2, 'Beef')
+INSERT INTO [Ref_RALTEVIASoilGrazing] ([RALTEVIASoilGrazingID], [Description]) VALUES (3, 'Lamb')
+INSERT INTO [Ref_RALTEVIASoilGrazing] ([RALTEVIASoilGrazingID], [Description]) VALUES (4, 'Wool')
+GO
+
+INSERT INTO [Ref_RALTEVIASoilLupinHI] ([RALTEVIASoilLupinHIID], [Description]) VALUES (1, 'Low')
+INSERT INTO [Ref_RALTEVIASoilLupinHI] ([RALTEVIASoilLupinHIID], [Description]) VALUES (2, 'Average')
+INSERT INTO [Ref_RALTEVIASoilLupinHI] ([RALTEVIASoilLupinHIID], [Description]) VALUES (3, 'High')
+GO
+
+INSERT INTO [RALTEVIA_GrainGrade] ([GrainGradeID], [Description], [Active]) VALUES (29, 'Hay', 1)
+GO
+
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (1, 'RALTEVIA')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (2, 'NutrientMS')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (3, 'Testing')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (4, 'ELF')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (5, 'Elders')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (6, 'Landmark')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (7, 'Impact')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (9, 'ICMS')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (10, 'Privevel')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (11, 'LocalEnterprise')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (12, 'Sectional')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (13, 'LabMate')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (14, 'LabMatePlus')
+INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (16, 'MISARA')
+GO
+
+INSERT INTO [Ref_Region] ([RegionID], [Description]) VALUES (1, 'Default')
+GO
+
+INSERT INTO [Ref_TestTypeType] ([TestTypeTypeID], [Description]) VALUES (1, 'Standard')
+GO
+
+INSERT INTO [Ref_Lab] ([LabID], [LabName], [Code], [Active], [Address], [City], [State], [PostCode], [Country]) VALUES (1, 'Soil and Plant Laboratory', 'SPL', 1, NULL, NULL, NULL, NULL, NULL)
+INSERT INTO [Ref_Lab] ([LabID], [LabName], [Code], [Active], [Address], [City], [State], [PostCode], [Country]) VALUES (9, 'Export Laboratory', 'EXL', 1, NULL, NULL, NULL, NULL, NULL)
+GO
+
+INSERT INTO [TestType] ([TestTypeID], [SampleTypeID], [Name], [Code], [LabID], [TestTypeTypeID], [Active], [Deleted]) VALUES (1, 1, 'Soil standard', 'S1', 1, 1, 1, 0)
+INSERT INTO [TestType] ([TestTypeID], [SampleTypeID], [Name], [Code], [LabID], [TestTypeTypeID], [Active], [Deleted]) VALUES (2, 2, 'Plant tissue', 'P1', 1, 1, 1, 0)
+INSERT INTO [TestType] ([TestTypeID], [SampleTypeID], [Name], [Code], [LabID], [TestTypeTypeID], [Active], [Deleted]) VALUES (3, 3, 'Petiole nitrate', 'PT1', 1, 1, 1, 0)
+INSERT INTO [TestType] ([TestTypeID], [SampleTypeID], [Name], [Code], [LabID], [TestTypeTypeID], [Active], [Deleted]) VALUES (4, 1, 'Soil standard', 'S9', 9, 1, 1, 0)
+GO
+
+INSERT INTO [Ref_SoilColour] ([SoilColourID], [Description]) VALUES (1, 'Brown')
+INSERT INTO [Ref_SoilColour] ([SoilColourID], [Description]) VALUES (2, 'Red')
+INSERT INTO [Ref_SoilColour] ([SoilColourID], [Description]) VALUES (3, 'Grey')
+INSERT INTO [Ref_SoilColour] ([SoilColourID], [Description]) VALUES (4, 'Black')
+INSERT INTO [Ref_SoilColour] ([SoilColourID], [Description]) VALUES (5, 'Yellow')
+GO
+
+INSERT INTO [Ref_SoilTexture] ([SoilTextureID], [Description]) VALUES (1, 'Sand')
+INSERT INTO [Ref_SoilTexture] ([SoilTextureID], [Description]) VALUES (2, 'Sandy loam')
+INSERT INTO [Ref_SoilTexture] ([SoilTextureID], [Description]) VALUES (3, 'Loam')
+INSERT INTO [Ref_SoilTexture] ([SoilTextureID], [Description]) VALUES (4, 'Clay loam')
+INSERT INTO [Ref_SoilTexture] ([SoilTextureID], [Description]) VALUES (5, 'Clay')
+GO
+
+INSERT INTO [Ref_RALTEVIASoilTexture] ([RALTEVIASoilTextureID], [Description]) VALUES (2, 'Sand')
+INSERT INTO [Ref_RALTEVIASoilTexture] ([RALTEVIASoilTextureID], [Description]) VALUES (4, 'Sandy loam')
+INSERT INTO [Ref_RALTEVIASoilTexture] ([RALTEVIASoilTextureID], [Description]) VALUES (6, 'Loam')
+INSERT INTO [Ref_RALTEVIASoilTexture] ([RALTEVIASoilTextureID], [Description]) VALUES (8, 'Clay loam')
+INSERT INTO [Ref_RALTEVIASoilTexture] ([RALTEVIASoilTextureID], [Description]) VALUES (10, 'Clay')
+GO
+
+-- Analytes the code names by ID (type 1 calculated, 2 descriptive, 3 nutrient).
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (1, 'Soil colour', 'Soil colour', 2, '', NULL, 1, 1, 0)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (2, 'Soil texture', 'Soil texture', 2, '', NULL, 2, 1, 0)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (3, 'pH (CaCl2)', 'pH (CaCl2)', 3, '', NULL, 3, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (4, 'pH (H2O)', 'pH (H2O)', 3, '', NULL, 4, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (7, 'Nitrate N', 'Nitrate N', 3, 'mg/kg', 4, 5, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (9, 'Sulfur', 'Sulfur', 3, 'mg/kg', 5, 6, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (12, 'Phosphorus (BSES)', 'Phosphorus (BSES)', 3, 'mg/kg', 6, 7, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (13, 'Phosphorus (Colwell)', 'Phosphorus (Colwell)', 3, 'mg/kg', 6, 8, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (14, 'Phosphorus (Olsen)', 'Phosphorus (Olsen)', 3, 'mg/kg', 6, 9, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (19, 'Phosphorus', 'Phosphorus', 3, 'mg/kg', 6, 10, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (27, 'Calcium', 'Calcium', 3, 'meq/100g', 8, 11, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (30, 'Magnesium', 'Magnesium', 3, 'meq/100g', 9, 12, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (35, 'Chloride', 'Chloride', 3, 'mg/kg', NULL, 13, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (36, 'EC (1:5)', 'EC (1:5)', 3, 'dS/m', NULL, 14, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (46, 'Boron', 'Boron', 3, 'mg/kg', 3, 15, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (63, 'Ca/Mg ratio', 'Ca/Mg ratio', 1, '', NULL, 16, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (80, 'Slaking', 'Slaking', 2, '', NULL, 17, 1, 0)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (168, 'Soil texture (lab)', 'Soil texture (lab)', 2, '', NULL, 18, 1, 0)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (169, 'Soil colour (lab)', 'Soil colour (lab)', 2, '', NULL, 19, 1, 0)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (215, 'Petiole nitrate', 'Petiole nitrate', 3, 'mg/kg', 4, 20, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (216, 'Hidden', 'Hidden', 1, '', NULL, 21, 0, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (239, 'Petiole phosphorus', 'Petiole phosphorus', 3, '%', 6, 22, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (289, 'Soil colour (import)', 'Soil colour (import)', 2, '', NULL, 23, 1, 0)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (290, 'Soil texture (import)', 'Soil texture (import', 2, '', NULL, 24, 1, 0)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (302, 'Calcium base saturation', 'Calcium base saturat', 1, '%', NULL, 25, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (303, 'Magnesium base saturation', 'Magnesium base satur', 1, '%', NULL, 26, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (304, 'Potassium base saturation', 'Potassium base satur', 1, '%', NULL, 27, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (305, 'Sodium base saturation', 'Sodium base saturati', 1, '%', NULL, 28, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (380, 'Total exchange capacity', 'Total exchange capac', 1, 'meq/100g', NULL, 29, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (382, 'Phosphorus desired', 'Phosphorus desired', 1, 'mg/kg', 6, 30, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (383, 'Phosphorus found', 'Phosphorus found', 1, 'mg/kg', 6, 31, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (384, 'Calcium', 'Calcium', 3, 'mg/kg', 8, 32, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (386, 'Magnesium', 'Magnesium', 3, 'mg/kg', 9, 33, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (388, 'Potassium', 'Potassium', 3, 'mg/kg', 7, 34, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (390, 'Calcium 60-70', 'Calcium 60-70', 1, '%', NULL, 35, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (391, 'Magnesium 10-20', 'Magnesium 10-20', 1, '%', NULL, 36, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (392, 'Potassium 2-5', 'Potassium 2-5', 1, '%', NULL, 37, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (393, 'Sodium 0.5-3', 'Sodium 0.5-3', 1, '%', NULL, 38, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (394, 'Other bases', 'Other bases', 1, '%', NULL, 39, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (395, 'Exchangeable hydrogen', 'Exchangeable hydroge', 1, '%', NULL, 40, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (398, 'Cobalt', 'Cobalt', 3, 'mg/kg', 17, 41, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (399, 'Molybdenum', 'Molybdenum', 3, 'mg/kg', 12, 42, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (400, 'Organic matter', 'Organic matter', 3, '%', NULL, 43, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (401, 'Nitrogen', 'Nitrogen', 3, 'mg/kg', 4, 44, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (402, 'Phosphorus recovery', 'Phosphorus recovery', 1, 'mg/kg', 6, 45, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (403, 'Sodium', 'Sodium', 3, 'mg/kg', NULL, 46, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (406, 'Phosphorus (Bray 2)', 'Phosphorus (Bray 2)', 3, 'mg/kg', 6, 47, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (410, 'Iron', 'Iron', 3, 'mg/kg', 10, 48, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (411, 'Manganese', 'Manganese', 3, 'mg/kg', 11, 49, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (412, 'Copper', 'Copper', 3, 'mg/kg', 1, 50, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (413, 'Zinc', 'Zinc', 3, 'mg/kg', 2, 51, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (414, 'Aluminium', 'Aluminium', 3, 'mg/kg', NULL, 52, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (415, 'Calcium desired', 'Calcium desired', 1, 'mg/kg', 8, 53, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (416, 'Calcium found', 'Calcium found', 1, 'mg/kg', 8, 54, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (417, 'Magnesium desired', 'Magnesium desired', 1, 'mg/kg', 9, 55, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (418, 'Magnesium found', 'Magnesium found', 1, 'mg/kg', 9, 56, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (419, 'Potassium desired', 'Potassium desired', 1, 'mg/kg', 7, 57, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (420, 'Potassium found', 'Potassium found', 1, 'mg/kg', 7, 58, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (423, 'Ammonium N', 'Ammonium N', 3, 'mg/kg', 4, 59, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (426, 'Petiole potassium', 'Petiole potassium', 3, '%', 7, 60, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (428, 'Petiole potassium (H2O)', 'Petiole potassium (H', 3, '%', 7, 61, 1, 2)
+GO
+
+INSERT INTO [Ref_AnalyteStatus] ([AnalyteStatusID], [Description], [Rating]) VALUES (5, 'Optimum', 3)
+INSERT INTO [Ref_AnalyteStatus] ([AnalyteStatusID], [Description], [Rating]) VALUES (9, 'Low', 1)
+INSERT INTO [Ref_AnalyteStatus] ([AnalyteStatusID], [Description], [Rating]) VALUES (10, 'Low', 1)
+INSERT INTO [Ref_AnalyteStatus] ([AnalyteStatusID], [Description], [Rating]) VALUES (14, 'High', 5)
+INSERT INTO [Ref_AnalyteStatus] ([AnalyteStatusID], [Description], [Rating]) VALUES (27, 'Adequate', 3)
+INSERT INTO [Ref_AnalyteStatus] ([AnalyteStatusID], [Description], [Rating]) VALUES (31, 'High', 5)
+GO
+
+INSERT INTO [Ref_ApplicationComment] ([ApplicationCommentID], [ApplicationCommentName], [Abbreviation]) VALUES (1, 'Broadcast', 'BC')
+INSERT INTO [Ref_ApplicationComment] ([ApplicationCommentID], [ApplicationCommentName], [Abbreviation]) VALUES (2, 'Banded with seed', 'BS')
+GO
+
+INSERT INTO [Ref_TimingComment] ([TimingCommentID], [TimingCommentName], [Abbreviation], [ReportSequence]) VALUES (1, 'At sowing', 'SOW', 1)
+INSERT INTO [Ref_TimingComment] ([TimingCommentID], [TimingCommentName], [Abbreviation], [ReportSequence]) VALUES (2, 'Top dressing', 'TD', 2)
+GO
+
+INSERT INTO [Location] ([LocationID], [LocationName]) VALUES (1, 'Local')
+GO
+
+-- A soil and a plant evaluation open to every enterprise; the soil one rates pH, nitrate and Colwell P by range.
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [IsDeleted]) VALUES (1, 'Soil - Wheat', 'SW1', 1, 1, 1, 0, 0, 0)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [IsDeleted]) VALUES (2, 'Plant - Wheat', 'PW1', 1, 2, 1, 0, 0, 0)
+GO
+
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (1, 1, 1)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (2, 1, 2)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (3, 1, 3)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (4, 1, 4)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (5, 1, 5)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (6, 1, 6)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (7, 1, 7)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (8, 1, 9)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (9, 1, 10)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (10, 1, 11)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (11, 1, 12)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (12, 1, 13)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (13, 1, 14)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (14, 1, 16)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (15, 2, 1)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (16, 2, 2)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (17, 2, 3)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (18, 2, 4)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (19, 2, 5)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (20, 2, 6)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (21, 2, 7)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (22, 2, 9)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (23, 2, 10)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (24, 2, 11)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (25, 2, 12)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (26, 2, 13)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (27, 2, 14)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (28, 2, 16)
+GO
+
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (1, 1, 3, 9, 1, 0, 5)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (2, 1, 3, 5, 1, 5, 7)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (3, 1, 3, 14, 1, 7, 14)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (4, 1, 7, 9, 1, 0, 10)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (5, 1, 7, 5, 1, 10, 30)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (6, 1, 7, 14, 1, 30, 1000)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (7, 1, 13, 9, 1, 0, 25)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (8, 1, 13, 5, 1, 25, 50)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (9, 1, 13, 14, 1, 50, 1000)
+GO
+
+-- Three straight fertilisers (nutrient content by ingredient) from one local supplier.
+INSERT INTO [FPD_Status] ([FPDStatusId], [StatusName]) VALUES ('A', 'Active')
+GO
+
+SET IDENTITY_INSERT [FPD_Supplier] ON
+INSERT INTO [FPD_Supplier] ([FPDSupplierID], [SupplierName], [EnterpriseID], [IsActive]) VALUES (1, 'Local supplier', 11, 1)
+SET IDENTITY_INSERT [FPD_Supplier] OFF
+GO
+
+INSERT INTO [FPD_Ingredient] ([FPDIngredientID], [IngredientName]) VALUES (1, 'Urea')
+INSERT INTO [FPD_Ingredient] ([FPDIngredientID], [IngredientName]) VALUES (2, 'Monoammonium phosphate')
+INSERT INTO [FPD_Ingredient] ([FPDIngredientID], [IngredientName]) VALUES (3, 'Muriate of potash')
+GO
+
+INSERT INTO [FPD_IngredientComponent] ([FPDIngredientComponentID], [FPDIngredientID], [NutrientID], [ComponentPercent]) VALUES (1, 1, 4, 46)
+INSERT INTO [FPD_IngredientComponent] ([FPDIngredientComponentID], [FPDIngredientID], [NutrientID], [ComponentPercent]) VALUES (2, 2, 4, 10)
+INSERT INTO [FPD_IngredientComponent] ([FPDIngredientComponentID], [FPDIngredientID], [NutrientID], [ComponentPercent]) VALUES (3, 2, 6, 22)
+INSERT INTO [FPD_IngredientComponent] ([FPDIngredientComponentID], [FPDIngredientID], [NutrientID], [ComponentPercent]) VALUES (4, 3, 7, 50)
+GO
+
+INSERT INTO [FPD_Blend] ([FPDBlendID], [FPDSupplierID], [EnterpriseID], [IsActive], [BlendName], [BlendCode], [FPDStatusID], [Cost], [CostUnit]) VALUES (1, 1, 11, 1, 'Urea', 'UREA', 'A', NULL, 't')
+INSERT INTO [FPD_Blend] ([FPDBlendID], [FPDSupplierID], [EnterpriseID], [IsActive], [BlendName], [BlendCode], [FPDStatusID], [Cost], [CostUnit]) VALUES (2, 1, 11, 1, 'MAP', 'MAP', 'A', NULL, 't')
+INSERT INTO [FPD_Blend] ([FPDBlendID], [FPDSupplierID], [EnterpriseID], [IsActive], [BlendName], [BlendCode], [FPDStatusID], [Cost], [CostUnit]) VALUES (3, 1, 11, 1, 'Muriate of potash', 'MOP', 'A', NULL, 't')
+GO
+
+INSERT INTO [FPD_BlendIngredient] ([FPDBlendIngredientID], [FPDBlendID], [FPDIngredientID], [IngredientPercent]) VALUES (1, 1, 1, 100)
+INSERT INTO [FPD_BlendIngredient] ([FPDBlendIngredientID], [FPDBlendID], [FPDIngredientID], [IngredientPercent]) VALUES (2, 2, 2, 100)
+INSERT INTO [FPD_BlendIngredient] ([FPDBlendIngredientID], [FPDBlendID], [FPDIngredientID], [IngredientPercent]) VALUES (3, 3, 3, 100)
+GO
+
+INSERT INTO [FPD_BlendApplicationType] ([FPDBlendID], [FPDApplicationTypeID]) VALUES (1, 1)
+INSERT INTO [FPD_BlendApplicationType] ([FPDBlendID], [FPDApplicationTypeID]) VALUES (2, 1)
+INSERT INTO [FPD_BlendApplicationType] ([FPDBlendID], [FPDApplicationTypeID]) VALUES (3, 1)
+GO
+
+INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID]) VALUES (1, 1)
+INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID]) VALUES (2, 1)
+INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID]) VALUES (3, 1)
+GO

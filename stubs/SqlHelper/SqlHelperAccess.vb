@@ -1,0 +1,33 @@
+' Stands in for SqlHelperAccess, the OleDb flavour of the SqlHelper data-access helper:
+' runs a command over System.Data.OleDb (the NAS import's Access database) and hands back a DataSet.
+Imports System.Data
+Imports System.Data.OleDb
+
+Public NotInheritable Class SqlHelperAccess
+
+    Private Sub New()
+    End Sub
+
+    Public Shared Function ExecuteDataset(ByVal connectionString As String, ByVal commandType As CommandType, ByVal commandText As String, ByVal ParamArray commandParameters() As OleDbParameter) As DataSet
+        Using connection As New OleDbConnection(connectionString)
+            connection.Open()
+            Using command As New OleDbCommand(commandText, connection)
+                command.CommandType = commandType
+                If commandParameters IsNot Nothing Then
+                    For Each p As OleDbParameter In commandParameters
+                        If p Is Nothing Then Continue For
+                        If p.Value Is Nothing Then p.Value = DBNull.Value
+                        command.Parameters.Add(p)
+                    Next
+                End If
+                Dim ds As New DataSet()
+                Using adapter As New OleDbDataAdapter(command)
+                    adapter.Fill(ds)
+                End Using
+                command.Parameters.Clear()
+                Return ds
+            End Using
+        End Using
+    End Function
+
+End Class
