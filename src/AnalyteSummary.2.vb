@@ -12,7 +12,7 @@ Public Class AnalyteSummaryPaddock
 
 #Region "Declarations"
 
-    Private m_paddock As Paddock
+    Private m_paddock As Linq.Paddock
     Private m_paddockSectionCollection As New List(Of AnalyteSummaryPaddockSection)
     Private m_recommendationCollection As New Dictionary(Of Integer, SoilMate.Linq.Recommendation)
 
@@ -20,7 +20,7 @@ Public Class AnalyteSummaryPaddock
 
 #Region "Constructor(s)"
 
-    Public Sub New(ByVal Paddock As Paddock)
+    Public Sub New(ByVal Paddock As Linq.Paddock)
         m_paddock = Paddock
     End Sub
 
@@ -28,7 +28,7 @@ Public Class AnalyteSummaryPaddock
 
 #Region "Properties"
 
-    Public ReadOnly Property Paddock() As Paddock
+    Public ReadOnly Property Paddock() As Linq.Paddock
         Get
             Return m_paddock
         End Get
@@ -48,7 +48,7 @@ Public Class AnalyteSummaryPaddock
     ''' Adds one lab test analyte to its section, creating the section when it differs from the
     ''' last one added.
     ''' </summary>
-    Public Sub UpdatePaddockSection(ByVal LabTestAnalyte As LabTestAnalyte, ByVal AnalyteSummary As AnalyteSummary)
+    Public Sub UpdatePaddockSection(ByVal LabTestAnalyte As Linq.LabTestAnalyte, ByVal AnalyteSummary As AnalyteSummary)
         Dim paddockSection As AnalyteSummaryPaddockSection
         ' Only the last section added is compared, so lab test analytes must arrive grouped by
         ' paddock section. A section that recurs after another gets a second entry, and
@@ -151,9 +151,9 @@ Public Class AnalyteSummaryPaddockSection
 
 #Region "Declarations"
 
-    Private m_paddockSection As PaddockSection
+    Private m_paddockSection As Linq.PaddockSection
     Private m_analyteCollection As New Dictionary(Of Integer, AnalyteSummaryAnalyte)
-    Private m_labTestCollection As New Dictionary(Of Integer, LabTest)
+    Private m_labTestCollection As New Dictionary(Of Integer, Linq.LabTest)
     Private m_miscCollection As New Dictionary(Of AnalyteSummaryMisc.MiscTypes, AnalyteSummaryMisc)
     Private m_nutrientCollection As New Dictionary(Of Integer, AnalyteSummaryNutrient)
 
@@ -161,7 +161,7 @@ Public Class AnalyteSummaryPaddockSection
 
 #Region "Constructor(s)"
 
-    Public Sub New(ByVal PaddockSection As PaddockSection)
+    Public Sub New(ByVal PaddockSection As Linq.PaddockSection)
         m_paddockSection = PaddockSection
     End Sub
 
@@ -169,7 +169,7 @@ Public Class AnalyteSummaryPaddockSection
 
 #Region "Properties"
 
-    Public ReadOnly Property PaddockSection() As PaddockSection
+    Public ReadOnly Property PaddockSection() As Linq.PaddockSection
         Get
             Return m_paddockSection
         End Get
@@ -231,7 +231,7 @@ Public Class AnalyteSummaryPaddockSection
     ''' Keeps every result for the analyte, one per call, so several lab tests of the same
     ''' analyte all appear.
     ''' </summary>
-    Public Sub UpdateAnalyte(ByVal LabTestAnalyte As LabTestAnalyte)
+    Public Sub UpdateAnalyte(ByVal LabTestAnalyte As Linq.LabTestAnalyte)
         Dim analyteID As Integer = LabTestAnalyte.AnalyteID
 
         Dim analyte As AnalyteSummaryAnalyte
@@ -245,11 +245,11 @@ Public Class AnalyteSummaryPaddockSection
 
     End Sub
 
-    Public Sub UpdateMisc(ByVal LabTestAnalyte As LabTestAnalyte, ByVal AnalyteSummary As AnalyteSummary)
+    Public Sub UpdateMisc(ByVal LabTestAnalyte As Linq.LabTestAnalyte, ByVal AnalyteSummary As AnalyteSummary)
         ' Misc values are kept once per lab test, while UpdateAnalyte runs for every analyte
         ' of that test. Each test adds exactly one barcode.
         If m_labTestCollection.ContainsKey(LabTestAnalyte.LabTestID) Then Exit Sub
-        Dim labTest As LabTest = LabTestAnalyte.LabTest
+        Dim labTest As Linq.LabTest = LabTestAnalyte.LabTest
 
         Dim depth As String = ""
 
@@ -360,7 +360,7 @@ Public Class AnalyteSummaryAnalyte
 #Region "Declarations"
 
     Private m_analyte As Ref_Analyte
-    Private m_resultCollection As New List(Of LabTestAnalyte)
+    Private m_resultCollection As New List(Of Linq.LabTestAnalyte)
 
 #End Region
 
@@ -380,11 +380,11 @@ Public Class AnalyteSummaryAnalyte
         End Get
     End Property
 
-    Public Sub UpdateResult(ByVal LabTestAnalyte As LabTestAnalyte)
+    Public Sub UpdateResult(ByVal LabTestAnalyte As Linq.LabTestAnalyte)
         m_resultCollection.Add(LabTestAnalyte)
     End Sub
 
-    Public ReadOnly Property ResultCollection() As List(Of LabTestAnalyte)
+    Public ReadOnly Property ResultCollection() As List(Of Linq.LabTestAnalyte)
         Get
             Return m_resultCollection
         End Get

@@ -57,7 +57,7 @@ Public Class CarbonType
             ' Only active rows match; with no match the other fields keep their current values.
             sSQL = "SELECT * FROM CarbonType WHERE CarbonTypeID = @CarbonTypeID AND l_Active = 1"
 
-            cmd = New SqlCommand(sSQL, g_connectionString)
+            cmd = New SqlCommand(sSQL, New SqlConnection(g_connectionString))
 
             cmd.Parameters.AddWithValue("@CarbonTypeID", Me.CarbonTypeID)
 

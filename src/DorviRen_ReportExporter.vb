@@ -14,6 +14,7 @@ Partial Public Class DorviRen_ReportExporter
 
     Private ANALYTES_FILE As String = "DorviRen_Analytes.xml"
     Private TEMPLATES_FILE As String = "DorviRen_Templates.xml"
+    Private m_labTest As SoilMate.Data.LabTest
 
     Private m_TemplateFileName As String
 

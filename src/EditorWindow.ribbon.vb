@@ -801,13 +801,13 @@ Partial Public Class form_MainRibbon
                 End If
 
             ElseIf TypeOf (DragToolsTree) Is LabTestGroup Then
-                Dim LabTestData As LabTest
-                LabTestData = New LabTest(LabTest.KeyCols.LabTestGroupID, DragNodeID)
+                Dim LabTestData As Data.LabTest
+                LabTestData = New Data.LabTest(Data.LabTest.KeyCols.LabTestGroupID, DragNodeID)
 
                 ' Exit For opens the move wizard for the first lab test row only. An empty group
                 ' opens nothing.
                 For Each dr As DataRow In LabTestData.getListRows(Nothing).Rows
-                    Dim form As New frmWizardRecommendationMove(New Data.LabTest(LabTest.ResultSources.RALTEVIA), CLng(dr.Item("LabTestID")), DropNodeID)
+                    Dim form As New frmWizardRecommendationMove(New Data.LabTest(Data.LabTest.ResultSources.RALTEVIA), CLng(dr.Item("LabTestID")), DropNodeID)
                     form.ShowDialog()
                     Exit For
                 Next

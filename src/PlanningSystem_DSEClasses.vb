@@ -32,14 +32,14 @@ Public Class DSELinkItem_CowsWithCalf : Inherits DSELinkItem
 		Get
 			If m_stockNumber.HasValue AndAlso m_liveweight.HasValue AndAlso m_calfAge.HasValue Then
 				With m_calfAge
-					If .Value = CalfAges.Calf_4_12_Months Then
+					If .Value = CalfAges.Age0_3 Then
 						' ^ binds tighter than *, so the first term is 0.0001 × liveweight². At
 						' 500 kg this gives 25 − 40 + 31 = 16 DSE per head, and the 12–18 month
 						' band adds 4 to give 20. The sum is worked in Double, and CType to
 						' Decimal throws OverflowException if the product is outside the Decimal
 						' range.
 						Return CType(m_stockNumber.Value * (0.0001 * m_liveweight.Value ^ 2 - 0.08 * m_liveweight.Value + 31), Decimal)
-					ElseIf .Value = CalfAges.Calf_12_18_Months Then
+					ElseIf .Value = CalfAges.Age4_9 Then
 						Return CType(m_stockNumber.Value * (0.0001 * m_liveweight.Value ^ 2 - 0.08 * m_liveweight.Value + 35), Decimal)
 					Else
 						Return 0
@@ -77,13 +77,13 @@ Public Class DSELinkItem_Bulls : Inherits DSELinkItem
 		Get
 			If m_stockNumber.HasValue AndAlso m_liveweight.HasValue AndAlso m_growthRate_BeefDairy.HasValue Then
 				With m_growthRate_BeefDairy
-					If .Value = GrowthRates_BeefDairy.Rate_0_75 Then
+					If .Value = GrowthRates_BeefDairy.Rate_0 Then
 						' At 600 kg this gives 0.019 × 600 − 0.6667 = 10.73 DSE per head. The
 						' faster bands use a slope of 0.02 with constants 2 and 4.
 						Return CType(m_stockNumber.Value * (0.019 * m_liveweight.Value - 0.6667), Decimal)
-					ElseIf .Value = GrowthRates_BeefDairy.Rate_75_150 Then
+					ElseIf .Value = GrowthRates_BeefDairy.Rate_500 Then
 						Return CType(m_stockNumber.Value * (0.02 * m_liveweight.Value + 2), Decimal)
-					ElseIf .Value = GrowthRates_BeefDairy.Rate_150_300 Then
+					ElseIf .Value = GrowthRates_BeefDairy.Rate_1000 Then
 						Return CType(m_stockNumber.Value * (0.02 * m_liveweight.Value + 4), Decimal)
 					Else
 						Return 0
@@ -121,13 +121,13 @@ Public Class DSELinkItem_DryCowsOrStoreSteers : Inherits DSELinkItem
 		Get
 			If m_stockNumber.HasValue AndAlso m_liveweight.HasValue AndAlso m_growthRate_BeefDairy.HasValue Then
 				With m_growthRate_BeefDairy
-					If .Value = GrowthRates_BeefDairy.Rate_0_75 Then
+					If .Value = GrowthRates_BeefDairy.Rate_0 Then
 						Return CType(m_stockNumber.Value * (0.01 * m_liveweight.Value + 3), Decimal)
-					ElseIf .Value = GrowthRates_BeefDairy.Rate_75_150 Then
+					ElseIf .Value = GrowthRates_BeefDairy.Rate_500 Then
 						' Unlike the other bands, this one is a downward parabola. At 400 kg it
 						' gives −16 + 48 − 24 = 8 DSE per head.
 						Return CType(m_stockNumber.Value * (-0.0001 * m_liveweight.Value ^ 2 + 0.12 * m_liveweight.Value - 24), Decimal)
-					ElseIf .Value = GrowthRates_BeefDairy.Rate_150_300 Then
+					ElseIf .Value = GrowthRates_BeefDairy.Rate_1000 Then
 						Return CType(m_stockNumber.Value * (0.02 * m_liveweight.Value + 3), Decimal)
 					Else
 						Return 0
@@ -318,9 +318,9 @@ Public Class DSELinkItem_PregnanatEwes : Inherits DSELinkItem
 			' head, and a twin gives 1.25 − 1.25 + 2 = 2.
 			If m_stockNumber.HasValue AndAlso m_liveweight.HasValue AndAlso m_singleTwin.HasValue Then
 				With m_singleTwin
-					If .Value = SinglesTwins.Single Then
+					If .Value = SinglesTwins.Singles Then
 						Return CType(m_stockNumber.Value * (0.02 * m_liveweight.Value + 0.8), Decimal)
-					ElseIf .Value = SinglesTwins.Twin Then
+					ElseIf .Value = SinglesTwins.Twins Then
 						Return CType(m_stockNumber.Value * (0.0005 * m_liveweight.Value ^ 2 - 0.025 * m_liveweight.Value + 2), Decimal)
 					Else
 						Return 0
@@ -361,11 +361,11 @@ Public Class DSELinkItem_DryEwesOrWethers : Inherits DSELinkItem
 				' 2.1), so each band step adds 0.3 DSE per head. At 50 kg the lowest band gives
 				' 1.25 − 1.75 + 1.5 = 1.0.
 				With m_growthRate_Sheep
-					If .Value = GrowthRates_Sheep.Rate_0_45 Then
+					If .Value = GrowthRates_Sheep.Rate_0 Then
 						Return CType(m_stockNumber.Value * (0.0005 * m_liveweight.Value ^ 2 - 0.035 * m_liveweight.Value + 1.5), Decimal)
-					ElseIf .Value = GrowthRates_Sheep.Rate_45_90 Then
+					ElseIf .Value = GrowthRates_Sheep.Rate_50 Then
 						Return CType(m_stockNumber.Value * (0.0005 * m_liveweight.Value ^ 2 - 0.035 * m_liveweight.Value + 1.8), Decimal)
-					ElseIf .Value = GrowthRates_Sheep.Rate_90_150 Then
+					ElseIf .Value = GrowthRates_Sheep.Rate_100 Then
 						Return CType(m_stockNumber.Value * (0.0005 * m_liveweight.Value ^ 2 - 0.035 * m_liveweight.Value + 2.1), Decimal)
 					Else
 						Return 0
@@ -405,9 +405,9 @@ Public Class DSELinkItem_EwesWithLambsAtFoot : Inherits DSELinkItem
 				' At 50 kg a single gives 1.25 − 1.75 + 3.1 = 2.6 DSE per head, and a twin gives
 				' 3.75 − 5.75 + 5.3 = 3.3.
 				With m_singleTwin
-					If .Value = SinglesTwins.Single Then
+					If .Value = SinglesTwins.Singles Then
 						Return CType(m_stockNumber.Value * (0.0005 * m_liveweight.Value ^ 2 - 0.035 * m_liveweight.Value + 3.1), Decimal)
-					ElseIf .Value = SinglesTwins.Twin Then
+					ElseIf .Value = SinglesTwins.Twins Then
 						Return CType(m_stockNumber.Value * (0.0015 * m_liveweight.Value ^ 2 - 0.115 * m_liveweight.Value + 5.3), Decimal)
 					Else
 						Return 0
@@ -473,11 +473,11 @@ Public Class DSELinkItem_Weaners : Inherits DSELinkItem
 		Get
 			If m_stockNumber.HasValue AndAlso m_liveweight.HasValue AndAlso m_growthRate_Sheep2.HasValue Then
 				With m_growthRate_Sheep2
-					If .Value = GrowthRates_Sheep2.Rate_0_90 Then
+					If .Value = GrowthRates_Sheep2.Rate_100 Then
 						' At 30 kg this gives 0.6 + 0.5 = 1.1 DSE per head, and the faster band
 						' adds 0.5.
 						Return CType(m_stockNumber.Value * (0.02 * m_liveweight.Value + 0.5), Decimal)
-					ElseIf .Value = GrowthRates_Sheep2.Rate_90_150 Then
+					ElseIf .Value = GrowthRates_Sheep2.Rate_Greater_than_100 Then
 						Return CType(m_stockNumber.Value * (0.02 * m_liveweight.Value + 1), Decimal)
 					Else
 						Return 0

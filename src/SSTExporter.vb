@@ -8,7 +8,7 @@ Imports SoilMate.ComboParameter
 ''' each document to a zip file.
 ''' </summary>
 Public Class SSTExporter
-    Dim m_labTestList As New List(Of LabTest)
+    Dim m_labTestList As New List(Of Linq.LabTest)
     Dim m_exportXML As New XmlDocument
     Dim m_analyteMap As DataSet
     Dim m_SSTSampleID As New List(Of SSTSampleID)
@@ -61,7 +61,7 @@ Public Class SSTExporter
 
     End Sub
 
-    Sub New(ByVal LabTests As List(Of LabTest))
+    Sub New(ByVal LabTests As List(Of Linq.LabTest))
         ' With this constructor m_SSTSampleID stays an empty list, so getSampleID always falls
         ' back to the running counter and makeEventString writes no Recommendation block.
         Me.m_labTestList = LabTests
@@ -130,7 +130,7 @@ Public Class SSTExporter
             loadAnalyteMapping()
             Dim myEventStr As String = ""
             Dim mySampleBarcode As String = ""
-            For Each labtest In m_labTestList
+            For Each labtest As Linq.LabTest In m_labTestList
 
                 If Not iEventID.HasValue Then
                     iEventID = labtest.PaddockSection.ManagementZone.PaddockID
@@ -205,7 +205,7 @@ Public Class SSTExporter
         Public Result As String
     End Class
 
-    Private Function makeEventString(ByVal LabTest As LabTest, ByVal myID As Integer) As String
+    Private Function makeEventString(ByVal LabTest As Linq.LabTest, ByVal myID As Integer) As String
         Try
             Dim myReturnString As String = ""
 
@@ -569,7 +569,7 @@ Public Class SSTExporter
 
     End Sub
 
-    Private Function makeEventHeaderString(ByVal LabTest As LabTest, ByVal myID As Integer) As String
+    Private Function makeEventHeaderString(ByVal LabTest As Linq.LabTest, ByVal myID As Integer) As String
         Dim myReturnStr As String = ""
         Dim FarmGUID As Guid = Nothing
 
@@ -591,7 +591,7 @@ Public Class SSTExporter
 
     End Sub
 
-    Private Function getLabResult(ByVal SSTAnalyteCode As String, ByVal LabTest As LabTest) As SSTAnalyte
+    Private Function getLabResult(ByVal SSTAnalyteCode As String, ByVal LabTest As Linq.LabTest) As SSTAnalyte
         Dim mySSTAnalyte As New SSTAnalyte
         Dim f() As DataRow = Nothing
 

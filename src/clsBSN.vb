@@ -67,6 +67,16 @@ Public Class clsBSN
         Other
         VolunteerPasture
         Fallow
+        TriticaleOrOats
+        RedCanola
+        YellowCanola
+        Bale_Silage_cut_both_ipb
+        Pasture
+        OversownPasture
+        SeededPasture
+    End Enum
+    Public Enum Scenarios As Integer
+        Scenario_V0
     End Enum
     Private lMONTH_LAB As Integer
     Private lZONE_LAB As Integer

@@ -115,7 +115,7 @@ Partial Public Class form_CottonPetioleExportWizard
                 End If
 
                 ' Obtain all the plant tests
-                m_LabTestList = New List(Of LabTest)
+                m_LabTestList = New List(Of Linq.LabTest)
                 Dim dataContext As New SoilMate_LinqDataContext(g_connectionString)
                 ' Both ends of the date range are inclusive. Results are sorted by SampleDate
                 ' ascending, so the last test is the latest.
@@ -156,7 +156,7 @@ Partial Public Class form_CottonPetioleExportWizard
 #Region " Populate Info "
 
 
-    Private Sub populateTestList(ByVal myList As List(Of LabTest))
+    Private Sub populateTestList(ByVal myList As List(Of Linq.LabTest))
 
         Dim myRow As Integer
         Dim myPadddockID As Integer
@@ -167,7 +167,7 @@ Partial Public Class form_CottonPetioleExportWizard
             myRow = grdSamples.Rows.Fixed
             myPadddockID = 0
 
-            For Each myTest As LabTest In myList
+            For Each myTest As Linq.LabTest In myList
                 grdSamples.Rows(myRow)("labtestid") = myTest.LabTestID
                 grdSamples.Rows(myRow)("barcode") = myTest.Barcode
                 grdSamples.Rows(myRow)("product") = myTest.TestType.Code

@@ -118,7 +118,7 @@ Partial Public Class form_CottonPetioleExportWizard
                 Dim org As Organisation = Nothing
                 Dim oFarm As Farm = Nothing
                 Dim oPaddock As Paddock = Nothing
-                Dim oLabTest As LabTest = Nothing
+                Dim oLabTest As Linq.LabTest = Nothing
                 Dim header As String = ""
                 Dim METstation As String = ""
 

@@ -125,10 +125,10 @@ Partial Public Class form_CottonPetioleExportWizard
         Return myReturnColour
     End Function
 
-    Private Sub WriteExcelRow(ByVal _labTestAnalyte As LabTestAnalyte, ByVal _row As Integer, ByVal _outputmode As OutputModes, ByVal _c1Sheet As C1.C1Excel.XLSheet, _
-                              ByVal _paddock As Paddock, ByVal _farm As Farm, ByVal _organisation As Organisation)
+    Private Sub WriteExcelRow(ByVal _labTestAnalyte As Linq.LabTestAnalyte, ByVal _row As Integer, ByVal _outputmode As OutputModes, ByVal _c1Sheet As C1.C1Excel.XLSheet, _
+                              ByVal _paddock As Linq.Paddock, ByVal _farm As Linq.Farm, ByVal _organisation As Linq.Organisation)
 
-        Dim lt As LabTest = Nothing
+        Dim lt As Linq.LabTest = Nothing
         If lt Is Nothing OrElse lt.LabTestID <> _labTestAnalyte.LabTestID Then
             _row += 1 ' output an extra row next to the previous LabTest
             lt = _labTestAnalyte.LabTest

@@ -58,7 +58,7 @@ Partial Public Class form_Main
                         ' The splash is hidden first so it does not stay on top of the main menu.
                         CType(My.Application.SplashScreen, frmSplash).HideForm()
                     End If
-                    showMainMenu()
+                    Me.showMainMenu()
                 End If
             End If
         End If

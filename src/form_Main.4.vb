@@ -560,11 +560,11 @@ Partial Public Class form_Main
 
                 ' Keyed by LabTestGroupID, so getListRows returns the lab tests in the dragged
                 ' group.
-                Dim LabTest As New LabTest(LabTest.KeyCols.LabTestGroupID, DragDropNodeID)
+                Dim LabTest As New Data.LabTest(LabTest.KeyCols.LabTestGroupID, DragDropNodeID)
                 For Each dr As DataRow In LabTest.getListRows(Nothing).Rows
 
                     'Individually move rows to keep labtestanalyte in sync ListRecommendations
-                    Dim Wizard As New frmWizardRecommendationMove(New LabTest(LabTest.ResultSources.RALTEVIA), CType(dr.Item("LabTestID"), Long), TargetNodeID)
+                    Dim Wizard As New frmWizardRecommendationMove(New Data.LabTest(LabTest.ResultSources.RALTEVIA), CType(dr.Item("LabTestID"), Long), TargetNodeID)
                     Wizard.ShowDialog()
                     ' Leaves the loop after the first row, so the wizard opens once, for the
                     ' first lab test only.
@@ -756,11 +756,11 @@ Partial Public Class form_Main
         populateIcon(GetType(LabTestGroup))
         ' Shares the LabTestGroup icon object. Must run after populateIcon for the source
         ' type, or the lookup throws KeyNotFoundException.
-        populateIconAssociate(GetType(LabTestGroup), GetType(LabTest))
+        populateIconAssociate(GetType(LabTestGroup), GetType(Data.LabTest))
         populateIconAssociate(GetType(LabTestGroup), GetType(LabTestAnalyte))
         populateIconAssociate(GetType(LabTestGroup), GetType(RecommendationLabTest))
-        populateIcon(GetType(Recommendation))
-        populateIconAssociate(GetType(Recommendation), GetType(RecommendationGroup))
+        populateIcon(GetType(Data.Recommendation))
+        populateIconAssociate(GetType(Data.Recommendation), GetType(RecommendationGroup))
         populateIcon(GetType(GrowingSeasonCrop))
         populateIcon(GetType(Contact))
         populateIcon(GetType(EvaluationModelParameter))
@@ -852,7 +852,7 @@ Partial Public Class form_Main
 
         With SMEAFolderPrelogged
             .addNode("Sample Logging", New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged))
-            .addNode("Unmatched Lab Tests", New LabTest(LabTest.ResultSources.SoilMate))
+            .addNode("Unmatched Lab Tests", New Data.LabTest(Data.LabTest.ResultSources.SoilMate))
             .addNode("Lab Tests Matched", New LabTestPrelogged(LabTestPrelogged.ListModes.Matched))
 
         End With
@@ -873,7 +873,7 @@ Partial Public Class form_Main
 
         AddNavigationPanel("Lab Tests - All", New LabTestGroup, Nothing, True)
 
-        AddNavigationPanel("Recommendations", New Recommendation, Nothing, True)
+        AddNavigationPanel("Recommendations", New Data.Recommendation, Nothing, True)
         AddNavigationPanel("Setup Data", SetupFolder, g_iconManagementFolder.ToBitmap, False)
 
         navigation_Tree.RecalcLayout()

@@ -114,11 +114,11 @@ Partial Public Class form_MainRibbon
         populateIcon(GetType(ManagementZone))
         populateIcon(GetType(PaddockSection))
         populateIcon(GetType(LabTestGroup))
-        populateIconAssociate(GetType(LabTestGroup), GetType(LabTest))
+        populateIconAssociate(GetType(LabTestGroup), GetType(Data.LabTest))
         populateIconAssociate(GetType(LabTestGroup), GetType(LabTestAnalyte))
         populateIconAssociate(GetType(LabTestGroup), GetType(RecommendationLabTest))
-        populateIcon(GetType(Recommendation))
-        populateIconAssociate(GetType(Recommendation), GetType(RecommendationGroup))
+        populateIcon(GetType(Data.Recommendation))
+        populateIconAssociate(GetType(Data.Recommendation), GetType(RecommendationGroup))
         populateIcon(GetType(GrowingSeasonCrop))
         populateIcon(GetType(Contact))
         populateIcon(GetType(EvaluationModelParameter))
@@ -177,7 +177,7 @@ Partial Public Class form_MainRibbon
         Dim labTestFolder As New Folder("", 0)
         With labTestFolder
             .addNode("Sample Logging", New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged))
-            .addNode("Unmatched Lab Tests", New LabTest(LabTest.ResultSources.SoilMate))
+            .addNode("Unmatched Lab Tests", New Data.LabTest(Data.LabTest.ResultSources.SoilMate))
             .addNode("Lab Tests Matched", New LabTestPrelogged(LabTestPrelogged.ListModes.Matched))
             .addNode("Lab Tests - All", New LabTestGroup)
         End With
@@ -192,7 +192,7 @@ Partial Public Class form_MainRibbon
         If g_currentUserLicenceDetail.ShowRALTEVIA Then
             AddNavigationPanel("Lab Tests - All", New LabTestGroup, , True)
         End If
-        AddNavigationPanel("Recommendations", New Recommendation, , True)
+        AddNavigationPanel("Recommendations", New Data.Recommendation, , True)
         AddNavigationPanel("Management", myFolder, g_iconManagementFolder.ToBitmap)
         navigation_Tree.RecalcLayout()
 

@@ -141,7 +141,7 @@ Partial Public Class form_MainRibbon
 
     ' Init List Selection Form
 
-    If TypeOf dataExplorer Is Recommendation Then
+    If TypeOf dataExplorer Is Data.Recommendation Then
       formListView = New frmListViewSelection("Recommendation")
     ElseIf TypeOf dataExplorer Is LabTestPrelogged Then
       formListView = New frmListViewSelection(CType(dataExplorer, LabTestPrelogged).NodeName)
@@ -207,7 +207,7 @@ Partial Public Class form_MainRibbon
   End Sub
 
   Private Sub modifyDetailRecommendation(Optional ByVal nSelectedTabIndex As Integer = 0)
-    Dim recommendationExplorer As New Recommendation
+    Dim recommendationExplorer As New Data.Recommendation
     Dim selectedID As Integer
 
     selectedID = getSelectedID(recommendationExplorer)

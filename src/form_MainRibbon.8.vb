@@ -369,7 +369,7 @@ Partial Public Class form_MainRibbon
 
         ' Pooled connections are closed so that no idle connection holds the database open during
         ' backup or restore. DoEvents lets pending window messages run first.
-        SqlClient.SqlConnection.ClearAllPools()
+        System.Data.SqlClient.SqlConnection.ClearAllPools()
         System.Windows.Forms.Application.DoEvents()
 
         allowRestore = True

@@ -3,7 +3,6 @@ Imports SoilMate.Linq
 Imports DevComponents.AdvTree
 Imports SoilMate.NASImport
 Imports SoilMate.SpatialData
-Imports C1.Win.C1FlexGrid
 
 Public Class form_NASImport
 
@@ -211,7 +210,7 @@ Public Class form_NASImport
         ' The loop variable hides the m_grower field inside this loop.
         For Each m_grower As GROWER In m_growerCollection
             If m_grower.Node.Checked Then
-                For Each m_paddock As PADDOCK In m_grower.PaddockCollection
+                For Each m_paddock As NASImport.PADDOCK In m_grower.PaddockCollection
                     ' A paddock without a tree node was never shown because its grower was never
                     ' expanded. It counts as selected whenever its grower is checked.
                     If m_paddock.Node Is Nothing OrElse m_paddock.Node.Checked Then
@@ -356,7 +355,7 @@ Public Class form_NASImport
                 ' by this call.
                 m_linq.SubmitChanges()
 
-                For Each m_paddock As PADDOCK In m_grower.PaddockCollection
+                For Each m_paddock As NASImport.PADDOCK In m_grower.PaddockCollection
                     Dim m_paddockSelected As Boolean
                     Dim _paddock As Linq.Paddock = Nothing
 
@@ -420,8 +419,8 @@ Public Class form_NASImport
 
                                 Dim _NAS_TestType As SoilMate.Linq.NAS_TestType = (From NAS_TestType In m_linq.NAS_TestTypes
                                                                                    Where NAS_TestType.NAS_TestTypeID = m_testReport.TestTypeID).FirstOrDefault
-                                Dim _labTest As New LabTest
-                                Dim _labTestGroup As New LabTestGroup
+                                Dim _labTest As New Linq.LabTest
+                                Dim _labTestGroup As New Linq.LabTestGroup
 
                                 _labTestGroup.ReportRef = m_testReport.TestReportNo
                                 _labTestGroup.SampleMonth = m_date.Month
@@ -459,7 +458,7 @@ Public Class form_NASImport
                                 For Each m_testReportAnalyteD As TEST_REPORT_ANALYTE_D In m_testReport.Test_Report_Analyte_DCollection
                                     Dim _NAS_Analyte As SoilMate.Linq.NAS_Analyte = (From NAS_Analyte In m_linq.NAS_Analytes
                                                                                      Where NAS_Analyte.NAS_AnalyteID = m_testReportAnalyteD.AnalyteID).FirstOrDefault
-                                    Dim _labtestAnalyte As New LabTestAnalyte
+                                    Dim _labtestAnalyte As New Linq.LabTestAnalyte
 
                                     _labTest.LabTestAnalytes.Add(_labtestAnalyte)
 
@@ -474,7 +473,7 @@ Public Class form_NASImport
                                 For Each m_testReportAnalyteC As TEST_REPORT_ANALYTE_C In m_testReport.Test_Report_Analyte_CCollection
                                     Dim _NAS_Analyte As SoilMate.Linq.NAS_Analyte = (From NAS_Analyte In m_linq.NAS_Analytes
                                                                                      Where NAS_Analyte.NAS_AnalyteID = m_testReportAnalyteC.AnalyteID).FirstOrDefault
-                                    Dim _labtestAnalyte As New LabTestAnalyte
+                                    Dim _labtestAnalyte As New Linq.LabTestAnalyte
 
                                     _labTest.LabTestAnalytes.Add(_labtestAnalyte)
 
@@ -506,7 +505,7 @@ Public Class form_NASImport
     ''' </summary>
     Private Function getFarm(ByVal Grower As GROWER) As Linq.Farm
         Dim m_linq_2 As New SoilMate_LinqDataContext(g_connectionString)
-        Dim _farm As New Farm
+        Dim _farm As New Linq.Farm
 
         _farm.FarmName = "Farm"
 
@@ -566,7 +565,7 @@ Public Class form_NASImport
     ''' <summary>
     ''' FarmID is left unset for the caller to fill.
     ''' </summary>
-    Private Function getPaddock(ByVal Paddock As PADDOCK) As Linq.Paddock
+    Private Function getPaddock(ByVal Paddock As NASImport.PADDOCK) As Linq.Paddock
 
         Dim _paddock As Linq.Paddock = New Linq.Paddock
 

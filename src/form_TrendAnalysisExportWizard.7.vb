@@ -140,15 +140,15 @@ Partial Public Class form_TrendAnalysisExportWizard
         End With
     End Sub
 
-    Private Sub WriteExcelRow(ByVal _labTestAnalyte As LabTestAnalyte, _
+    Private Sub WriteExcelRow(ByVal _labTestAnalyte As Linq.LabTestAnalyte, _
                                  ByVal _row As Integer, _
                                  ByVal _outputmode As OutputModes, _
                                  ByVal _c1Sheet As C1.C1Excel.XLSheet, _
-                                 ByVal _paddock As Paddock, _
-                                 ByVal _farm As Farm, _
-                                 ByVal _organisation As Organisation)
+                                 ByVal _paddock As Linq.Paddock, _
+                                 ByVal _farm As Linq.Farm, _
+                                 ByVal _organisation As Linq.Organisation)
 
-        Dim _labTest As LabTest = Nothing
+        Dim _labTest As Linq.LabTest = Nothing
         ' _labTest is Nothing on entry, so this block runs on every call. The data goes one row
         ' below the _row passed in, and because _row is ByVal the caller's value does not change.
         If _labTest Is Nothing OrElse _labTest.LabTestID <> _labTestAnalyte.LabTestID Then
@@ -189,7 +189,7 @@ Partial Public Class form_TrendAnalysisExportWizard
         ' Prelogged depths take priority whenever any prelogged row exists. Only the first one
         ' with no PaddockSectionID is used.
         If _labTest.LabTestPreloggeds.Count > 0 Then
-            Dim _labTestPrelogged As LabTestPrelogged = _labTest.LabTestPreloggeds.Where(Function(LabTestPrelogged) LabTestPrelogged.PaddockSectionID Is Nothing).FirstOrDefault
+            Dim _labTestPrelogged As Linq.LabTestPrelogged = _labTest.LabTestPreloggeds.Where(Function(LabTestPrelogged) LabTestPrelogged.PaddockSectionID Is Nothing).FirstOrDefault
             If Not _labTestPrelogged Is Nothing Then
                 ' Depth reads "from - to", for example "0 - 10". A missing end leaves its side
                 ' empty, as in " - 10".

@@ -45,7 +45,7 @@ Public Class frmBatchRecommendationPrint
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        ctlReportParameters.ReportParameters.LoadParamters()
+        ctlReportParameters.ReportParameters.LoadParamters(False, False, False)
         ctlReportParameters.displayParameters()
 
         barReports.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
@@ -373,7 +373,7 @@ Public Class frmBatchRecommendationPrint
         Else
             ' This limits the list to the selected organisation, farm or paddock by that node's
             ' key name and ID.
-            limitToNodeType = m_explorerNode.NodeObject().NodeKeyName
+            limitToNodeType = m_explorerNode.NodeObject.NodeKeyName
             limitToID = m_explorerNode.NodeID
         End If
 
@@ -971,7 +971,7 @@ Public Class frmBatchRecommendationPrint
 
         ' Only the organisation name is cut, to 15 characters. The paddock and recommendation
         ' names keep their full length.
-        exportFileName = Left(Data.DataUtil.stripInvalidFileCharacters(organisation.OrganisationName), 15)
+        exportFileName = Strings.Left(Data.DataUtil.stripInvalidFileCharacters(organisation.OrganisationName), 15)
         exportFileName &= " - " & Data.DataUtil.stripInvalidFileCharacters(paddock.PaddockName)
         exportFileName &= " - " & Data.DataUtil.stripInvalidFileCharacters(localRecommendation.Recommendation.RecommendationName)
         ' The date uses the current culture's short month name.

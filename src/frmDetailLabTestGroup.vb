@@ -123,7 +123,7 @@ Public Class frmDetailLabTestGroup
         grid.Rows.Count = 0
         grid.Cols.Count = 0
 
-        Dim LabTests As New LabTest(LabTest.KeyCols.LabTestGroupID, m_labTestGroup.ID)
+        Dim LabTests As New Data.LabTest(Data.LabTest.KeyCols.LabTestGroupID, m_labTestGroup.ID)
         dt = LabTests.getListRows(Nothing)
 
         If dt Is Nothing OrElse dt.Rows.Count = 0 Then Exit Sub

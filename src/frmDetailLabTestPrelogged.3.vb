@@ -3,6 +3,7 @@ Imports C1.Win.C1FlexGrid
 Imports SoilMate.LabTest
 Imports SoilMate.Data
 Imports SoilMate.GPSHelper
+Imports SoilMate.Data.DataUtil
 
 Partial Public Class frmDetailLabTestPrelogged
     Inherits System.Windows.Forms.Form

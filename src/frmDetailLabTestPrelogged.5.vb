@@ -161,13 +161,13 @@ Partial Public Class frmDetailLabTestPrelogged
         Else
 
           ''get Season Year ID
-          Dim objSeasonYear As New SeasonYear
+          Dim objSeasonYear As New Data.SeasonYear
           ' The season year is added only when none exists for m_year and m_seasonID. The zone
           ' below uses objSeasonYear.ID in both cases.
           If Not objSeasonYear.getSeasonYear(m_year, m_seasonID) Then
 
             '' add the season year
-            objSeasonYear.loadDetail(EditModes.Add)
+            objSeasonYear.loadDetail(EditModes.Add, 0)
             objSeasonYear.GrowingYear = m_year
             objSeasonYear.SeasonID = m_seasonID
 
@@ -178,8 +178,8 @@ Partial Public Class frmDetailLabTestPrelogged
 
           End If
 
-          Dim objZone As New ManagementZone(ManagementZone.KeyCols.SeasonYearID_PaddockID, objSeasonYear.ID, m_paddock.ID)
-          objZone.loadDetail(EditModes.Add)
+          Dim objZone As New Data.ManagementZone(Data.ManagementZone.KeyCols.SeasonYearID_PaddockID, objSeasonYear.ID, m_paddock.ID)
+          objZone.loadDetail(EditModes.Add, 0)
           ' For a paddock named "North", the zone is named "All of North".
           objZone.ManagementZoneName = "All of " & m_paddock.PaddockName
           If Not objZone.updateDetail(trans) Then
@@ -187,8 +187,8 @@ Partial Public Class frmDetailLabTestPrelogged
             Return False
           End If
 
-          Dim objSection As New PaddockSection(PaddockSection.KeyCols.ManagementZoneID, objZone.ID)
-          objSection.loadDetail(EditModes.Add)
+          Dim objSection As New Data.PaddockSection(Data.PaddockSection.KeyCols.ManagementZoneID, objZone.ID)
+          objSection.loadDetail(EditModes.Add, 0)
           objSection.PaddockSectionName = "All of " & m_paddock.PaddockName
           objSection.CropID = 1
           objSection.SoilTextureID = combo_SoilTexture.SelectedValue

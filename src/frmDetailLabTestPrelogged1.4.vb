@@ -157,7 +157,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                     If .Item("Evaluation") <> "" Then
 
                         evalID = getEvalIDFromRow(.Item("Evaluation"))
-                        eval = New Evaluation(CInt(evalID))
+                        eval = New Recommendation.Evaluation(CInt(evalID))
 
                     End If
 

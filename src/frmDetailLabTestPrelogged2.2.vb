@@ -444,7 +444,7 @@ Partial Public Class frmDetailLabTestPrelogged2
 		' Copy Location from Evaluation if required
 
 		Dim currentSelection As Long = -1
-		Dim listSelectionForm As SoilMate.Forms.frmListSelection
+		Dim listSelectionForm As SoilMate.frmListSelection
 		Dim evaluationSelectLongString As String
 
 
@@ -486,7 +486,7 @@ Partial Public Class frmDetailLabTestPrelogged2
 		' Update display and set appropriate values accordingly
 
 		Dim currentSelection As Long = -1
-		Dim listSelectionForm As SoilMate.Forms.frmListSelection
+		Dim listSelectionForm As SoilMate.frmListSelection
 		Dim locationSelectLongString As String
 
 		If m_location Is Nothing Then

@@ -41,7 +41,7 @@ Partial Public Class frmDetailLabTestPrelogged2
 
                 If evalMan.EvalModelExists(EvalModels.SoilMate_NPlanNGrain) Then
 
-                    Dim frmParams As New frmEvaluationParameter(EvalID:=EvalModels.NPlanNGrain, EvaluationID:=evalid, LabTestPreloggedUtil:=m_labTestPreloggedUtil)
+                    Dim frmParams As New frmEvaluationParameter(EvalModels.SoilMate_NPlanNGrain, evalid, m_labTestPreloggedUtil)
                     result = frmParams.ShowDialog
                     frmParams.Dispose()
 
@@ -76,14 +76,14 @@ Partial Public Class frmDetailLabTestPrelogged2
 
                 ElseIf evalMan.EvalModelExists(EvalModels.SoilMate_NPlanNCotton) Then
 
-                    Dim frmParams As New frmEvaluationParameter(EvalID:=EvalModels.NPlanNCotton, EvaluationID:=evalid, LabTestPreloggedUtil:=m_labTestPreloggedUtil)
+                    Dim frmParams As New frmEvaluationParameter(EvalModels.SoilMate_NPlanNCotton, evalid, m_labTestPreloggedUtil)
                     result = frmParams.ShowDialog
                     frmParams.Dispose()
 
                 ElseIf evalMan.EvalModelExists(EvalModels.SoilMate_Sugarcane) Then
 
                     ' Only the sugarcane dialog is given the paddock.
-                    Dim frmParams As New frmEvaluationParameter(EvalID:=EvalModels.Sugarcane, EvaluationID:=evalid, LabTestPreloggedUtil:=m_labTestPreloggedUtil, PaddockUtil:=m_paddock)
+                    Dim frmParams As New frmEvaluationParameter(EvalModels.SoilMate_Sugarcane, evalid, m_labTestPreloggedUtil, m_paddock)
                     result = frmParams.ShowDialog
                     frmParams.Dispose()
 

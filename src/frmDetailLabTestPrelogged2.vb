@@ -26,6 +26,7 @@ Partial Public Class frmDetailLabTestPrelogged2
     Private m_evaluation As Data.Evaluation
     Private m_location As Data.Location
     Private m_locationSoilID As Integer
+    Private m_associatedProfileDefaultRowCount As Integer = 4
     ''' <summary>
     ''' Strings start as Nothing, not an empty string, and String.IsNullOrEmpty covers both cases.
     ''' The same holds for m_lastPO.

@@ -67,7 +67,7 @@ Partial Public Class frmDetailLabTestPrelogged4
             ' These settings are read back on the next order to preset the last choices; they are
             ' keyed by form name so other forms keep their own values.
             SaveSetting(ApplicationTitle(), Me.Name, "LastPONumberUsed", txtPurchaseOrderNo.Text)
-            SaveSetting(ApplicationTitle(), Me.Name, "LastLabID", DataUtil.comboValue(cboLaboratory) & "")
+            SaveSetting(ApplicationTitle(), Me.Name, "LastLabID", Data.DataUtil.comboValue(cboLaboratory) & "")
             Dim r As C1.Win.C1FlexGrid.Row
 
             SaveSetting(ApplicationTitle(), Me.Name, "LastTestTypeID", getProductID(r("Product")) & "")

@@ -366,7 +366,7 @@ Partial Public Class frmDetailLabTestPrelogged4
             txtBarcode.Text = ""
             txtBarcode.Focus()
             enableBarcodeButtons(True)
-            m_POItem = New PurchaseOrder.PurchaseOrderItem
+            m_POItem = New Data.PurchaseOrder.PurchaseOrderItem
             ' Sequences go up in steps of 10. For example, when the counter moves from 2 to 3 the
             ' new item gets 30.
             m_itemCtr += 1

@@ -424,7 +424,7 @@ Partial Public Class frmDetailLabTestPrelogged4
   End Sub
 
   Private Sub button_SeasonYearSelection_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-    Dim mySeasonYearList As New SeasonYear
+    Dim mySeasonYearList As New Data.SeasonYear
     Dim myFrmList As New frmListSelection(mySeasonYearList, Nothing, Nothing, False)
 
     ' Season and year change only on OK. Cancelling keeps the previous values.
@@ -461,10 +461,10 @@ Partial Public Class frmDetailLabTestPrelogged4
     End If
 
     'display combo of evaluations, setting combo to default evaluation
-    myFrmList = New Frmlistselection(New Evaluation, myID, New AdviserEvaluation(AdviserEvaluation.KeyCols.AdviserID, g_currentUserAdviserID), False)
+    myFrmList = New Frmlistselection(New Data.Evaluation, myID, New Data.AdviserEvaluation(Data.AdviserEvaluation.KeyCols.AdviserID, g_currentUserAdviserID), False)
     If myFrmList.ShowDialog = Windows.Forms.DialogResult.OK Then
       'create new Evaluation object if one is not set
-      If m_evaluation Is Nothing Then m_evaluation = New Evaluation
+      If m_evaluation Is Nothing Then m_evaluation = New Data.Evaluation
 
       'load selected Evaluation object
       If m_evaluation.loadDetail(EditModes.Edit, myFrmList.ID) Then
@@ -499,11 +499,11 @@ Partial Public Class frmDetailLabTestPrelogged4
     End If
 
     'display combo of locations, setting combo to defaultLocationID
-    myFrmList = New Frmlistselection(New Location, defaultID, Nothing, False)
+    myFrmList = New Frmlistselection(New Data.Location, defaultID, Nothing, False)
     With myFrmList
       If .ShowDialog = Windows.Forms.DialogResult.OK Then
         'create new Location object if one is not set
-        If m_location Is Nothing Then m_location = New Location
+        If m_location Is Nothing Then m_location = New Data.Location
 
         'load selected Location object
         If m_location.loadDetail(EditModes.Edit, .ID) Then

@@ -66,7 +66,7 @@ Partial Public Class frmDetailLabTestPrelogged4
         End If
 
         'get the gps format/datum/gps
-        GPSHelper.GetGPSCoordinateSystem(Nothing, m_GPSDatumItem, m_GPSGridItem, m_GPSFormatItem)
+        GPSHelper.GetGPSCoordinateSystem(CType(Nothing, Linq.LabTest), m_GPSDatumItem, m_GPSGridItem, m_GPSFormatItem)
         Dim LatDegrees As String = Nothing
         Dim LongDegrees As String = Nothing
         Dim GPSPosSource As String = Nothing

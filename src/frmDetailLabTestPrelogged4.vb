@@ -37,14 +37,14 @@ Partial Public Class frmDetailLabTestPrelogged4
 
     Dim m_labTestPreloggedUtil As LabTestPreloggedUtil
 
-    Dim m_organisation As Organisation
-    Dim m_farm As Farm
-    Dim m_paddock As Paddock
-    Dim m_managementZone As ManagementZone
-    Dim m_paddockSection As PaddockSection
+    Dim m_organisation As Data.Organisation
+    Dim m_farm As Data.Farm
+    Dim m_paddock As Data.Paddock
+    Dim m_managementZone As Data.ManagementZone
+    Dim m_paddockSection As Data.PaddockSection
     Dim m_seasonID As Seasons
     Dim m_year As Integer
-    Dim m_evaluation As Evaluation
+    Dim m_evaluation As Data.Evaluation
     Dim m_location As Data.Location
     Dim m_locationSoilID As Integer
     Dim m_lastError As String
@@ -81,7 +81,7 @@ Partial Public Class frmDetailLabTestPrelogged4
     ''' </summary>
     Dim m_sampleTypeID As Nullable(Of Integer)
 
-    Dim m_PO As PurchaseOrder
+    Dim m_PO As Data.PurchaseOrder
     Dim m_POItem As Data.PurchaseOrder.PurchaseOrderItem
     Dim m_GrainData As GrainNData
     Dim m_CotNData As CotNData

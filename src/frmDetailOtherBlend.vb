@@ -274,7 +274,7 @@ Public Class frmDetailOtherBlend
       '-display lookup blend nutrient percents
       Dim i As Integer = .Rows.Fixed
       For Each NutrientPercent As Data.OtherBlendNutrient In m_otherBlendNutrientPercentCollection
-        .Item(i, "Percent") = Decimal.Round(NutrientPercent.NutrientPercent, 2)
+        .Item(i, "Percent") = Decimal.Round(CDec(NutrientPercent.NutrientPercent), 2)
         i += 1
       Next
     End With

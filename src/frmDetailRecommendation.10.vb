@@ -164,7 +164,7 @@ Partial Public Class frmDetailRecommendation
         ctlReportParameters.ReportParameters.LoadParamters(False, m_isTissue, False)
         ' These extra parameters are appended after the base set. displayParameters runs last so
         ' that they appear.
-        If hasEval(Data.ModuleEvaluation.WABroadAcreGrain) Then
+        If hasEval(Recommendation.EvalModels.SoilMate_WABAcreGrain) Then
             Dim parameter As New Recommendation.ReportParameter("WABAcreGrain", "WA PKS", True, True, True)
             ctlReportParameters.ReportParameters.Parameters.Add(parameter)
 
@@ -173,18 +173,18 @@ Partial Public Class frmDetailRecommendation
             ctlReportParameters.ReportParameters.Parameters.Add(parameter2)
 
         End If
-        If hasEval(Data.ModuleEvaluation.WABroadAcrePasture) Then
+        If hasEval(Recommendation.EvalModels.SoilMate_WABAcrePasture) Then
             Dim parameter As New Recommendation.ReportParameter("WABAcrePasture", "WA Broadacre Pasture", True, True, True)
             parameter.Level = 1
             ctlReportParameters.ReportParameters.Parameters.Add(parameter)
         End If
 
         ' Grain takes precedence, so GrainN and CotN are never both added.
-        If hasEval(Data.ModuleEvaluation.SOILMATE_NPlanNGrain) Then
+        If hasEval(Recommendation.EvalModels.SoilMate_NPlanNGrain) Then
             Dim parameter As New Recommendation.ReportParameter("GrainN", "GrainN", True, True, True)
             parameter.Level = 1
             ctlReportParameters.ReportParameters.Parameters.Add(parameter)
-        ElseIf hasEval(Data.ModuleEvaluation.SOILMATE_NPlanNCotton) Then
+        ElseIf hasEval(Recommendation.EvalModels.SoilMate_NPlanNCotton) Then
             Dim parameter As New Recommendation.ReportParameter("CotN", "CotN", True, True, True)
             parameter.Level = 1
             ctlReportParameters.ReportParameters.Parameters.Add(parameter)

@@ -137,7 +137,7 @@ Partial Public Class frmDetailRecommendation
 
             Cursor.Current = Cursors.Default
 
-            If HasEval(EvaluationModel.EvaluationTypes.SoilMate_SoilAmendments) Then
+            If HasEval(Recommendation.EvalModels.SoilMate_SoilAmendments) Then
                 ' The soil amendment model is read from the first sample only.
                 Dim SoilAmendmentEvaluationModel As EvaluationModelSMSoilAmendments = m_localRecommendation.localRecommendationEvaluationCollection(0).Extra.loadEvaluationModel(Recommendation.EvalModels.SoilMate_SoilAmendments)
                 If Not SoilAmendmentEvaluationModel.getOCPcnt.HasValue Then

@@ -78,7 +78,7 @@ Partial Public Class frmDetailRecommendation
 
                 ' A sugarcane evaluation offers only the Sugarcane report. Every other case offers
                 ' Short, Full and Quick, with Short as the default.
-                If hasEval(EvalUtility.EvalModels.SoilMate_Sugarcane) Then
+                If hasEval(Recommendation.EvalModels.SoilMate_Sugarcane) Then
                     m_reportTypeItem = New ReportTypeItem(ReportTypes.Sugarcane)
                     combo_ReportType.Items.Add(m_reportTypeItem)
                 Else
@@ -192,7 +192,7 @@ Partial Public Class frmDetailRecommendation
         With frmBlendWiz
             ' Unlike the Add button, this checks for a sugarcane evaluation rather than the
             ' visible group. When no cycle is selected it uses crop cycle 1.
-            If hasEval(EvalUtility.EvalModels.SoilMate_Sugarcane) Then
+            If hasEval(Recommendation.EvalModels.SoilMate_Sugarcane) Then
                 If cboiCropCycle.SelectedItem IsNot Nothing Then
                     .CropCycleID = cboiCropCycle.SelectedItem.name
                 Else
@@ -263,7 +263,7 @@ Partial Public Class frmDetailRecommendation
             ' position must therefore be mapped back to the blend's position in the full
             ' collection. For example, with collection cycles [1, 2, 1, 2] and cycle 2 selected,
             ' the second grid data row (row = 1) maps to indexList [1, 3], which gives index 3.
-            If hasEval(EvalUtility.EvalModels.SoilMate_Sugarcane) Then
+            If hasEval(Recommendation.EvalModels.SoilMate_Sugarcane) Then
                 Dim cropCycleID As Integer = 1
                 Dim indexList As New List(Of Integer)
                 Dim indexCount = 0

@@ -59,7 +59,7 @@ Partial Public Class frmDetailRecommendation
                 ' text reads "Depth:  (name)" with an empty range.
                 If g_currentUserLicenceDetail.ShowSMEA() Then
                     Dim dataContext As New SoilMate_LinqDataContext(g_connectionString)
-                    Dim labTest As LabTestPrelogged = (From x In dataContext.LabTestPreloggeds _
+                    Dim labTest As Linq.LabTestPrelogged = (From x In dataContext.LabTestPreloggeds _
                                                        Where x.LabTestID = localEvaluation.LabTestID _
                                                        Select x).FirstOrDefault()
                     If labTest IsNot Nothing Then
@@ -179,7 +179,7 @@ Partial Public Class frmDetailRecommendation
             Case 1
                 Dim list As New frmListSelection(New ApplicationComment(ApplicationComment.KeyCols.AdviserID, g_currentUserAdviserID), _
                                                  blend.ApplicationCommentID, _
-                                                 New AdviserApplicationComment(AdviserApplicationComment.KeyCols.AdviserID, g_currentUserAdviserID), _
+                                                 New Data.AdviserApplicationComment(Data.AdviserApplicationComment.KeyCols.AdviserID, g_currentUserAdviserID), _
                                                  False)
                 If list.ShowDialog() = DialogResult.OK Then
                     blend.ApplicationCommentID = list.ID
@@ -189,7 +189,7 @@ Partial Public Class frmDetailRecommendation
             Case 2
                 Dim list As New frmListSelection(New TimingComment(TimingComment.KeyCols.AdviserID, g_currentUserAdviserID), _
                                  blend.TimingCommentID, _
-                                 New AdviserTimingComment(AdviserTimingComment.KeyCols.AdviserID, g_currentUserAdviserID), _
+                                 New Data.AdviserTimingComment(Data.AdviserTimingComment.KeyCols.AdviserID, g_currentUserAdviserID), _
                                  False)
                 If list.ShowDialog() = DialogResult.OK Then
                     blend.TimingCommentID = list.ID
@@ -202,7 +202,7 @@ Partial Public Class frmDetailRecommendation
                 Dim i As Integer
                 If ratedlg.ShowDialog = DialogResult.OK Then
                     For i = 0 To m_localRecommendation.localRecommendationEvaluationCollection.Count - 1
-                        blend.Rate(i) = ratedlg.Rate()
+                        blend.Rate(i) = ratedlg.Rate
                     Next
                     ratedlg.Dispose()
                     displayActualFertilizer()

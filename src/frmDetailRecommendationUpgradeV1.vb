@@ -28,6 +28,7 @@ Partial Public Class frmDetailRecommendationUpgradeV1
 
     Private WithEvents m_generate As Generate
     Private m_localRecommendation As localRecommendation
+    Private m_recommendation As Data.Recommendation
     ''' <summary>
     ''' Holds one pair per evaluation of the loaded recommendation, in collection order. New is
     ''' Nothing for untested evaluations.
@@ -178,7 +179,7 @@ Partial Public Class frmDetailRecommendationUpgradeV1
 
             ' Evaluation models are numbered from 1 to EvalModelCount.
             For i As Integer = 1 To localRecommendationEvaluationTested.Evaluation.EvalModelCount
-                evalModel = localRecommendationEvaluationTested.Evaluation.EvalModels(i)
+                evalModel = localRecommendationEvaluationTested.Evaluation.EvalModel(i)
                 ' Every model of the evaluation must load. A model that fails aborts the whole
                 ' upgrade.
                 loadedModel = localRecommendationEvaluationTested.Extra.loadEvaluationModel(evalModel)
@@ -315,7 +316,7 @@ Partial Public Class frmDetailRecommendationUpgradeV1
                     .EvalModelIOModeID = localRecommendationEvaluationAnalyteNew.evalModelIOMode
                     ' The result comes from the rebuilt evaluation, and a missing value is stored
                     ' as a database null.
-                    .AnalyteResult = DataUtil.NullableDoubleToNull(oldNewPair.localRecommendationEvaluationNew.getAnalyteValue(.AnalyteID, Nothing))
+                    .AnalyteResult = DataUtil.NullableDoubleToNull(oldNewPair.localRecommendationEvaluationNew.getAnalyteValue(.AnalyteID))
                     .ActualAnalyteStatus = localRecommendationEvaluationAnalyteNew.actualAnalyteStatus
                     .ActualApplyAmount = localRecommendationEvaluationAnalyteNew.actualApplyAmount
                     .ActualComment = localRecommendationEvaluationAnalyteNew.actualComment

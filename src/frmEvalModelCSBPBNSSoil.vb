@@ -288,7 +288,7 @@ Public Class frmEvalModelCSBPBNSSoil
                     If localRecommendationEvaluation.getApplyAmount(Data.Analytes.S, clsBSN.Scenarios.Scenario_V0) IsNot Nothing Then
                         If IsNumeric(localRecommendationEvaluation.getApplyAmount(Data.Analytes.S, clsBSN.Scenarios.Scenario_V0)) Then
                             Select Case clsBSN.CropTypeConvert(CInt(localRecommendationEvaluation(m_scenario).EvaluationModelCSBPBNSSoil.advPU0BacreCropID))
-                                Case clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Oats, clsBSN.CropTypes.Barley, clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Canola, clsBSN.CropTypes.Field_Peas
+                                Case clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Oats, clsBSN.CropTypes.Barley, clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Canola, clsBSN.CropTypes.FieldPea
                                     S_appRec = localRecommendationEvaluation(m_scenario).EvaluationModelCSBPBNSSoil.CSBPBNSSoil.S_REC
                                 Case Else
                                     S_appRec = Nothing
@@ -357,7 +357,7 @@ Public Class frmEvalModelCSBPBNSSoil
                 With .EvaluationModelCSBPBNSSoil
                     K_appRec = .CSBPBNSSoil.K_REC
                     Select Case clsBSN.CropTypeConvert(CInt(.advPU0BacreCropID))
-                        Case clsBSN.CropTypes.Barley, clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Canola, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Oats, clsBSN.CropTypes.Field_Peas
+                        Case clsBSN.CropTypes.Barley, clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Canola, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Oats, clsBSN.CropTypes.FieldPea
                             m_evalModelRows(EvalModelRowIDs.PU0PastureLegumePercent, paddockSectionIndex) = .advPU0PastureLegumePercent
                             m_evalModelRows(EvalModelRowIDs.PU0PastureGrazingUseID, paddockSectionIndex) = .advPU0PastureGrazingUseID
                         Case Else
@@ -450,7 +450,7 @@ Public Class frmEvalModelCSBPBNSSoil
         For Each localRecommendationEvaluation In m_recommendationEvaluationCollection
             With localRecommendationEvaluation(m_scenario).EvaluationModelCSBPBNSSoil
                 Select Case clsBSN.CropTypeConvert(CInt(.advPU0BacreCropID))
-                    Case clsBSN.CropTypes.Barley, clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Canola, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Oats, clsBSN.CropTypes.Field_Peas
+                    Case clsBSN.CropTypes.Barley, clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Canola, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Oats, clsBSN.CropTypes.FieldPea
                         hideCropPasture0 = True
                         hideGrossMargin = False
                 End Select
@@ -499,7 +499,7 @@ Public Class frmEvalModelCSBPBNSSoil
             localRecommendationEvaluation = m_recommendationEvaluationCollection(iCol - 1)
             With localRecommendationEvaluation(m_scenario).EvaluationModelCSBPBNSSoil
                 Select Case clsBSN.CropTypeConvert(CInt(.advPU0BacreCropID))
-                    Case clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Barley, clsBSN.CropTypes.Canola, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Oats, clsBSN.CropTypes.Field_Peas
+                    Case clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Barley, clsBSN.CropTypes.Canola, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Oats, clsBSN.CropTypes.FieldPea
                         m_evalModelRows.setEditing(EvalModelRowIDs.PU0PastureLegumePercent, iCol, True, .advPU0PastureLegumePercent)
                         m_evalModelRows.setEditing(EvalModelRowIDs.PU0PastureGrazingUseID, iCol, True, .advPU0PastureGrazingUseID)
                     Case Else

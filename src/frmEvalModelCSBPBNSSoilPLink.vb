@@ -44,7 +44,7 @@ Public Class frmEvalModelCSBPBNSSoilPLink
         Dim recommendationEvaluation As Recommendation.localRecommendationEvaluation
         Dim evalModel As EvaluationModel.EvaluationModelCSBPBNSSoil
         For Each recommendationEvaluation In Me.m_recommendationEvaluationCollection
-            evalModel = recommendationEvaluation.Value(Me.m_scenario).EvaluationModelCSBPBNSSoil
+            evalModel = recommendationEvaluation(Me.m_scenario).EvaluationModelCSBPBNSSoil
             ' Edits go into tempP_REC, so P_REC keeps the recommended amount.
             evalModel.tempP_REC = evalModel.CSBPBNSSoil.P_REC
             Me.cboRecommendation.Items.Add(recommendationEvaluation)
@@ -104,10 +104,10 @@ Public Class frmEvalModelCSBPBNSSoilPLink
         If Not Me.m_currentLocalRecommendationEvaluation Is Nothing Then
             ' Save the outgoing section's next-season fertiliser first. Only index 1 is kept per
             ' section; years 2 to 5 carry over to the next section.
-            Me.m_currentLocalRecommendationEvaluation.Value(Me.m_scenario).EvaluationModelCSBPBNSSoil.tempP_REC = Me.m_P_APP_Y(1)
+            Me.m_currentLocalRecommendationEvaluation(Me.m_scenario).EvaluationModelCSBPBNSSoil.tempP_REC = Me.m_P_APP_Y(1)
         End If
 
-        With recommendationEvaluation.Value(Me.m_scenario).EvaluationModelCSBPBNSSoil
+        With recommendationEvaluation(Me.m_scenario).EvaluationModelCSBPBNSSoil
             Me.m_P_LAB = .AnalyteResultP
             Me.m_P_APP_Y(1) = .tempP_REC
             Me.m_UsePBI = .UsePBI

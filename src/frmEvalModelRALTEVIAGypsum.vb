@@ -66,7 +66,7 @@ Public Class frmEvalModelRALTEVIAGypsum
             'Skip recommendations that do not have the above eval model
             If l_localRecommendationEvaluation.Evaluation.EvalModelExists(Recommendation.EvalModels.RALTEVIA_Gypsum) Then
                 'Get the eval model
-                l_localRecommendationEvaluation.recommendationEvaluationCollection.Item(m_scenario).loadEvaluationModel(Recommendation.EvalModels.RALTEVIA_Gypsum)
+                l_localRecommendationEvaluation(m_scenario).loadEvaluationModel(Recommendation.EvalModels.RALTEVIA_Gypsum)
                 ' Only sections whose evaluation has the RALTEVIA gypsum model get a column. The order
                 ' of this list becomes the column order.
                 m_recommendationEvaluationCollection.Add(l_localRecommendationEvaluation)
@@ -143,7 +143,7 @@ Public Class frmEvalModelRALTEVIAGypsum
         Dim l_column As Integer = m_recommendationEvaluationCollection.IndexOf(localRecommendationEvaluation) + 1
 
         Dim l_evaluationModelRALTEVIAGypsum As EvaluationModel.EvaluationModelRALTEVIAGypsum
-        With localRecommendationEvaluation.recommendationEvaluationCollection.Item(m_scenario)
+        With localRecommendationEvaluation(m_scenario)
             l_evaluationModelRALTEVIAGypsum = .EvaluationModelRALTEVIAGypsum
             ' The model is recalculated before any output is read. This makes the scores and
             ' gypsum rate reflect current inputs, such as an area that was just saved.
@@ -290,7 +290,7 @@ Public Class frmEvalModelRALTEVIAGypsum
 
         l_recommendationEvaluation = m_recommendationEvaluationCollection(e.Col - 1)
         ' The selected section's recommendation evaluation for the current scenario.
-        l_evaluationModelCSBPBNSSoil = l_recommendationEvaluation.recommendationEvaluationCollection.Item(m_scenario).EvaluationModelCSBPBNSSoil
+        l_evaluationModelCSBPBNSSoil = l_recommendationEvaluation(m_scenario).EvaluationModelCSBPBNSSoil
 
         Select Case l_evalModelRow.RowID
             Case EvalModelRowIDs.Area

@@ -35,7 +35,7 @@ Public Class frmEvalModelRALTEVIAProfitSummaryLink
         Dim recommendationEvaluation As Recommendation.localRecommendationEvaluation
 
         For Each recommendationEvaluation In m_recommendationEvaluationCollection
-            With recommendationEvaluation.ModelEvaluationScenarios.Item(m_scenario)
+            With recommendationEvaluation(m_scenario)
                 .EvaluationModelCSBPBNSSoil.calculateModel()
                 Select Case .EvaluationModelCSBPBNSSoil.advPU0BacreCropID
                     ' Persistent pasture sections are left out of the list, so they never reach
@@ -183,7 +183,7 @@ Public Class frmEvalModelRALTEVIAProfitSummaryLink
     Private Sub displayRecommendation(ByVal localRecommendationEvaluation As Recommendation.localRecommendationEvaluation)
         Dim column As Integer = m_recommendationEvaluationCollection.IndexOf(localRecommendationEvaluation) + 1
 
-        Dim evaluationModelRALTEVIALime As EvaluationModel.EvaluationModelRALTEVIALime = localRecommendationEvaluation.ModelEvaluationScenarios.Item(m_scenario).EvaluationModelRALTEVIALime
+        Dim evaluationModelRALTEVIALime As EvaluationModel.EvaluationModelRALTEVIALime = localRecommendationEvaluation(m_scenario).EvaluationModelRALTEVIALime
         evaluationModelRALTEVIALime.calculateModel()
 
         grdModel.Item(EvalModelRows.PadSect, column) = localRecommendationEvaluation.ToString

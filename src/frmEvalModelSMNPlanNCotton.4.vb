@@ -33,10 +33,10 @@ Partial Public Class frmEvalModelSMNPlanNCotton
                 irow += 1
             Next
 
-            Dim myN As New LabTestAnalyte
-            Dim myP As New LabTestAnalyte
-            Dim myK As New LabTestAnalyte
-            Dim myS As New LabTestAnalyte
+            Dim myN As New Linq.LabTestAnalyte
+            Dim myP As New Linq.LabTestAnalyte
+            Dim myK As New Linq.LabTestAnalyte
+            Dim myS As New Linq.LabTestAnalyte
             'override values if analyte on lab test
             myN = m_localRecommendationEvaluation.getLabTestAnalyte(EvalModels.SoilMate_NPlanNCotton, EvalModelParameters.N_LAB, Nothing)
             ' The lab amount is only looked up when the lab test lists this analyte. If the lookup

@@ -41,7 +41,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
                 ' The target yields are committed before any grain model is recalculated below.
                 psdb.SubmitChanges()
 
-                Dim tmpEvalModelWAPKS As SoilMate.EvaluationModel.EvaluationModelWABAcreGrain = New SoilMate.EvaluationModel.EvaluationModelWABAcreGrain(Me.m_localRecommendationEvaluation.Item(1), Nothing)
+                Dim tmpEvalModelWAPKS As SoilMate.EvaluationModel.EvaluationModelWABAcreGrain = New SoilMate.EvaluationModel.EvaluationModelWABAcreGrain(Me.m_localRecommendationEvaluation.Item(1))
                 ' Scenarios 1 to 5 are searched, and only the first one holding the grain model is
                 ' recalculated and its analytes updated. A scenario that throws is skipped and the
                 ' search goes on to the next one.

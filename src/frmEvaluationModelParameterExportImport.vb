@@ -222,7 +222,7 @@ Public Class frmEvaluationModelParameterExportImport
 
         ' The update flags are cleared on every line, so only the database comparison below
         ' decides between add, update or skip.
-        For Each parameterLine As EvaluationModelParameterLine In importedDoc.EvaluationModelParameterLines()
+        For Each parameterLine As EvaluationModelParameterLine In importedDoc.EvaluationModelParameterLines
           parameterLine.UpdateItem = False
           parameterLine.UpdateID = 0
           ' With an empty table every imported line is new.

@@ -260,7 +260,7 @@ Partial Public Class frmEvaluationParameter2
         Dim targetYieldProteinGrain As Decimal
         Dim targetYieldGrain As Decimal
 
-        Dim myEval As New Evaluation()
+        Dim myEval As New Data.Evaluation()
 
         ' The evaluation is reloaded by ID so the default lookup sees its stored details.
         myEval.loadDetail(EditModes.Edit, m_evaluationID)

@@ -417,11 +417,11 @@ Public Class frmExplorer
                 End If
 
             ElseIf TypeOf dragNodeParent Is LabTestGroup Then
-                Dim dtLabTestGroup As New LabTest(LabTest.KeyCols.LabTestGroupID, dragNodeItemID)
+                Dim dtLabTestGroup As New Data.LabTest(Data.LabTest.KeyCols.LabTestGroupID, dragNodeItemID)
                 ' Only the first lab test of the group is handed to the move wizard. A group with
                 ' no lab tests opens nothing.
                 For Each dr As DataRow In dtLabTestGroup.getListRows(Nothing).Rows
-                    Dim frmLabTestMove As New frmWizardRecommendationMove(New LabTest(LabTest.ResultSources.RALTEVIA), CLng(dr.Item("LabTestID")), dropNodeItemID)
+                    Dim frmLabTestMove As New frmWizardRecommendationMove(New Data.LabTest(Data.LabTest.ResultSources.RALTEVIA), CLng(dr.Item("LabTestID")), dropNodeItemID)
                     frmLabTestMove.ShowDialog()
                     Exit For
                 Next dr
@@ -542,11 +542,11 @@ Public Class frmExplorer
         populateIcon(GetType(LabTestGroup))
         ' Associates reuse the same ExplorerIcon instance. They must come after the type they copy
         ' is registered, or the lookup throws.
-        populateIconAssociate(GetType(LabTestGroup), GetType(LabTest))
+        populateIconAssociate(GetType(LabTestGroup), GetType(Data.LabTest))
         populateIconAssociate(GetType(LabTestGroup), GetType(LabTestAnalyte))
         populateIconAssociate(GetType(LabTestGroup), GetType(RecommendationLabTest))
-        populateIcon(GetType(Recommendation))
-        populateIconAssociate(GetType(Recommendation), GetType(RecommendationGroup))
+        populateIcon(GetType(Data.Recommendation))
+        populateIconAssociate(GetType(Data.Recommendation), GetType(RecommendationGroup))
         populateIcon(GetType(GrowingSeasonCrop))
         populateIcon(GetType(Contact))
         populateIcon(GetType(EvaluationModelParameter))
@@ -593,7 +593,7 @@ Public Class frmExplorer
         Dim sAdviserName As String = m_dataUtil.getRefText("vw_Adviser_List", "AdviserID", g_currentUserAdviserID, "Name")
 
         Dim currentAdviser As New Data.Adviser
-        Dim managementTree As New Data.Folder("")
+        Dim managementTree As New Data.Folder("", 0)
         With managementTree
             .addNode(Contact.TreeTitle, New Contact)
             .addNode(GrowingSeasonCrop.TreeTitle, New GrowingSeasonCrop)
@@ -605,10 +605,10 @@ Public Class frmExplorer
             .addNode("Advisers", currentAdviser)
         End With
 
-        Dim labTestProcessingTree As New Folder("")
+        Dim labTestProcessingTree As New Folder("", 0)
         With labTestProcessingTree
             .addNode(LabTestPrelogged.TreeTitle_Prelogged, New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged))
-            .addNode(LabTest.TreeTitle_Unmatched, New LabTest(LabTest.ResultSources.SoilMate))
+            .addNode(Data.LabTest.TreeTitle_Unmatched, New Data.LabTest(Data.LabTest.ResultSources.SoilMate))
             .addNode(LabTestPrelogged.TreeTitle_Matched, New LabTestPrelogged(LabTestPrelogged.ListModes.Matched))
         End With
 
@@ -622,7 +622,7 @@ Public Class frmExplorer
             AddNavigationPanel("Lab Test Processing - All", labTestProcessingTree, My.Resources.SoilMate.ToBitmap(), False)
         End If
         AddNavigationPanel(LabTestGroup.TreeTitle_All, New LabTestGroup, , True)
-        AddNavigationPanel(Recommendation.TreeTitle_All, New Recommendation, , True)
+        AddNavigationPanel(Data.Recommendation.TreeTitle_All, New Data.Recommendation, , True)
         AddNavigationPanel(managementTree.DisplayName, managementTree, g_iconManagementFolder.ToBitmap, False)
 
         navigation_Tree.RecalcLayout()
@@ -741,7 +741,7 @@ Public Class frmExplorer
         ' and that node is expanded on first load. Otherwise the given Folder is the root and
         ' stays collapsed.
         If CreateRootFolder Then
-            rootFolder = New Folder
+            rootFolder = New Folder("", 0)
             rootFolder.addNode(Name, Explorer)
         Else
             rootFolder = CType(Explorer, Folder)

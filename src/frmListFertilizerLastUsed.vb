@@ -94,7 +94,7 @@ Public Class frmListFertilizerLastUsed
         Else
             Dim dt As DataTable
             ' The Tag holds the recommendation key set when the list was filled.
-            m_recommendationBlend.KeyColumn(RecommendationBlend.KeyCols.RecommendationID) = CLng(lvwExplorer.SelectedItems(0).Tag)
+            m_recommendationBlend.KeyColumn(RecommendationBlend.KeyCols.RecommendationID, CLng(lvwExplorer.SelectedItems(0).Tag))
             dt = m_recommendationBlend.getListRows()
 
             If dt Is Nothing Then Exit Sub
@@ -268,7 +268,7 @@ Public Class frmListFertilizerLastUsed
         Dim elc As ExplorerListColumn
 
         Cursor.Current = Cursors.WaitCursor
-        m_recommendationBlend.KeyColumn(RecommendationBlend.KeyCols.RecommendationID) = RecommendationID
+        m_recommendationBlend.KeyColumn(RecommendationBlend.KeyCols.RecommendationID, RecommendationID)
         Dim dt As DataTable = m_recommendationBlend.getListRows()
 
         If dt Is Nothing Then

@@ -284,7 +284,7 @@ Partial Public Class frmPurchaseOrder
 
     Private Sub btnAddPO_Click(sender As System.Object, e As System.EventArgs) Handles btnAddPO.Click
         If MsgBox("OK to create new PO?" + vbCrLf + "Changes made to the current PO will be discarded if it has not been saved. To save changes made to current PO, click 'Cancel', then save.", MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Order") = MsgBoxResult.Ok Then
-            m_editMode = EditMode.Add
+            m_editMode = EditModes.Add
             resetForm()
         End If
 

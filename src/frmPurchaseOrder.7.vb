@@ -143,7 +143,7 @@ Partial Public Class frmPurchaseOrder
                     Dim bExist As Boolean = False
                     bp = b.Barcode
                     If bp <> "" Then
-                        Dim labTestPrelog As LabTestPrelogged
+                        Dim labTestPrelog As Linq.LabTestPrelogged
 
                         gRow = getGridGrow(bp)
 
@@ -290,7 +290,7 @@ Partial Public Class frmPurchaseOrder
         tmpRow.Item("statusID") = MatchStatus.None
         tmpRow.Item("depthFrom") = ""
         tmpRow.Item("depthTo") = ""
-        m_PO = New PurchaseOrder()
+        m_PO = New Data.PurchaseOrder()
         lblSummary.Text = ""
         txtPurchaseOrderNo.Focus()
         ' m_editMode is treated as a flag here: any non-zero value means an existing PO is being
@@ -328,7 +328,7 @@ Partial Public Class frmPurchaseOrder
     End Sub
 
     Private Sub setDefaultItemSeason()
-        Dim sy As New SeasonYear
+        Dim sy As New Data.SeasonYear
         m_POItem.SeasonID = sy.getDefaultSeason
 
         'season year
@@ -380,7 +380,7 @@ Partial Public Class frmPurchaseOrder
     Private Sub grid_Samples_AfterAddRow(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles grid_Samples.AfterAddRow
         Dim r As Row = grid_Samples.Rows(e.Row)
         ' A fresh item must exist before the season and sample date defaults are written to it.
-        m_POItem = New PurchaseOrder.PurchaseOrderItem()
+        m_POItem = New Data.PurchaseOrder.PurchaseOrderItem()
         setDefaultItemSeason()
         setDefaultSampleDate()
         r.Item("sampleDate") = m_lastSampleDate

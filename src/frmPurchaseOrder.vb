@@ -44,7 +44,7 @@ Partial Public Class frmPurchaseOrder
 
     Private m_sampleTypeID As Integer?
 
-    Private m_PO As PurchaseOrder
+    Private m_PO As Data.PurchaseOrder
     Private m_POItem As Data.PurchaseOrder.PurchaseOrderItem
 
     Private m_GrainData As GrainNData

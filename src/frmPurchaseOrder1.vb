@@ -40,7 +40,7 @@ Public Class frmPurchaseOrder1
     Private m_longitudeGPS As Double
     Private m_sampleTypeID As Integer? = Nothing
     Private m_PurchaseOrderNo As String = ""
-    Private m_PO As PurchaseOrder
+    Private m_PO As Data.PurchaseOrder
     Private m_POItem As Data.PurchaseOrder.PurchaseOrderItem
     Private m_GrainData As GrainNData
     Private m_CotNData As CotNData
@@ -246,7 +246,7 @@ Public Class frmPurchaseOrder1
     ''' later CheckPO calls do not prompt again.
     ''' </summary>
     Private Sub loadOrder(ByVal pPONo As String)
-        m_PO = New PurchaseOrder(pPONo)
+        m_PO = New Data.PurchaseOrder(pPONo)
         m_itemCtr = m_PO.POItemCollection.Count
         displayPO()
         displaySummary()
@@ -362,7 +362,7 @@ Public Class frmPurchaseOrder1
     Private Function validateBarcodes(ByVal grid_AssociatedProfile As C1.Win.C1FlexGrid.C1FlexGrid) As Boolean
         Dim errorMsg As String = Nothing
         Dim tNewLine As String = Nothing
-        For Each item As PurchaseOrder.PurchaseOrderItem In m_PO.POItemCollection
+        For Each item As Data.PurchaseOrder.PurchaseOrderItem In m_PO.POItemCollection
             Dim tbl As Linq.LabTestPrelogged
             Dim tBarcode As String = item.BarCode
             If Not DataUtil.isBlank(tBarcode) Then
@@ -416,7 +416,7 @@ Public Class frmPurchaseOrder1
         ' to the message and the rest are still attempted.
         Dim ctr As Integer = 0
         m_lastError = "[1] Validation completed."
-        For Each item As PurchaseOrder.PurchaseOrderItem In m_PO.POItemCollection
+        For Each item As Data.PurchaseOrder.PurchaseOrderItem In m_PO.POItemCollection
             Try
                 Dim blnFound As Boolean = False
                 Dim bln As Boolean = False
@@ -587,7 +587,7 @@ Public Class frmPurchaseOrder1
             ' Parent links are set in a second pass, after every row is saved. A child may come
             ' before its parent in the collection, and the parent's ID exists only after its
             ' insert is submitted.
-            For Each item As PurchaseOrder.PurchaseOrderItem In m_PO.POItemCollection
+            For Each item As Data.PurchaseOrder.PurchaseOrderItem In m_PO.POItemCollection
                 If item.ParentBarcode <> "" Then
                     'find parent id
                     Dim parent As Linq.LabTestPrelogged = (From x In _smDB.LabTestPreloggeds Where x.Barcode = item.ParentBarcode).FirstOrDefault
@@ -706,7 +706,7 @@ Public Class frmPurchaseOrder1
     ''' </summary>
     Private Sub displaySummary()
         'Display Product code and total quantity
-        Dim myList As List(Of PurchaseOrder.PurchaseOrderItem) = m_PO.POItemCollection
+        Dim myList As List(Of Data.PurchaseOrder.PurchaseOrderItem) = m_PO.POItemCollection
         Dim result = (From x In myList _
                       Group By x.ProductCode Into g = Group _
                       Select ProductCode, ProductCount = g.Count()).ToList
@@ -724,7 +724,7 @@ Public Class frmPurchaseOrder1
     Private Sub refreshItems()
 
         Dim tRowIndex As Integer = Me.grid_Samples.Rows.Fixed
-        Dim myList As List(Of PurchaseOrder.PurchaseOrderItem) = m_PO.POItemCollection
+        Dim myList As List(Of Data.PurchaseOrder.PurchaseOrderItem) = m_PO.POItemCollection
         Dim result = (From x In myList Order By x.TreeViewTag, x.ParentBarcode _
                       Select x).ToList
 
@@ -983,7 +983,7 @@ Public Class frmPurchaseOrder1
         Me.grid_Samples.Cols(1).ComboList = "..."
         Me.grid_Samples.Rows.Count = 1
         Me.grid_Samples.Rows.Count = 25
-        m_PO = New PurchaseOrder
+        m_PO = New Data.PurchaseOrder
         For Each row As C1.Win.C1FlexGrid.Row In grid_Samples.Rows
             If row.Index > 0 Then
                 row("barcode") = ""

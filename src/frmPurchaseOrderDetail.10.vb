@@ -596,7 +596,7 @@ Partial Public Class frmPurchaseOrderDetail
             ' Clearing the old list also empties it for anything else still holding that
             ' reference. A new list is then assigned.
             If m_POItem.AdditionalGPS IsNot Nothing Then m_POItem.AdditionalGPS.Clear()
-            m_POItem.AdditionalGPS = New List(Of PurchaseOrder.GPSPoint)
+            m_POItem.AdditionalGPS = New List(Of Data.PurchaseOrder.GPSPoint)
             For Each gr As C1.Win.C1FlexGrid.Row In grid_GPS.Rows
                 ' Fixed rows are grid headers and are skipped.
                 If gr.Index >= grid_GPS.Rows.Fixed Then
@@ -604,7 +604,7 @@ Partial Public Class frmPurchaseOrderDetail
                     ' 0 and longitude 150 is dropped, as is any point lying exactly on the equator
                     ' or the prime meridian.
                     If gr.Item("latitude") <> 0 And gr.Item("longitude") <> 0 Then
-                        Dim point As New PurchaseOrder.GPSPoint
+                        Dim point As New Data.PurchaseOrder.GPSPoint
                         point.Latitude = gr.Item("latitude")
                         point.Longitude = gr.Item("longitude")
                         m_POItem.AdditionalGPS.Add(point)

@@ -14,7 +14,7 @@ Partial Public Class frmPurchaseOrderDetail
     End Sub
 
     Private Sub displayGPS(Optional ByVal pPOItem As PurchaseOrderItem = Nothing)
-        Dim l_LT As LabTest = Nothing
+        Dim l_LT As Linq.LabTest = Nothing
         Call GPSHelper.GetGPSCoordinateSystem(l_LT, m_GPSDatumItem, m_GPSGridItem, m_GPSFormatItem)
         text_Datum.Text = m_GPSDatumItem.ToString
         text_Grid.Text = m_GPSGridItem.ToString
@@ -62,7 +62,7 @@ Partial Public Class frmPurchaseOrderDetail
             ' points give a 5-row grid.
             grid_GPS.Rows.Count = pPOItem.AdditionalGPS.Count + 2
             Dim l_row = grid_GPS.Rows.Fixed
-            For Each l_point As PurchaseOrder.GPSPoint In pPOItem.AdditionalGPS
+            For Each l_point As Data.PurchaseOrder.GPSPoint In pPOItem.AdditionalGPS
                 Dim l_gridRow = grid_GPS.Rows(l_row)
                 l_gridRow("latitude") = l_point.Latitude
                 l_gridRow("longitude") = l_point.Longitude

@@ -78,7 +78,7 @@ Partial Public Class frmPurchaseOrderDetail
     '' Sample Type
     Private m_sampleTypeID As Integer?
 
-    Private m_PO As PurchaseOrder
+    Private m_PO As Data.PurchaseOrder
     Private m_POItem As Data.PurchaseOrder.PurchaseOrderItem
     Private m_GrainData As GrainNData
     Private m_CotNData As CotNData

@@ -15,7 +15,10 @@ Partial Public Class frmPurchaseOrderDetail1
     Private m_GPSCoords As Boolean = False
 
     Private m_PurchaseOrderNo As String = ""
-    Private m_editMode As EditModes = EditModes.Unknown
+    Private m_editMode As EditModes = EditModes.Invalid
+    Private Const EvalModelGrain As Integer = SoilMate.Recommendation.EvalModels.SoilMate_NPlanNGrain
+    Private Const EvalModelCotton As Integer = SoilMate.Recommendation.EvalModels.SoilMate_NPlanNCotton
+    Private Const EvalModelSugarCane As Integer = SoilMate.Recommendation.EvalModels.SoilMate_Sugarcane
 
     Private m_itemCtr As Integer = 0
     Private m_labID As Integer = 0

@@ -94,7 +94,7 @@ Partial Public Class frmPurchaseOrderDetail1
     Private Sub addSurfaceBarcodesFromOrder(ByVal pPaddockSection As List(Of Integer))
         ' Duplicates are kept out by the barcodeInSelection check below, whatever Distinct returns
         ' here.
-        Dim bcs = (From x In m_PO.POItemCollection.Where(Function(s) pPaddockSection.Contains(s.LabTestPreloggedPaddock.PaddockSectionID))
+        Dim bcs = (From x In m_PO.POItemCollection.Where(Function(s) pPaddockSection.Contains(s.PaddockSectionID))
                 Select New With {x.BarCode, x.LabTestPreloggedID}).Distinct.ToList
 
         For Each t In bcs

@@ -120,7 +120,7 @@ Partial Public Class frmPurchaseOrderDetail1
 
         ' The coordinate system is read first because both the conversion and the labels below
         ' depend on it.
-        GPSHelper.GetGPSCoordinateSystem(Nothing, m_GPSDatumItem, m_GPSGridItem, m_GPSFormatItem)
+        GPSHelper.GetGPSCoordinateSystem(CType(Nothing, Linq.LabTest), m_GPSDatumItem, m_GPSGridItem, m_GPSFormatItem)
         text_Datum.Text = m_GPSDatumItem.ToString
         text_Grid.Text = m_GPSGridItem.ToString
         text_Format.Text = m_GPSFormatItem.ToString

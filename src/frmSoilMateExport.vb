@@ -423,7 +423,7 @@ Public Class frmSoilMateExport
 
                 Dim nodeIDExplorer As SoilMate.Data.ExplorerTreeNode = CType(Node.Tag, SoilMate.Data.ExplorerTreeNode)
 
-                Dim nodeID As String = nodeIDExplorer.NodeID().ToString
+                Dim nodeID As String = nodeIDExplorer.NodeID.ToString
 
                 If TypeOf nodeIDExplorer.NodeObject Is Organisation Then
                     m_organisationID.Add(nodeID)

@@ -177,7 +177,7 @@ Public Class frmSoilMateMergeExport
 
     Private Sub populateTreeNodeAdd(ByVal nodeID As Long, ByVal nodeName As String, ByVal nodes As DevComponents.AdvTree.NodeCollection, ByVal explorer As Explorer, ByVal [checked] As Boolean)
         Dim explorerchild As Explorer = explorer.getChildNode(nodeID)
-        If TypeOf explorerchild Is LabTest Then
+        If TypeOf explorerchild Is Data.LabTest Then
             If Not TypeOf explorer Is LabTestGroup Then
                 Exit Sub
             End If
@@ -374,7 +374,7 @@ Public Class frmSoilMateMergeExport
                     m_IDCollectionLabTestGroup.Add(explorerTreeNode.nodeID)
                     populateTreeIDsLabTestGroup(explorerTreeNode.nodeID)
                     progress_bar.Maximum += 1
-                ElseIf TypeOf explorerTreeNode.NodeObject Is Recommendation Then
+                ElseIf TypeOf explorerTreeNode.NodeObject Is Data.Recommendation Then
                     m_IDCollectionRecommendation.Add(explorerTreeNode.nodeID)
                     populateTreeIDsRecommendation(explorerTreeNode.nodeID)
                     progress_bar.Maximum += 1

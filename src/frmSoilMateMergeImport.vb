@@ -56,7 +56,7 @@ Public Class frmSoilMateMergeImport
         Dim Icon As System.Drawing.Icon
 
         'add folder
-        Dim ExplorerIcon As New ExplorerIcon
+        Dim ExplorerIcon As New Merge.ExplorerIcon
         Icon = My.Resources.ClosedFolder
         ExplorerIcon.ImageIndex = imlTreeView.Images.Count
         imlTreeView.Images.Add(Icon)
@@ -70,12 +70,12 @@ Public Class frmSoilMateMergeImport
         populateIcon(GetType(Organisation))
         populateIcon(GetType(Farm))
         populateIcon(GetType(Paddock))
-        populateIcon(GetType(Recommendation))
+        populateIcon(GetType(Data.Recommendation))
         populateIcon(GetType(LabTestGroup))
         ' LabTest shares LabTestGroup's ExplorerIcon, so this must follow
         ' populateIcon(GetType(LabTestGroup)). Otherwise Item would return Nothing and Nothing
         ' would be stored.
-        populateIconAssociate(GetType(LabTestGroup), GetType(LabTest))
+        populateIconAssociate(GetType(LabTestGroup), GetType(Data.LabTest))
     End Sub
     Private Sub populateIconAssociate(ByVal fromType As Type, ByVal ToType As Type)
 
@@ -90,7 +90,7 @@ Public Class frmSoilMateMergeImport
     Private Sub populateIcon(ByVal Type As Type, Optional ByVal Name As String = "")
         ' read ico file and add to imageList
         Dim Icon As System.Drawing.Icon
-        Dim ExplorerIcon As New ExplorerIcon
+        Dim ExplorerIcon As New Merge.ExplorerIcon
 
         Dim Assem As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
 
@@ -284,7 +284,7 @@ Public Class frmSoilMateMergeImport
             Return True
         ElseIf TypeOf Explorer Is LabTestGroup Then
             Return matchIDLabTestGroup(Explorer, TableValue)
-        ElseIf TypeOf Explorer Is Recommendation Then
+        ElseIf TypeOf Explorer Is Data.Recommendation Then
             Return matchIDRecommendation(Explorer, TableValue)
         End If
 
@@ -357,7 +357,7 @@ Public Class frmSoilMateMergeImport
     ''' Same rule as matchIDLabTestGroup, applied to each evaluation. An evaluation naming a LabTest
     ''' takes its PaddockSectionID from that lab test; otherwise it uses its own PaddockSectionID.
     ''' </summary>
-    Private Function matchIDRecommendation(ByVal Recommendation As Recommendation, ByVal TableValue As TableValue) As Boolean
+    Private Function matchIDRecommendation(ByVal Recommendation As Data.Recommendation, ByVal TableValue As TableValue) As Boolean
         Dim MergeDocumentRecommendation As MergeDocumentRecommendation = TableValue.ImportObject
         Dim MergeDocumentRecommendationRecommendationEvaluationSet() As MergeDocumentRecommendationRecommendationEvaluation = MergeDocumentRecommendation.RecommendationEvaluation
         If MergeDocumentRecommendationRecommendationEvaluationSet Is Nothing Then Return False
@@ -468,7 +468,7 @@ Public Class frmSoilMateMergeImport
 
         Dim ExplorerChild As Explorer
         ExplorerChild = explorer.getChildNode(nodeID)
-        If TypeOf ExplorerChild Is LabTest Then
+        If TypeOf ExplorerChild Is Data.LabTest Then
             ' LabTests appear under LabTestGroup
             If Not TypeOf explorer Is LabTestGroup Then
                 Exit Sub
@@ -500,7 +500,7 @@ Public Class frmSoilMateMergeImport
         node.Tag = explorerTreeNodeNew
 
         ' The image comes from the node's own table explorer, not from the child explorer.
-        Dim explorerIcon As ExplorerIcon = m_explorerIconCollection.Item(explorer.GetType.Name)
+        Dim explorerIcon As Merge.ExplorerIcon = m_explorerIconCollection.Item(explorer.GetType.Name)
 
         If explorerIcon Is Nothing Then
             explorerIcon = m_explorerIconCollection.Item(GetType(Explorer).Name)
@@ -634,7 +634,7 @@ Public Class frmSoilMateMergeImport
                     populateImportTableValues(Node, ExplorerTreeNode, m_mergeImport.TableValueCollectionPaddock)
                 ElseIf TypeOf ExplorerTreeNode.NodeObject Is LabTestGroup Then
                     populateImportTableValues(Node, ExplorerTreeNode, m_mergeImport.TableValueCollectionLabTestGroup)
-                ElseIf TypeOf ExplorerTreeNode.NodeObject Is Recommendation Then
+                ElseIf TypeOf ExplorerTreeNode.NodeObject Is Data.Recommendation Then
                     populateImportTableValues(Node, ExplorerTreeNode, m_mergeImport.TableValueCollectionRecommendation)
 
                 ElseIf TypeOf ExplorerTreeNode.NodeObject Is SeasonYear Then
@@ -672,7 +672,7 @@ Public Class frmSoilMateMergeImport
             TableValueCollection.Add(TableValue)
         End If
 
-        If TypeOf ExplorerTreeNode.NodeObject Is Recommendation Then
+        If TypeOf ExplorerTreeNode.NodeObject Is Data.Recommendation Then
             populateImportTableValuesRecommendation(TableValue)
         ElseIf TypeOf ExplorerTreeNode.NodeObject Is LabTestGroup Then
             populateImportTableValuesLabTestGroup(TableValue)

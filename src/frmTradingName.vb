@@ -199,7 +199,7 @@ Public Class frmTradingName
         ' LOAD MANAGEMENT MENU
         '------------------------------------------------------------------------
         Dim oCV1 As Data.Adviser = New Data.Adviser
-        Dim oFolder As Data.Folder = New Data.Folder
+        Dim oFolder As Data.Folder = New Data.Folder("", 0)
 
         ' get explorer (is a folder)
         With oFolder
@@ -216,7 +216,7 @@ Public Class frmTradingName
         '------------------------------------------------------------------------
         Dim oLabFolder As Data.Folder
 
-        oLabFolder = New Data.Folder
+        oLabFolder = New Data.Folder("", 0)
 
         With oLabFolder
             .addNode("Sample Logging", New Data.LabTestPrelogged(Data.LabTestPrelogged.ListModes.Prelogged))
@@ -430,7 +430,7 @@ Public Class frmTradingName
         ' set up explorer node for root
         Dim oExplorerFolder As Data.Folder
         If CreateRootFolder Then
-            oExplorerFolder = New Data.Folder
+            oExplorerFolder = New Data.Folder("", 0)
             oExplorerFolder.addNode(Name, Explorer)
         Else
             ' folder was passed through

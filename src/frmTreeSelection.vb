@@ -63,7 +63,7 @@ Public Class frmTreeSelection
         Dim ass As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly
 
         'handle folders explicitly
-        Dim explorerIcon As New ExplorerIcon
+        Dim explorerIcon As New Merge.ExplorerIcon
         Dim ic As Icon = My.Resources.ClosedFolder
         ' The index is taken before Add, so it points at the image about to be added. For folders
         ' that is 0 for closed and 1 for open.
@@ -89,7 +89,7 @@ Public Class frmTreeSelection
 
     Private Sub populateIcon(ByVal Type As System.Type, Optional ByVal Name As String = "")
 
-        Dim explorerIcon As New ExplorerIcon
+        Dim explorerIcon As New Merge.ExplorerIcon
         Dim ass As System.Reflection.Assembly
 
         ass = System.Reflection.Assembly.GetExecutingAssembly
@@ -236,7 +236,7 @@ Public Class frmTreeSelection
         ' This child is only a probe of its type and is discarded. The tag gets a fresh one from
         ' getChildNode.
         Dim newExplorer As Explorer = explorer.getChildNode(nodeID)
-        If TypeOf (newExplorer) Is LabTest AndAlso _
+        If TypeOf (newExplorer) Is Data.LabTest AndAlso _
             Not TypeOf (explorer) Is LabTestGroup Then
             Exit Sub
         Else
@@ -264,10 +264,10 @@ Public Class frmTreeSelection
         treeNode.ExpandVisibility = eNodeExpandVisibility.Visible
 
         'add the appropriate icon
-        Dim explorerIcon As ExplorerIcon = CType(m_explorerIconCollection(explorer.GetType.Name), ExplorerIcon)
+        Dim explorerIcon As Merge.ExplorerIcon = CType(m_explorerIconCollection(explorer.GetType.Name), Merge.ExplorerIcon)
 
         If explorerIcon Is Nothing Then
-            explorerIcon = CType(m_explorerIconCollection(GetType(Data.Explorer).Name), ExplorerIcon)
+            explorerIcon = CType(m_explorerIconCollection(GetType(Data.Explorer).Name), Merge.ExplorerIcon)
         End If
 
         treeNode.ImageIndex = explorerIcon.ImageIndex

@@ -116,8 +116,8 @@ Partial Public Class frmWizardEvaluationSoilMate
     ' based upon drop down index of combo, so beware!
 
     ' these are reference to either the s_recommendation files or the soilmate_recommendation files
-    Private m_sower As SoilMate.Recommendation
-    Private m_sowerHistory As SoilMate.RecommendationHistory
+    Private m_sower As SoilMate.Data.Recommendation
+    Private m_sowerHistory As SoilMate.Data.RecommendationHistory
     Private m_sowerYield As SoilMate.RecommendationPlanYield
     ' aus phos models
     Private m_phosAvail As SoilMate.RecomSowerModel.PhosAvail

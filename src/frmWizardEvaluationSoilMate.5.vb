@@ -3,6 +3,7 @@ Imports SoilMate.Linq
 Imports SoilMate.LabTest
 Imports System.ComponentModel
 Imports SoilMate.Data
+Imports SoilMate.Data.DataUtil
 Partial Public Class frmWizardEvaluationSoilMate
     Inherits System.Windows.Forms.Form
 
@@ -26,7 +27,7 @@ Partial Public Class frmWizardEvaluationSoilMate
         Dim labTestDetail As Data.LabTest = New Data.LabTest(Data.LabTest.ResultSources.SoilMate, Data.LabTest.KeyCols.LabTestID, m_labTestPreloggedUtil.LabTestPrelogged.LabTestID)
         ' The detail must be loaded before the soil texture and analyte results below are read
         ' from it.
-        labTestDetail.loadDetail(EditModes.View, m_labTestPreloggedUtil.LabTestPrelogged.LabTestID)
+        labTestDetail.loadDetail(EditModes.Edit, m_labTestPreloggedUtil.LabTestPrelogged.LabTestID)
 
         'Soil texture
         Try

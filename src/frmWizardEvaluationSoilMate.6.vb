@@ -60,7 +60,7 @@ Partial Public Class frmWizardEvaluationSoilMate
                 cropType = (From x In db.Ref_Crops Where x.CropID = myCropID Select x.CropTypeID).FirstOrDefault
 
                 If cropType.HasValue Then
-                    populateGrowthStage(combo_GrowthStage, cropType)
+                    GrainN.populateGrowthStage(combo_GrowthStage, cropType)
 
                     ' Only crop types 2 and 10, and only with in-crop N checked, take the
                     ' growth-stage path. Every other crop takes the default-target path below.
@@ -71,11 +71,11 @@ Partial Public Class frmWizardEvaluationSoilMate
                     inGrowthStage = inGrowthStage And chk_InCropN.Checked
                     'less yield goal
                     If inGrowthStage Then
-                        m_tmpHI = returnTemporaryHarvestIndex(cropType)
+                        m_tmpHI = GrainN.returnTemporaryHarvestIndex(cropType)
                         If Not combo_GrowthStage.SelectedItem Is Nothing Then
                             ' With no growth stage selected, m_tmpNTE keeps whatever value it held
                             ' before.
-                            m_tmpNTE = returnNTEFromGrowthStage(combo_GrowthStage.SelectedItem)
+                            m_tmpNTE = GrainN.returnNTEFromGrowthStage(combo_GrowthStage.SelectedItem)
                         End If
 
                     Else

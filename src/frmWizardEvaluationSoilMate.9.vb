@@ -131,7 +131,7 @@ Partial Public Class frmWizardEvaluationSoilMate
 
         ' Only farms of the test's organisation are listed. The preselected farm comes from the
         ' util's Farm, not from a field on the test.
-        PopulateSugarCombo(From x In ctx.Farms Where x.OrganisationID = Me.m_labTestPreloggedUtil.Organisation.ID Order By x.FarmName Select New With {.ID = x.FarmID, .Description = x.FarmName}, cboFarm, m_labTestPreloggedUtil.Farm.ID, "[Select]")
+        PopulateSugarCombo((From x In ctx.Farms Where x.OrganisationID = Me.m_labTestPreloggedUtil.Organisation.ID Order By x.FarmName Select New With {.ID = x.FarmID, .Description = x.FarmName}), cboFarm, m_labTestPreloggedUtil.Farm.ID, "[Select]")
 
         Dim currentPaddocksIDs = (From y In ctx.LabTestPreloggedPaddocks Where y.LabTestPreloggedID = Me.m_labTestPreloggedUtil.LabTestPrelogged.ID Select y.PaddockID).ToList
 

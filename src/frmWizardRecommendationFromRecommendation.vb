@@ -204,7 +204,7 @@ Public Class frmWizardRecommendationFromRecommendation
                 Dim managementZone As New Data.ManagementZone(Data.ManagementZone.KeyCols.SeasonYearID_PaddockID, _
                             m_seasonYear.ID, gridRecommendation.Paddock.ID)
                 Dim ManagementZoneName As String = CStr(Me.grdRecommendation.Item(rowIndex, "ManagementZone"))
-                managementZone.loadDetail(Data.EditModes.Add)
+                managementZone.loadDetail(Data.EditModes.Add, 0)
                 managementZone.ManagementZoneName = ManagementZoneName
                 ' A new zone takes its area from the zone the row's source paddock section
                 ' belonged to, not from anything typed in the grid.
@@ -240,7 +240,7 @@ Public Class frmWizardRecommendationFromRecommendation
                 Dim paddockSection As New Data.PaddockSection(Data.PaddockSection.KeyCols.ManagementZoneID, _
                             gridRecommendation.ManagementZone.ID)
                 With gridRecommendation.localRecommendationEvaluation.PaddockSection
-                    paddockSection.loadDetail(Data.EditModes.Add)
+                    paddockSection.loadDetail(Data.EditModes.Add, 0)
                     paddockSection.PaddockSectionName = PaddockSectionName
                     paddockSection.CropID = .CropID
                     paddockSection.CropOther = .CropOther
@@ -274,7 +274,7 @@ Public Class frmWizardRecommendationFromRecommendation
         'Create the parent recommendation first
         m_recommendation = New Data.Recommendation
         With m_recommendation
-            .loadDetail(Data.EditModes.Add)
+            .loadDetail(Data.EditModes.Add, 0)
             .RecommendationName = recommendationName
             .AdviserID = g_currentUserAdviserID
             .EvaluationComments = m_localRecommendation.Recommendation.EvaluationComments
@@ -329,7 +329,7 @@ Public Class frmWizardRecommendationFromRecommendation
             For Each gridRecommendation As gridRecommendation In m_gridRecommendations
                 Dim recommendationEvaluation As New Data.RecommendationEvaluation
                 With recommendationEvaluation
-                    .loadDetail(Data.EditModes.Add)
+                    .loadDetail(Data.EditModes.Add, 0)
                     .recommendationID = m_recommendation.ID
                     .TargetYield = gridRecommendation.localRecommendationEvaluation.Extra.targetYield
                     .cropID = gridRecommendation.localRecommendationEvaluation.Extra.cropID
@@ -354,7 +354,7 @@ Public Class frmWizardRecommendationFromRecommendation
                                     gridRecommendation.localRecommendationEvaluation.Extra.localRecommendationEvaluationAnalyteCollection
 
                         With recommendationEvaluationAnalyte
-                            .loadDetail(Data.EditModes.Add)
+                            .loadDetail(Data.EditModes.Add, 0)
                             .RecommendationEvaluationID = recommendationEvaluation.ID
                             .AnalyteID = localRecommendationEvaluationAnalyte.analyteID
                             .AnalyteSourceID = 2
@@ -385,7 +385,7 @@ Public Class frmWizardRecommendationFromRecommendation
 
                 Dim recommendationBlend As New Data.RecommendationBlend
                 With recommendationBlend
-                    .loadDetail(Data.EditModes.Add)
+                    .loadDetail(Data.EditModes.Add, 0)
                     .recommendationID = m_recommendation.ID
                     .ApplicationCommentID = localRecommendationBlend.ApplicationCommentID
                     .TimingCommentID = localRecommendationBlend.TimingCommentID
@@ -418,7 +418,7 @@ Public Class frmWizardRecommendationFromRecommendation
 
                         Dim recommendationBlendRate As New Data.RecommendationBlendRate
                         With recommendationBlendRate
-                            .loadDetail(Data.EditModes.Add)
+                            .loadDetail(Data.EditModes.Add, 0)
                             .RecommendationBlendID = recommendationBlend.ID
                             .RecommendationEvaluationID = CInt(localRecommendationBlendRate.RecommendationEvaluationID)
                             .Rate = localRecommendationBlendRate.Rate
@@ -438,7 +438,7 @@ Public Class frmWizardRecommendationFromRecommendation
 
                 Dim recommendationBlendActual As New Data.RecommendationBlendActual
                 With recommendationBlendActual
-                    .loadDetail(Data.EditModes.Add)
+                    .loadDetail(Data.EditModes.Add, 0)
                     .RecommendationID = m_recommendation.ID
                     .ApplicationCommentID = localRecommendationBlendActual.ApplicationCommentID
                     .TimingCommentID = localRecommendationBlendActual.TimingCommentID
@@ -467,7 +467,7 @@ Public Class frmWizardRecommendationFromRecommendation
 
                         Dim recommendationBlendActualRate As New Data.RecommendationBlendActualRate
                         With recommendationBlendActualRate
-                            .loadDetail(Data.EditModes.Add)
+                            .loadDetail(Data.EditModes.Add, 0)
                             .RecommendationBlendActualID = recommendationBlendActual.ID
                             .RecommendationEvaluationID = CInt(localRecommendationBlendActualRate.RecommendationEvaluationID)
                             .Rate = localRecommendationBlendActualRate.Rate

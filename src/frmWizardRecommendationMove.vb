@@ -299,7 +299,7 @@ Public Class frmWizardRecommendationMove
         m_farmID = Explorer.GetFarmID(m_ID)
         ' The explorer is loaded with ID before GetPaddockSections fills the lab test and
         ' recommendation lists and returns the original section IDs.
-        Explorer.LoadDetail(EditModes.Edit, m_ID)
+        CType(Explorer, Data.Explorer).loadDetail(EditModes.Edit, m_ID)
         m_paddockSections = Explorer.GetPaddockSections(m_labTests, m_recommendations)
 
     End Sub
@@ -763,11 +763,11 @@ Public Class frmWizardRecommendationMove
     ''' </summary>
     Private Function MoveLabTest(ByVal transaction As SqlClient.SqlTransaction) As Boolean
         Dim ID As Long
-        Dim test As LabTest
+        Dim test As Data.LabTest
         For Each ID In m_labTests
 
             ' -- Load the original lab tests
-            test = New LabTest(LabTest.KeyCols.LabTestGroupID)
+            test = New Data.LabTest(Data.LabTest.KeyCols.LabTestGroupID)
             test.loadDetail(EditModes.Edit, ID)
 
             ' -- Update to the new Section
@@ -786,14 +786,14 @@ Public Class frmWizardRecommendationMove
 
     Private Function MoveRecommendations(ByVal transaction As SqlClient.SqlTransaction) As Boolean
         Dim ID As Long
-        Dim currentRecommendation As Recommendation
+        Dim currentRecommendation As Data.Recommendation
         Dim evaluationRow As DataRow
         ' Evaluations point at original section IDs, which are mapped through the same collection
         ' as lab tests.
         For Each ID In m_recommendations
 
             ' -- Load the original recommendation
-            currentRecommendation = New Recommendation
+            currentRecommendation = New Data.Recommendation
             currentRecommendation.loadDetail(EditModes.Edit, ID)
 
             ' -- For each evaluation, update the required paddocksection

@@ -285,7 +285,7 @@ Public Class frmWorkflow
     Private Sub formatSummaryGrid()
 
         'format the grid, using merged cells
-        Dim pocl As New PurchaseOrder
+        Dim pocl As New Data.PurchaseOrder
 
         'define look for header
         Dim styleHeader As CellStyle = gridLTStat.Styles.Add("SumHdr")

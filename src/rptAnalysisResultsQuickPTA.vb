@@ -985,7 +985,7 @@ Public Class rptAnalysisResultsQuickPTA
 
             ' The day count is the sample date minus the planting date, e.g. a sample 45 days
             ' after planting gives 45. It is negative if the sample date comes first.
-            Dim daysAfter As Integer = DateDiff(DateInterval.Day, m_localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.PlantingDate, m_localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.SampleDate)
+            Dim daysAfter As Integer = DateDiff(DateInterval.Day, m_localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.PlantingDate.Value, m_localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.SampleDate.Value)
             ob.DaysAfterSowing = daysAfter
 
             Dim obCott = ob.ANALYTE_STATUS(getEvalModelParamIDCotNPT(ReportLine.analyteID))

@@ -320,68 +320,68 @@ Partial Public Class rptHortiNutrientSupplied
                 fields.Item(c_product).Value = m_reportRow.captionProduct
 
                 ' The rate is passed through as stored, with no numeric check or rounding.
-                fields.Item("Rate").Value = m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Rate).cellValue
+                fields.Item("Rate").Value = m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Rate).cellValue
 
                 ' A cell that is not numeric, such as an empty one, becomes Nothing so
                 ' Detail_Format shows a blank. Numbers are rounded to 2 places, so 3.14159 gives
                 ' 3.14.
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.N).cellValue) Then
-                    fields.Item("N").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.N).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.N).cellValue) Then
+                    fields.Item("N").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.N).cellValue), 2)
                 Else
                     fields.Item("N").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.P).cellValue) Then
-                    fields.Item("P").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.P).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.P).cellValue) Then
+                    fields.Item("P").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.P).cellValue), 2)
                 Else
                     fields.Item("P").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.K).cellValue) Then
-                    fields.Item("K").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.K).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.K).cellValue) Then
+                    fields.Item("K").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.K).cellValue), 2)
                 Else
                     fields.Item("K").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.S).cellValue) Then
-                    fields.Item("S").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.S).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.S).cellValue) Then
+                    fields.Item("S").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.S).cellValue), 2)
                 Else
                     fields.Item("S").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Ca).cellValue) Then
-                    fields.Item("Ca").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Ca).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Ca).cellValue) Then
+                    fields.Item("Ca").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Ca).cellValue), 2)
                 Else
                     fields.Item("Ca").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Mg).cellValue) Then
-                    fields.Item("Mg").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Mg).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Mg).cellValue) Then
+                    fields.Item("Mg").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Mg).cellValue), 2)
                 Else
                     fields.Item("Mg").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Zn).cellValue) Then
-                    fields.Item("Zn").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Zn).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Zn).cellValue) Then
+                    fields.Item("Zn").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Zn).cellValue), 2)
                 Else
                     fields.Item("Zn").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Cu).cellValue) Then
-                    fields.Item("Cu").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Cu).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Cu).cellValue) Then
+                    fields.Item("Cu").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Cu).cellValue), 2)
                 Else
                     fields.Item("Cu").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Mn).cellValue) Then
-                    fields.Item("Mn").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Mn).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Mn).cellValue) Then
+                    fields.Item("Mn").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Mn).cellValue), 2)
                 Else
                     fields.Item("Mn").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Fe).cellValue) Then
-                    fields.Item("Fe").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Fe).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Fe).cellValue) Then
+                    fields.Item("Fe").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Fe).cellValue), 2)
                 Else
                     fields.Item("Fe").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Mo).cellValue) Then
-                    fields.Item("Mo").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.Mo).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Mo).cellValue) Then
+                    fields.Item("Mo").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.Mo).cellValue), 2)
                 Else
                     fields.Item("Mo").Value = Nothing
                 End If
-                If IsNumeric(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.B).cellValue) Then
-                    fields.Item("B").Value = Math.Round(CDbl(m_reportRow.rowCells.Item(rptHortiNutrientSupplied.ReportCellIndex.B).cellValue), 2)
+                If IsNumeric(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.B).cellValue) Then
+                    fields.Item("B").Value = Math.Round(CDbl(m_reportRow.rowCells(rptHortiNutrientSupplied.ReportCellIndex.B).cellValue), 2)
                 Else
                     fields.Item("B").Value = Nothing
                 End If

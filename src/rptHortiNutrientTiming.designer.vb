@@ -964,4 +964,217 @@ Partial Public Class rptHortiNutrientTiming
     Friend WithEvents Line69 As DataDynamics.ActiveReports.Line
     Friend WithEvents Line70 As DataDynamics.ActiveReports.Line
     Friend WithEvents ReportFooter As DataDynamics.ActiveReports.ReportFooter
+
+    ''' <summary>
+    ''' Grand-total boxes for Ca to Fe and the column rules of the grand-total footer, then the
+    ''' section list.
+    ''' </summary>
+    Private Sub InitializeComponentPart4()
+        Me.TextBox21.Height = 0.188!
+        Me.TextBox21.Left = 5.31!
+        Me.TextBox21.Name = "TextBox21"
+        Me.TextBox21.Style = "color: Black; text-align: right; font-weight: bold; font-size: 6pt; font-family: Arial; vertical-align: middle; "
+        Me.TextBox21.Text = Nothing
+        Me.TextBox21.Top = 0.0!
+        Me.TextBox21.Width = 0.27!
+        Me.TextBox22.Height = 0.188!
+        Me.TextBox22.Left = 5.6!
+        Me.TextBox22.Name = "TextBox22"
+        Me.TextBox22.Style = "color: Black; text-align: right; font-weight: bold; font-size: 6pt; font-family: Arial; vertical-align: middle; "
+        Me.TextBox22.Text = Nothing
+        Me.TextBox22.Top = 0.0!
+        Me.TextBox22.Width = 0.27!
+        Me.TextBox23.Height = 0.188!
+        Me.TextBox23.Left = 5.9!
+        Me.TextBox23.Name = "TextBox23"
+        Me.TextBox23.Style = "color: Black; text-align: right; font-weight: bold; font-size: 6pt; font-family: Arial; vertical-align: middle; "
+        Me.TextBox23.Text = Nothing
+        Me.TextBox23.Top = 0.0!
+        Me.TextBox23.Width = 0.27!
+        Me.TextBox24.Height = 0.188!
+        Me.TextBox24.Left = 6.19!
+        Me.TextBox24.Name = "TextBox24"
+        Me.TextBox24.Style = "color: Black; text-align: right; font-weight: bold; font-size: 6pt; font-family: Arial; vertical-align: middle; "
+        Me.TextBox24.Text = Nothing
+        Me.TextBox24.Top = 0.0!
+        Me.TextBox24.Width = 0.27!
+        Me.TextBox25.Height = 0.188!
+        Me.TextBox25.Left = 6.48!
+        Me.TextBox25.Name = "TextBox25"
+        Me.TextBox25.Style = "color: Black; text-align: right; font-weight: bold; font-size: 6pt; font-family: Arial; vertical-align: middle; "
+        Me.TextBox25.Text = Nothing
+        Me.TextBox25.Top = 0.0!
+        Me.TextBox25.Width = 0.27!
+        Me.TextBox26.Height = 0.188!
+        Me.TextBox26.Left = 6.77!
+        Me.TextBox26.Name = "TextBox26"
+        Me.TextBox26.Style = "color: Black; text-align: right; font-weight: bold; font-size: 6pt; font-family: Arial; vertical-align: middle; "
+        Me.TextBox26.Text = Nothing
+        Me.TextBox26.Top = 0.0!
+        Me.TextBox26.Width = 0.27!
+        Me.Line1.Name = "Line1"
+        Me.Line1.X1 = 0.02!
+        Me.Line1.X2 = 7.65!
+        Me.Line1.Y1 = 0.0!
+        Me.Line1.Y2 = 0.0!
+        Me.Line4.Name = "Line4"
+        Me.Line4.X1 = 0.02!
+        Me.Line4.X2 = 7.65!
+        Me.Line4.Y1 = 0.23!
+        Me.Line4.Y2 = 0.23!
+        Me.Line56.Name = "Line56"
+        Me.Line56.X1 = 0.02!
+        Me.Line56.X2 = 0.02!
+        Me.Line56.Y1 = 0.0!
+        Me.Line56.Y2 = 0.23!
+        Me.Line57.Name = "Line57"
+        Me.Line57.X1 = 4.15!
+        Me.Line57.X2 = 4.15!
+        Me.Line57.Y1 = 0.0!
+        Me.Line57.Y2 = 0.23!
+        Me.Line58.Name = "Line58"
+        Me.Line58.X1 = 4.44!
+        Me.Line58.X2 = 4.44!
+        Me.Line58.Y1 = 0.0!
+        Me.Line58.Y2 = 0.23!
+        Me.Line59.Name = "Line59"
+        Me.Line59.X1 = 4.73!
+        Me.Line59.X2 = 4.73!
+        Me.Line59.Y1 = 0.0!
+        Me.Line59.Y2 = 0.23!
+        Me.Line60.Name = "Line60"
+        Me.Line60.X1 = 5.02!
+        Me.Line60.X2 = 5.02!
+        Me.Line60.Y1 = 0.0!
+        Me.Line60.Y2 = 0.23!
+        Me.Line61.Name = "Line61"
+        Me.Line61.X1 = 5.3125!
+        Me.Line61.X2 = 5.3125!
+        Me.Line61.Y1 = 0.0!
+        Me.Line61.Y2 = 0.23!
+        Me.Line62.Name = "Line62"
+        Me.Line62.X1 = 5.6!
+        Me.Line62.X2 = 5.6!
+        Me.Line62.Y1 = 0.0!
+        Me.Line62.Y2 = 0.23!
+        Me.Line63.Name = "Line63"
+        Me.Line63.X1 = 5.9!
+        Me.Line63.X2 = 5.9!
+        Me.Line63.Y1 = 0.0!
+        Me.Line63.Y2 = 0.23!
+        Me.Line64.Name = "Line64"
+        Me.Line64.X1 = 6.1875!
+        Me.Line64.X2 = 6.1875!
+        Me.Line64.Y1 = 0.0!
+        Me.Line64.Y2 = 0.23!
+        Me.Line65.Name = "Line65"
+        Me.Line65.X1 = 6.48!
+        Me.Line65.X2 = 6.48!
+        Me.Line65.Y1 = 0.0!
+        Me.Line65.Y2 = 0.23!
+        Me.Line66.Name = "Line66"
+        Me.Line66.X1 = 6.77!
+        Me.Line66.X2 = 6.77!
+        Me.Line66.Y1 = 0.0!
+        Me.Line66.Y2 = 0.23!
+        Me.Line67.Name = "Line67"
+        Me.Line67.X1 = 7.0625!
+        Me.Line67.X2 = 7.0625!
+        Me.Line67.Y1 = 0.0!
+        Me.Line67.Y2 = 0.23!
+        Me.Line68.Name = "Line68"
+        Me.Line68.X1 = 7.35!
+        Me.Line68.X2 = 7.35!
+        Me.Line68.Y1 = 0.0!
+        Me.Line68.Y2 = 0.23!
+        Me.Line69.Name = "Line69"
+        Me.Line69.X1 = 7.65!
+        Me.Line69.X2 = 7.65!
+        Me.Line69.Y1 = 0.0!
+        Me.Line69.Y2 = 0.23!
+        Me.Line70.Name = "Line70"
+        Me.Line70.X1 = 4.16!
+        Me.Line70.X2 = 4.16!
+        Me.Line70.Y1 = 0.0!
+        Me.Line70.Y2 = 0.23!
+        '
+        'ReportFooter
+        '
+        Me.ReportFooter.Height = 0.0!
+        Me.ReportFooter.Name = "ReportFooter"
+        '
+        'rptHortiNutrientTiming
+        '
+        Me.MasterReport = False
+        Me.PrintWidth = 7.67!
+        Me.Sections.Add(Me.ReportHeader)
+        Me.Sections.Add(Me.PageHeader)
+        Me.Sections.Add(Me.GroupHeader)
+        Me.Sections.Add(Me.GroupHeader1)
+        Me.Sections.Add(Me.Detail)
+        Me.Sections.Add(Me.GroupFooter1)
+        Me.Sections.Add(Me.GroupFooter)
+        Me.Sections.Add(Me.PageFooter)
+        Me.Sections.Add(Me.ReportFooter)
+        CType(Me.text_B, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Mo, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.textTiming, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.textProduct, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.textRate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_N, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_P, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_K, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_S, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Ca, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Mg, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Zn, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Cu, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Mn, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Fe, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtRecommendationTitle, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label23, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label16, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label7, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label17, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label18, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label20, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label21, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label22, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label24, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label25, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label26, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label27, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label28, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label29, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label30, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label31, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label32, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox16, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox17, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox7, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox8, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox9, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox10, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox11, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox12, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox13, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox14, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox15, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox18, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox19, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox20, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox21, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox22, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox23, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox24, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox25, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TextBox26, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me, System.ComponentModel.ISupportInitialize).EndInit()
+    End Sub
 End Class

@@ -694,7 +694,7 @@ Inherits DataDynamics.ActiveReports.ActiveReport3
                     'only the first element is taken into account
                     If ckr > 0 And g_currentUserLicenceDetail.ShowSMEA Then lrbApplyRate = 0
 
-                    reportCell = reportRow.rowCells.Item(ckr)
+                    reportCell = reportRow.rowCells(ckr)
                     reportCell.cellValue = lrbApplyRate.ToString
 
                     Dim cie As Recommendation.localRecommendationEvaluation = m_localRecommendation.localRecommendationEvaluationCollection.Item(ckr)
@@ -731,7 +731,7 @@ Inherits DataDynamics.ActiveReports.ActiveReport3
 
                 Next
 
-                reportCell = reportRow.rowCells.Item(m_labTestCt)
+                reportCell = reportRow.rowCells(m_labTestCt)
                 reportCell.cellValue = blend.ApplicationApplyRateText(CDec(Area), localRecommendationBlend.FPDApplicationTypeID)
 
             End If
@@ -756,12 +756,12 @@ Inherits DataDynamics.ActiveReports.ActiveReport3
                     ' A test-type blend gets no rate, only the tick state from Selected, and its
                     ' total cell stays blank.
                     reportRow.DisplayAlways = True
-                    reportCell = reportRow.rowCells.Item(ckr)
+                    reportCell = reportRow.rowCells(ckr)
                     reportCell.cellValue = ""
                     reportCell.cellChecked = localRecommendationBlend.Selected(ckr)
 
                 Next
-                reportCell = reportRow.rowCells.Item(m_labTestCt)
+                reportCell = reportRow.rowCells(m_labTestCt)
                 reportCell.cellValue = ""
 
             Next
@@ -821,7 +821,7 @@ Inherits DataDynamics.ActiveReports.ActiveReport3
                             'only the first element is taken into account
                             If ckr > 0 And g_currentUserLicenceDetail.ShowSMEA Then applyRate = ""
 
-                            reportCell = reportRow.rowCells.Item(ckr)
+                            reportCell = reportRow.rowCells(ckr)
                             reportCell.cellValue = applyRate
                             If reportCell.cellValue Is Nothing Then reportCell.cellValue = ""
 
@@ -876,7 +876,7 @@ Inherits DataDynamics.ActiveReports.ActiveReport3
                             'only the first element is taken into account
                             If ckr > 0 And g_currentUserLicenceDetail.ShowSMEA Then applyRate = ""
 
-                            reportCell = reportRow.rowCells.Item(ckr)
+                            reportCell = reportRow.rowCells(ckr)
                             reportCell.cellValue = applyRate
                             If reportCell.cellValue Is Nothing Then reportCell.cellValue = ""
 

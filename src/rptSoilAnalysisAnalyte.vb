@@ -19,6 +19,7 @@ Partial Public Class rptSoilAnalysisAnalyte
     Private WithEvents ResultHeader As DataDynamics.ActiveReports.Field
     Private m_labTestPrelogged As LabTestPrelogged
     Private m_labID As Integer
+    Private m_labTest As Data.LabTest
     Private m_analyteCollection As System.Collections.ArrayList = New ArrayList
     Private m_analyteIndex As Integer
     Private m_printWidth As Single
@@ -29,7 +30,7 @@ Partial Public Class rptSoilAnalysisAnalyte
     ''' ParentPrintWidth is applied in ReportStart, where it sets the line lengths and column
     ''' positions.
     ''' </summary>
-    Public Sub New(ByVal LabTestPrelogged As LabTestPrelogged, ByVal LabTest As LabTest, ByVal LabID As Integer, ByVal ParentPrintWidth As Single)
+    Public Sub New(ByVal LabTestPrelogged As LabTestPrelogged, ByVal LabTest As Data.LabTest, ByVal LabID As Integer, ByVal ParentPrintWidth As Single)
         MyBase.New()
         '
         ' Required for Windows Form Designer support

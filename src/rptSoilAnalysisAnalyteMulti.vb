@@ -7,6 +7,7 @@ Public Class rptSoilAnalysisAnalyteMulti
 
     Private m_labTestPrelogged As Data.LabTestPrelogged
     Private m_labID As Integer
+    Private m_labTest As Data.LabTest
     Private m_analyteCollection As New ArrayList
     Private m_analyteIndex As Integer
     Private m_printWidth As Single

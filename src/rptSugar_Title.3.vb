@@ -1,5 +1,6 @@
 Imports SoilMate.Linq
 Imports SoilMate.Data
+Imports SoilMate.Data.DataUtil
 
 
 

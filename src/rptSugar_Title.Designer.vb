@@ -4,4 +4,634 @@ Partial Public Class rptSugar_Title
     Private WithEvents text_GpsCoordinates As DataDynamics.ActiveReports.TextBox
     Friend WithEvents text_Area As DataDynamics.ActiveReports.TextBox
 
+    ''' <summary>
+    ''' Creates the sections and the controls the code uses; the report code fills them in.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.PageHeader = New DataDynamics.ActiveReports.PageHeader
+        Me.Detail = New DataDynamics.ActiveReports.Detail
+        Me.PageFooter = New DataDynamics.ActiveReports.PageFooter
+        Me.text_GpsCoordinates = New DataDynamics.ActiveReports.TextBox
+        Me.text_Area = New DataDynamics.ActiveReports.TextBox
+        Me.picture_Brand = New DataDynamics.ActiveReports.Picture
+        Me.Line2 = New DataDynamics.ActiveReports.Line
+        Me.lineHoriz = New DataDynamics.ActiveReports.Line
+        Me.label_ReportTitle = New DataDynamics.ActiveReports.Label
+        Me.label_Location = New DataDynamics.ActiveReports.Label
+        Me.imgDealerBitmap1 = New DataDynamics.ActiveReports.Picture
+        Me.imgDealerBitmap2 = New DataDynamics.ActiveReports.Picture
+        Me.label_Page = New DataDynamics.ActiveReports.Label
+        Me.txtPageNumber = New DataDynamics.ActiveReports.TextBox
+        Me.txtPageCount = New DataDynamics.ActiveReports.TextBox
+        Me.Label = New DataDynamics.ActiveReports.Label
+        Me.srptDisclaimer = New DataDynamics.ActiveReports.SubReport
+        Me.Label1 = New DataDynamics.ActiveReports.Label
+        Me.Label2 = New DataDynamics.ActiveReports.Label
+        Me.Label3 = New DataDynamics.ActiveReports.Label
+        Me.Label4 = New DataDynamics.ActiveReports.Label
+        Me.Label5 = New DataDynamics.ActiveReports.Label
+        Me.Label6 = New DataDynamics.ActiveReports.Label
+        Me.Label7 = New DataDynamics.ActiveReports.Label
+        Me.Label12 = New DataDynamics.ActiveReports.Label
+        Me.Label13 = New DataDynamics.ActiveReports.Label
+        Me.Label14 = New DataDynamics.ActiveReports.Label
+        Me.Label15 = New DataDynamics.ActiveReports.Label
+        Me.Label16 = New DataDynamics.ActiveReports.Label
+        Me.Label22 = New DataDynamics.ActiveReports.Label
+        Me.Label23 = New DataDynamics.ActiveReports.Label
+        Me.Label24 = New DataDynamics.ActiveReports.Label
+        Me.Label25 = New DataDynamics.ActiveReports.Label
+        Me.Label26 = New DataDynamics.ActiveReports.Label
+        Me.Label27 = New DataDynamics.ActiveReports.Label
+        Me.Label28 = New DataDynamics.ActiveReports.Label
+        Me.Label49 = New DataDynamics.ActiveReports.Label
+        Me.text_TradingName = New DataDynamics.ActiveReports.TextBox
+        Me.text_Paddock = New DataDynamics.ActiveReports.TextBox
+        Me.text_Address = New DataDynamics.ActiveReports.TextBox
+        Me.text_Phone = New DataDynamics.ActiveReports.TextBox
+        Me.text_InterpretationDate = New DataDynamics.ActiveReports.TextBox
+        Me.text_AdviserName = New DataDynamics.ActiveReports.TextBox
+        Me.text_AdvisierPhone = New DataDynamics.ActiveReports.TextBox
+        Me.text_ProductCode = New DataDynamics.ActiveReports.TextBox
+        Me.text_SamplingDate = New DataDynamics.ActiveReports.TextBox
+        Me.text_AnalysisDate = New DataDynamics.ActiveReports.TextBox
+        Me.text_Barcode = New DataDynamics.ActiveReports.TextBox
+        Me.text_District = New DataDynamics.ActiveReports.TextBox
+        Me.text_CropClass = New DataDynamics.ActiveReports.TextBox
+        Me.text_DistrictYieldPotential = New DataDynamics.ActiveReports.TextBox
+        Me.text_AverageBlockYield = New DataDynamics.ActiveReports.TextBox
+        Me.text_Fallow = New DataDynamics.ActiveReports.TextBox
+        Me.text_Legume = New DataDynamics.ActiveReports.TextBox
+        Me.picture_NMS = New DataDynamics.ActiveReports.Picture
+        Me.text_NMSSupport = New DataDynamics.ActiveReports.TextBox
+        Me.text_NMSwww = New DataDynamics.ActiveReports.TextBox
+        Me.Label8 = New DataDynamics.ActiveReports.Label
+        Me.text_Farm = New DataDynamics.ActiveReports.TextBox
+        Me.Label10 = New DataDynamics.ActiveReports.Label
+        Me.Label9 = New DataDynamics.ActiveReports.Label
+        Me.text_Laboratory = New DataDynamics.ActiveReports.TextBox
+        Me.Label11 = New DataDynamics.ActiveReports.Label
+        Me.text_ReportNo = New DataDynamics.ActiveReports.TextBox
+        Me.Label17 = New DataDynamics.ActiveReports.Label
+        Me.text_Depth = New DataDynamics.ActiveReports.TextBox
+        Me.Label18 = New DataDynamics.ActiveReports.Label
+        Me.text_Harvested = New DataDynamics.ActiveReports.TextBox
+        Me.Label19 = New DataDynamics.ActiveReports.Label
+        Me.text_DryMatterRating = New DataDynamics.ActiveReports.TextBox
+        Me.Label20 = New DataDynamics.ActiveReports.Label
+        Me.text_IrrigationVolume = New DataDynamics.ActiveReports.TextBox
+        Me.Label21 = New DataDynamics.ActiveReports.Label
+        Me.text_NConcentration = New DataDynamics.ActiveReports.TextBox
+        Me.text_KConcentration = New DataDynamics.ActiveReports.TextBox
+        Me.text_SConcentration = New DataDynamics.ActiveReports.TextBox
+        Me.Label32 = New DataDynamics.ActiveReports.Label
+        Me.text_MillByProduct = New DataDynamics.ActiveReports.TextBox
+        Me.Label33 = New DataDynamics.ActiveReports.Label
+        Me.text_MillAppRate = New DataDynamics.ActiveReports.TextBox
+        Me.Label34 = New DataDynamics.ActiveReports.Label
+        Me.Label35 = New DataDynamics.ActiveReports.Label
+        Me.imgDealerBitmap3 = New DataDynamics.ActiveReports.Picture
+        Me.Label29 = New DataDynamics.ActiveReports.Label
+        Me.text_Description = New DataDynamics.ActiveReports.TextBox
+        Me.label_GpsFormat = New DataDynamics.ActiveReports.Label
+        Me.label_GpsGridDatum = New DataDynamics.ActiveReports.Label
+        Me.label_GpsCoordinates = New DataDynamics.ActiveReports.Label
+        Me.text_GpsFormat = New DataDynamics.ActiveReports.TextBox
+        Me.text_GpsGridDatum = New DataDynamics.ActiveReports.TextBox
+        CType(Me.text_GpsCoordinates, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Area, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picture_Brand, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.lineHoriz, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.label_ReportTitle, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.label_Location, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.imgDealerBitmap1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.imgDealerBitmap2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.label_Page, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtPageNumber, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtPageCount, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.srptDisclaimer, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label4, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label6, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label7, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label12, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label13, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label14, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label15, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label16, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label22, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label23, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label24, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label25, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label26, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label27, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label28, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label49, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_TradingName, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Paddock, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Address, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Phone, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_InterpretationDate, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_AdviserName, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_AdvisierPhone, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_ProductCode, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SamplingDate, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_AnalysisDate, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Barcode, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_District, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_CropClass, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_DistrictYieldPotential, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_AverageBlockYield, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Fallow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Legume, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picture_NMS, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_NMSSupport, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_NMSwww, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label8, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Farm, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label10, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label9, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Laboratory, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label11, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_ReportNo, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label17, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Depth, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label18, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Harvested, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label19, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_DryMatterRating, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label20, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_IrrigationVolume, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label21, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_NConcentration, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_KConcentration, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SConcentration, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label32, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_MillByProduct, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label33, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_MillAppRate, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label34, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label35, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.imgDealerBitmap3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label29, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Description, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.label_GpsFormat, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.label_GpsGridDatum, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.label_GpsCoordinates, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_GpsFormat, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_GpsGridDatum, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.text_GpsCoordinates.Name = "text_GpsCoordinates"
+        Me.text_GpsCoordinates.Left = 0.0!
+        Me.text_GpsCoordinates.Top = 0.3!
+        Me.text_GpsCoordinates.Width = 0.9!
+        Me.text_GpsCoordinates.Height = 0.2!
+        Me.text_GpsCoordinates.Style = "font-size: 8pt; "
+        Me.text_Area.Name = "text_Area"
+        Me.text_Area.Left = 0.9!
+        Me.text_Area.Top = 0.3!
+        Me.text_Area.Width = 0.9!
+        Me.text_Area.Height = 0.2!
+        Me.text_Area.Style = "font-size: 8pt; "
+        Me.picture_Brand.Name = "picture_Brand"
+        Me.picture_Brand.Left = 0.0!
+        Me.picture_Brand.Top = 0.0!
+        Me.picture_Brand.Width = 1.5!
+        Me.picture_Brand.Height = 0.6!
+        Me.picture_Brand.SizeMode = DataDynamics.ActiveReports.SizeModes.Zoom
+        Me.Line2.Name = "Line2"
+        Me.Line2.X1 = 0.0!
+        Me.Line2.X2 = 7.0!
+        Me.Line2.Y1 = 0.72!
+        Me.Line2.Y2 = 0.72!
+        Me.lineHoriz.Name = "lineHoriz"
+        Me.lineHoriz.X1 = 0.0!
+        Me.lineHoriz.X2 = 7.0!
+        Me.lineHoriz.Y1 = 0.75!
+        Me.lineHoriz.Y2 = 0.75!
+        Me.label_ReportTitle.Name = "label_ReportTitle"
+        Me.label_ReportTitle.Left = 1.6!
+        Me.label_ReportTitle.Top = 0.0!
+        Me.label_ReportTitle.Width = 4.0!
+        Me.label_ReportTitle.Height = 0.3!
+        Me.label_ReportTitle.Style = "font-weight: bold; font-size: 14pt; "
+        Me.label_Location.Name = "label_Location"
+        Me.label_Location.Left = 1.6!
+        Me.label_Location.Top = 0.3!
+        Me.label_Location.Width = 4.0!
+        Me.label_Location.Height = 0.2!
+        Me.label_Location.Style = "font-size: 8pt; "
+        Me.imgDealerBitmap1.Name = "imgDealerBitmap1"
+        Me.imgDealerBitmap1.Left = 6.0!
+        Me.imgDealerBitmap1.Top = 0.0!
+        Me.imgDealerBitmap1.Width = 1.0!
+        Me.imgDealerBitmap1.Height = 0.6!
+        Me.imgDealerBitmap2.Name = "imgDealerBitmap2"
+        Me.imgDealerBitmap2.Left = 5.0!
+        Me.imgDealerBitmap2.Top = 0.0!
+        Me.imgDealerBitmap2.Width = 1.0!
+        Me.imgDealerBitmap2.Height = 0.6!
+        Me.label_Page.Name = "label_Page"
+        Me.label_Page.Left = 1.6!
+        Me.label_Page.Top = 0.5!
+        Me.label_Page.Width = 2.0!
+        Me.label_Page.Height = 0.2!
+        Me.label_Page.Style = "font-size: 8pt; "
+        Me.txtPageNumber.Name = "txtPageNumber"
+        Me.txtPageNumber.Left = 4.5!
+        Me.txtPageNumber.Top = 0.5!
+        Me.txtPageNumber.Width = 0.25!
+        Me.txtPageNumber.Height = 0.2!
+        Me.txtPageNumber.SummaryType = DataDynamics.ActiveReports.SummaryType.PageCount
+        Me.txtPageNumber.SummaryRunning = DataDynamics.ActiveReports.SummaryRunning.All
+        Me.txtPageNumber.Visible = False
+        Me.txtPageCount.Name = "txtPageCount"
+        Me.txtPageCount.Left = 4.8!
+        Me.txtPageCount.Top = 0.5!
+        Me.txtPageCount.Width = 0.375!
+        Me.txtPageCount.Height = 0.2!
+        Me.txtPageCount.SummaryType = DataDynamics.ActiveReports.SummaryType.PageCount
+        Me.txtPageCount.Visible = False
+        Me.Label.Name = "Label"
+        Me.srptDisclaimer.Name = "srptDisclaimer"
+        Me.srptDisclaimer.Left = 0.0!
+        Me.srptDisclaimer.Top = 0.55!
+        Me.srptDisclaimer.Width = 7.0!
+        Me.srptDisclaimer.Height = 0.2!
+        Me.Label1.Name = "Label1"
+        Me.Label2.Name = "Label2"
+        Me.Label3.Name = "Label3"
+        Me.Label4.Name = "Label4"
+        Me.Label5.Name = "Label5"
+        Me.Label6.Name = "Label6"
+        Me.Label7.Name = "Label7"
+        Me.Label12.Name = "Label12"
+        Me.Label13.Name = "Label13"
+        Me.Label14.Name = "Label14"
+        Me.Label15.Name = "Label15"
+        Me.Label16.Name = "Label16"
+        Me.Label22.Name = "Label22"
+        Me.Label23.Name = "Label23"
+        Me.Label24.Name = "Label24"
+        Me.Label25.Name = "Label25"
+        Me.Label26.Name = "Label26"
+        Me.Label27.Name = "Label27"
+        Me.Label28.Name = "Label28"
+        Me.Label49.Name = "Label49"
+        Me.text_TradingName.Name = "text_TradingName"
+        Me.text_TradingName.Left = 1.8!
+        Me.text_TradingName.Top = 0.3!
+        Me.text_TradingName.Width = 0.9!
+        Me.text_TradingName.Height = 0.2!
+        Me.text_TradingName.Style = "font-size: 8pt; "
+        Me.text_Paddock.Name = "text_Paddock"
+        Me.text_Paddock.Left = 2.7!
+        Me.text_Paddock.Top = 0.3!
+        Me.text_Paddock.Width = 0.9!
+        Me.text_Paddock.Height = 0.2!
+        Me.text_Paddock.Style = "font-size: 8pt; "
+        Me.text_Address.Name = "text_Address"
+        Me.text_Address.Left = 3.6!
+        Me.text_Address.Top = 0.3!
+        Me.text_Address.Width = 0.9!
+        Me.text_Address.Height = 0.2!
+        Me.text_Address.Style = "font-size: 8pt; "
+        Me.text_Phone.Name = "text_Phone"
+        Me.text_Phone.Left = 4.5!
+        Me.text_Phone.Top = 0.3!
+        Me.text_Phone.Width = 0.9!
+        Me.text_Phone.Height = 0.2!
+        Me.text_Phone.Style = "font-size: 8pt; "
+        Me.text_InterpretationDate.Name = "text_InterpretationDate"
+        Me.text_InterpretationDate.Left = 5.4!
+        Me.text_InterpretationDate.Top = 0.3!
+        Me.text_InterpretationDate.Width = 0.9!
+        Me.text_InterpretationDate.Height = 0.2!
+        Me.text_InterpretationDate.Style = "font-size: 8pt; "
+        Me.text_AdviserName.Name = "text_AdviserName"
+        Me.text_AdviserName.Left = 6.3!
+        Me.text_AdviserName.Top = 0.3!
+        Me.text_AdviserName.Width = 0.9!
+        Me.text_AdviserName.Height = 0.2!
+        Me.text_AdviserName.Style = "font-size: 8pt; "
+        Me.text_AdvisierPhone.Name = "text_AdvisierPhone"
+        Me.text_AdvisierPhone.Left = 0.0!
+        Me.text_AdvisierPhone.Top = 0.5!
+        Me.text_AdvisierPhone.Width = 0.9!
+        Me.text_AdvisierPhone.Height = 0.2!
+        Me.text_AdvisierPhone.Style = "font-size: 8pt; "
+        Me.text_ProductCode.Name = "text_ProductCode"
+        Me.text_ProductCode.Left = 0.9!
+        Me.text_ProductCode.Top = 0.5!
+        Me.text_ProductCode.Width = 0.9!
+        Me.text_ProductCode.Height = 0.2!
+        Me.text_ProductCode.Style = "font-size: 8pt; "
+        Me.text_SamplingDate.Name = "text_SamplingDate"
+        Me.text_SamplingDate.Left = 1.8!
+        Me.text_SamplingDate.Top = 0.5!
+        Me.text_SamplingDate.Width = 0.9!
+        Me.text_SamplingDate.Height = 0.2!
+        Me.text_SamplingDate.Style = "font-size: 8pt; "
+        Me.text_AnalysisDate.Name = "text_AnalysisDate"
+        Me.text_AnalysisDate.Left = 2.7!
+        Me.text_AnalysisDate.Top = 0.5!
+        Me.text_AnalysisDate.Width = 0.9!
+        Me.text_AnalysisDate.Height = 0.2!
+        Me.text_AnalysisDate.Style = "font-size: 8pt; "
+        Me.text_Barcode.Name = "text_Barcode"
+        Me.text_Barcode.Left = 3.6!
+        Me.text_Barcode.Top = 0.5!
+        Me.text_Barcode.Width = 0.9!
+        Me.text_Barcode.Height = 0.2!
+        Me.text_Barcode.Style = "font-size: 8pt; "
+        Me.text_District.Name = "text_District"
+        Me.text_District.Left = 4.5!
+        Me.text_District.Top = 0.5!
+        Me.text_District.Width = 0.9!
+        Me.text_District.Height = 0.2!
+        Me.text_District.Style = "font-size: 8pt; "
+        Me.text_CropClass.Name = "text_CropClass"
+        Me.text_CropClass.Left = 5.4!
+        Me.text_CropClass.Top = 0.5!
+        Me.text_CropClass.Width = 0.9!
+        Me.text_CropClass.Height = 0.2!
+        Me.text_CropClass.Style = "font-size: 8pt; "
+        Me.text_DistrictYieldPotential.Name = "text_DistrictYieldPotential"
+        Me.text_DistrictYieldPotential.Left = 6.3!
+        Me.text_DistrictYieldPotential.Top = 0.5!
+        Me.text_DistrictYieldPotential.Width = 0.9!
+        Me.text_DistrictYieldPotential.Height = 0.2!
+        Me.text_DistrictYieldPotential.Style = "font-size: 8pt; "
+        Me.text_AverageBlockYield.Name = "text_AverageBlockYield"
+        Me.text_AverageBlockYield.Left = 0.0!
+        Me.text_AverageBlockYield.Top = 0.7!
+        Me.text_AverageBlockYield.Width = 0.9!
+        Me.text_AverageBlockYield.Height = 0.2!
+        Me.text_AverageBlockYield.Style = "font-size: 8pt; "
+        Me.text_Fallow.Name = "text_Fallow"
+        Me.text_Fallow.Left = 0.9!
+        Me.text_Fallow.Top = 0.7!
+        Me.text_Fallow.Width = 0.9!
+        Me.text_Fallow.Height = 0.2!
+        Me.text_Fallow.Style = "font-size: 8pt; "
+        Me.text_Legume.Name = "text_Legume"
+        Me.text_Legume.Left = 1.8!
+        Me.text_Legume.Top = 0.7!
+        Me.text_Legume.Width = 0.9!
+        Me.text_Legume.Height = 0.2!
+        Me.text_Legume.Style = "font-size: 8pt; "
+        Me.picture_NMS.Name = "picture_NMS"
+        Me.picture_NMS.Left = 0.0!
+        Me.picture_NMS.Top = 0.0!
+        Me.picture_NMS.Width = 0.3!
+        Me.picture_NMS.Height = 0.3!
+        Me.text_NMSSupport.Name = "text_NMSSupport"
+        Me.text_NMSSupport.Left = 0.35!
+        Me.text_NMSSupport.Top = 0.05!
+        Me.text_NMSSupport.Width = 4.5!
+        Me.text_NMSSupport.Height = 0.2!
+        Me.text_NMSSupport.Style = "font-size: 7pt; "
+        Me.text_NMSwww.Name = "text_NMSwww"
+        Me.text_NMSwww.Left = 5.0!
+        Me.text_NMSwww.Top = 0.05!
+        Me.text_NMSwww.Width = 1.624!
+        Me.text_NMSwww.Height = 0.2!
+        Me.text_NMSwww.Style = "font-size: 7pt; text-align: right; "
+        Me.Label8.Name = "Label8"
+        Me.text_Farm.Name = "text_Farm"
+        Me.text_Farm.Left = 2.7!
+        Me.text_Farm.Top = 0.7!
+        Me.text_Farm.Width = 0.9!
+        Me.text_Farm.Height = 0.2!
+        Me.text_Farm.Style = "font-size: 8pt; "
+        Me.Label10.Name = "Label10"
+        Me.Label9.Name = "Label9"
+        Me.text_Laboratory.Name = "text_Laboratory"
+        Me.text_Laboratory.Left = 3.6!
+        Me.text_Laboratory.Top = 0.7!
+        Me.text_Laboratory.Width = 0.9!
+        Me.text_Laboratory.Height = 0.2!
+        Me.text_Laboratory.Style = "font-size: 8pt; "
+        Me.Label11.Name = "Label11"
+        Me.text_ReportNo.Name = "text_ReportNo"
+        Me.text_ReportNo.Left = 4.5!
+        Me.text_ReportNo.Top = 0.7!
+        Me.text_ReportNo.Width = 0.9!
+        Me.text_ReportNo.Height = 0.2!
+        Me.text_ReportNo.Style = "font-size: 8pt; "
+        Me.Label17.Name = "Label17"
+        Me.text_Depth.Name = "text_Depth"
+        Me.text_Depth.Left = 5.4!
+        Me.text_Depth.Top = 0.7!
+        Me.text_Depth.Width = 0.9!
+        Me.text_Depth.Height = 0.2!
+        Me.text_Depth.Style = "font-size: 8pt; "
+        Me.Label18.Name = "Label18"
+        Me.text_Harvested.Name = "text_Harvested"
+        Me.text_Harvested.Left = 6.3!
+        Me.text_Harvested.Top = 0.7!
+        Me.text_Harvested.Width = 0.9!
+        Me.text_Harvested.Height = 0.2!
+        Me.text_Harvested.Style = "font-size: 8pt; "
+        Me.Label19.Name = "Label19"
+        Me.text_DryMatterRating.Name = "text_DryMatterRating"
+        Me.text_DryMatterRating.Left = 0.0!
+        Me.text_DryMatterRating.Top = 0.9!
+        Me.text_DryMatterRating.Width = 0.9!
+        Me.text_DryMatterRating.Height = 0.2!
+        Me.text_DryMatterRating.Style = "font-size: 8pt; "
+        Me.Label20.Name = "Label20"
+        Me.text_IrrigationVolume.Name = "text_IrrigationVolume"
+        Me.text_IrrigationVolume.Left = 0.9!
+        Me.text_IrrigationVolume.Top = 0.9!
+        Me.text_IrrigationVolume.Width = 0.9!
+        Me.text_IrrigationVolume.Height = 0.2!
+        Me.text_IrrigationVolume.Style = "font-size: 8pt; "
+        Me.Label21.Name = "Label21"
+        Me.text_NConcentration.Name = "text_NConcentration"
+        Me.text_NConcentration.Left = 1.8!
+        Me.text_NConcentration.Top = 0.9!
+        Me.text_NConcentration.Width = 0.9!
+        Me.text_NConcentration.Height = 0.2!
+        Me.text_NConcentration.Style = "font-size: 8pt; "
+        Me.text_KConcentration.Name = "text_KConcentration"
+        Me.text_KConcentration.Left = 2.7!
+        Me.text_KConcentration.Top = 0.9!
+        Me.text_KConcentration.Width = 0.9!
+        Me.text_KConcentration.Height = 0.2!
+        Me.text_KConcentration.Style = "font-size: 8pt; "
+        Me.text_SConcentration.Name = "text_SConcentration"
+        Me.text_SConcentration.Left = 3.6!
+        Me.text_SConcentration.Top = 0.9!
+        Me.text_SConcentration.Width = 0.9!
+        Me.text_SConcentration.Height = 0.2!
+        Me.text_SConcentration.Style = "font-size: 8pt; "
+        Me.Label32.Name = "Label32"
+        Me.text_MillByProduct.Name = "text_MillByProduct"
+        Me.text_MillByProduct.Left = 4.5!
+        Me.text_MillByProduct.Top = 0.9!
+        Me.text_MillByProduct.Width = 0.9!
+        Me.text_MillByProduct.Height = 0.2!
+        Me.text_MillByProduct.Style = "font-size: 8pt; "
+        Me.Label33.Name = "Label33"
+        Me.text_MillAppRate.Name = "text_MillAppRate"
+        Me.text_MillAppRate.Left = 5.4!
+        Me.text_MillAppRate.Top = 0.9!
+        Me.text_MillAppRate.Width = 0.9!
+        Me.text_MillAppRate.Height = 0.2!
+        Me.text_MillAppRate.Style = "font-size: 8pt; "
+        Me.Label34.Name = "Label34"
+        Me.Label35.Name = "Label35"
+        Me.imgDealerBitmap3.Name = "imgDealerBitmap3"
+        Me.imgDealerBitmap3.Left = 4.0!
+        Me.imgDealerBitmap3.Top = 0.0!
+        Me.imgDealerBitmap3.Width = 1.0!
+        Me.imgDealerBitmap3.Height = 0.6!
+        Me.Label29.Name = "Label29"
+        Me.text_Description.Name = "text_Description"
+        Me.text_Description.Left = 6.3!
+        Me.text_Description.Top = 0.9!
+        Me.text_Description.Width = 0.9!
+        Me.text_Description.Height = 0.2!
+        Me.text_Description.Style = "font-size: 8pt; "
+        Me.label_GpsFormat.Name = "label_GpsFormat"
+        Me.label_GpsGridDatum.Name = "label_GpsGridDatum"
+        Me.label_GpsGridDatum.Left = 0.0!
+        Me.label_GpsGridDatum.Top = 1.1!
+        Me.label_GpsGridDatum.Width = 0.9!
+        Me.label_GpsGridDatum.Height = 0.2!
+        Me.label_GpsGridDatum.Style = "font-size: 8pt; "
+        Me.label_GpsCoordinates.Name = "label_GpsCoordinates"
+        Me.text_GpsFormat.Name = "text_GpsFormat"
+        Me.text_GpsFormat.Left = 0.9!
+        Me.text_GpsFormat.Top = 1.1!
+        Me.text_GpsFormat.Width = 0.9!
+        Me.text_GpsFormat.Height = 0.2!
+        Me.text_GpsFormat.Style = "font-size: 8pt; "
+        Me.text_GpsGridDatum.Name = "text_GpsGridDatum"
+        Me.text_GpsGridDatum.Left = 1.8!
+        Me.text_GpsGridDatum.Top = 1.1!
+        Me.text_GpsGridDatum.Width = 0.9!
+        Me.text_GpsGridDatum.Height = 0.2!
+        Me.text_GpsGridDatum.Style = "font-size: 8pt; "
+        '
+        'PageHeader
+        '
+        Me.PageHeader.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.picture_Brand, Me.Line2, Me.lineHoriz, Me.label_ReportTitle, Me.label_Location, Me.imgDealerBitmap1, Me.imgDealerBitmap2, Me.label_Page, Me.txtPageNumber, Me.txtPageCount, Me.imgDealerBitmap3})
+        Me.PageHeader.Name = "PageHeader"
+        Me.PageHeader.Height = 0.8!
+        '
+        'Detail
+        '
+        Me.Detail.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.text_GpsCoordinates, Me.text_Area, Me.srptDisclaimer, Me.text_TradingName, Me.text_Paddock, Me.text_Address, Me.text_Phone, Me.text_InterpretationDate, Me.text_AdviserName, Me.text_AdvisierPhone, Me.text_ProductCode, Me.text_SamplingDate, Me.text_AnalysisDate, Me.text_Barcode, Me.text_District, Me.text_CropClass, Me.text_DistrictYieldPotential, Me.text_AverageBlockYield, Me.text_Fallow, Me.text_Legume, Me.text_Farm, Me.text_Laboratory, Me.text_ReportNo, Me.text_Depth, Me.text_Harvested, Me.text_DryMatterRating, Me.text_IrrigationVolume, Me.text_NConcentration, Me.text_KConcentration, Me.text_SConcentration, Me.text_MillByProduct, Me.text_MillAppRate, Me.text_Description, Me.label_GpsGridDatum, Me.text_GpsFormat, Me.text_GpsGridDatum})
+        Me.Detail.Name = "Detail"
+        Me.Detail.Height = 1.6!
+        '
+        'PageFooter
+        '
+        Me.PageFooter.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.picture_NMS, Me.text_NMSSupport, Me.text_NMSwww})
+        Me.PageFooter.Name = "PageFooter"
+        Me.PageFooter.Height = 0.3!
+        '
+        'rptSugar_Title
+        '
+        Me.MasterReport = False
+        Me.Sections.Add(Me.PageHeader)
+        Me.Sections.Add(Me.Detail)
+        Me.Sections.Add(Me.PageFooter)
+        CType(Me.text_GpsCoordinates, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Area, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picture_Brand, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.lineHoriz, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.label_ReportTitle, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.label_Location, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.imgDealerBitmap1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.imgDealerBitmap2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.label_Page, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtPageNumber, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtPageCount, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.srptDisclaimer, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label7, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label12, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label13, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label14, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label15, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label16, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label22, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label23, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label24, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label25, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label26, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label27, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label28, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label49, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_TradingName, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Paddock, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Address, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Phone, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_InterpretationDate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_AdviserName, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_AdvisierPhone, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_ProductCode, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SamplingDate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_AnalysisDate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Barcode, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_District, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_CropClass, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_DistrictYieldPotential, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_AverageBlockYield, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Fallow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Legume, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picture_NMS, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_NMSSupport, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_NMSwww, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label8, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Farm, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label10, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label9, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Laboratory, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label11, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_ReportNo, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label17, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Depth, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label18, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Harvested, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label19, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_DryMatterRating, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label20, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_IrrigationVolume, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label21, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_NConcentration, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_KConcentration, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SConcentration, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label32, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_MillByProduct, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label33, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_MillAppRate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label34, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label35, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.imgDealerBitmap3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label29, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Description, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.label_GpsFormat, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.label_GpsGridDatum, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.label_GpsCoordinates, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_GpsFormat, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_GpsGridDatum, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me, System.ComponentModel.ISupportInitialize).EndInit()
+    End Sub
 End Class

@@ -54,4 +54,648 @@ Partial Public Class rptWABAcreGrain
     Friend WithEvents Label4 As DataDynamics.ActiveReports.Label
     Friend WithEvents txtPBI As DataDynamics.ActiveReports.TextBox
     Friend WithEvents Label26 As DataDynamics.ActiveReports.Label
+
+    ''' <summary>
+    ''' Creates the sections and the controls the code uses; the report code fills them in.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.PageHeader = New DataDynamics.ActiveReports.PageHeader
+        Me.Detail = New DataDynamics.ActiveReports.Detail
+        Me.PageFooter = New DataDynamics.ActiveReports.PageFooter
+        Me.Label = New DataDynamics.ActiveReports.Label
+        Me.text_Paddock = New DataDynamics.ActiveReports.TextBox
+        Me.text_Address = New DataDynamics.ActiveReports.TextBox
+        Me.text_Phone = New DataDynamics.ActiveReports.TextBox
+        Me.text_Barcode = New DataDynamics.ActiveReports.TextBox
+        Me.text_Evaluation = New DataDynamics.ActiveReports.TextBox
+        Me.Shape1 = New DataDynamics.ActiveReports.Shape
+        Me.Line1 = New DataDynamics.ActiveReports.Line
+        Me.Line2 = New DataDynamics.ActiveReports.Line
+        Me.Line4 = New DataDynamics.ActiveReports.Line
+        Me.Label19 = New DataDynamics.ActiveReports.Label
+        Me.Label20 = New DataDynamics.ActiveReports.Label
+        Me.Label21 = New DataDynamics.ActiveReports.Label
+        Me.Label22 = New DataDynamics.ActiveReports.Label
+        Me.Label25 = New DataDynamics.ActiveReports.Label
+        Me.Label27 = New DataDynamics.ActiveReports.Label
+        Me.Label28 = New DataDynamics.ActiveReports.Label
+        Me.Label33 = New DataDynamics.ActiveReports.Label
+        Me.Label34 = New DataDynamics.ActiveReports.Label
+        Me.Line3 = New DataDynamics.ActiveReports.Line
+        Me.Line5 = New DataDynamics.ActiveReports.Line
+        Me.Line6 = New DataDynamics.ActiveReports.Line
+        Me.Line7 = New DataDynamics.ActiveReports.Line
+        Me.Line9 = New DataDynamics.ActiveReports.Line
+        Me.Line8 = New DataDynamics.ActiveReports.Line
+        Me.Line10 = New DataDynamics.ActiveReports.Line
+        Me.text_PRateModelLow = New DataDynamics.ActiveReports.TextBox
+        Me.text_KRateModelLow = New DataDynamics.ActiveReports.TextBox
+        Me.text_SRateModelLow = New DataDynamics.ActiveReports.TextBox
+        Me.text_PRateRemovalLow = New DataDynamics.ActiveReports.TextBox
+        Me.text_KRateRemovalLow = New DataDynamics.ActiveReports.TextBox
+        Me.text_PRateModelHigh = New DataDynamics.ActiveReports.TextBox
+        Me.text_KRateModelHigh = New DataDynamics.ActiveReports.TextBox
+        Me.text_SRateModelHigh = New DataDynamics.ActiveReports.TextBox
+        Me.text_PRateRemovalHigh = New DataDynamics.ActiveReports.TextBox
+        Me.text_KRateRemovalHigh = New DataDynamics.ActiveReports.TextBox
+        Me.text_SRateRemovalLow = New DataDynamics.ActiveReports.TextBox
+        Me.text_SRateRemovalHigh = New DataDynamics.ActiveReports.TextBox
+        Me.text_TargetYieldLow = New DataDynamics.ActiveReports.TextBox
+        Me.text_TargetYieldHigh = New DataDynamics.ActiveReports.TextBox
+        Me.Label30 = New DataDynamics.ActiveReports.Label
+        Me.text_SampleDate = New DataDynamics.ActiveReports.TextBox
+        Me.text_AdviserName = New DataDynamics.ActiveReports.TextBox
+        Me.Label38 = New DataDynamics.ActiveReports.Label
+        Me.Label39 = New DataDynamics.ActiveReports.Label
+        Me.text_InterpretationDate = New DataDynamics.ActiveReports.TextBox
+        Me.Label40 = New DataDynamics.ActiveReports.Label
+        Me.text_AdvisierPhone = New DataDynamics.ActiveReports.TextBox
+        Me.text_Description = New DataDynamics.ActiveReports.TextBox
+        Me.Label41 = New DataDynamics.ActiveReports.Label
+        Me.Line11 = New DataDynamics.ActiveReports.Line
+        Me.Label4 = New DataDynamics.ActiveReports.Label
+        Me.txtPBI = New DataDynamics.ActiveReports.TextBox
+        Me.Label26 = New DataDynamics.ActiveReports.Label
+        Me.Label1 = New DataDynamics.ActiveReports.Label
+        Me.Label2 = New DataDynamics.ActiveReports.Label
+        Me.Label3 = New DataDynamics.ActiveReports.Label
+        Me.Label5 = New DataDynamics.ActiveReports.Label
+        Me.Label6 = New DataDynamics.ActiveReports.Label
+        Me.Label7 = New DataDynamics.ActiveReports.Label
+        Me.Label9 = New DataDynamics.ActiveReports.Label
+        Me.Label13 = New DataDynamics.ActiveReports.Label
+        Me.Label14 = New DataDynamics.ActiveReports.Label
+        Me.Label15 = New DataDynamics.ActiveReports.Label
+        Me.Label16 = New DataDynamics.ActiveReports.Label
+        Me.Label23 = New DataDynamics.ActiveReports.Label
+        Me.Label24 = New DataDynamics.ActiveReports.Label
+        Me.Label43 = New DataDynamics.ActiveReports.Label
+        Me.Label49 = New DataDynamics.ActiveReports.Label
+        Me.text_ExpGrainPrice = New DataDynamics.ActiveReports.TextBox
+        Me.text_InterestRate = New DataDynamics.ActiveReports.TextBox
+        Me.text_InterestPeriod = New DataDynamics.ActiveReports.TextBox
+        Me.text_Crop = New DataDynamics.ActiveReports.TextBox
+        Me.text_TargetYield = New DataDynamics.ActiveReports.TextBox
+        Me.text_SWeightedMean = New DataDynamics.ActiveReports.TextBox
+        Me.text_PAdjusted = New DataDynamics.ActiveReports.TextBox
+        Me.text_ExpectedPPrice = New DataDynamics.ActiveReports.TextBox
+        Me.text_ExpectedKPrice = New DataDynamics.ActiveReports.TextBox
+        Me.text_FuturePPrice = New DataDynamics.ActiveReports.TextBox
+        Me.text_FutureKPrice = New DataDynamics.ActiveReports.TextBox
+        Me.text_PRateRemoval = New DataDynamics.ActiveReports.TextBox
+        Me.text_KRateRemoval = New DataDynamics.ActiveReports.TextBox
+        Me.text_SRateRemoval = New DataDynamics.ActiveReports.TextBox
+        Me.text_SRateModel = New DataDynamics.ActiveReports.TextBox
+        Me.text_PRateModel = New DataDynamics.ActiveReports.TextBox
+        Me.text_KRateModel = New DataDynamics.ActiveReports.TextBox
+        Me.text_KAdjusted = New DataDynamics.ActiveReports.TextBox
+        Me.Label8 = New DataDynamics.ActiveReports.Label
+        Me.Label10 = New DataDynamics.ActiveReports.Label
+        Me.Label11 = New DataDynamics.ActiveReports.Label
+        Me.Label17 = New DataDynamics.ActiveReports.Label
+        Me.Label18 = New DataDynamics.ActiveReports.Label
+        Me.Label29 = New DataDynamics.ActiveReports.Label
+        Me.Label31 = New DataDynamics.ActiveReports.Label
+        Me.Label32 = New DataDynamics.ActiveReports.Label
+        Me.text_TradingName = New DataDynamics.ActiveReports.TextBox
+        CType(Me.Label, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Paddock, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Address, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Phone, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Barcode, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Evaluation, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Shape1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line4, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label19, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label20, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label21, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label22, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label25, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label27, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label28, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label33, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label34, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line6, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line7, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line9, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line8, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line10, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_PRateModelLow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_KRateModelLow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SRateModelLow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_PRateRemovalLow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_KRateRemovalLow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_PRateModelHigh, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_KRateModelHigh, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SRateModelHigh, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_PRateRemovalHigh, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_KRateRemovalHigh, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SRateRemovalLow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SRateRemovalHigh, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_TargetYieldLow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_TargetYieldHigh, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label30, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SampleDate, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_AdviserName, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label38, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label39, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_InterpretationDate, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label40, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_AdvisierPhone, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Description, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label41, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Line11, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label4, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtPBI, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label26, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label6, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label7, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label9, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label13, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label14, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label15, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label16, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label23, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label24, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label43, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label49, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_ExpGrainPrice, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_InterestRate, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_InterestPeriod, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_Crop, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_TargetYield, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SWeightedMean, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_PAdjusted, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_ExpectedPPrice, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_ExpectedKPrice, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_FuturePPrice, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_FutureKPrice, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_PRateRemoval, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_KRateRemoval, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SRateRemoval, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_SRateModel, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_PRateModel, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_KRateModel, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_KAdjusted, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label8, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label10, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label11, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label17, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label18, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label29, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label31, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Label32, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_TradingName, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Label.Name = "Label"
+        Me.text_Paddock.Name = "text_Paddock"
+        Me.text_Paddock.Left = 0.0!
+        Me.text_Paddock.Top = 0.3!
+        Me.text_Paddock.Width = 0.9!
+        Me.text_Paddock.Height = 0.2!
+        Me.text_Paddock.Style = "font-size: 8pt; "
+        Me.text_Address.Name = "text_Address"
+        Me.text_Address.Left = 0.9!
+        Me.text_Address.Top = 0.3!
+        Me.text_Address.Width = 0.9!
+        Me.text_Address.Height = 0.2!
+        Me.text_Address.Style = "font-size: 8pt; "
+        Me.text_Phone.Name = "text_Phone"
+        Me.text_Phone.Left = 1.8!
+        Me.text_Phone.Top = 0.3!
+        Me.text_Phone.Width = 0.9!
+        Me.text_Phone.Height = 0.2!
+        Me.text_Phone.Style = "font-size: 8pt; "
+        Me.text_Barcode.Name = "text_Barcode"
+        Me.text_Barcode.Left = 2.7!
+        Me.text_Barcode.Top = 0.3!
+        Me.text_Barcode.Width = 0.9!
+        Me.text_Barcode.Height = 0.2!
+        Me.text_Barcode.Style = "font-size: 8pt; "
+        Me.text_Evaluation.Name = "text_Evaluation"
+        Me.text_Evaluation.Left = 3.6!
+        Me.text_Evaluation.Top = 0.3!
+        Me.text_Evaluation.Width = 0.9!
+        Me.text_Evaluation.Height = 0.2!
+        Me.text_Evaluation.Style = "font-size: 8pt; "
+        Me.Shape1.Name = "Shape1"
+        Me.Line1.Name = "Line1"
+        Me.Line2.Name = "Line2"
+        Me.Line2.X1 = 0.0!
+        Me.Line2.X2 = 7.0!
+        Me.Line2.Y1 = 0.72!
+        Me.Line2.Y2 = 0.72!
+        Me.Line4.Name = "Line4"
+        Me.Label19.Name = "Label19"
+        Me.Label20.Name = "Label20"
+        Me.Label21.Name = "Label21"
+        Me.Label22.Name = "Label22"
+        Me.Label25.Name = "Label25"
+        Me.Label27.Name = "Label27"
+        Me.Label28.Name = "Label28"
+        Me.Label33.Name = "Label33"
+        Me.Label34.Name = "Label34"
+        Me.Line3.Name = "Line3"
+        Me.Line5.Name = "Line5"
+        Me.Line6.Name = "Line6"
+        Me.Line7.Name = "Line7"
+        Me.Line9.Name = "Line9"
+        Me.Line8.Name = "Line8"
+        Me.Line10.Name = "Line10"
+        Me.text_PRateModelLow.Name = "text_PRateModelLow"
+        Me.text_PRateModelLow.Left = 4.5!
+        Me.text_PRateModelLow.Top = 0.3!
+        Me.text_PRateModelLow.Width = 0.9!
+        Me.text_PRateModelLow.Height = 0.2!
+        Me.text_PRateModelLow.Style = "font-size: 8pt; "
+        Me.text_KRateModelLow.Name = "text_KRateModelLow"
+        Me.text_KRateModelLow.Left = 5.4!
+        Me.text_KRateModelLow.Top = 0.3!
+        Me.text_KRateModelLow.Width = 0.9!
+        Me.text_KRateModelLow.Height = 0.2!
+        Me.text_KRateModelLow.Style = "font-size: 8pt; "
+        Me.text_SRateModelLow.Name = "text_SRateModelLow"
+        Me.text_SRateModelLow.Left = 6.3!
+        Me.text_SRateModelLow.Top = 0.3!
+        Me.text_SRateModelLow.Width = 0.9!
+        Me.text_SRateModelLow.Height = 0.2!
+        Me.text_SRateModelLow.Style = "font-size: 8pt; "
+        Me.text_PRateRemovalLow.Name = "text_PRateRemovalLow"
+        Me.text_PRateRemovalLow.Left = 0.0!
+        Me.text_PRateRemovalLow.Top = 0.5!
+        Me.text_PRateRemovalLow.Width = 0.9!
+        Me.text_PRateRemovalLow.Height = 0.2!
+        Me.text_PRateRemovalLow.Style = "font-size: 8pt; "
+        Me.text_KRateRemovalLow.Name = "text_KRateRemovalLow"
+        Me.text_KRateRemovalLow.Left = 0.9!
+        Me.text_KRateRemovalLow.Top = 0.5!
+        Me.text_KRateRemovalLow.Width = 0.9!
+        Me.text_KRateRemovalLow.Height = 0.2!
+        Me.text_KRateRemovalLow.Style = "font-size: 8pt; "
+        Me.text_PRateModelHigh.Name = "text_PRateModelHigh"
+        Me.text_PRateModelHigh.Left = 1.8!
+        Me.text_PRateModelHigh.Top = 0.5!
+        Me.text_PRateModelHigh.Width = 0.9!
+        Me.text_PRateModelHigh.Height = 0.2!
+        Me.text_PRateModelHigh.Style = "font-size: 8pt; "
+        Me.text_KRateModelHigh.Name = "text_KRateModelHigh"
+        Me.text_KRateModelHigh.Left = 2.7!
+        Me.text_KRateModelHigh.Top = 0.5!
+        Me.text_KRateModelHigh.Width = 0.9!
+        Me.text_KRateModelHigh.Height = 0.2!
+        Me.text_KRateModelHigh.Style = "font-size: 8pt; "
+        Me.text_SRateModelHigh.Name = "text_SRateModelHigh"
+        Me.text_SRateModelHigh.Left = 3.6!
+        Me.text_SRateModelHigh.Top = 0.5!
+        Me.text_SRateModelHigh.Width = 0.9!
+        Me.text_SRateModelHigh.Height = 0.2!
+        Me.text_SRateModelHigh.Style = "font-size: 8pt; "
+        Me.text_PRateRemovalHigh.Name = "text_PRateRemovalHigh"
+        Me.text_PRateRemovalHigh.Left = 4.5!
+        Me.text_PRateRemovalHigh.Top = 0.5!
+        Me.text_PRateRemovalHigh.Width = 0.9!
+        Me.text_PRateRemovalHigh.Height = 0.2!
+        Me.text_PRateRemovalHigh.Style = "font-size: 8pt; "
+        Me.text_KRateRemovalHigh.Name = "text_KRateRemovalHigh"
+        Me.text_KRateRemovalHigh.Left = 5.4!
+        Me.text_KRateRemovalHigh.Top = 0.5!
+        Me.text_KRateRemovalHigh.Width = 0.9!
+        Me.text_KRateRemovalHigh.Height = 0.2!
+        Me.text_KRateRemovalHigh.Style = "font-size: 8pt; "
+        Me.text_SRateRemovalLow.Name = "text_SRateRemovalLow"
+        Me.text_SRateRemovalLow.Left = 6.3!
+        Me.text_SRateRemovalLow.Top = 0.5!
+        Me.text_SRateRemovalLow.Width = 0.9!
+        Me.text_SRateRemovalLow.Height = 0.2!
+        Me.text_SRateRemovalLow.Style = "font-size: 8pt; "
+        Me.text_SRateRemovalHigh.Name = "text_SRateRemovalHigh"
+        Me.text_SRateRemovalHigh.Left = 0.0!
+        Me.text_SRateRemovalHigh.Top = 0.7!
+        Me.text_SRateRemovalHigh.Width = 0.9!
+        Me.text_SRateRemovalHigh.Height = 0.2!
+        Me.text_SRateRemovalHigh.Style = "font-size: 8pt; "
+        Me.text_TargetYieldLow.Name = "text_TargetYieldLow"
+        Me.text_TargetYieldLow.Left = 0.9!
+        Me.text_TargetYieldLow.Top = 0.7!
+        Me.text_TargetYieldLow.Width = 0.9!
+        Me.text_TargetYieldLow.Height = 0.2!
+        Me.text_TargetYieldLow.Style = "font-size: 8pt; "
+        Me.text_TargetYieldHigh.Name = "text_TargetYieldHigh"
+        Me.text_TargetYieldHigh.Left = 1.8!
+        Me.text_TargetYieldHigh.Top = 0.7!
+        Me.text_TargetYieldHigh.Width = 0.9!
+        Me.text_TargetYieldHigh.Height = 0.2!
+        Me.text_TargetYieldHigh.Style = "font-size: 8pt; "
+        Me.Label30.Name = "Label30"
+        Me.text_SampleDate.Name = "text_SampleDate"
+        Me.text_SampleDate.Left = 2.7!
+        Me.text_SampleDate.Top = 0.7!
+        Me.text_SampleDate.Width = 0.9!
+        Me.text_SampleDate.Height = 0.2!
+        Me.text_SampleDate.Style = "font-size: 8pt; "
+        Me.text_AdviserName.Name = "text_AdviserName"
+        Me.text_AdviserName.Left = 3.6!
+        Me.text_AdviserName.Top = 0.7!
+        Me.text_AdviserName.Width = 0.9!
+        Me.text_AdviserName.Height = 0.2!
+        Me.text_AdviserName.Style = "font-size: 8pt; "
+        Me.Label38.Name = "Label38"
+        Me.Label39.Name = "Label39"
+        Me.text_InterpretationDate.Name = "text_InterpretationDate"
+        Me.text_InterpretationDate.Left = 4.5!
+        Me.text_InterpretationDate.Top = 0.7!
+        Me.text_InterpretationDate.Width = 0.9!
+        Me.text_InterpretationDate.Height = 0.2!
+        Me.text_InterpretationDate.Style = "font-size: 8pt; "
+        Me.Label40.Name = "Label40"
+        Me.text_AdvisierPhone.Name = "text_AdvisierPhone"
+        Me.text_AdvisierPhone.Left = 5.4!
+        Me.text_AdvisierPhone.Top = 0.7!
+        Me.text_AdvisierPhone.Width = 0.9!
+        Me.text_AdvisierPhone.Height = 0.2!
+        Me.text_AdvisierPhone.Style = "font-size: 8pt; "
+        Me.text_Description.Name = "text_Description"
+        Me.text_Description.Left = 6.3!
+        Me.text_Description.Top = 0.7!
+        Me.text_Description.Width = 0.9!
+        Me.text_Description.Height = 0.2!
+        Me.text_Description.Style = "font-size: 8pt; "
+        Me.Label41.Name = "Label41"
+        Me.Line11.Name = "Line11"
+        Me.Label4.Name = "Label4"
+        Me.txtPBI.Name = "txtPBI"
+        Me.txtPBI.Left = 0.0!
+        Me.txtPBI.Top = 0.9!
+        Me.txtPBI.Width = 0.9!
+        Me.txtPBI.Height = 0.2!
+        Me.txtPBI.Style = "font-size: 8pt; "
+        Me.Label26.Name = "Label26"
+        Me.Label1.Name = "Label1"
+        Me.Label2.Name = "Label2"
+        Me.Label3.Name = "Label3"
+        Me.Label5.Name = "Label5"
+        Me.Label6.Name = "Label6"
+        Me.Label7.Name = "Label7"
+        Me.Label9.Name = "Label9"
+        Me.Label13.Name = "Label13"
+        Me.Label14.Name = "Label14"
+        Me.Label15.Name = "Label15"
+        Me.Label16.Name = "Label16"
+        Me.Label23.Name = "Label23"
+        Me.Label24.Name = "Label24"
+        Me.Label43.Name = "Label43"
+        Me.Label49.Name = "Label49"
+        Me.text_ExpGrainPrice.Name = "text_ExpGrainPrice"
+        Me.text_ExpGrainPrice.Left = 0.9!
+        Me.text_ExpGrainPrice.Top = 0.9!
+        Me.text_ExpGrainPrice.Width = 0.9!
+        Me.text_ExpGrainPrice.Height = 0.2!
+        Me.text_ExpGrainPrice.Style = "font-size: 8pt; "
+        Me.text_InterestRate.Name = "text_InterestRate"
+        Me.text_InterestRate.Left = 1.8!
+        Me.text_InterestRate.Top = 0.9!
+        Me.text_InterestRate.Width = 0.9!
+        Me.text_InterestRate.Height = 0.2!
+        Me.text_InterestRate.Style = "font-size: 8pt; "
+        Me.text_InterestPeriod.Name = "text_InterestPeriod"
+        Me.text_InterestPeriod.Left = 2.7!
+        Me.text_InterestPeriod.Top = 0.9!
+        Me.text_InterestPeriod.Width = 0.9!
+        Me.text_InterestPeriod.Height = 0.2!
+        Me.text_InterestPeriod.Style = "font-size: 8pt; "
+        Me.text_Crop.Name = "text_Crop"
+        Me.text_Crop.Left = 3.6!
+        Me.text_Crop.Top = 0.9!
+        Me.text_Crop.Width = 0.9!
+        Me.text_Crop.Height = 0.2!
+        Me.text_Crop.Style = "font-size: 8pt; "
+        Me.text_TargetYield.Name = "text_TargetYield"
+        Me.text_TargetYield.Left = 4.5!
+        Me.text_TargetYield.Top = 0.9!
+        Me.text_TargetYield.Width = 0.9!
+        Me.text_TargetYield.Height = 0.2!
+        Me.text_TargetYield.Style = "font-size: 8pt; "
+        Me.text_SWeightedMean.Name = "text_SWeightedMean"
+        Me.text_SWeightedMean.Left = 5.4!
+        Me.text_SWeightedMean.Top = 0.9!
+        Me.text_SWeightedMean.Width = 0.9!
+        Me.text_SWeightedMean.Height = 0.2!
+        Me.text_SWeightedMean.Style = "font-size: 8pt; "
+        Me.text_PAdjusted.Name = "text_PAdjusted"
+        Me.text_PAdjusted.Left = 6.3!
+        Me.text_PAdjusted.Top = 0.9!
+        Me.text_PAdjusted.Width = 0.9!
+        Me.text_PAdjusted.Height = 0.2!
+        Me.text_PAdjusted.Style = "font-size: 8pt; "
+        Me.text_ExpectedPPrice.Name = "text_ExpectedPPrice"
+        Me.text_ExpectedPPrice.Left = 0.0!
+        Me.text_ExpectedPPrice.Top = 1.1!
+        Me.text_ExpectedPPrice.Width = 0.9!
+        Me.text_ExpectedPPrice.Height = 0.2!
+        Me.text_ExpectedPPrice.Style = "font-size: 8pt; "
+        Me.text_ExpectedKPrice.Name = "text_ExpectedKPrice"
+        Me.text_ExpectedKPrice.Left = 0.9!
+        Me.text_ExpectedKPrice.Top = 1.1!
+        Me.text_ExpectedKPrice.Width = 0.9!
+        Me.text_ExpectedKPrice.Height = 0.2!
+        Me.text_ExpectedKPrice.Style = "font-size: 8pt; "
+        Me.text_FuturePPrice.Name = "text_FuturePPrice"
+        Me.text_FuturePPrice.Left = 1.8!
+        Me.text_FuturePPrice.Top = 1.1!
+        Me.text_FuturePPrice.Width = 0.9!
+        Me.text_FuturePPrice.Height = 0.2!
+        Me.text_FuturePPrice.Style = "font-size: 8pt; "
+        Me.text_FutureKPrice.Name = "text_FutureKPrice"
+        Me.text_FutureKPrice.Left = 2.7!
+        Me.text_FutureKPrice.Top = 1.1!
+        Me.text_FutureKPrice.Width = 0.9!
+        Me.text_FutureKPrice.Height = 0.2!
+        Me.text_FutureKPrice.Style = "font-size: 8pt; "
+        Me.text_PRateRemoval.Name = "text_PRateRemoval"
+        Me.text_PRateRemoval.Left = 3.6!
+        Me.text_PRateRemoval.Top = 1.1!
+        Me.text_PRateRemoval.Width = 0.9!
+        Me.text_PRateRemoval.Height = 0.2!
+        Me.text_PRateRemoval.Style = "font-size: 8pt; "
+        Me.text_KRateRemoval.Name = "text_KRateRemoval"
+        Me.text_KRateRemoval.Left = 4.5!
+        Me.text_KRateRemoval.Top = 1.1!
+        Me.text_KRateRemoval.Width = 0.9!
+        Me.text_KRateRemoval.Height = 0.2!
+        Me.text_KRateRemoval.Style = "font-size: 8pt; "
+        Me.text_SRateRemoval.Name = "text_SRateRemoval"
+        Me.text_SRateRemoval.Left = 5.4!
+        Me.text_SRateRemoval.Top = 1.1!
+        Me.text_SRateRemoval.Width = 0.9!
+        Me.text_SRateRemoval.Height = 0.2!
+        Me.text_SRateRemoval.Style = "font-size: 8pt; "
+        Me.text_SRateModel.Name = "text_SRateModel"
+        Me.text_SRateModel.Left = 6.3!
+        Me.text_SRateModel.Top = 1.1!
+        Me.text_SRateModel.Width = 0.9!
+        Me.text_SRateModel.Height = 0.2!
+        Me.text_SRateModel.Style = "font-size: 8pt; "
+        Me.text_PRateModel.Name = "text_PRateModel"
+        Me.text_PRateModel.Left = 0.0!
+        Me.text_PRateModel.Top = 1.3!
+        Me.text_PRateModel.Width = 0.9!
+        Me.text_PRateModel.Height = 0.2!
+        Me.text_PRateModel.Style = "font-size: 8pt; "
+        Me.text_KRateModel.Name = "text_KRateModel"
+        Me.text_KRateModel.Left = 0.9!
+        Me.text_KRateModel.Top = 1.3!
+        Me.text_KRateModel.Width = 0.9!
+        Me.text_KRateModel.Height = 0.2!
+        Me.text_KRateModel.Style = "font-size: 8pt; "
+        Me.text_KAdjusted.Name = "text_KAdjusted"
+        Me.text_KAdjusted.Left = 1.8!
+        Me.text_KAdjusted.Top = 1.3!
+        Me.text_KAdjusted.Width = 0.9!
+        Me.text_KAdjusted.Height = 0.2!
+        Me.text_KAdjusted.Style = "font-size: 8pt; "
+        Me.Label8.Name = "Label8"
+        Me.Label10.Name = "Label10"
+        Me.Label11.Name = "Label11"
+        Me.Label17.Name = "Label17"
+        Me.Label18.Name = "Label18"
+        Me.Label29.Name = "Label29"
+        Me.Label31.Name = "Label31"
+        Me.Label32.Name = "Label32"
+        Me.text_TradingName.Name = "text_TradingName"
+        Me.text_TradingName.Left = 2.7!
+        Me.text_TradingName.Top = 1.3!
+        Me.text_TradingName.Width = 0.9!
+        Me.text_TradingName.Height = 0.2!
+        Me.text_TradingName.Style = "font-size: 8pt; "
+        '
+        'PageHeader
+        '
+        Me.PageHeader.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.Line2})
+        Me.PageHeader.Name = "PageHeader"
+        Me.PageHeader.Height = 0.8!
+        '
+        'Detail
+        '
+        Me.Detail.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.text_Paddock, Me.text_Address, Me.text_Phone, Me.text_Barcode, Me.text_Evaluation, Me.text_PRateModelLow, Me.text_KRateModelLow, Me.text_SRateModelLow, Me.text_PRateRemovalLow, Me.text_KRateRemovalLow, Me.text_PRateModelHigh, Me.text_KRateModelHigh, Me.text_SRateModelHigh, Me.text_PRateRemovalHigh, Me.text_KRateRemovalHigh, Me.text_SRateRemovalLow, Me.text_SRateRemovalHigh, Me.text_TargetYieldLow, Me.text_TargetYieldHigh, Me.text_SampleDate, Me.text_AdviserName, Me.text_InterpretationDate, Me.text_AdvisierPhone, Me.text_Description, Me.txtPBI, Me.text_ExpGrainPrice, Me.text_InterestRate, Me.text_InterestPeriod, Me.text_Crop, Me.text_TargetYield, Me.text_SWeightedMean, Me.text_PAdjusted, Me.text_ExpectedPPrice, Me.text_ExpectedKPrice, Me.text_FuturePPrice, Me.text_FutureKPrice, Me.text_PRateRemoval, Me.text_KRateRemoval, Me.text_SRateRemoval, Me.text_SRateModel, Me.text_PRateModel, Me.text_KRateModel, Me.text_KAdjusted, Me.text_TradingName})
+        Me.Detail.Name = "Detail"
+        Me.Detail.Height = 1.8!
+        '
+        'PageFooter
+        '
+        Me.PageFooter.Name = "PageFooter"
+        Me.PageFooter.Height = 0.3!
+        '
+        'rptWABAcreGrain
+        '
+        Me.MasterReport = False
+        Me.Sections.Add(Me.PageHeader)
+        Me.Sections.Add(Me.Detail)
+        Me.Sections.Add(Me.PageFooter)
+        CType(Me.Label, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Paddock, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Address, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Phone, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Barcode, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Evaluation, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Shape1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label19, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label20, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label21, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label22, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label25, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label27, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label28, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label33, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label34, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line7, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line9, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line8, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line10, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_PRateModelLow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_KRateModelLow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SRateModelLow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_PRateRemovalLow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_KRateRemovalLow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_PRateModelHigh, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_KRateModelHigh, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SRateModelHigh, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_PRateRemovalHigh, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_KRateRemovalHigh, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SRateRemovalLow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SRateRemovalHigh, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_TargetYieldLow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_TargetYieldHigh, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label30, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SampleDate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_AdviserName, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label38, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label39, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_InterpretationDate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label40, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_AdvisierPhone, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Description, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label41, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Line11, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtPBI, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label26, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label7, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label9, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label13, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label14, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label15, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label16, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label23, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label24, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label43, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label49, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_ExpGrainPrice, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_InterestRate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_InterestPeriod, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_Crop, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_TargetYield, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SWeightedMean, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_PAdjusted, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_ExpectedPPrice, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_ExpectedKPrice, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_FuturePPrice, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_FutureKPrice, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_PRateRemoval, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_KRateRemoval, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SRateRemoval, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_SRateModel, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_PRateModel, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_KRateModel, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_KAdjusted, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label8, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label10, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label11, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label17, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label18, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label29, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label31, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label32, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_TradingName, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me, System.ComponentModel.ISupportInitialize).EndInit()
+    End Sub
 End Class

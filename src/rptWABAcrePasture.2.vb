@@ -69,7 +69,7 @@ Partial Public Class rptWABAcrePasture
             End With
             ' The model combines the evaluation's soil-test results with the paddock parameters
             ' built above.
-            m_evalModelWABAcrePasture = New EvaluationModel.EvaluationModelWABAcrePasture(Me.m_localRecommendationEvaluation.LocalSoilMateResultWABAcrePastureParam, lAcrePastureParams)
+            m_evalModelWABAcrePasture = New EvaluationModel.EvaluationModelWABAcrePasture(Me.m_localRecommendationEvaluation(1), lAcrePastureParams)
             With m_evalModelWABAcrePasture
                 ' If calculateModel throws, the report still prints, and the model fields below
                 ' show whatever values the model holds at that point.

@@ -15,6 +15,7 @@ Namespace Data
         Private m_keyCol As KeyCols
         Private m_sortColumn As String = "RecommendationName"
         Private m_sortSequence As SortSequences = SortSequences.Ascending
+        Private m_recommendation As Recommendation
 
         Protected m_adviserRecommendationID As Long
         Protected m_adviserID As Long
@@ -73,7 +74,7 @@ Namespace Data
                 '   Add menu item to create a recommendation but prefilled with the details
                 '   of the selected recommendation 
                 m_popupMenuItemCollection.Add(New PopupMenuItem("Recommendation from Recommendation...", AddressOf recommendationFromRecommendation_Click,
-                                                                   False, False, True, iconName:=g_iconRecommendation))
+                                                                   False, False, True, Icon:=g_iconRecommendation))
 
                 m_popupMenuItemCollection.Add(New PopupMenuItem("Make me Owner", AddressOf ChangeOwner_Click, False, False, True, False, g_iconUser))
             End If

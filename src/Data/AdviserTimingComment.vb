@@ -312,7 +312,7 @@ Namespace Data
 
             '  Check key field is set
             If m_keyColumn = "" Then
-                Throw New InvalidKeyColumnException
+                Throw New InvalidKeyColumnException(0)
             End If
 
             Select Case m_keyCol
@@ -428,10 +428,10 @@ Namespace Data
             If Not validateDetail() Then Return False
 
             ' Create new parameters
-            Dim parms(numParms) As SqlClient.SqlParameter
+            Dim parms(numParms) As System.Data.SqlClient.SqlParameter
 
             '  Edit Mode Block
-            Dim ado As SqlClient.SqlParameter = Nothing
+            Dim ado As System.Data.SqlClient.SqlParameter = Nothing
             ' The id parameter is kept in its own variable so its output Value can be read after
             ' an Add.
             Select Case m_editMode
@@ -528,13 +528,13 @@ Namespace Data
             For Each ID As Integer In IDCollection
 
                 '  Create new parameters
-                Dim parms(1) As SqlClient.SqlParameter
+                Dim parms(1) As System.Data.SqlClient.SqlParameter
                 ' One procedure call per id, each given the same transaction. Deleting stops at
                 ' the first failure, and ids already deleted stay deleted unless the caller rolls
                 ' back.
-                parms(0) = New SqlClient.SqlParameter("@AdviserTimingCommentID", ID)
+                parms(0) = New System.Data.SqlClient.SqlParameter("@AdviserTimingCommentID", ID)
                 ' Always a normal delete. The forced form is never requested here.
-                parms(1) = New SqlClient.SqlParameter("@ForceDelete", False)
+                parms(1) = New System.Data.SqlClient.SqlParameter("@ForceDelete", False)
 
                 '  Execute the delete procedure
                 Dim success As Boolean = m_dataUtil.executeSP("sp_AdviserTimingComment_Delete", parms, transaction)
@@ -801,10 +801,10 @@ Namespace Data
             Dim sp As String = "sp_AdviserTimingComment_UpdateFavourite"
 
             '  Create new parameters
-            Dim parms(1) As SqlClient.SqlParameter
+            Dim parms(1) As System.Data.SqlClient.SqlParameter
             ' The Flag value sets the favourite state: True or False.
-            parms(0) = New SqlClient.SqlParameter("@TimingCommentID", ID)
-            parms(1) = New SqlClient.SqlParameter("@Flag", flag)
+            parms(0) = New System.Data.SqlClient.SqlParameter("@TimingCommentID", ID)
+            parms(1) = New System.Data.SqlClient.SqlParameter("@Flag", flag)
 
             ' Failures of the procedure or of the call itself both come back as False, with the
             ' reason in m_lastError.

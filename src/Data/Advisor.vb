@@ -812,7 +812,7 @@ Public Class AdviserFPD_Blend
 
         ' The application type filter is added only for a defined enum member. The field starts as
         ' Nothing (0), so an unset type filters only if 0 is itself a member.
-        If System.Enum.IsDefined(GetType(Recommendation.BlendApplicationTypes), m_applicationType) Then
+        If System.Enum.IsDefined(GetType(SoilMate.Recommendation.BlendApplicationTypes), m_applicationType) Then
             s = s & sAnd & " FPDApplicationTypeID = " & CInt(m_applicationType)
             sAnd = " AND"
         End If

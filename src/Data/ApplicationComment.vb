@@ -313,7 +313,7 @@ Namespace Data
 
             '  Check key field is set
             If m_keyColumn = "" Then
-                Throw New InvalidKeyColumnException
+                Throw New InvalidKeyColumnException(0)
             End If
 
             '' Initialise

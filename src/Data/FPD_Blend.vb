@@ -428,7 +428,7 @@ Public Class FPD_Blend
             ' ApplicationTypeText empty.
             m_applicationTypeText = ""
 
-            If Not [Enum].IsDefined(GetType(Recommendation.BlendApplicationTypes), value) Then
+            If Not [Enum].IsDefined(GetType(SoilMate.Recommendation.BlendApplicationTypes), value) Then
                 Throw New Exception("Invalid Application Type (" & value & ")")
 
             End If

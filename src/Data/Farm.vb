@@ -114,7 +114,7 @@ Public Class Farm
         End With
         If dlgResult = Windows.Forms.DialogResult.OK Then
             Dim r As New Recommendation
-            Dim frm As DetailForm = r.formDetail(EditModes.Edit, newRecommendationID)
+            Dim frm As Form = r.formDetail(EditModes.Edit, newRecommendationID)
             If Not frm Is Nothing Then
                 ShowForm(frm)
             End If

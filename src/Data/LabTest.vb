@@ -1,6 +1,7 @@
 Imports System.Data.SqlClient
 Imports SoilMate.LabTest
 Imports System.Xml
+Imports SoilMate.Data.DataUtil
 
 Namespace Data
 Partial Public Class LabTest
@@ -27,8 +28,8 @@ Partial Public Class LabTest
     ''' <summary>
     ''' Default list order is newest first. updateSortColumn does nothing, so this never changes.
     ''' </summary>
-    Private m_sortColumn As String = "DateCreated"
-    Private m_sortSequence As SortSequences = SortSequences.Descending
+    Protected m_sortColumn As String = "DateCreated"
+    Protected m_sortSequence As SortSequences = SortSequences.Descending
     Private m_ref_Lab As Linq.Ref_Lab = Nothing
 
     Private m_labTestID As Integer
@@ -325,7 +326,7 @@ Partial Public Class LabTest
         ' Analysis date is filled from the sample date. Received date is filled with today's date.
         labTest.AnalysisDate = m_sampleDate
         labTest.ReceivedDate = Now.Date
-        labTest.QUASARENTestCode = "S0001"
+        labTest.NMSTestCode = "S0001"
         labTest.LabTestCode = "Soil"
         labTest.TestTypeID = m_testTypeID
         Dim lta As New LabTestAnalyte(LabTestAnalyte.KeyCols.LabTestID, m_labTestID)
@@ -902,18 +903,18 @@ Partial Public Class LabTest
     End Function
     Private Function validateDetail() As Boolean
 
-        If Not validateString(m_reportRef) Then
+        If Not validateString(m_reportRef, False) Then
             m_lastError = "Report reference must not be blank"
             Return False
         End If
 
         ' The sample bag reference is required only when the licence shows SMEA features.
-        If Not validateString(m_sampleBagRef) And g_currentUserLicenceDetail.ShowSMEA Then
+        If Not validateString(m_sampleBagRef, False) And g_currentUserLicenceDetail.ShowSMEA Then
             'Optional
             m_lastError = "Sample Bag reference must not be blank"
             Return False
         End If
-        If Not m_dataUtil.validateDate(m_sampleDate) Then
+        If Not m_dataUtil.validateDate(m_sampleDate, False) Then
             m_lastError = "Invalid Sample date"
             Return False
         End If

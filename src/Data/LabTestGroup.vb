@@ -1,4 +1,4 @@
-Imports SoilMate.DataUtil
+Imports SoilMate.Data.DataUtil
 Imports SoilMate.Data
 Imports Microsoft.SqlServer.Management.Smo
 Imports SoilMate.LabTest

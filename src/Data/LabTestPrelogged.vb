@@ -1,4 +1,5 @@
 Imports ReferenceUpdate
+Imports SoilMate.Data.DataUtil
 
 Namespace Data
     ''' <summary>
@@ -1897,7 +1898,7 @@ Namespace Data
             Next
 
 
-            For Each ID In firstIDs
+            For Each ID As Integer In firstIDs
                 Global.SoilMate.LabTest.LabTestPreloggedUtil.PrintSIFSOF(ID, True)
             Next
 
@@ -1910,7 +1911,7 @@ Namespace Data
         ''' </summary>
         Public Overrides Function deleteDetail(IDCollection As List(Of Integer), Optional transaction As SqlClient.SqlTransaction = Nothing) As Boolean
 
-            For Each id In IDCollection
+            For Each id As Integer In IDCollection
                 If Not validateDeleteDetail(id) Then
                     Return False
                 End If
@@ -1921,7 +1922,7 @@ Namespace Data
             ' nothing. An exception here ends the gathering silently and the deletes still run.
             Dim PreLogsDeleted As New List(Of Integer)
             Try
-                For Each id In IDCollection
+                For Each id As Integer In IDCollection
                     Dim myTable As DataTable = m_dataUtil.getData("LabTestPrelogged", "ParentLabTestPreloggedID", id)
                     If myTable.Rows.Count > 0 Then
                         For Each row As DataRow In myTable.Rows
@@ -1933,7 +1934,7 @@ Namespace Data
 
             End Try
 
-            For Each id In IDCollection
+            For Each id As Integer In IDCollection
 
                 ' ID 0 is skipped.
                 If id <> 0 Then
@@ -1953,7 +1954,7 @@ Namespace Data
             Next
 
             Try
-                For Each ID In PreLogsDeleted
+                For Each ID As Integer In PreLogsDeleted
                     ' Appends the child IDs to the caller's own list, so after the call
                     ' IDCollection also holds the deleted children.
                     IDCollection.Add(ID)

@@ -21,6 +21,7 @@ Public Class LabTestRALTEVIAPlant
     Private m_RALTEVIAPlantGrowthComparativeID As Object
     Private m_RALTEVIAPlantSoilTypeID As Object
     Private m_gravelPresent As Boolean
+    Private m_labTest As LabTest
 
     ''' <summary>
     ''' The parent lab test is kept for its SampleDate, which EmergenceDaySince reads.

@@ -465,7 +465,7 @@ Namespace Data
                 ' The text is cleared before the check, so a rejected value leaves
                 ' ApplicationTypeText empty while ApplicationType keeps its old value.
                 m_applicationTypeText = ""
-                If Not [Enum].IsDefined(GetType(Recommendation.BlendApplicationTypes), value) Then
+                If Not [Enum].IsDefined(GetType(SoilMate.Recommendation.BlendApplicationTypes), value) Then
                     Throw New Exception("Invalid Application Type (" & value & ")")
                 End If
                 m_applicationType = value

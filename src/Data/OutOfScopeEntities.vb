@@ -342,7 +342,7 @@ Public Class LabTestAnalyte
             m_lastError = "Result Text for analyte (" & m_analyteID & ") is invalid"
             Return False
         End If
-        If m_dataUtil.validateDouble(m_resultValue, True) = False Then
+        If m_dataUtil.validateDouble(m_resultValue, True, False) = False Then
             m_lastError = "Result Value for analyte (" & m_analyteID & ") is invalid"
             Return False
         End If
@@ -561,9 +561,9 @@ Public Class GrowingSeasonCrop
 		Dim columns As New ExplorerListColumnCollection
 
 		With columns
-			.Add("Crop", 100)
-			.Add("CropOther", 100)
-			.Add("CropVariety", 100)
+			.Add("Crop", 100, FilterColumnTypes.Text)
+			.Add("CropOther", 100, FilterColumnTypes.Text)
+			.Add("CropVariety", 100, FilterColumnTypes.Text)
             .Add("PaddockName", "Paddock", 150, FilterColumnTypes.Text)
             .Add("PaddockSectionName", "Section", 150, FilterColumnTypes.Text)
 			.Add("Area", 40, HorizontalAlignment.Right, FilterColumnTypes.Number)

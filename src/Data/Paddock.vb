@@ -94,9 +94,9 @@ Public Class Paddock
         Dim assembly As System.Reflection.Assembly
         assembly = System.Reflection.Assembly.GetExecutingAssembly()
 
-        m_popupMenuItemCollection.Add(New SoilMate.PopupMenuItem("Order Paddocks", AddressOf orderPaddocks_Click, False, False, True, False, modMain.g_iconOrder, False, False, True, True))
-        m_popupMenuItemCollection.Add(New SoilMate.PopupMenuItem("Move Paddock", AddressOf movePaddock_Click, False, False, True, False, modMain.g_iconMove, False, False, True, False))
-        m_popupMenuItemCollection.Add(New SoilMate.PopupMenuItem("Combine Paddocks", AddressOf combinePaddocks_Click, False, False, True, False, modMain.g_iconCombine, False, False, True, False))
+        m_popupMenuItemCollection.Add(New SoilMate.Data.PopupMenuItem("Order Paddocks", AddressOf orderPaddocks_Click, False, False, True, False, modMain.g_iconOrder, False, False, True, True))
+        m_popupMenuItemCollection.Add(New SoilMate.Data.PopupMenuItem("Move Paddock", AddressOf movePaddock_Click, False, False, True, False, modMain.g_iconMove, False, False, True, False))
+        m_popupMenuItemCollection.Add(New SoilMate.Data.PopupMenuItem("Combine Paddocks", AddressOf combinePaddocks_Click, False, False, True, False, modMain.g_iconCombine, False, False, True, False))
         ' Offered only to users without limited access whose licence shows this feature.
         If g_currentUserLimitedAccess = False Then
             If g_currentUserLicenceDetail.ShowRALTEVIA = True Then
@@ -328,9 +328,9 @@ Public Class Paddock
         m_paddockID = nodeID
 
         Select Case m_editMode
-            Case SoilMate.EditModes.Add
+            Case SoilMate.Data.EditModes.Add
                 Return addDetail()
-            Case SoilMate.EditModes.Edit
+            Case SoilMate.Data.EditModes.Edit
                 Return getDetail()
             Case Else
                 m_lastError = "Undefined edit mode: " & m_editMode.ToString
@@ -446,10 +446,10 @@ Public Class Paddock
         Dim paramCount As Integer
 
         Select Case m_editMode
-            Case SoilMate.EditModes.Add
+            Case SoilMate.Data.EditModes.Add
                 StoredProcedureName = "sp_Paddock_Add"
                 paramCount = 6
-            Case SoilMate.EditModes.Edit
+            Case SoilMate.Data.EditModes.Edit
                 StoredProcedureName = "sp_Paddock_Update"
                 paramCount = 7
             Case Else
@@ -468,12 +468,12 @@ Public Class Paddock
         Dim pID As SqlParameter = Nothing
 
         Select Case m_editMode
-            Case SoilMate.EditModes.Add
+            Case SoilMate.Data.EditModes.Add
                 ' For Add the new ID comes back through this output parameter. It is read only
                 ' after the procedure succeeds.
                 pID = New SqlParameter("@PaddockID", SqlDbType.Int)
                 pID.Direction = ParameterDirection.Output
-            Case SoilMate.EditModes.Edit
+            Case SoilMate.Data.EditModes.Edit
                 pID = New SqlParameter("@PaddockID", m_paddockID)
         End Select
 
@@ -485,9 +485,9 @@ Public Class Paddock
         params(5) = New SqlParameter("@Area", DataUtil.doubleToNull(m_area))
 
         Select Case m_editMode
-            Case SoilMate.EditModes.Add
+            Case SoilMate.Data.EditModes.Add
                 params(6) = New SqlParameter("@UniqueRefLocal", m_uniqueRefLocal)
-            Case SoilMate.EditModes.Edit
+            Case SoilMate.Data.EditModes.Edit
                 params(6) = New SqlParameter("@UpdateVer", m_updateVer)
                 params(7) = New SqlParameter("@OrderID", m_orderID)
         End Select
@@ -788,7 +788,7 @@ Public Class Paddock
         ' WorkRequired is the only filter type that prunes rows after loading. Other filter types
         ' return the table unchanged.
         Select Case ExplorerFilterType(ExplorerFilter)
-            Case SoilMate.ExplorerFilterTypes.WorkRequired
+            Case SoilMate.Data.ExplorerFilterTypes.WorkRequired
                 'Get data table listing paddocks linked to WorkRequired (LabtestRecommendation recs only)
                 If ExplorerFilter.dtPaddock Is Nothing Then
                     Dim sql As String

@@ -51,7 +51,7 @@ Public Class PaddockSection
         If Not g_currentUserLimitedAccess Then
             If g_currentUserLicenceDetail.ShowRALTEVIA() Then
                 m_popupMenuItemCollection.Add(
-                    New Common.PopupMenuItem("Recommendation from No Lab Test...", AddressOf blankRecommendationWizard_Click, False, False, True, False, g_iconRecommendation, False, False, False, True))
+                    New PopupMenuItem("Recommendation from No Lab Test...", AddressOf blankRecommendationWizard_Click, False, False, True, False, g_iconRecommendation, False, False, False, True))
             End If
         End If
     End Sub
@@ -332,7 +332,7 @@ Public Class PaddockSection
         ' An Add needs the parent key, which is set only through KeyColumn. The parameterless
         ' constructor leaves it unset, so an Add from that instance throws here.
         If m_keyColumn = "" Then
-            Throw New Common.InvalidKeyColumnException(0)
+            Throw New InvalidKeyColumnException(0)
         End If
 
         m_paddockSectionID = 0

@@ -41,12 +41,12 @@ Namespace Data
       Private WithEvents m_recommendationRALTEVIA As RecommendationRALTEVIA
 
       Private m_editMode As EditModes
-      Private m_keyCol As KeyCols
-      Private m_keyFarmID, m_keyPaddockID, m_keySeasonYearID As Long
+      Protected m_keyCol As KeyCols
+      Protected m_keyFarmID, m_keyPaddockID, m_keySeasonYearID As Long
 
       'sort defaults
-      Private m_sortColumn As String = "DateCreated"
-      Private m_sortSequence As SortSequences = SortSequences.Descending
+      Protected m_sortColumn As String = "DateCreated"
+      Protected m_sortSequence As SortSequences = SortSequences.Descending
 
       'Popup Menu Items
       Private WithEvents m_favouritesMenu As PopupMenuItem

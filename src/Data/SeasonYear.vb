@@ -704,8 +704,9 @@ Public Class SeasonYear
         ' The new recommendation opens only after the wizard closes with OK.
         If newRecommendationDialogResult = DialogResult.OK Then
             Dim recommendationNode As New Recommendation
-            If Not ShowForm(CType(recommendationNode.formDetail(EditModes.Edit, newRecommendationID), frmDetailRecommendation)) Is Nothing Then
-
+            Dim frm As Form = recommendationNode.formDetail(EditModes.Edit, newRecommendationID)
+            If Not frm Is Nothing Then
+                ShowForm(frm)
             End If
 
         End If

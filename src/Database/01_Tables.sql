@@ -1032,6 +1032,13 @@ GO
 
 CREATE TABLE [dbo].[Ref_Sugar_Potassium_AppRate] (
     [Sugar_Potassium_AppRateID] int NOT NULL,
+    [SoilTextureID] int NOT NULL,
+    [NitricK_From] decimal(18,2) NOT NULL,
+    [NitricK_To] decimal(18,2) NOT NULL,
+    [ExchK_From] decimal(18,2) NOT NULL,
+    [ExchK_To] decimal(18,2) NOT NULL,
+    [Plant_App_Rate] decimal(18,2) NULL,
+    [Ratoon_App_Rate] decimal(18,2) NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Ref_Sugar_Potassium_AppRate] PRIMARY KEY ([Sugar_Potassium_AppRateID])
 )

@@ -492,7 +492,7 @@ L2:
             .updateAnalyteEvalModel(analyteUpdateMode, EvalModels.RALTEVIA_BNSModel_V2, EvalModelParameters.P_RESULT, m_CSBPBNSSoil.PINDEX, P)
             .updateAnalyteEvalModel(analyteUpdateMode, EvalModels.RALTEVIA_BNSModel_V2, EvalModelParameters.Fertiliser_S, Nothing)
             ' Format to "0" passes K as a whole-number string, e.g. 12.6 becomes "13".
-            .updateAnalyteEvalModel(analyteUpdateMode, EvalModels.RALTEVIA_BNSModel_V2, EvalModelParameters.K_RESULT, m_CSBPBNSSoil.KINDEX, Format(K, "0"))
+            .updateAnalyteEvalModel(analyteUpdateMode, EvalModels.RALTEVIA_BNSModel_V2, EvalModelParameters.K_RESULT, m_CSBPBNSSoil.KINDEX, CDbl(Format(K, "0")))
             .updateAnalyteEvalModel(analyteUpdateMode, EvalModels.RALTEVIA_BNSModel_V2, EvalModelParameters.OC_STATUS, m_CSBPBNSSoil.OC_STATUS)
 
             .updateAnalyteEvalModel(analyteUpdateMode, EvalModels.RALTEVIA_BNSModel_V2, EvalModelParameters.EC_RESULT, Nothing)

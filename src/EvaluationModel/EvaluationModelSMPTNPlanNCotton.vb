@@ -154,7 +154,7 @@ Public Class EvaluationModelSMPTNPlanNCotton
             ' DateDiff counts day boundaries from planting to sampling. A sample taken 45 days
             ' after planting gives 45, and a sample dated before planting gives a negative count.
             ' This overwrites the value loadResults stored.
-            m_DAS = DateDiff(DateInterval.Day, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.PlantingDate, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.SampleDate)
+            m_DAS = DateDiff(DateInterval.Day, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.PlantingDate.Value, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.SampleDate.Value)
             .DaysAfterSowing = m_DAS
         End With
 
@@ -172,7 +172,7 @@ L0:
         ' calculateModel is kept.
         Try
             If Not m_CotNPT.DaysAfterSowing.HasValue Then
-                m_CotNPT.DaysAfterSowing = DateDiff(DateInterval.Day, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.PlantingDate, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.SampleDate)
+                m_CotNPT.DaysAfterSowing = DateDiff(DateInterval.Day, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.PlantingDate.Value, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.SampleDate.Value)
             End If
         Catch ex As Exception
             MsgBox("An error encountered determining the 'Days After Sowing' variable. - PTCottonN")
@@ -229,7 +229,7 @@ L0:
 
             ' If this or any read above throws, the method returns False, but the fields already
             ' assigned keep their new values.
-            m_DAS = DateDiff(DateInterval.Day, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.PlantingDate, LabTest.SampleDate)
+            m_DAS = DateDiff(DateInterval.Day, m_localRecommendationEvaluationScenario.localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.PlantingDate.Value, LabTest.SampleDate)
 
         Catch ex As Exception
             Return False

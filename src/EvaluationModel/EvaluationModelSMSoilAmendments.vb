@@ -319,9 +319,9 @@ Public Class EvaluationModelSMSoilAmendments
     Public Sub updateAnalyte(ByVal analyteUpdateMode As SoilMate.Recommendation.AnalyteUpdateModes) Implements IEvaluationModel.updateAnalyte
         Select Case m_soilAmendmentsModel
             Case SoilAmendmentsModels.LimeMate
-                m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.LimeRate, _
+                m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Lime_RESULT, _
                                                                                   Nothing, Math.Round(SoilMate.Data.DataUtil.getNullableDouble(m_rateLime_LimeMate, 0), 0))
-                m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.GypsumRate, _
+                m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Gypsum_RESULT, _
                                                                                     Nothing, Nothing)
             Case SoilAmendmentsModels.SodiCalc
                 ' When no product is set, Gypsum is stored on the recommendation itself, not just
@@ -333,24 +333,24 @@ Public Class EvaluationModelSMSoilAmendments
                     Case SoilMate.Recommendation.localRecommendationSoilMate.SodiCalcProducts.Lime
                         ' The single-product cases write the full _Calc rate. Only LimeGypsum
                         ' writes the mix-scaled rates.
-                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.LimeRate, _
+                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Lime_RESULT, _
                                                                                           Nothing, Math.Round(SoilMate.Data.DataUtil.getNullableDouble(m_rateLime_SodiCalc_Calc, 0), 0))
-                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.GypsumRate, _
+                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Gypsum_RESULT, _
                                                                                           Nothing, Nothing)
                     Case SoilMate.Recommendation.localRecommendationSoilMate.SodiCalcProducts.Gypsum
-                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.LimeRate, _
+                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Lime_RESULT, _
                                                                                           Nothing, Nothing)
-                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.GypsumRate, _
+                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Gypsum_RESULT, _
                                                                                           Nothing, Math.Round(SoilMate.Data.DataUtil.getNullableDouble(m_rateGypsum_SodiCalc_Calc, 0), 0))
                     Case SoilMate.Recommendation.localRecommendationSoilMate.SodiCalcProducts.LimeGypsum
-                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.LimeRate, _
+                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Lime_RESULT, _
                                                                                           Nothing, Math.Round(SoilMate.Data.DataUtil.getNullableDouble(m_rateLime_SodiCalc, 0), 0))
-                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.GypsumRate, _
+                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Gypsum_RESULT, _
                                                                                           Nothing, Math.Round(SoilMate.Data.DataUtil.getNullableDouble(m_rateGypsum_SodiCalc, 0), 0))
                     Case Else
-                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.LimeRate, _
+                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Lime_RESULT, _
                                                                                          Nothing, Nothing)
-                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.GypsumRate, _
+                        m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Gypsum_RESULT, _
                                                                                          Nothing, Nothing)
                 End Select
         End Select

@@ -380,7 +380,7 @@ Namespace EvaluationModel
 
             Dim mg_Desired As Nullable(Of Decimal) = 0
 
-            mg_Desired = CType(m_localRecommendationEvaluation.getAnalyteValue(MG_DESIRED, Nothing), Nullable(Of Decimal))
+            mg_Desired = CType(m_localRecommendationEvaluation.getAnalyteValue(EvaluationModelSMSoilGeneric.MG_DESIRED, Nothing), Nullable(Of Decimal))
 
             If mg_Desired Is Nothing = False Then
                 ' For example, mg_Desired 480 and an exchange capacity of 10 give 480 / 240 / 10 *

@@ -35,7 +35,7 @@ Public Class LimeMateCosting
     ''' <summary>
     ''' This is the default property, so costing(n) returns the formatted percentage for range n.
     ''' </summary>
-    Default Public ReadOnly Property RangePcntText(ByVal Range As Integer) As String
+    Default Public ReadOnly Property ParticleSize(ByVal Range As Integer) As String
         Get
             Return RangePcnt(Range).ToString("0.00")
         End Get

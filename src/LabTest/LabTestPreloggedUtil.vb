@@ -34,6 +34,8 @@ Public Class LabTestPreloggedUtil
   Dim m_locationSoilID As Integer
   Dim m_lastError As String
   Dim m_dataUtil As New SoilMate.Data.DataUtil
+  Public ComboHarvested As DataTable
+  Public ComboDryMassRating As DataTable
   '----------------------------------------------------------------------------------------------------------------------------
   ' Do a standard Lab Test recommendation
   ' Load the Lab Test Prelogged, ensure there's attached lab results and then perform the recommendation

@@ -584,8 +584,8 @@ Public Class frmReloadLabTestSoilMate
 
         localRecommendationEvaluation_new.EvaluationID = LocalRecommendationEvaluation_original.EvaluationID
 
-        Dim localrecommendationEvaluationScenario_new As localRecommendationEvaluationScenario = localRecommendationEvaluation_new.localRecommendationEvaluationScenarioCollection.Item(1)
-        Dim localrecommendationEvaluationScenario_old As localRecommendationEvaluationScenario = LocalRecommendationEvaluation_original.localRecommendationEvaluationScenarioCollection.Item(1)
+        Dim localrecommendationEvaluationScenario_new As localRecommendationEvaluationScenario = localRecommendationEvaluation_new.Scenario(1)
+        Dim localrecommendationEvaluationScenario_old As localRecommendationEvaluationScenario = LocalRecommendationEvaluation_original.Scenario(1)
         localrecommendationEvaluationScenario_new.targetYield = localrecommendationEvaluationScenario_old.targetYield
         ' The crop fields come from the lab test, while the target yield comes from the old
         ' scenario.

@@ -289,7 +289,7 @@ Partial Public Class frmDetailLabTestPrelogged
 
     Private Sub button_SeasonYearSelection_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles button_SeasonYearSelection.Click
 
-        Dim newSeasonYear As New SeasonYear
+        Dim newSeasonYear As New Data.SeasonYear
         Dim frmSelect As New frmListSelection(newSeasonYear, Nothing, Nothing, False)
 
         If frmSelect.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -331,7 +331,7 @@ Partial Public Class frmDetailLabTestPrelogged
         End If
 
         ' The list is limited to evaluations linked to the current user's adviser.
-        formSearchSelect = New frmListSelection(New Data.Evaluation, evaluationIDStart, New AdviserEvaluation(AdviserEvaluation.KeyCols.AdviserID, g_currentUserAdviserID), False)
+        formSearchSelect = New frmListSelection(New Data.Evaluation, evaluationIDStart, New Data.AdviserEvaluation(Data.AdviserEvaluation.KeyCols.AdviserID, g_currentUserAdviserID), False)
         If formSearchSelect.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The existing object is reused. If its load fails it is set to Nothing, which drops
             ' any evaluation that was selected before.

@@ -161,11 +161,11 @@ Namespace NASImport
         End Sub
 
         Public Shared Function GetAll() As List(Of PADDOCK)
-            Return PADDOCK.GetAll("", "")
+            Return GetAll("", "")
         End Function
 
         Public Shared Function GetAll(ByVal WhereClause As String) As List(Of PADDOCK)
-            Return PADDOCK.GetAll(WhereClause, "")
+            Return GetAll(WhereClause, "")
         End Function
 
         ''' <summary>
@@ -353,7 +353,7 @@ Namespace NASImport
         ''' </summary>
         Public Shared Function GetAllChildren(ByVal Grower As GROWER) As List(Of NASEntity)
             Dim DataCollection As New List(Of NASEntity)
-            For Each Entity As PADDOCK In PADDOCK.GetAll("GrowerID = " & Grower.ID.ToString, "Name")
+            For Each Entity As PADDOCK In GetAll("GrowerID = " & Grower.ID.ToString, "Name")
                 Entity.Parent = Grower
                 DataCollection.Add(Entity)
                 ' Loaded here so that GetChildren has a list when the tree node is built.

@@ -66,7 +66,7 @@ Namespace NASImport
         ''' This class never assigns LabTest. GetTreeNode treats Nothing as not yet imported, so
         ''' LabTest must be set before the node is built for a report to show as already imported.
         ''' </summary>
-        Public LabTest As LabTest = Nothing
+        Public LabTest As Linq.LabTest = Nothing
         Public SeasonYear As SeasonYear = Nothing
 #End Region
 

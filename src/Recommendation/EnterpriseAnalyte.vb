@@ -55,7 +55,7 @@ Namespace Recommendation
 				' Hashtable.Add throws on a repeated AnalyteID, which aborts construction.
 				m_enterpriseAnalyteCollection.Add(newEnterpriseAnalyte.AnalyteID, newEnterpriseAnalyte)
 			Next
-			For Each row As DataRow In m_dataUtil.getData("Ref_GraphRange", , , "GraphRangeID", SortSequences.Ascending).Rows
+			For Each row As DataRow In m_dataUtil.getData("Ref_GraphRange", "", 0, "GraphRangeID", SortSequences.Ascending).Rows
 				Dim newGraphRange As New GraphRange
 				newGraphRange.GraphRangeID = CInt(row("GraphRangeID"))
 				newGraphRange.Description = CStr(row("Description"))

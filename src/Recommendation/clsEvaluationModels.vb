@@ -48,7 +48,7 @@ Namespace Recommendation
     End Enum
 
 	''' <summary>
-	''' Values 1 to 48 run without gaps. A new parameter takes 49, and existing numbers must not
+	''' Values 1 to 58 run without gaps. A new parameter takes 59, and existing numbers must not
 	''' move.
 	''' </summary>
 	Public Enum EvalModelParameters
@@ -108,6 +108,18 @@ Namespace Recommendation
 
 		NS_Ratio = 47
 		GravelContent = 48
+
+		'Local Analytes (RALTEVIA BNS model V2)
+		Fertiliser_N = 49
+		Fertiliser_P = 50
+		Fertiliser_K = 51
+		Fertiliser_S = 52
+		EC_RESULT = 53
+		EC_STATUS_ORP = 54
+		PBI_RESULT = 55
+		PRI_RESULT = 56
+		P_REQ_TOLER = 57
+		ZN_STATUS = 58
 
     End Enum
 

@@ -75,13 +75,13 @@ Namespace Recommendation
                             localRecommendationEvaluationScenario.localRecommendationEvaluation.EvaluationModelParameter = New EvaluationModelParameter
                             localRecommendationEvaluationScenario.localRecommendationEvaluation.EvaluationModelParameter.loadDetail(EditModes.Edit, CLng(.EvaluationModelParameterID))
                         End If
-                        .NkgCost() = CDbl(row("NkgCost"))
-                        .PkgCost() = CDbl(row("PkgCost"))
-                        .KkgCost() = CDbl(row("KkgCost"))
-                        .Price() = CDbl(row("Price"))
-                        .InterestRate() = CDbl(row("InterestRate"))
-                        .LoanMonths() = CDbl(row("LoanMonths"))
-                        .OverheadCosts() = CDbl(row("OverheadCosts"))
+                        .NkgCost = CDbl(row("NkgCost"))
+                        .PkgCost = CDbl(row("PkgCost"))
+                        .KkgCost = CDbl(row("KkgCost"))
+                        .Price = CDbl(row("Price"))
+                        .InterestRate = CDbl(row("InterestRate"))
+                        .LoanMonths = CDbl(row("LoanMonths"))
+                        .OverheadCosts = CDbl(row("OverheadCosts"))
 
                         .SummerRain = CBool(row("SummerRain"))
                         ' This is assigned without conversion so that isBlank can test it before

@@ -66,7 +66,7 @@ Partial Public Class localRecommendation
             ' present.
             If m_localRecommendationSoilMate IsNot Nothing Then
                 'Update Recommendation SoilMate data
-                Dim recommendationSoilMate As New RecommendationSoilMate
+                Dim recommendationSoilMate As New Data.RecommendationSoilMate
                 If Not recommendationSoilMate.loadDetail(EditModes.Edit, m_localRecommendationSoilMate.RecommendationSoilMateID) Then
                     MessageBox.Show("Error loading RecommendationSoilMate - " & recommendationSoilMate.LastError, modMain.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
@@ -269,7 +269,7 @@ Partial Public Class localRecommendation
             Dim iSeq As Integer = 0
             'Update evaluations details
             For Each lrec As localRecommendationEvaluation In m_localRecommendationEvaluationCollection
-                Dim rec As New RecommendationEvaluation
+                Dim rec As New Data.RecommendationEvaluation
                 With rec
                     If SaveAs Then
                         ret = .loadDetail(EditModes.Add, 0)
@@ -414,7 +414,7 @@ Partial Public Class localRecommendation
 
                 'Save evaluation analytes.
                 For Each lrecAnalyte As localRecommendationEvaluationAnalyte In lrec.Extra.localRecommendationEvaluationAnalyteCollection
-                    Dim recEvaluationAnalyte As New RecommendationEvaluationAnalyte
+                    Dim recEvaluationAnalyte As New Data.RecommendationEvaluationAnalyte
 
                     With recEvaluationAnalyte
                         ' The result, source, IO mode and all Actual* fields are set only when a
@@ -428,7 +428,7 @@ Partial Public Class localRecommendation
                             .EvalModelIOModeID = lrecAnalyte.evalModelIOMode
                             ' The analyte result is taken from the evaluation's current value at
                             ' the time of the copy, not from the local analyte entry.
-                            .AnalyteResult = DataUtil.NullableDoubleToNull(lrec.getAnalyteValue(.AnalyteID, Nothing))
+                            .AnalyteResult = DataUtil.NullableDoubleToNull(lrec.getAnalyteValue(CInt(.AnalyteID), Nothing))
                             .ActualAnalyteStatus = lrecAnalyte.actualAnalyteStatus
                             .ActualApplyAmount = lrecAnalyte.actualApplyAmount
                             .ActualComment = lrecAnalyte.actualComment
@@ -491,7 +491,7 @@ Partial Public Class localRecommendation
 
                 'Save Ryegrass N (BNS pasture).
                 For Each lrecRyegrassNSLink As localRecommendationEvaluationRyegrassNSLink In lrec.Extra.localRecommendationEvaluationRyegrassNSLinkCollection
-                    Dim recEvaluationRyegrassNSLink As New RecommendationEvaluationRyegrassNSLink
+                    Dim recEvaluationRyegrassNSLink As New Data.RecommendationEvaluationRyegrassNSLink
                     With recEvaluationRyegrassNSLink
                         ' A ryegrass row is inserted when copying or when it has never been saved,
                         ' meaning its ID is Nothing. Month is set only on insert, so it cannot
@@ -536,7 +536,7 @@ Partial Public Class localRecommendation
             End If
 
             For Each lrecRecommendationBlend As localRecommendationBlend In m_localRecommendationBlendCollection
-                Dim recRecommendationBlend As New RecommendationBlend
+                Dim recRecommendationBlend As New Data.RecommendationBlend
                 With recRecommendationBlend
                     ' An ID of -1 marks a blend that has never been saved, and it is always
                     ' inserted. Any other ID is inserted as a copy under SaveAs and otherwise
@@ -591,7 +591,7 @@ Partial Public Class localRecommendation
                     End If
                 End With
                 For Each lrecRecommendationBlendRate As localRecommendationBlendRate In lrecRecommendationBlend.localRecommendationBlendRateCollection
-                    Dim recRecommendationBlendRate As New RecommendationBlendRate
+                    Dim recRecommendationBlendRate As New Data.RecommendationBlendRate
 
                     With recRecommendationBlendRate
                         If lrecRecommendationBlendRate.RecommendationBlendRateID = -1 Then
@@ -635,7 +635,7 @@ Partial Public Class localRecommendation
             Next
 
             For Each lrecRecommendationBlendActual As localRecommendationBlendActual In m_localRecommendationBlendActualCollection
-                Dim recRecommendationBlendActual As New RecommendationBlendActual
+                Dim recRecommendationBlendActual As New Data.RecommendationBlendActual
                 With recRecommendationBlendActual
                     ' Actual blends follow the planned-blend rule for -1 and SaveAs, but they have
                     ' no -1 ApplicationCommentID skip, so every actual blend and all of its rates
@@ -679,7 +679,7 @@ Partial Public Class localRecommendation
                 End With
 
                 For Each lrecRecommendationBlendActualRate As localRecommendationBlendActualRate In lrecRecommendationBlendActual.localRecommendationBlendActualRateCollection
-                    Dim recRecommendationBlendActualRate As New RecommendationBlendActualRate
+                    Dim recRecommendationBlendActualRate As New Data.RecommendationBlendActualRate
 
                     With recRecommendationBlendActualRate
                         If lrecRecommendationBlendActualRate.RecommendationBlendActualRateID = -1 Then
@@ -728,7 +728,7 @@ Partial Public Class localRecommendation
                 Next
 
                 If Not bfound Then
-                    Dim recRecommendationBlend As New RecommendationBlend
+                    Dim recRecommendationBlend As New Data.RecommendationBlend
                     recRecommendationBlend.deleteDetail(New List(Of Integer) From {RecommendationBlendID}, sqlTrans)
                 End If
             Next
@@ -747,7 +747,7 @@ Partial Public Class localRecommendation
                 Next
 
                 If Not bfound Then
-                    Dim recRecommendationBlendActual As New RecommendationBlendActual
+                    Dim recRecommendationBlendActual As New Data.RecommendationBlendActual
                     recRecommendationBlendActual.deleteDetail(New List(Of Integer) From {RecommendationBlendActualID}, sqlTrans)
                 End If
             Next

@@ -95,7 +95,7 @@ Namespace Recommendation
                         ' This is submitted per blend so that NewRatoonBlend.RecommendationBlendID
                         ' holds its stored key before the copied rates reference it.
                         .SubmitChanges()
-                        For Each rate In RatoonBlend.RecommendationBlendRates
+                        For Each rate As RecommendationBlendRate In RatoonBlend.RecommendationBlendRates
                             Dim NewRecommendationBlendRate As New RecommendationBlendRate
                             With NewRecommendationBlendRate
                                 .RecommendationBlendID = NewRatoonBlend.RecommendationBlendID

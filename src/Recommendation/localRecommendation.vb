@@ -41,6 +41,7 @@ Partial Public Class localRecommendation
     Private m_blends As New Blends
     Private m_lastError As String
     Private m_dataUtil As New Data.DataUtil
+    Private m_recommendation As Data.Recommendation
 
     'Report
     Public ReportTitle As String
@@ -123,7 +124,7 @@ Partial Public Class localRecommendation
             ' Reference tables load on first read and then stay cached for the life of this
             ' instance.
             If m_dtAnalytes Is Nothing Then
-                m_dtAnalytes = m_dataUtil.getData("Ref_Analyte", , , "AnalyteOrder", Data.SortSequences.Ascending)
+                m_dtAnalytes = m_dataUtil.getData("Ref_Analyte", "", 0, "AnalyteOrder", Data.SortSequences.Ascending)
             End If
             Return m_dtAnalytes
         End Get
@@ -144,7 +145,7 @@ Partial Public Class localRecommendation
     ReadOnly Property dtAnalyteGroups() As DataTable
         Get
             If m_dtAnalyteGroups Is Nothing Then
-                m_dtAnalyteGroups = m_dataUtil.getData("Ref_AnalyteGroup", , , , Data.SortSequences.Ascending)
+                m_dtAnalyteGroups = m_dataUtil.getData("Ref_AnalyteGroup", "", 0, "", Data.SortSequences.Ascending)
                 ' Keying on AnalyteID lets Rows.Find look up a group by analyte. ADO.NET rejects
                 ' the key if AnalyteID values repeat.
                 m_dtAnalyteGroups.PrimaryKey = New DataColumn() {m_dtAnalyteGroups.Columns("AnalyteID")}
@@ -156,7 +157,7 @@ Partial Public Class localRecommendation
     ReadOnly Property dtAnalyteGroupAnalytes() As DataTable
         Get
             If m_dtAnalyteGroupAnalytes Is Nothing Then
-                m_dtAnalyteGroupAnalytes = m_dataUtil.getData("AnalyteGroupAnalyte", , , , Data.SortSequences.Ascending)
+                m_dtAnalyteGroupAnalytes = m_dataUtil.getData("AnalyteGroupAnalyte", "", 0, "", Data.SortSequences.Ascending)
             End If
             Return m_dtAnalyteGroupAnalytes
         End Get

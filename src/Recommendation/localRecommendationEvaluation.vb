@@ -46,7 +46,7 @@ Public Class localRecommendationEvaluation
 
 
     Private m_seasonYear As SoilMate.Data.SeasonYear = Nothing
-    Private m_labTestAnalyteCollection As List(Of LabTestAnalyte)
+    Private m_labTestAnalyteCollection As List(Of Linq.LabTestAnalyte)
     Private m_localBlendRequiredRateCollection As localBlendRequiredRateCollection
 
     ''' <summary>
@@ -202,7 +202,7 @@ Public Class localRecommendationEvaluation
     End Property
 
 
-    Public ReadOnly Property LabTestAnalyteCollection() As List(Of LabTestAnalyte)
+    Public ReadOnly Property LabTestAnalyteCollection() As List(Of Linq.LabTestAnalyte)
         Get
             Return m_labTestAnalyteCollection
         End Get
@@ -277,7 +277,7 @@ Public Class localRecommendationEvaluation
     End Function
 
 
-    Public Function getAnalyteValue(ByVal EvalModel As EvalModels, ByVal EvalModelParameter As EvalModelParameters, Optional ByVal LabTestAnalyteCollection As List(Of LabTestAnalyte) = Nothing) As Double?
+    Public Function getAnalyteValue(ByVal EvalModel As EvalModels, ByVal EvalModelParameter As EvalModelParameters, Optional ByVal LabTestAnalyteCollection As List(Of Linq.LabTestAnalyte) = Nothing) As Double?
         Dim LabTestAnalyte = getLabTestAnalyte(EvalModel, EvalModelParameter, LabTestAnalyteCollection)
         If LabTestAnalyte Is Nothing Then
             Return Nothing
@@ -288,7 +288,7 @@ Public Class localRecommendationEvaluation
     End Function
 
 
-    Public Function getAnalyteValue(ByVal AnalyteID As Integer, Optional ByVal LabTestAnalyteCollection As List(Of LabTestAnalyte) = Nothing) As Double?
+    Public Function getAnalyteValue(ByVal AnalyteID As Integer, Optional ByVal LabTestAnalyteCollection As List(Of Linq.LabTestAnalyte) = Nothing) As Double?
         Dim LabTestAnalyte = getLabTestAnalyte(AnalyteID, LabTestAnalyteCollection)
         If LabTestAnalyte Is Nothing Then
             Return Nothing
@@ -301,8 +301,8 @@ Public Class localRecommendationEvaluation
     ''' <summary>
     ''' A True return with Value Nothing means the row exists but holds no numeric result.
     ''' </summary>
-    Public Function getAnalyteValue(ByVal AnalyteID As Integer, ByRef Value As Double?, Optional ByVal LabTestAnalyteCollection As List(Of LabTestAnalyte) = Nothing) As Boolean
-        Dim LTA As LabTestAnalyte = Nothing
+    Public Function tryGetAnalyteValue(ByVal AnalyteID As Integer, ByRef Value As Double?, Optional ByVal LabTestAnalyteCollection As List(Of Linq.LabTestAnalyte) = Nothing) As Boolean
+        Dim LTA As Linq.LabTestAnalyte = Nothing
         If getLabTestAnalyte(AnalyteID, LTA, LabTestAnalyteCollection) Then
             Value = LTA.ResultValue
             Return True
@@ -312,7 +312,7 @@ Public Class localRecommendationEvaluation
         End If
 
     End Function
-    Public Function getLabTestAnalyte(ByVal EvalModel As EvalModels, ByVal EvalModelParameter As EvalModelParameters, Optional ByVal LabTestAnalyteCollection As List(Of LabTestAnalyte) = Nothing) As LabTestAnalyte
+    Public Function getLabTestAnalyte(ByVal EvalModel As EvalModels, ByVal EvalModelParameter As EvalModelParameters, Optional ByVal LabTestAnalyteCollection As List(Of Linq.LabTestAnalyte) = Nothing) As Linq.LabTestAnalyte
 
         Try
             Dim EvalModelAnalyte = getEvalModelAnalyte(EvalModel, EvalModelParameter)
@@ -332,17 +332,17 @@ Public Class localRecommendationEvaluation
     ''' When the analyte belongs to a group, the group's members are tried in group order and the
     ''' first one present wins. localRecommendation must be set, and this call is outside any Try.
     ''' </summary>
-    Public Function getLabTestAnalyte(ByVal AnalyteID As Integer, Optional ByVal LabTestAnalyteCollection As List(Of LabTestAnalyte) = Nothing) As LabTestAnalyte
+    Public Function getLabTestAnalyte(ByVal AnalyteID As Integer, Optional ByVal LabTestAnalyteCollection As List(Of Linq.LabTestAnalyte) = Nothing) As Linq.LabTestAnalyte
 
         Dim tmpAnalyteGroup = localRecommendation.AnalyteGroup.GetAnalyteGroup(AnalyteID)
 
         If tmpAnalyteGroup Is Nothing Then
-            Dim LTA As LabTestAnalyte = Nothing
+            Dim LTA As Linq.LabTestAnalyte = Nothing
             getLabTestAnalyte(AnalyteID, LTA, LabTestAnalyteCollection)
             Return LTA
         Else
             For Each MyAnalyte In tmpAnalyteGroup
-                Dim LTA As LabTestAnalyte = Nothing
+                Dim LTA As Linq.LabTestAnalyte = Nothing
                 If getLabTestAnalyte(MyAnalyte, LTA, LabTestAnalyteCollection) Then
                     Return LTA
                 End If
@@ -355,13 +355,13 @@ Public Class localRecommendationEvaluation
     ''' A Nothing argument falls back to the member collection. If that is also Nothing, the query
     ''' throws, the exception is caught, and the result is False.
     ''' </summary>
-    Public Function getLabTestAnalyte(ByVal AnalyteID As Integer, ByRef LabTestAnalyte As LabTestAnalyte, Optional ByVal LabTestAnalyteCollection As List(Of LabTestAnalyte) = Nothing) As Boolean
+    Public Function getLabTestAnalyte(ByVal AnalyteID As Integer, ByRef LabTestAnalyte As Linq.LabTestAnalyte, Optional ByVal LabTestAnalyteCollection As List(Of Linq.LabTestAnalyte) = Nothing) As Boolean
         Try
             If LabTestAnalyteCollection Is Nothing Then
                 LabTestAnalyteCollection = m_labTestAnalyteCollection
             End If
 
-            Dim LabTestAnalytes = (From LTA As LabTestAnalyte In LabTestAnalyteCollection
+            Dim LabTestAnalytes = (From LTA As Linq.LabTestAnalyte In LabTestAnalyteCollection
                                    Where LTA.AnalyteID = AnalyteID).FirstOrDefault
 
             LabTestAnalyte = LabTestAnalytes
@@ -540,6 +540,12 @@ Public Class localRecommendationEvaluation
             Catch
                 Return Nothing
             End Try
+        End Get
+    End Property
+
+    Public ReadOnly Property Item(ByVal scenarioID As Integer) As localRecommendationEvaluationScenario
+        Get
+            Return Scenario(scenarioID)
         End Get
     End Property
 

@@ -553,7 +553,7 @@ Public Class localRecommendationEvaluationScenario
                 If m_evaluationModelWABAcreGrain Is Nothing Then
                     ' Loaded through this path, the grain model gets no parameters. Later calls to
                     ' the parameter overload return this same instance.
-                    Dim emp As New EvaluationModelWABAcreGrain(Me, Nothing)
+                    Dim emp As New EvaluationModelWABAcreGrain(Me)
                     If emp.loadResults = True Then
                         m_evaluationModelWABAcreGrain = emp
                     End If
@@ -580,8 +580,8 @@ Public Class localRecommendationEvaluationScenario
     Public Sub updateAnalyteEvalModel(ByVal AnalyteUpdateMode As AnalyteUpdateModes, _
                                       ByVal EvalModel As EvalModels, _
                                       ByVal EvalModelParameter As EvalModelParameters, _
-                                      ByVal ModelStatus As Nullable(Of Double), _
-                                      ByVal ApplyAmount As Nullable(Of Double))
+                                      Optional ByVal ModelStatus As Nullable(Of Double) = Nothing, _
+                                      Optional ByVal ApplyAmount As Nullable(Of Double) = Nothing)
         Dim iAnalyteStatus As Nullable(Of Integer)
         If ModelStatus.HasValue Then
             ' NaN compares false against every bound, so the range cases below would send it to
@@ -853,7 +853,7 @@ Public Class localRecommendationEvaluationScenario
             ' over whatever actual values the analyte already holds.
             Select Case evalModelAnalyte.EvalModelIOModeID
                 Case EvalModelIOModes.Input
-                Case EvalModelIOModes.Output, EvalModelIOModes.Persistent
+                Case EvalModelIOModes.Output, EvalModelIOModes.IO
                     .actualAnalyteStatus = DataUtil.NullableIntToNull(AnalyteStatus)
                     Dim dtrAnalyteModelStatus As DataRow = getAnalyteModelStatus(dtEvaluationAnalyteEvalModel, evalModelAnalyte.AnalyteID, AnalyteStatus)
                     If dtrAnalyteModelStatus Is Nothing Then

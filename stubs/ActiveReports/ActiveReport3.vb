@@ -41,7 +41,6 @@ Namespace Global.DataDynamics.ActiveReports
         Public Event DataInitialize As EventHandler
         Public Event FetchData(ByVal sender As Object, ByVal eArgs As FetchEventArgs)
         Public Event ReportEnd As EventHandler
-        Public Event PageStart As EventHandler
         Public Event PageEnd As EventHandler
 
         Friend RunDateTime As DateTime = DateTime.Now
@@ -79,10 +78,6 @@ Namespace Global.DataDynamics.ActiveReports
 
         Public Shared Function CmToInch(ByVal cm As Single) As Single
             Return cm / 2.54!
-        End Function
-
-        Public Shared Function InchToCm(ByVal inch As Single) As Single
-            Return inch * 2.54!
         End Function
 
         Public Sub Run()
@@ -340,7 +335,6 @@ Namespace Global.DataDynamics.ActiveReports
                 PlaceBand(band, s.KeepTogether)
             End If
             If (s.NewPage = NewPage.After OrElse s.NewPage = NewPage.BeforeAfter) Then BreakPage()
-            s.OnAfterPrint()
         End Sub
 
         Private Function RenderSection(ByVal s As Section) As Band
@@ -366,7 +360,6 @@ Namespace Global.DataDynamics.ActiveReports
             m_y = PageSettings.Margins.Top
             m_pageBottom = size.Height - PageSettings.Margins.Bottom
             If m_pageFooter IsNot Nothing AndAlso m_pageFooter.Visible Then m_pageBottom -= m_pageFooter.Height
-            RaiseEvent PageStart(Me, EventArgs.Empty)
             If m_pageHeader IsNot Nothing Then
                 For Each c As ARControl In m_pageHeader.Controls
                     c.Bind(Me)

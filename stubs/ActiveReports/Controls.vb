@@ -375,7 +375,6 @@ Namespace Global.DataDynamics.ActiveReports
         Public Property PictureAlignment As PictureAlignment
         Public Property LineColor As Color = Color.Black
         Public Property LineWeight As Single = 1.0!
-        Public Property LineStyle As BorderLineStyle = BorderLineStyle.None
 
         ''' <summary>The picture as an image stream; setting it loads the image.</summary>
         Public Property ImageData As IO.Stream
@@ -418,10 +417,6 @@ Namespace Global.DataDynamics.ActiveReports
                 items.Add(New ImageItem() With {.Image = img, .Rect = r})
             End If
             TextLayout.AddBox(items, Border, Box, Color.Empty)
-            If LineStyle <> BorderLineStyle.None Then
-                Dim b As New Border() With {.Style = LineStyle, .Color = LineColor}
-                TextLayout.AddBox(items, b, Box, Color.Empty)
-            End If
             Return Top + Height
         End Function
 
@@ -466,7 +461,6 @@ Namespace Global.DataDynamics.ActiveReports
         Public Property ForeColor As Color = Color.Black
         Public Property DataField As String = ""
         Public Property AutoReplaceFields As Boolean
-        Public Property CanGrow As Boolean = True
         Public Property SelectionStart As Integer
         Public Property SelectionLength As Integer
         Public Property SelectedText As String = ""
@@ -534,7 +528,7 @@ Namespace Global.DataDynamics.ActiveReports
         Friend Overrides Function Render(ByVal items As List(Of PageItem), ByVal report As ActiveReport3) As Single
             Dim r As RectangleF = Box
             Dim own As New List(Of PageItem)
-            r.Height = TextLayout.AddText(own, m_text, r, Font, ForeColor, TextAlignment.Left, VerticalTextAlignment.Top, True, CanGrow)
+            r.Height = TextLayout.AddText(own, m_text, r, Font, ForeColor, TextAlignment.Left, VerticalTextAlignment.Top, True, True)
             TextLayout.AddBox(own, Border, r, BackColor)
             items.AddRange(own)
             Return r.Bottom
@@ -581,9 +575,8 @@ Namespace Global.DataDynamics.ActiveReports
 
         Public Property Text As String = ""
         Public Property DataField As String = ""
-        Public Property Checked As Boolean
         Public Property CheckAlignment As ContentAlignment = ContentAlignment.MiddleLeft
-        Public Property Font As Font = New Font("Arial", 10.0!)
+        Private Checked As Boolean
 
         Friend Overrides Sub Bind(ByVal report As ActiveReport3)
             If DataField = "" Then Return
@@ -605,7 +598,7 @@ Namespace Global.DataDynamics.ActiveReports
                 items.Add(New LineItem() With {.X1 = Left + s * 0.2!, .Y1 = y + s * 0.5!, .X2 = Left + s * 0.45!, .Y2 = y + s * 0.8!})
                 items.Add(New LineItem() With {.X1 = Left + s * 0.45!, .Y1 = y + s * 0.8!, .X2 = Left + s * 0.85!, .Y2 = y + s * 0.15!})
             End If
-            TextLayout.AddText(items, Text, New RectangleF(Left + s + 0.05!, Top, Math.Max(0, Width - s - 0.05!), Height), Font, Color.Black, TextAlignment.Left, VerticalTextAlignment.Middle, False, False)
+            TextLayout.AddText(items, Text, New RectangleF(Left + s + 0.05!, Top, Math.Max(0, Width - s - 0.05!), Height), TextLayout.DefaultFont, Color.Black, TextAlignment.Left, VerticalTextAlignment.Middle, False, False)
             Return Top + Height
         End Function
     End Class
@@ -613,12 +606,8 @@ Namespace Global.DataDynamics.ActiveReports
     Public Class Shape
         Inherits ARControl
 
-        Public Property LineColor As Color = Color.Black
-        Public Property LineWeight As Single = 1.0!
-        Public Property LineStyle As BorderLineStyle = BorderLineStyle.Solid
-
         Friend Overrides Function Render(ByVal items As List(Of PageItem), ByVal report As ActiveReport3) As Single
-            Dim b As New Border() With {.Style = LineStyle, .Color = LineColor}
+            Dim b As New Border() With {.Style = BorderLineStyle.Solid}
             TextLayout.AddBox(items, b, Box, BackColor)
             Return Top + Height
         End Function

@@ -3,9 +3,9 @@ Namespace Global.DDCssLib
 
     ''' <summary>A named CSS-like rule ("font-size: 8pt; ...") with an optional parent rule name.</summary>
     Public Class StyleSheetRule
-        Public Property Text As String
-        Public Property Name As String
-        Public Property ParentName As String
+        Friend ReadOnly Text As String
+        Friend ReadOnly Name As String
+        Friend ReadOnly ParentName As String
 
         Public Sub New(ByVal text As String, ByVal name As String)
             Me.New(text, name, "")
@@ -20,14 +20,6 @@ Namespace Global.DDCssLib
 
     Public Class StyleSheet
         Inherits List(Of StyleSheetRule)
-
-        ''' <summary>The rule of that name, or Nothing.</summary>
-        Public Function Find(ByVal name As String) As StyleSheetRule
-            For Each r As StyleSheetRule In Me
-                If String.Equals(r.Name, name, StringComparison.OrdinalIgnoreCase) Then Return r
-            Next
-            Return Nothing
-        End Function
     End Class
 
 End Namespace

@@ -184,7 +184,6 @@ Namespace Global.DataDynamics.ActiveReports.Document
     End Class
 
     Public Class Document
-        Implements IDisposable
 
         Public Property Name As String = ""
         Public ReadOnly Property Pages As New PagesCollection
@@ -223,6 +222,9 @@ Namespace Global.DataDynamics.ActiveReports.Document
                 AddHandler pd.QueryPageSettings, Sub(s, e)
                                                      Dim pg As Page = Pages(index)
                                                      e.PageSettings.Landscape = pg.Width > pg.Height
+                                                     For Each ps As PaperSize In pd.PrinterSettings.PaperSizes
+                                                         If ps.Kind = Printer.PaperKind Then e.PageSettings.PaperSize = ps : Exit For
+                                                     Next
                                                      e.PageSettings.Margins = New System.Drawing.Printing.Margins(0, 0, 0, 0)
                                                  End Sub
                 AddHandler pd.PrintPage, Sub(s, e)
@@ -236,9 +238,6 @@ Namespace Global.DataDynamics.ActiveReports.Document
             End Using
             Return True
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
     End Class
 
 End Namespace

@@ -16,7 +16,6 @@ Namespace Global.DataDynamics.ActiveReports.Export.Pdf
     End Enum
 
     Public Class PdfExport
-        Implements IDisposable
 
         Public Property Version As PdfVersion = PdfVersion.Pdf14
 
@@ -40,9 +39,6 @@ Namespace Global.DataDynamics.ActiveReports.Export.Pdf
             End Select
             Return "1.4"
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
     End Class
 
     Friend Class PdfWriter
@@ -68,11 +64,20 @@ Namespace Global.DataDynamics.ActiveReports.Export.Pdf
             m_pos += b.Length
         End Sub
 
+        ' Characters that WinAnsiEncoding places at codes 128 to 159 (0 where the code is unused).
+        Private Shared ReadOnly s_winAnsi80 As Integer() = {&H20AC, 0, &H201A, &H192, &H201E, &H2026, &H2020, &H2021, &H2C6, &H2030, &H160, &H2039, &H152, 0, &H17D, 0,
+                                                            0, &H2018, &H2019, &H201C, &H201D, &H2022, &H2013, &H2014, &H2DC, &H2122, &H161, &H203A, &H153, 0, &H17E, &H178}
+
+        ''' <summary>Text as WinAnsiEncoding bytes; characters outside it become "?".</summary>
         Private Shared Function Latin1(ByVal s As String) As Byte()
             Dim b(s.Length - 1) As Byte
             For i As Integer = 0 To s.Length - 1
                 Dim c As Integer = AscW(s(i))
-                b(i) = CByte(If(c < 256, c, 63))
+                If c >= 256 OrElse (c >= 128 AndAlso c < 160) Then
+                    Dim k As Integer = Array.IndexOf(s_winAnsi80, c)
+                    c = If(k >= 0, 128 + k, 63)
+                End If
+                b(i) = CByte(c)
             Next
             Return b
         End Function

@@ -18,7 +18,6 @@ Namespace Global.DataDynamics.ActiveReports
 
         Public Event Format As EventHandler
         Public Event BeforePrint As EventHandler
-        Public Event AfterPrint As EventHandler
 
         Protected Sub New()
             Controls = New ControlCollection(Me)
@@ -30,10 +29,6 @@ Namespace Global.DataDynamics.ActiveReports
 
         Friend Sub OnBeforePrint()
             RaiseEvent BeforePrint(Me, EventArgs.Empty)
-        End Sub
-
-        Friend Sub OnAfterPrint()
-            RaiseEvent AfterPrint(Me, EventArgs.Empty)
         End Sub
     End Class
 

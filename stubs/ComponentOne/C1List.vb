@@ -76,7 +76,7 @@ Namespace C1.Win.C1List
         Public Sub New()
             _splits.Add(New Split())
             DrawMode = Windows.Forms.DrawMode.OwnerDrawFixed
-            DropDownStyle = ComboBoxStyle.DropDownList
+            DropDownStyle = ComboBoxStyle.DropDown
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -86,7 +86,16 @@ Namespace C1.Win.C1List
         End Sub
 
         Public Property AddItemSeparator As Char = ";"c
+        ' Typing completes to the first matching list entry.
         Public Property AutoCompletion As Boolean
+            Get
+                Return AutoCompleteMode <> AutoCompleteMode.None
+            End Get
+            Set(ByVal value As Boolean)
+                AutoCompleteSource = AutoCompleteSource.ListItems
+                AutoCompleteMode = If(value, AutoCompleteMode.SuggestAppend, AutoCompleteMode.None)
+            End Set
+        End Property
         Public Property AutoDropDown As Boolean
         Public Property Caption As String
         Public Property CaptionHeight As Integer

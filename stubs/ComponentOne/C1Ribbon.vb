@@ -275,7 +275,7 @@ Namespace C1.Win.C1Ribbon
         Public Event Click As EventHandler
         Public Event DrawItem As DrawItemEventHandler
         Public Event MeasureItem As MeasureItemEventHandler
-        Public Property OwnerDraw As Boolean
+        Private _ownerDraw As Boolean
         Public Property TextImageRelation As TextImageRelation
         Public Sub New()
         End Sub
@@ -286,6 +286,16 @@ Namespace C1.Win.C1Ribbon
             Me.Text = text
             Me.SmallImage = smallImage
         End Sub
+        ' An owner-drawn item takes its size from MeasureItem and is painted by DrawItem.
+        Public Property OwnerDraw As Boolean
+            Get
+                Return _ownerDraw
+            End Get
+            Set(ByVal value As Boolean)
+                _ownerDraw = value
+                Measure()
+            End Set
+        End Property
         Public Sub PerformClick()
             RaiseEvent Click(Me, EventArgs.Empty)
         End Sub
@@ -293,24 +303,35 @@ Namespace C1.Win.C1Ribbon
             Dim t As ToolStripItem
             If inMenu Then t = New ToolStripMenuItem() Else t = New ToolStripButton()
             AddHandler t.Click, Sub(s, e) RaiseEvent Click(Me, e)
-            If OwnerDraw Then
-                Using g As Graphics = Graphics.FromHwnd(IntPtr.Zero)
-                    Dim me2 As New MeasureItemEventArgs(g, 200, 22)
-                    RaiseEvent MeasureItem(Me, me2)
-                    t.AutoSize = False
-                    t.Size = New Size(me2.ItemWidth, me2.ItemHeight)
-                End Using
-                AddHandler t.Paint,
-                    Sub(s As Object, pe As PaintEventArgs)
-                        Dim b As Rectangle = t.Bounds
-                        Dim st As Drawing2D.GraphicsState = pe.Graphics.Save()
-                        pe.Graphics.TranslateTransform(-b.X, -b.Y)
-                        RaiseEvent DrawItem(Me, New DrawItemEventArgs(pe.Graphics, b))
-                        pe.Graphics.Restore(st)
-                    End Sub
-            End If
+            AddHandler t.Paint,
+                Sub(s As Object, pe As PaintEventArgs)
+                    If Not _ownerDraw Then Return
+                    ' DrawItem draws in the coordinates of the whole menu, as the owner expects
+                    Dim b As Rectangle = t.Bounds
+                    Dim st As Drawing2D.GraphicsState = pe.Graphics.Save()
+                    pe.Graphics.TranslateTransform(-b.X, -b.Y)
+                    RaiseEvent DrawItem(Me, New DrawItemEventArgs(pe.Graphics, b))
+                    pe.Graphics.Restore(st)
+                End Sub
             Return t
         End Function
+        Friend Overrides Sub Refresh()
+            MyBase.Refresh()
+            Measure()
+        End Sub
+        Private Sub Measure()
+            If _ts Is Nothing OrElse Not _ownerDraw Then Return
+            Using g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+                Dim me2 As New MeasureItemEventArgs(g, 200, 22)
+                RaiseEvent MeasureItem(Me, me2)
+                _ts.AutoSize = False
+                _ts.Size = New Size(me2.ItemWidth, me2.ItemHeight)
+                ' the owner draws text and picture itself
+                _ts.DisplayStyle = ToolStripItemDisplayStyle.None
+                _ts.Text = ""
+                _ts.Image = Nothing
+            End Using
+        End Sub
     End Class
 
     Public Class RibbonToggleButton

@@ -105,6 +105,8 @@ Public Module Ddl
                 If verb = "CREATE" Then
                     If Catalog.Exists(db) Then Throw New SqlError(1801, "Database '" & db & "' already exists. Choose a different database name.")
                     Catalog.Open(db)
+                ElseIf W(t, p, "SET") AndAlso W(t, p + 1, "OFFLINE", "ONLINE") Then
+                    Catalog.SetOffline(db, W(t, p + 1, "OFFLINE"))
                 End If
             Case "LOGIN", "USER", "SCHEMA", "ROLE", "SYNONYM", "STATISTICS", "TYPE", "FULLTEXT"
                 ' server-level objects: nothing to keep in the catalog file
@@ -131,6 +133,8 @@ Public Module Ddl
                     SyncLock cat.Procs
                         cat.Procs.Remove(name)
                     End SyncLock
+                Case "DATABASE"
+                    If Not ifExists OrElse Catalog.Exists(name) Then Catalog.Drop(name)
                 Case "INDEX"
                     Dim tbl = ""
                     If W(t, p, "ON") Then p += 1 : tbl = ReadName(t, p)

@@ -18,12 +18,18 @@ Public Class Catalog
     Private Undoing As Boolean
     Private UndoTriggersDirty As Boolean = True
     Private _textCols As HashSet(Of String)
+    Private _dateCols As HashSet(Of String)
+
+    ''' <summary>Catalogs whose file lies outside the data folder (sp_attach_db, RESTORE ... WITH MOVE): name and file, kept in attached.txt.</summary>
+    Private Shared _attached As Dictionary(Of String, String)
+    Private Shared ReadOnly OfflineNames As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
     Public Shared Function Open(name As String) As Catalog
         If String.IsNullOrWhiteSpace(name) Then name = "master"
         SyncLock All
             Dim c As Catalog = Nothing
             If Not All.TryGetValue(name, c) Then
+                If OfflineNames.Contains(name) Then Throw New SqlError(942, "Database '" & name & "' cannot be opened because it is offline.")
                 c = New Catalog(name)
                 All(name) = c
             End If
@@ -40,10 +46,176 @@ Public Class Catalog
         Return File.Exists(FileOf(name))
     End Function
 
-    Private Shared Function FileOf(name As String) As String
+    Private Shared ReadOnly Property Attached As Dictionary(Of String, String)
+        Get
+            If _attached Is Nothing Then
+                _attached = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+                Dim list = Path.Combine(Folder, "attached.txt")
+                If File.Exists(list) Then
+                    For Each line In File.ReadAllLines(list)
+                        Dim tab = line.IndexOf(vbTab)
+                        If tab > 0 Then _attached(line.Substring(0, tab)) = line.Substring(tab + 1)
+                    Next
+                End If
+            End If
+            Return _attached
+        End Get
+    End Property
+
+    Private Shared Sub SaveAttached()
+        File.WriteAllLines(Path.Combine(Folder, "attached.txt"), Attached.Select(Function(kv) kv.Key & vbTab & kv.Value))
+    End Sub
+
+    Public Shared Function FileOf(name As String) As String
+        SyncLock All
+            Dim f As String = Nothing
+            If Attached.TryGetValue(name, f) Then Return f
+        End SyncLock
         Dim safe = String.Concat(name.Select(Function(ch) If(Char.IsLetterOrDigit(ch) OrElse ch = "_"c OrElse ch = "-"c, ch, "_"c)))
         Return Path.Combine(Folder, safe.ToLowerInvariant() & ".db")
     End Function
+
+    ''' <summary>A Windows path as the program gives it, as the place Mono's MONO_IOMAP gives the program: no drive letter, forward slashes.</summary>
+    Public Shared Function LocalPath(file As String) As String
+        If file.Length > 1 AndAlso file(1) = ":"c Then file = file.Substring(2)
+        Return file.Replace("\"c, "/"c)
+    End Function
+
+    ''' <summary>Every catalog the server knows (master first), with its state: sys.databases.</summary>
+    Public Shared Function ListAll() As List(Of (Name As String, Online As Boolean))
+        Dim names As New List(Of String) From {"master"}
+        SyncLock All
+            names.AddRange(All.Keys)
+            names.AddRange(Attached.Keys)
+            names.AddRange(OfflineNames)
+        End SyncLock
+        For Each f In Directory.GetFiles(Folder, "*.db")
+            names.Add(Path.GetFileNameWithoutExtension(f))
+        Next
+        Dim r As New List(Of (Name As String, Online As Boolean))
+        For Each n In names.Distinct(StringComparer.OrdinalIgnoreCase)
+            r.Add((n, Not OfflineNames.Contains(n)))
+        Next
+        Return r
+    End Function
+
+    ''' <summary>DB_ID: the catalog's place in ListAll (master is 1), or NULL.</summary>
+    Public Shared Function IdOf(name As String) As Object
+        Dim k = ListAll().FindIndex(Function(x) x.Name.Equals(name.Trim("["c, "]"c), StringComparison.OrdinalIgnoreCase))
+        If k < 0 Then Return Nothing
+        Return CLng(k + 1)
+    End Function
+
+    ''' <summary>Closes a catalog's file; its sessions fail from then on, as under ROLLBACK IMMEDIATE.</summary>
+    Private Shared Sub CloseCat(name As String)
+        Dim c As Catalog = Nothing
+        SyncLock All
+            If Not All.TryGetValue(name, c) Then Return
+            All.Remove(name)
+        End SyncLock
+        SyncLock c.Gate
+            c.Conn.Close()
+        End SyncLock
+    End Sub
+
+    Private Shared Sub MustExist(name As String)
+        If Not Exists(name) AndAlso Not OfflineNames.Contains(name) Then Throw New SqlError(3701, "Cannot find the database '" & name & "', because it does not exist or you do not have permission.")
+    End Sub
+
+    ''' <summary>sp_attach_db: the catalog of that name is the SQLite file at that place.</summary>
+    Public Shared Sub Attach(name As String, file As String)
+        If Exists(name) Then Throw New SqlError(1801, "Database '" & name & "' already exists. Choose a different database name.")
+        file = Path.GetFullPath(LocalPath(file))
+        If Not IO.File.Exists(file) Then Throw New SqlError(5120, "Unable to open the physical file """ & file & """. Operating system error 2: ""2(The system cannot find the file specified.)"".")
+        SyncLock All
+            Attached(name) = file
+            SaveAttached()
+        End SyncLock
+    End Sub
+
+    ''' <summary>sp_detach_db: the server forgets the catalog; its file stays (one in the data folder is renamed to .mdf).</summary>
+    Public Shared Sub Detach(name As String)
+        MustExist(name)
+        CloseCat(name)
+        SyncLock All
+            OfflineNames.Remove(name)
+            If Attached.Remove(name) Then
+                SaveAttached()
+            ElseIf File.Exists(FileOf(name)) Then
+                File.Move(FileOf(name), Path.ChangeExtension(FileOf(name), ".mdf"), True)
+            End If
+        End SyncLock
+    End Sub
+
+    ''' <summary>ALTER DATABASE ... SET OFFLINE / ONLINE.</summary>
+    Public Shared Sub SetOffline(name As String, offline As Boolean)
+        MustExist(name)
+        If offline Then CloseCat(name)
+        SyncLock All
+            If offline Then OfflineNames.Add(name) Else OfflineNames.Remove(name)
+        End SyncLock
+    End Sub
+
+    ''' <summary>DROP DATABASE: closes the catalog and deletes its file.</summary>
+    Public Shared Sub Drop(name As String)
+        MustExist(name)
+        CloseCat(name)
+        Dim file = FileOf(name)
+        SyncLock All
+            OfflineNames.Remove(name)
+            If Attached.Remove(name) Then SaveAttached()
+        End SyncLock
+        For Each f In {file, file & "-wal", file & "-shm"}
+            If IO.File.Exists(f) Then IO.File.Delete(f)
+        Next
+    End Sub
+
+    ''' <summary>RESTORE DATABASE: the catalog's file becomes a copy of the backup, at the MOVE place when one is given.</summary>
+    Public Shared Sub Restore(name As String, backup As String, moveTo As String)
+        backup = LocalPath(backup)
+        If Not File.Exists(backup) Then Throw New SqlError(3201, "Cannot open backup device '" & backup & "'. Operating system error 2(The system cannot find the file specified.).")
+        CloseCat(name)
+        SyncLock All
+            OfflineNames.Remove(name)
+            If moveTo IsNot Nothing Then
+                moveTo = Path.GetFullPath(LocalPath(moveTo))
+                Directory.CreateDirectory(Path.GetDirectoryName(moveTo))
+                Attached(name) = moveTo
+                SaveAttached()
+            End If
+        End SyncLock
+        Dim target = Open(name)
+        SyncLock target.Gate
+            Using src As New SqliteConnection("Data Source=" & backup & ";Mode=ReadOnly;Pooling=False")
+                src.Open()
+                src.BackupDatabase(target.Conn)
+            End Using
+            SyncLock target.Procs
+                target.Procs.Clear()
+            End SyncLock
+            target.SchemaChanged()
+        End SyncLock
+    End Sub
+
+    ''' <summary>Fills this connection's sys.databases and sys.master_files from the server's catalogs.</summary>
+    Public Sub FillServerViews()
+        Exec("CREATE TEMP TABLE IF NOT EXISTS sys_databases(database_id INTEGER, name TEXT COLLATE NOCASE, state INTEGER, state_desc TEXT)")
+        Exec("CREATE TEMP TABLE IF NOT EXISTS sys_master_files(database_id INTEGER, file_id INTEGER, type INTEGER, type_desc TEXT, name TEXT COLLATE NOCASE, physical_name TEXT COLLATE NOCASE, state_desc TEXT)")
+        Exec("DELETE FROM temp.sys_databases")
+        Exec("DELETE FROM temp.sys_master_files")
+        Dim all = ListAll()
+        For i = 0 To all.Count - 1
+            Using c = Conn.CreateCommand()
+                c.CommandText = "INSERT INTO temp.sys_databases VALUES (@id, @n, @s, @sd); INSERT INTO temp.sys_master_files VALUES (@id, 1, 0, 'ROWS', @n || '_Data', @f, @sd)"
+                c.Parameters.AddWithValue("@id", i + 1)
+                c.Parameters.AddWithValue("@n", all(i).Name)
+                c.Parameters.AddWithValue("@s", If(all(i).Online, 0, 6))
+                c.Parameters.AddWithValue("@sd", If(all(i).Online, "ONLINE", "OFFLINE"))
+                c.Parameters.AddWithValue("@f", FileOf(all(i).Name))
+                c.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
 
     Private Sub New(name As String)
         Me.Name = name
@@ -51,6 +223,7 @@ Public Class Catalog
         Conn = New SqliteConnection("Data Source=" & file & ";Pooling=False")
         Conn.Open()
         RegisterFunctions(Conn)
+        Conn.CreateFunction("db_id", Function(n As String) IdOf(If(n, Me.Name)), False)
         Conn.CreateFunction("__txn", Function() If(Active IsNot Nothing AndAlso Active.TranDepth > 0, Active.TranId, 0L), False)
         Conn.CreateFunction("__undoing", Function() If(Undoing, 1L, 0L), False)
         Exec("PRAGMA journal_mode=WAL")
@@ -81,6 +254,7 @@ Public Class Catalog
 
     Public Sub SchemaChanged()
         _textCols = Nothing
+        _dateCols = Nothing
         UndoTriggersDirty = True
         If Active IsNot Nothing AndAlso Active.TranDepth > 0 Then EnsureUndoTriggers()
     End Sub
@@ -172,20 +346,35 @@ Public Class Catalog
     Public Function IsTextColumn(col As String) As Boolean
         If _textCols Is Nothing Then
             Dim txt As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+            Dim dates As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             Dim other As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             Using c = Conn.CreateCommand()
                 c.CommandText = "SELECT p.name, p.type FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type = 'table'"
                 Using r = c.ExecuteReader()
                     While r.Read()
                         Dim ct = ColType.FromDeclared(r.GetString(1))
-                        If ct IsNot Nothing AndAlso ct.Kind = ColKind.NVarChar Then txt.Add(r.GetString(0)) Else other.Add(r.GetString(0))
+                        If ct IsNot Nothing AndAlso ct.Kind = ColKind.NVarChar Then
+                            txt.Add(r.GetString(0))
+                        ElseIf ct IsNot Nothing AndAlso ct.Kind = ColKind.DateTime Then
+                            dates.Add(r.GetString(0))
+                        Else
+                            other.Add(r.GetString(0))
+                        End If
                     End While
                 End Using
             End Using
+            _dateCols = New HashSet(Of String)(dates.Except(txt).Except(other), StringComparer.OrdinalIgnoreCase)
             txt.ExceptWith(other)
+            txt.ExceptWith(dates)
             _textCols = txt
         End If
         Return _textCols.Contains(col)
+    End Function
+
+    ''' <summary>True when a column of that name is declared as datetime in some table and as nothing else anywhere.</summary>
+    Public Function IsDateColumn(col As String) As Boolean
+        If _dateCols Is Nothing Then IsTextColumn(col)
+        Return _dateCols.Contains(col)
     End Function
 
     Private Shared Sub RegisterFunctions(c As SqliteConnection)

@@ -40,6 +40,10 @@ Public Class Executor
         Return Cat.IsTextColumn(name)
     End Function
 
+    Public Function IsDateColumn(name As String) As Boolean Implements ITranslateContext.IsDateColumn
+        Return Cat.IsDateColumn(name)
+    End Function
+
     Public Function IsTextVar(name As String) As Boolean Implements ITranslateContext.IsTextVar
         Dim v As Variable = Nothing
         If Not Vars.TryGetValue(name, v) Then Return False
@@ -112,6 +116,7 @@ Public Class Executor
 
     Private Function Translate(toks As List(Of Tok)) As String
         Dim r = Tr.Translate(toks)
+        If r.Contains("""sys_databases""") OrElse r.Contains("""sys_master_files""") Then Cat.FillServerViews()
         If LastErr IsNot Nothing Then
             r = r.Replace("ERROR_MESSAGE ( )", Translator.Lit(LastErr.Message)).Replace("ERROR_NUMBER ( )", LastErr.Number.ToString())
         End If
@@ -172,7 +177,13 @@ Public Class Executor
             Case "COMMIT" : S.CommitTran()
             Case "ROLLBACK" : S.RollbackTran()
             Case "CREATE", "ALTER", "DROP" : Ddl.Run(Me, t) : Cat.SchemaChanged()
-            Case "PRINT", "USE", "GRANT", "DENY", "REVOKE", "WAITFOR", "SAVE", "CHECKPOINT", "DBCC"
+            Case "USE"
+                Dim db = t(1).Text
+                If Not Catalog.Exists(db) Then Throw New SqlError(911, "Database '" & db & "' does not exist. Make sure that the name is entered correctly.")
+                Dim old = Cat.Name
+                S.Cat = Catalog.Open(db)
+                Out.EnvChange(1, S.Cat.Name, old)
+            Case "PRINT", "GRANT", "DENY", "REVOKE", "WAITFOR", "SAVE", "CHECKPOINT", "DBCC"
             Case "RAISERROR"
                 Dim e = Translator.Match(t, 1)
                 Dim args = Translator.SplitArgs(t, 2, e)
@@ -198,20 +209,19 @@ Public Class Executor
 
     ' ---------------- BACKUP / RESTORE ----------------
 
-    ''' <summary>BACKUP DATABASE [db] TO DISK = 'file' / RESTORE DATABASE [db] FROM DISK = 'file': the file is a SQLite copy of the catalog.</summary>
+    ''' <summary>BACKUP DATABASE [db] TO DISK = 'file' / RESTORE DATABASE [db] FROM DISK = 'file' [WITH MOVE 'x' TO 'file', STATS = n]:
+    ''' the backup is a SQLite copy of the catalog; names and files may be variables.</summary>
     Private Sub BackupRestore(t As List(Of Tok))
         Dim isBackup = t(0).IsWord("BACKUP")
         If t.Count < 3 OrElse Not t(1).IsWord("DATABASE") Then Throw New SqlError(3201, "The SQL Server stand-in backs up and restores whole databases only.")
-        Dim db = t(2).Text
+        Dim valueAt = Function(i As Integer) ToStr(EvalToks(New List(Of Tok) From {t(i)}))
+        Dim db = If(t(2).Kind = TK.Var, valueAt(2), t(2).Text)
         Dim k = t.FindIndex(Function(x) x.IsWord("DISK"))
         If k < 0 OrElse k + 2 >= t.Count Then Throw New SqlError(3201, "BACKUP/RESTORE needs DISK = 'file'.")
-        Dim file = ToStr(EvalToks(New List(Of Tok) From {t(k + 2)}))
-        ' a Windows path names the same place Mono's MONO_IOMAP gives the program: no drive letter, forward slashes
-        If file.Length > 1 AndAlso file(1) = ":"c Then file = file.Substring(2)
-        file = file.Replace("\"c, "/"c)
-        Dim target = Catalog.Open(db)
+        Dim file = Catalog.LocalPath(valueAt(k + 2))
         If isBackup Then
             If IO.File.Exists(file) Then Throw New SqlError(3201, "Cannot open backup device '" & file & "': the file exists.")
+            Dim target = Catalog.Open(db)
             SyncLock target.Gate
                 Using c = target.Conn.CreateCommand()
                     c.CommandText = "VACUUM INTO @f"
@@ -220,18 +230,22 @@ Public Class Executor
                 End Using
             End SyncLock
         Else
-            If Not IO.File.Exists(file) Then Throw New SqlError(3201, "Cannot open backup device '" & file & "'. Operating system error 2(The system cannot find the file specified.).")
-            SyncLock target.Gate
-                Using src As New SqliteConnection("Data Source=" & file & ";Mode=ReadOnly;Pooling=False")
-                    src.Open()
-                    src.BackupDatabase(target.Conn)
-                End Using
-                SyncLock target.Procs
-                    target.Procs.Clear()
-                End SyncLock
-                target.SchemaChanged()
-            End SyncLock
+            ' the data file's MOVE target (the one that is not the log's) is where the catalog's file goes
+            Dim moveTo As String = Nothing
+            For i = 0 To t.Count - 4
+                If t(i).IsWord("MOVE") AndAlso t(i + 2).IsWord("TO") Then
+                    Dim target = valueAt(i + 3)
+                    If moveTo Is Nothing AndAlso Not target.EndsWith(".ldf", StringComparison.OrdinalIgnoreCase) Then moveTo = target
+                End If
+            Next
+            Catalog.Restore(db, file, moveTo)
+            If t.Any(Function(x) x.IsWord("STATS")) Then
+                For pct = 10 To 100 Step 10
+                    Out.Info(3211, pct & " percent processed.")
+                Next
+            End If
         End If
+        Out.Info(3014, If(isBackup, "BACKUP", "RESTORE") & " DATABASE successfully processed.")
     End Sub
 
     ' ---------------- SELECT ----------------
@@ -425,12 +439,35 @@ Public Class Executor
             q.Insert(1, New Tok(TK.Word, "INTO"))
         End If
         If S.FmtOnly Then Return
+        If k = "INSERT" Then DateValues(q)
         Using c = Cat.Conn.CreateCommand()
             c.CommandText = Translate(q)
             Bind(c, q)
             Dim n = c.ExecuteNonQuery()
             If Not S.NoCount Then Done(cmd, n, True)
         End Using
+    End Sub
+
+    ''' <summary>INSERT INTO t (cols) VALUES (...): a string given for a datetime column takes the form datetimes are stored in.</summary>
+    Private Sub DateValues(q As List(Of Tok))
+        Dim lp = q.FindIndex(Function(x) x.Kind = TK.LParen)
+        Dim v = q.FindIndex(Function(x) x.IsWord("VALUES"))
+        If lp < 0 OrElse v < lp Then Return
+        Dim cols = Translator.SplitArgs(q, lp + 1, Translator.Match(q, lp))
+        Dim p = v + 1
+        While p < q.Count AndAlso q(p).Kind = TK.LParen
+            Dim e = Translator.Match(q, p)
+            Dim items = Translator.SplitArgs(q, p + 1, e)
+            Dim at = p + 1
+            For j = 0 To items.Count - 1
+                If j < cols.Count AndAlso items(j).Count = 1 AndAlso items(j)(0).Kind = TK.Str AndAlso cols(j).Count = 1 AndAlso Cat.IsDateColumn(cols(j)(0).Text) Then
+                    q(at) = New Tok(TK.Str, Translator.DateLiteral(items(j)(0).Text))
+                End If
+                at += items(j).Count + 1
+            Next
+            p = e + 1
+            If p < q.Count AndAlso q(p).Kind = TK.Comma Then p += 1
+        End While
     End Sub
 
     ' ---------------- SET / DECLARE ----------------
@@ -538,6 +575,16 @@ Public Class Executor
             Return ExecuteSql(args)
         End If
         Dim def = Ddl.GetProc(Cat, name)
+        If def Is Nothing AndAlso (name.Equals("sp_attach_db", StringComparison.OrdinalIgnoreCase) OrElse name.Equals("sp_detach_db", StringComparison.OrdinalIgnoreCase)) Then
+            ' sp_attach_db @dbname, @filename1 [, ...]: the first file is the catalog's; sp_detach_db @dbname [, @skipchecks, ...]
+            Dim db = ToStr(If(args.FirstOrDefault(Function(a) "@dbname".Equals(a.Name, StringComparison.OrdinalIgnoreCase)), args(0)).Value)
+            If name.EndsWith("attach_db", StringComparison.OrdinalIgnoreCase) Then
+                Catalog.Attach(db, ToStr(If(args.FirstOrDefault(Function(a) "@filename1".Equals(a.Name, StringComparison.OrdinalIgnoreCase)), args(1)).Value))
+            Else
+                Catalog.Detach(db)
+            End If
+            Return 0
+        End If
         If def Is Nothing Then
             If name.StartsWith("sp_", StringComparison.OrdinalIgnoreCase) AndAlso {"sp_addsrvrolemember", "sp_addrolemember", "sp_grantlogin", "sp_refreshview", "sp_recompile", "sp_updatestats"}.Contains(name.ToLowerInvariant()) Then Return 0
             Throw New SqlError(2812, "Could not find stored procedure '" & name & "'.")
@@ -602,7 +649,14 @@ Public Class Executor
                 ex.Vars(pname) = New Variable With {.Type = ct, .Value = If(a Is Nothing, DBNull.Value, Coerce(a.Value, ct))}
             Next
         End If
-        Dim rc = ex.Run(Parser.ParseBatch(sql))
+        ' SET options changed inside the statement (as SqlClient's FillSchema sends them) end with it, as SQL Server's do
+        Dim saved = (S.NoCount, S.FmtOnly, S.BrowseTable)
+        Dim rc As Integer
+        Try
+            rc = ex.Run(Parser.ParseBatch(sql))
+        Finally
+            S.NoCount = saved.NoCount : S.FmtOnly = saved.FmtOnly : S.BrowseTable = saved.BrowseTable
+        End Try
         For Each a In args.Skip(2)
             If a.IsOutput AndAlso a.Name IsNot Nothing AndAlso ex.Vars.ContainsKey(a.Name) Then a.OutValue = ex.Vars(a.Name).Value
         Next

@@ -218,8 +218,9 @@ Public Class TdsConnection
         Dim before = S.TranDepth
         Dim oldDesc = S.TranDescriptor
         Dim ok = True
-        SyncLock S.Cat.Gate
-            S.Cat.Active = S
+        Dim cat = S.Cat ' USE may switch the session to another catalog while this one is held
+        SyncLock cat.Gate
+            cat.Active = S
             Try
                 work()
             Catch ex As Exception
@@ -238,7 +239,7 @@ Public Class TdsConnection
                     out.Error(num, 16, msg)
                 End If
             End Try
-            S.Cat.Active = Nothing
+            cat.Active = Nothing
             If before = 0 AndAlso S.TranDepth > 0 Then out.EnvChangeBytes(8, S.TranDescriptor, Nothing)
             If before > 0 AndAlso S.TranDepth = 0 Then out.EnvChangeBytes(S.LastTranEnd, Nothing, oldDesc)
         End SyncLock

@@ -313,6 +313,7 @@ Public Class Parser
                     If prev.IsWord("ON") AndAlso t.IsWord("DELETE", "UPDATE") Then cont = True
                     If prev2 IsNot Nothing AndAlso prev2.IsWord("ON") AndAlso t.IsWord("SET") Then cont = True
                     If first.IsWord("GRANT", "DENY", "REVOKE") AndAlso toks.Count < 3 Then cont = True
+                    If first.IsWord("ALTER") AndAlso toks(1).IsWord("DATABASE") Then cont = True ' SET OFFLINE WITH ROLLBACK IMMEDIATE
                     If first.IsWord("BEGIN", "COMMIT", "ROLLBACK", "SAVE") AndAlso t.IsWord("TRAN", "TRANSACTION") Then cont = True
                     If t.IsWord("END") AndAlso caseDepth > 0 Then cont = True
                     If Not cont Then Exit While
@@ -334,6 +335,7 @@ End Class
 ''' <summary>What the translator needs to know about the database and the variables in scope.</summary>
 Public Interface ITranslateContext
     Function IsTextColumn(name As String) As Boolean
+    Function IsDateColumn(name As String) As Boolean
     Function IsTextVar(name As String) As Boolean
     Function TranCount() As Integer
 End Interface
@@ -419,7 +421,7 @@ Public Class Translator
             Dim nx = If(i + 1 < b, toks(i + 1), Nothing)
             Select Case t.Kind
                 Case TK.Str
-                    o.Add(Lit(t.Text))
+                    o.Add(Lit(If(IsDateOperand(toks, i, a, b), DateLiteral(t.Text), t.Text)))
                 Case TK.Ident
                     If nx IsNot Nothing AndAlso nx.Kind = TK.Dot AndAlso t.Text.Equals("dbo", StringComparison.OrdinalIgnoreCase) Then
                         i += 2 : Continue While
@@ -544,6 +546,31 @@ Public Class Translator
         End While
         If limits.ContainsKey(depth) Then o.Add(limits(depth))
         Return o
+    End Function
+
+    ' ---- a string compared with a datetime column is a date: it takes the form datetimes are stored in ----
+
+    Private Shared ReadOnly CompareOps As New HashSet(Of String) From {"=", "<>", "!=", "<", ">", "<=", ">="}
+
+    Private Function IsDateCol(toks As List(Of Tok), j As Integer, a As Integer, b As Integer) As Boolean
+        Return j >= a AndAlso j < b AndAlso (toks(j).Kind = TK.Word OrElse toks(j).Kind = TK.Ident) AndAlso Ctx.IsDateColumn(toks(j).Text)
+    End Function
+
+    Private Function IsDateOperand(toks As List(Of Tok), i As Integer, a As Integer, b As Integer) As Boolean
+        Dim isOp = Function(j As Integer) j >= a AndAlso j < b AndAlso toks(j).Kind = TK.Op AndAlso CompareOps.Contains(toks(j).Text)
+        If isOp(i - 1) AndAlso IsDateCol(toks, i - 2, a, b) Then Return True
+        If isOp(i + 1) AndAlso IsDateCol(toks, i + 2, a, b) AndAlso Not (i + 3 < b AndAlso toks(i + 3).Kind = TK.Dot) Then Return True
+        If i - 2 >= a AndAlso toks(i - 1).IsWord("BETWEEN") AndAlso IsDateCol(toks, i - 2, a, b) Then Return True
+        Return i - 4 >= a AndAlso toks(i - 1).IsWord("AND") AndAlso toks(i - 3).IsWord("BETWEEN") AndAlso IsDateCol(toks, i - 4, a, b)
+    End Function
+
+    Public Shared Function DateLiteral(s As String) As String
+        Dim isNull As Boolean = False
+        Try
+            Return ToDate(s, isNull).ToString(DateFormat, Inv)
+        Catch ex As SqlError
+            Return s
+        End Try
     End Function
 
     ' ---- string concatenation: + between text operands becomes || ----

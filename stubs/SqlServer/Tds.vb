@@ -136,6 +136,14 @@ Public Class TokenWriter
                        End Sub)
     End Sub
 
+    ''' <summary>An INFO token: a message the client raises as InfoMessage.</summary>
+    Public Sub Info(number As Integer, msg As String)
+        LenToken(&HAB, Sub(t)
+                           t.I32(number) : t.B(1) : t.B(0)
+                           t.UsVarChar(msg) : t.BVarChar("SQLSTANDIN") : t.BVarChar("") : t.I32(1)
+                       End Sub)
+    End Sub
+
     ' ---- column metadata and values ----
 
     Public Sub TypeInfo(ct As ColType)

@@ -1,0 +1,10 @@
+Namespace Common.Enums
+
+    ''' <summary>
+    ''' Ref_EvalModel.EvalModelID values.
+    ''' </summary>
+    Public Enum EvaluationModelIDs
+        CSBPBNSSoilModel = 1
+    End Enum
+
+End Namespace

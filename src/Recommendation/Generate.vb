@@ -1,0 +1,140 @@
+Imports SoilMate.Data
+Imports SoilMate.EvaluationModel
+
+Namespace Recommendation
+
+''' <summary>
+''' Runs the evaluation models of a local recommendation and saves the results as one
+''' recommendation per scenario. Progress is raised as a percent (0 to 100) within a phase:
+''' phase 1 is the model generation, phase 2 the saving.
+''' </summary>
+Public Class Generate
+
+    Public Event Progress(ByVal Percent As Double, ByVal Phase As Integer)
+
+    Private m_localRecommendation As localRecommendation
+    Private m_WABAcrePastureParams As EvaluationModelWABAcrePasture.WABAcrePastureParams = Nothing
+    Private m_WABAcreGrainParams As EvaluationModelWABAcreGrain.WABAcreGrainParams = Nothing
+
+    Public Sub New(ByVal localRecommendation As localRecommendation)
+        m_localRecommendation = localRecommendation
+    End Sub
+
+    ''' <summary>
+    ''' Loads, calculates and writes the analytes of every model of every tested evaluation, for
+    ''' each scenario of the local recommendation (at least one).
+    ''' </summary>
+    Public Sub generateEvaluation()
+        Dim scenarios As Integer = Math.Max(1, Math.Min(m_localRecommendation.scenarioCount, localRecommendation.MaxScenario))
+        Dim total As Integer = Math.Max(1, m_localRecommendation.localRecommendationEvaluationCollection.Count * scenarios)
+        Dim done As Integer = 0
+
+        RaiseEvent Progress(0, 1)
+        For Each lrec As localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
+            For scenarioID As Integer = 1 To scenarios
+                ' Evaluations not tested have no lab results for the models to read.
+                If Not lrec.otherNonTested AndAlso lrec.Evaluation IsNot Nothing Then
+                    For i As Integer = 1 To lrec.Evaluation.EvalModelCount
+                        Dim model As IEvaluationModel = loadModel(lrec(scenarioID), lrec.Evaluation(i))
+                        If model IsNot Nothing Then
+                            model.calculateModel()
+                            model.updateAnalyte(AnalyteUpdateModes.Add)
+                        End If
+                    Next
+                End If
+                done += 1
+                RaiseEvent Progress(done * 100.0 / total, 1)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Generates the evaluations and saves one new recommendation per scenario, named with the
+    ''' scenario's suffix when more than one is made. Reload is True when a reloaded lab test is
+    ''' regenerated; the generation is the same. Returns False when a save fails.
+    ''' </summary>
+    Public Function GenerateAndSave(ByVal Reload As Boolean, _
+                                    ByVal RecommendationName As String, _
+                                    ByVal RecommendationComments As String, _
+                                    ByVal ScenarioCount As Integer, _
+                                    ByVal ScenarioSuffixes As String(), _
+                                    ByVal LabTestGroup As LabTestGroup, _
+                                    ByVal OtherNonTested As Boolean, _
+                                    ByVal OtherPaddockSection As PaddockSection, _
+                                    ByVal OtherTargetYields As Object(), _
+                                    ByVal WABAcrePastureParams As EvaluationModelWABAcrePasture.WABAcrePastureParams, _
+                                    ByVal WABAcreGrainParams As EvaluationModelWABAcreGrain.WABAcreGrainParams) As Boolean
+
+        If ScenarioCount < 1 Then ScenarioCount = 1
+        If ScenarioCount > localRecommendation.MaxScenario Then ScenarioCount = localRecommendation.MaxScenario
+        m_localRecommendation.scenarioCount = ScenarioCount
+        m_WABAcrePastureParams = WABAcrePastureParams
+        m_WABAcreGrainParams = WABAcreGrainParams
+
+        ' The paddock section not tested joins as its own evaluation, with the first evaluation's
+        ' evaluation type and the target yield typed for each scenario.
+        If OtherNonTested AndAlso OtherPaddockSection IsNot Nothing AndAlso m_localRecommendation.localRecommendationEvaluationCollection.Count > 0 Then
+            Dim other As New localRecommendationEvaluation
+            other.otherNonTested = True
+            m_localRecommendation.localRecommendationEvaluationCollection.Add(other)
+            other.PaddockSectionID = OtherPaddockSection.ID
+            other.EvaluationID = m_localRecommendation.localRecommendationEvaluationCollection(0).EvaluationID
+            If OtherTargetYields IsNot Nothing Then
+                For scenarioID As Integer = 1 To ScenarioCount
+                    If scenarioID - 1 < OtherTargetYields.Length AndAlso IsNumeric(OtherTargetYields(scenarioID - 1)) Then
+                        other(scenarioID).targetYield = CDbl(OtherTargetYields(scenarioID - 1))
+                    End If
+                Next
+            End If
+        End If
+
+        generateEvaluation()
+
+        Dim saved As Boolean = False
+        RaiseEvent Progress(0, 2)
+        For scenarioID As Integer = 1 To ScenarioCount
+            Dim name As String = RecommendationName
+            If ScenarioCount > 1 AndAlso ScenarioSuffixes IsNot Nothing AndAlso scenarioID - 1 < ScenarioSuffixes.Length Then
+                name = RecommendationName & " " & ScenarioSuffixes(scenarioID - 1)
+            End If
+
+            Dim rec As New Data.Recommendation
+            With rec
+                .loadDetail(EditModes.Add, 0)
+                .RecommendationName = name
+                .AdviserID = g_currentUserAdviserID
+                .RecommendationComments = RecommendationComments
+                .RecommendationStatusID = 1
+                .RecommendationVersion = 2
+            End With
+
+            ' Every row of a generated recommendation is new, so it is saved as a copy.
+            If Not m_localRecommendation.saveRecommendation(True, rec) Then
+                RaiseEvent Progress(0, 2)
+                Return False
+            End If
+            m_localRecommendation.recommendationID(scenarioID) = rec.ID
+            saved = True
+            RaiseEvent Progress(scenarioID * 100.0 / ScenarioCount, 2)
+        Next
+
+        Return saved
+    End Function
+
+    ''' <summary>
+    ''' The WA broadacre models take the parameters given to GenerateAndSave when there are any.
+    ''' </summary>
+    Private Function loadModel(ByVal scenario As localRecommendationEvaluationScenario, ByVal evalModel As EvalModels) As IEvaluationModel
+        If scenario Is Nothing OrElse evalModel = EvalModels.Invalid Then Return Nothing
+        If evalModel = EvalModels.SoilMate_WABAcrePasture AndAlso m_WABAcrePastureParams IsNot Nothing Then
+            Return TryCast(scenario.loadEvaluationModel(evalModel, m_WABAcrePastureParams), IEvaluationModel)
+        End If
+        If evalModel = EvalModels.SoilMate_WABAcreGrain AndAlso m_WABAcreGrainParams IsNot Nothing Then
+            Return TryCast(scenario.loadEvaluationModel(evalModel, m_WABAcreGrainParams), IEvaluationModel)
+        End If
+        Return TryCast(scenario.loadEvaluationModel(evalModel), IEvaluationModel)
+    End Function
+
+End Class
+
+End Namespace

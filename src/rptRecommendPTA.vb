@@ -1,0 +1,81 @@
+Imports DataDynamics.ActiveReports
+
+''' <summary>
+''' The plant tissue report: per evaluation its analysis results and recommendation, then the
+''' disclaimer.
+''' Unbound report: ReportStart queues the subreports, and each Detail row shows the next one in
+''' queue order, so the order of the addSubReport calls is the printed order.
+''' </summary>
+Partial Public Class rptRecommendPTA
+
+    Private m_subReportCollection As New List(Of ActiveReport3)
+    Private m_pageBreakCollection As New List(Of Boolean)
+    ''' <summary>
+    ''' 1-based index of the subreport being shown; 0 before the first FetchData.
+    ''' </summary>
+    Private m_report As Integer
+    Private m_localRecommendation As Recommendation.localRecommendation
+    Private m_reportParameters As Recommendation.ReportParameters
+    Private m_reportTitle As String
+
+    Public Sub New(ByVal localRecommendation As Recommendation.localRecommendation, ByVal reportParameters As Recommendation.ReportParameters, ByVal reportTitle As String)
+        MyBase.New()
+        InitializeComponent()
+        m_localRecommendation = localRecommendation
+        m_reportParameters = reportParameters
+        m_reportTitle = reportTitle
+    End Sub
+
+    Private Sub addSubReport(ByVal pageBreak As Boolean, ByVal report As ActiveReport3)
+        m_subReportCollection.Add(report)
+        m_pageBreakCollection.Add(pageBreak)
+    End Sub
+
+    Private Sub rptRecommendPTA_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
+        SetPrinterMargins(Me, -1)
+        Me.subrptTemplate.Width = Me.PrintWidth
+        Me.lineHoriz.X2 = Me.PrintWidth
+        Me.txtPageDetail.Left = Me.PrintWidth - Me.txtPageDetail.Width
+        Me.lblTitle.Text = m_reportTitle
+
+        For Each reportParameter As Recommendation.ReportParameter In m_reportParameters.OrderedParameters
+            If Not reportParameter.Selected Then Continue For
+            Dim pageBreak As Boolean = reportParameter.PrintPageBreak
+            With m_reportParameters
+                If reportParameter Is .ReportParameter_SoilMateTitle Then addSubReport(pageBreak, New rptSoilMateTitle(m_localRecommendation, Me.PrintWidth))
+                If reportParameter Is .ReportParameter_ReportTitle Then addSubReport(pageBreak, New rptCoverPage(m_localRecommendation, m_reportParameters, Me.PrintWidth))
+                If reportParameter Is .ReportParameter_RecommendationComments Then addSubReport(pageBreak, New rptRecommendComments(m_localRecommendation, Me.PrintWidth))
+            End With
+            For Each localRecommendationEvaluation As Recommendation.localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
+                With m_reportParameters
+                    If reportParameter Is .ReportParameter_AnalysisResults Then addSubReport(pageBreak, New rptAnalysisResultsPTA(localRecommendationEvaluation, m_reportParameters, Me.PrintWidth))
+                    If reportParameter Is .ReportParameter_Recommendation Then addSubReport(pageBreak, New rptRecommendPTAEval(localRecommendationEvaluation, m_reportParameters, Me.PrintWidth))
+                End With
+            Next
+        Next
+
+        addSubReport(False, New rptDisclaimer(Me.PrintWidth))
+
+        m_report = 0
+    End Sub
+
+    Private Sub rptRecommendPTA_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport3.FetchEventArgs) Handles Me.FetchData
+        m_report += 1
+        eArgs.EOF = m_report > m_subReportCollection.Count
+    End Sub
+
+    Private Sub Detail_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles Detail.Format
+        If m_report < 1 Or m_report > m_subReportCollection.Count Then Exit Sub
+        Me.subrptTemplate.Report = m_subReportCollection(m_report - 1)
+        If m_pageBreakCollection(m_report - 1) Then
+            Me.Detail.NewPage = DataDynamics.ActiveReports.NewPage.Before
+        Else
+            Me.Detail.NewPage = DataDynamics.ActiveReports.NewPage.None
+        End If
+    End Sub
+
+    Private Sub PageHeader_BeforePrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageHeader.BeforePrint
+        Me.txtPageDetail.Text = "Page " & Me.txtPageNumber.Text & " of " & Me.txtPageCount.Text
+    End Sub
+
+End Class

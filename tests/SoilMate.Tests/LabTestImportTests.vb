@@ -1,0 +1,149 @@
+Imports System.IO
+Imports System.Xml.Serialization
+Imports SoilMate.Data
+Imports SoilMate.LabTest
+
+''' <summary>J23 SoilMate LDF document and J63 import of lab results from it.</summary>
+<Collection("Session")>
+Public Class LabTestImportTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+    End Sub
+
+    ''' <summary>An LDF as "Make SoilMate LDF" writes it: a LabResultSoilMate through XmlSerializer.</summary>
+    Private Shared Function Ldf(ByVal barcode As String, ByVal reportNo As String, ParamArray analytes() As String) As Byte()
+        Dim doc As New LabResultSoilMate
+        doc.Orgin = "SoilMate"
+        doc.TargetApp = "SoilMate"
+        doc.Version = "1"
+        doc.LabID = "1"
+        Dim test As New LabResultSoilMateLabTest
+        test.SampleBarCode = barcode
+        test.LabReportNo = reportNo
+        test.TestTypeID = 1
+        test.SamplingDate = New Date(2025, 3, 4)
+        test.AnalysisDate = New Date(2025, 3, 10)
+        test.ReceivedDate = New Date(2025, 3, 6)
+        test.Analyte = analytes.Select(Function(a)
+                                           Dim an As New LabResultSoilMateLabTestAnalyte
+                                           an.AnalyteID = CInt(a.Split("="c)(0))
+                                           an.Value = a.Split("="c)(1)
+                                           Return an
+                                       End Function).ToArray()
+        doc.LabTest = {test}
+        Using ms As New MemoryStream
+            Dim serializer As New XmlSerializer(GetType(LabResultSoilMate))
+            serializer.Serialize(ms, doc)
+            Return ms.ToArray()
+        End Using
+    End Function
+
+    ' J63: the file is recognised as a SoilMate LDF, imported into a new lab test with its analytes,
+    ' and a second import of the same sample is refused.
+    <Fact>
+    Public Sub LdfImportsOnceOnly()
+        Dim barcode As String = "BC" & Environment.TickCount Mod 1000000
+        Dim errors As New ArrayList
+        Dim loaded As LabResultSoilMate = CType(New LabTestImport().loadImportFileXML(GetType(LabResultSoilMate), Ldf(barcode, "R" & barcode, "3=5.6", "7=<2"), errors), LabResultSoilMate)
+        Assert.Empty(errors)
+        Assert.Equal("SoilMate", loaded.Orgin)
+
+        Dim util As New LabTestImportSoilMateUtil
+        Dim message As String = Nothing
+        Dim analytes As ArrayList = util.LoadAnalytes(loaded.LabTest(0), message)
+        Assert.True(analytes IsNot Nothing, message)
+        Dim row As New LabTestImportSoilMateUtil.ImportRow
+        row.LabTest = loaded.LabTest(0)
+        row.LabTestAnalyteCollection = analytes
+
+        Dim err As String = Nothing
+        Dim trn As SqlClient.SqlTransaction = DataUtil.OpenTransaction(err)
+        Dim ok As Boolean = util.doImport(False, trn, New ArrayList From {row}, message)
+        If ok Then trn.Commit() Else trn.Rollback()
+        DataUtil.CloseTransaction(trn)
+        Assert.True(ok, message)
+
+        Dim tests As DataTable = S.Rows("SELECT * FROM LabTest WHERE Barcode = '" & barcode & "'")
+        Assert.Equal(1, tests.Rows.Count)
+        Assert.Equal("R" & barcode, CStr(tests.Rows(0)("ReportRef")))
+        Dim values As DataTable = S.Rows("SELECT AnalyteID, ResultText, ResultValue FROM LabTestAnalyte WHERE LabTestID = " & CInt(tests.Rows(0)("LabTestID")) & " ORDER BY AnalyteID")
+        Assert.Equal(2, values.Rows.Count)
+        Assert.Equal(5.6, CDbl(values.Rows(0)("ResultValue")), 6)
+        Assert.Equal("<2", CStr(values.Rows(1)("ResultText")))
+        Assert.Equal(1.0, CDbl(values.Rows(1)("ResultValue")), 6)
+
+        trn = DataUtil.OpenTransaction(err)
+        Assert.False(util.doImport(False, trn, New ArrayList From {row}, message))
+        trn.Rollback()
+        DataUtil.CloseTransaction(trn)
+        Assert.Equal("LabTest result already exists ReportRef 'R" & barcode & "' or Barcode '" & barcode & "'", message)
+        Assert.Equal(1, S.Rows("SELECT * FROM LabTest WHERE Barcode = '" & barcode & "'").Rows.Count)
+    End Sub
+
+    ' J22: a lab test group with its imported test is deleted with its tests and queued for CornerPost.
+    <Fact>
+    Public Sub LabTestGroupDeletesWithItsTests()
+        Dim barcode As String = "GD" & Environment.TickCount Mod 1000000
+        Dim util As New LabTestImportSoilMateUtil
+        Dim message As String = Nothing
+        Dim doc As LabResultSoilMate = CType(New LabTestImport().loadImportFileXML(GetType(LabResultSoilMate), Ldf(barcode, "R" & barcode, "3=6.1"), New ArrayList), LabResultSoilMate)
+        Dim row As New LabTestImportSoilMateUtil.ImportRow
+        row.LabTest = doc.LabTest(0)
+        row.LabTestAnalyteCollection = util.LoadAnalytes(doc.LabTest(0), message)
+        Dim err As String = Nothing
+        Dim trn As SqlClient.SqlTransaction = DataUtil.OpenTransaction(err)
+        Assert.True(util.doImport(False, trn, New ArrayList From {row}, message), message)
+        trn.Commit()
+        DataUtil.CloseTransaction(trn)
+        Dim test As DataRow = S.Rows("SELECT * FROM LabTest WHERE Barcode = '" & barcode & "'").Rows(0)
+        Dim groupID As Integer = CInt(test("LabTestGroupID"))
+
+        Dim group As New LabTestGroup
+        Assert.True(group.deleteDetail(New List(Of Integer) From {groupID}), group.LastError)
+        Assert.Equal(0, S.Rows("SELECT * FROM LabTestGroup WHERE LabTestGroupID = " & groupID).Rows.Count)
+        Assert.Equal(0, S.Rows("SELECT * FROM LabTest WHERE LabTestGroupID = " & groupID).Rows.Count)
+        Assert.Equal(0, S.Rows("SELECT * FROM LabTestAnalyte WHERE LabTestID = " & CInt(test("LabTestID"))).Rows.Count)
+        Assert.Contains(IO.Directory.GetFiles(S.AppFolder, "*.xml", IO.SearchOption.AllDirectories),
+                        Function(f) IO.File.ReadAllText(f).Contains("<TableName>LabTestGroup</TableName><RecordID>" & groupID & "</RecordID>"))
+    End Sub
+
+    ' J63: how lab values are read: flagged "*", "Insufficient Sample", "<" halves, descriptive text, bad IDs.
+    <Fact>
+    Public Sub AnalyteValueRules()
+        Dim util As New LabTestImportSoilMateUtil
+        Dim message As String = Nothing
+        Dim doc As LabResultSoilMate = CType(New XmlSerializer(GetType(LabResultSoilMate)).Deserialize(New MemoryStream(
+            Ldf("X1", "X1", "3=12*", "4=Insufficient Sample", "7=<0.5", "1=Brown"))), LabResultSoilMate)
+        Dim list As ArrayList = util.LoadAnalytes(doc.LabTest(0), message)
+        Assert.True(list IsNot Nothing, message)
+        Dim byID As Dictionary(Of Long, LabTestImportSoilMateUtil.LabTestAnalyte) =
+            list.Cast(Of LabTestImportSoilMateUtil.LabTestAnalyte)().ToDictionary(Function(a) a.AnalyteID)
+        Assert.Equal(12.0, CDbl(byID(3).ResultValue))
+        Assert.Equal("12*", byID(3).ResultText)
+        Assert.Equal(9999999.0, CDbl(byID(4).ResultValue))
+        Assert.Equal(0.25, CDbl(byID(7).ResultValue))
+        Assert.Equal("Brown", byID(1).ResultText)
+        Assert.Null(byID(1).ResultValue)
+
+        doc = CType(New XmlSerializer(GetType(LabResultSoilMate)).Deserialize(New MemoryStream(Ldf("X2", "X2", "99999=1"))), LabResultSoilMate)
+        Assert.Null(util.LoadAnalytes(doc.LabTest(0), message))
+        Assert.StartsWith("Analyte ID 99999 not found", message)
+
+        doc = CType(New XmlSerializer(GetType(LabResultSoilMate)).Deserialize(New MemoryStream(Ldf("X3", "X3", "3=5", "3=6"))), LabResultSoilMate)
+        Assert.Null(util.LoadAnalytes(doc.LabTest(0), message))
+        Assert.EndsWith("is duplicated ", message)
+    End Sub
+
+    ' J63: a file in neither lab format is rejected by the loader (the program then reports the errors).
+    <Fact>
+    Public Sub ForeignXmlIsNotALabResult()
+        Dim errors As New ArrayList
+        Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes("<?xml version=""1.0""?><Something><Else/></Something>")
+        Assert.Null(New LabTestImport().loadImportFileXML(GetType(LabResultSoilMate), bytes, errors))
+        Assert.NotEmpty(errors)
+    End Sub
+
+End Class

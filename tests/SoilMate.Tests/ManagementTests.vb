@@ -1,0 +1,126 @@
+Imports System.IO
+Imports System.Xml.Serialization
+Imports SoilMate.Data
+
+''' <summary>Management panel: J43 other products, J46 contacts, J49 adviser comments.</summary>
+<Collection("Session")>
+Public Class ManagementTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+    End Sub
+
+    ' J46: a contact is saved, needs a surname, and cannot go while an adviser names it.
+    <Fact>
+    Public Sub ContactRulesAndDeletion()
+        Dim contact As New Contact
+        contact.loadDetail(EditModes.Add, 0)
+        contact.FirstName = "Nobody"
+        Assert.False(contact.updateDetail())
+        Assert.Equal("Surname must not be blank", contact.LastError)
+        contact.Surname = "Smith"
+        Assert.True(contact.updateDetail(), contact.LastError)
+        Assert.True(contact.deleteDetail(New List(Of Integer) From {contact.ID}), contact.LastError)
+        Assert.Equal(0, S.Rows("SELECT * FROM Contact WHERE ContactID = " & contact.ID).Rows.Count)
+
+        Dim adviser As New Adviser
+        Assert.True(adviser.loadDetail(EditModes.Edit, S.AdviserID), adviser.LastError)
+        Dim inUse As New Contact
+        Assert.False(inUse.deleteDetail(New List(Of Integer) From {adviser.ContactID}))
+        Assert.Equal("Unable to delete contact because one or more advisers have nominated this contact.", inUse.LastError)
+        Assert.Equal(1, S.Rows("SELECT * FROM Contact WHERE ContactID = " & adviser.ContactID).Rows.Count)
+    End Sub
+
+    ' J43: an other product is saved, validated, and written to the export document the XML export serialises.
+    <Fact>
+    Public Sub OtherProductSavedAndExported()
+        Dim bad As New OtherBlend
+        bad.loadDetail(EditModes.Add, 0)
+        bad.OtherBlendName = "Bad lime"
+        bad.FinenessPercent = -1
+        bad.FPDApplicationTypeID = 1
+        Assert.False(bad.updateDetail())
+        Assert.Equal("Invalid FinenessPercent value", bad.LastError)
+
+        Dim blend As New OtherBlend
+        blend.loadDetail(EditModes.Add, 0)
+        blend.OtherBlendName = "Test lime"
+        blend.FinenessPercent = 80
+        blend.NeutralisingValue = 95
+        blend.FPDApplicationTypeID = 1
+        Assert.True(blend.updateDetail(), blend.LastError)
+
+        Dim doc As OtherBlendDoc = New OtherBlend().getOtherBlendDoc()
+        Assert.NotNull(doc)
+        Dim detail As OtherBlendDetail = doc.OtherBlendDetails.Single(Function(d) d.OtherBlendName = "Test lime")
+        Assert.Equal(1, detail.FPDApplicationTypeID)
+
+        Dim xml As New StringWriter
+        Dim serializer As New XmlSerializer(GetType(OtherBlendDoc))
+        serializer.Serialize(xml, doc)
+        Dim back As OtherBlendDoc = CType(serializer.Deserialize(New StringReader(xml.ToString())), OtherBlendDoc)
+        Assert.Contains(back.OtherBlendDetails, Function(d) d.OtherBlendName = "Test lime" AndAlso d.FPDApplicationTypeID = 1)
+    End Sub
+
+    ' J49: an adviser comment needs name and category and is listed under its adviser.
+    <Fact>
+    Public Sub AdviserCommentSavedUnderAdviser()
+        Dim comment As New AdviserComment(AdviserComment.KeyCols.AdviserID, S.AdviserID)
+        Assert.True(comment.loadDetail(EditModes.Add, 0), comment.LastError)
+        comment.AdviserCommentName = "Lime note"
+        Assert.False(comment.updateDetail())
+        Assert.Equal("Category must not be blank", comment.LastError)
+        comment.Category = "Soil"
+        comment.Comment = "Apply lime before sowing."
+        Assert.True(comment.updateDetail(), comment.LastError)
+
+        Dim list As DataTable = New AdviserComment(AdviserComment.KeyCols.AdviserID, S.AdviserID).getListRows()
+        Assert.Contains(list.Rows.Cast(Of DataRow)(), Function(r) CInt(r("AdviserCommentID")) = comment.ID)
+        Assert.Empty(New AdviserComment(AdviserComment.KeyCols.AdviserID, S.AdviserID + 1000).getListRows().Rows)
+    End Sub
+
+    ' J51: an evaluation model parameter set is validated, saved and read back.
+    <Fact>
+    Public Sub EvaluationModelParameterSavedAndRead()
+        Dim param As New EvaluationModelParameter
+        Assert.True(param.loadDetail(EditModes.Add, 0), param.LastError)
+        param.EvaluationModelParameterName = "Wheat 2026"
+        param.NkgCost = -1
+        Assert.False(param.updateDetail())
+        Assert.Equal("N kg Cost is invalid", param.LastError)
+        param.NkgCost = 1.2
+        param.PkgCost = 3.4
+        param.Price = 310
+        Assert.True(param.updateDetail(), param.LastError)
+
+        Dim again As New EvaluationModelParameter
+        Assert.True(again.loadDetail(EditModes.Edit, param.ID), again.LastError)
+        Assert.Equal("Wheat 2026", again.EvaluationModelParameterName)
+        Assert.Equal(3.4, again.PkgCost, 6)
+        Assert.Equal(310.0, again.Price, 6)
+    End Sub
+
+    ' J50: application comments: only the signed-in adviser's own list may add and delete.
+    <Fact>
+    Public Sub ApplicationCommentsOwnListOnly()
+        Dim own As New ApplicationComment(ApplicationComment.KeyCols.AdviserID, S.AdviserID)
+        Assert.True(own.CanAdd())
+        Assert.True(own.CanDelete())
+        Dim other As New ApplicationComment(ApplicationComment.KeyCols.AdviserID, S.AdviserID + 1)
+        Assert.False(other.CanAdd())
+        Assert.False(other.CanDelete())
+        Assert.True(other.CanEdit())
+
+        Assert.True(own.loadDetail(EditModes.Add, 0), own.LastError)
+        own.applicationCommentName = "Broadcast"
+        Assert.False(own.updateDetail())
+        Assert.Equal("Abbreviation must not be blank", own.LastError)
+        own.abbreviation = "BC"
+        Assert.True(own.updateDetail(), own.LastError)
+        Assert.Contains(New ApplicationComment(ApplicationComment.KeyCols.AdviserID, S.AdviserID).getListRows().Rows.Cast(Of DataRow)(),
+                        Function(r) CInt(r("ApplicationCommentID")) = own.ID)
+    End Sub
+
+End Class
