@@ -12,5 +12,6 @@ Public Interface ILocalBlendSelection
        Property TimingCommentID() As Long
 
 	Property Selected(ByVal Recommendation As Integer) As Boolean
+	Default Property Rate(ByVal Recommendation As Integer) As Double
 
 End Interface

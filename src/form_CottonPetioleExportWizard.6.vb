@@ -251,7 +251,7 @@ Partial Public Class form_CottonPetioleExportWizard
                             ' which leaves the cell blank; the Catch handles other failures.
                             ' Returning False here still runs both Finally blocks, so Excel is
                             ' closed and the culture restored.
-                            Dim nitratedata = (From x In analytesData Where x.LabTestID = tRow.LabTestID AndAlso x.AnalyteID = g_constNPCottonPetioleNO3H20 Select x.ResultValue).FirstOrDefault
+                            Dim nitratedata = (From x In analytesData Where x.LabTestID = tRow.LabTestID AndAlso x.AnalyteID = NITRATE_H20 Select x.ResultValue).FirstOrDefault
                             myExcelWorksheet.Cells(4 + rCount, 9) = nitratedata
                         Catch ex As Exception
                             MsgBox("Error getting Nitrate H20 value, please verify that the lab result has reported this test.", MsgBoxStyle.Critical, "Nitrate H20")
@@ -475,7 +475,7 @@ Partial Public Class form_CottonPetioleExportWizard
                 Dim DD_decline As Nullable(Of Decimal) = Nothing
                 For Each nrow In selectedLabTests
                     Try
-                        Dim P_H2oData = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = g_constNPCottonPetioleP_H20 Select x.ResultValue).FirstOrDefault
+                        Dim P_H2oData = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = PHOSPHATE_H20 Select x.ResultValue).FirstOrDefault
                         If P_H2oData.HasValue Then
                             ' The first test with a phosphate reading has nothing earlier to
                             ' compare with, so only its status is set. Later tests compare against
@@ -754,7 +754,7 @@ Partial Public Class form_CottonPetioleExportWizard
                         .Cells(k, 1) = nrow.DayDegrees
                         Dim K_Data As Nullable(Of Double)
                         Try
-                            K_Data = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = g_constNPCottonPetioleK_H20 Select x.ResultValue).FirstOrDefault
+                            K_Data = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = POTASSIUM_H20 Select x.ResultValue).FirstOrDefault
 
                             ' Tests without a potassium result still get their day degrees in
                             ' column A, but K%, the limits and the status stay blank.
@@ -954,9 +954,9 @@ Partial Public Class form_CottonPetioleExportWizard
                     ' an empty row in the table.
                     Dim rowData = (From x In analytesData Where x.LabTestID = nrow.LabTestID Select x).FirstOrDefault
                     If rowData Is Nothing Then Continue For
-                    Dim nitrateData As Nullable(Of Double) = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = g_constNPCottonPetioleNO3H20 Select x.ResultValue).FirstOrDefault
-                    Dim phosphateData As Nullable(Of Double) = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = g_constNPCottonPetioleP_H20 Select x.ResultValue).FirstOrDefault
-                    Dim potData As Nullable(Of Double) = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = g_constNPCottonPetioleK_H20 Select x.ResultValue).FirstOrDefault
+                    Dim nitrateData As Nullable(Of Double) = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = NITRATE_H20 Select x.ResultValue).FirstOrDefault
+                    Dim phosphateData As Nullable(Of Double) = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = PHOSPHATE_H20 Select x.ResultValue).FirstOrDefault
+                    Dim potData As Nullable(Of Double) = (From x In analytesData Where x.LabTestID = nrow.LabTestID AndAlso x.AnalyteID = POTASSIUM_H20 Select x.ResultValue).FirstOrDefault
 
                     ' Once any selected test has a phosphate value, this flag becomes True and
                     ' stays True. With no phosphate values at all it ends False. It controls the

@@ -336,10 +336,10 @@ Partial Public Class form_MainRibbon
     Dim frmPay As frmPaymentDetail
     If unpaidLabTest.DirectDebitCustomerAccountList Is Nothing Then
       Dim tmp As SoilMateService.DirectDebitCustomerData() = Nothing
-      frmPay = New frmPaymentDetail(frmPaymentDetail.FormType.OnlineCreditCardPayment, tmp)
+      frmPay = New frmPaymentDetail(frmPaymentDetail.FormType.LOCAL_DEALER, tmp)
     Else
       If unpaidLabTest.DirectDebitCustomerAccountList.Count > 0 Then
-        frmPay = New frmPaymentDetail(frmPaymentDetail.FormType.DirectDebit, unpaidLabTest.DirectDebitCustomerAccountList)
+        frmPay = New frmPaymentDetail(frmPaymentDetail.FormType.LOCAL_DEALER_DD, unpaidLabTest.DirectDebitCustomerAccountList)
       Else
         MsgBox("Our system indicates that you might not have provided a direct debit account yet, or that a recent transaction for this account has been rejected." & vbCrLf & vbCrLf &
                "To setup an account, please return to us the signed DDR form by fax or post." & vbCrLf & vbCrLf &

@@ -84,7 +84,7 @@ Partial Public Class form_TrendAnalysisExportWizard
                     End With
 
                     Dim rowCounter As Integer = 1
-                    For Each plant As LabTest In qPlants
+                    For Each plant As Linq.LabTest In qPlants
                         .Item(rowCounter, 0) = plant.LabTestID
                         .Item(rowCounter, 1) = plant.Barcode
 

@@ -248,7 +248,7 @@ Partial Public Class frmDetailRecommendation
         m_dtEvalModels = m_localRecommendation.dtEvalModels
 
         'Build the Evaluation Model icon buttons
-        If hasEval(LabDetailID.SugarRefractometerBrix) Then
+        If hasEval(Recommendation.EvalModels.SoilMate_Sugarcane) Then
             ebgSugar.Visible = True
         Else
             ebgSugar.Visible = False
@@ -286,7 +286,7 @@ Partial Public Class frmDetailRecommendation
             Me.ebgEvaluationModels.SubItems.Add(btn)
         Next row
 
-        If hasEval(LabDetailID.SugarRefractometerBrix) Then
+        If hasEval(Recommendation.EvalModels.SoilMate_Sugarcane) Then
             ebgSugar.Visible = True
             Dim db As New Linq.SoilMate_LinqDataContext(g_connectionString)
             ' Ordered by ID, so index 0 below selects the lowest cycle ID.

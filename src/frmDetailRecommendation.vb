@@ -32,6 +32,7 @@ Partial Public Class frmDetailRecommendation
     Private m_dtEvalModels As DataTable
     Private m_hasBaseRecommendation As Boolean
     Private m_bdrBrush As SolidBrush
+    Private m_recommendationStatusID As Data.Recommendation.RecommendationStatusIDs
 #End Region
 
 #Region "Reporting Private Variables"

@@ -28,10 +28,10 @@ Public Class frmDetailRecommendationRALTEVIA
     End Sub
 
     Private Sub frmDetailRecommendationRALTEVIA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Only the new and view modes are accepted; any other mode reports an error and closes the
+        ' Only the add and edit modes are accepted; any other mode reports an error and closes the
         ' form.
         Select Case m_recommendationRALTEVIA.EditMode
-            Case EditModes.emNew, EditModes.emView
+            Case EditModes.Add, EditModes.Edit
                 Me.Text = "Recommendation Assumptions"
 
             Case Else

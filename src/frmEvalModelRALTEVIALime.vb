@@ -84,7 +84,7 @@ Public Class frmEvalModelRALTEVIALime
         m_evalModelRows.Add(EvalModelRowIDs.Area, "Area (ha)", EvalModelRowEditType.Double, Nothing, False, True, False)
         m_evalModelRows.Add(EvalModelRowIDs.pHDesired, "Desired pH", EvalModelRowEditType.None, Nothing, False, True, False)
         m_evalModelRows.Add(EvalModelRowIDs.BufferCapacity, "Buffer capacity", EvalModelRowEditType.None, Nothing, False, True, False)
-        m_evalModelRows.Add(EvalModelRowIDs.NVofLime, "NV of lime", EvalModelRowEditType.None, Nothing, False, True, False)
+        m_evalModelRows.Add(EvalModelRowIDs.NVofLime, "NV of lime", EvalModelRowEditType.Double, Nothing, True, True, False)
         m_evalModelRows.Add(EvalModelRowIDs.pHStatus, "pH Rating", EvalModelRowEditType.None, Nothing, False, True, False)
 
         m_evalModelRows.Add(EvalModelRowIDs.Blank, "", EvalModelRowEditType.Blank, Nothing, False, True, False)
@@ -262,6 +262,14 @@ Public Class frmEvalModelRALTEVIALime
                     Exit Sub
                 End If
                 l_paddockSection = Nothing
+            Case EvalModelRowIDs.NVofLime
+                ' EvaluationModelRALTEVIALime.getNVOfLime reads this setting, under this form's
+                ' name, for every section; a blank value lets the model work the NV out again.
+                SaveSetting(ApplicationTitle, "frmEvalModelRALTEVIALime", "NVofLime", l_value & "")
+                For Each l_localRecommendationEvaluation As Recommendation.localRecommendationEvaluation In m_recommendationEvaluationCollection
+                    displayRecommendation(l_localRecommendationEvaluation)
+                Next
+                Exit Sub
         End Select
 
         ' Recalculates and redraws only this section's column, so its scores follow the saved

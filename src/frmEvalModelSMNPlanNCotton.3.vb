@@ -151,7 +151,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
      ' now email the file
      Try
         ' The attachment is always named Report.pdf, whatever the temporary file is called.
-        SendEmail(reportFileName, "Report.pdf", "", "Report PDF")
+        Email.SendEmail(reportFileName, "Report.pdf", "", "Report PDF")
      Catch ex As Exception
         MsgBox("Error Sending Email - " & ex.Message)
 

@@ -79,7 +79,7 @@ Partial Public Class frmEvaluationParameter2
         Me.error_detail.Clear()
 
         Select Case m_evalModelID
-            Case EvalModels.Grain
+            Case Recommendation.EvalModels.SoilMate_NPlanNGrain
                 ' Planting must be set and must not be later than harvest. Equal dates pass,
                 ' because only a strictly later planting date fails.
                 If date_GrainPlantingDate.IsEmpty Or date_GrainPlantingDate.Value > date_GrainHarvestDate.Value Then
@@ -132,7 +132,7 @@ Partial Public Class frmEvaluationParameter2
                         isValidated = False
                     End If
                 End If
-            Case EvalModels.Cotton
+            Case Recommendation.EvalModels.SoilMate_NPlanNCotton
                 If date_CottonPlantingDate.IsEmpty Or date_CottonPlantingDate.Value > date_CottonHarvestDate.Value Then
                     Me.error_detail.SetError(date_CottonPlantingDate, "A Planting Date must be entered or Planting Date must be earlier than the Harvest Date." + vbNewLine + m_dataUtil.lastError)
                     isValidated = False
@@ -228,7 +228,7 @@ Partial Public Class frmEvaluationParameter2
                     isValidated = False
                 End If
             ' Sugarcane requires only a district. A district value of 0 means none selected.
-            Case EvalModels.Sugarcane
+            Case Recommendation.EvalModels.SoilMate_Sugarcane
                 If combo_District.SelectedValue = 0 Then
                     error_detail.SetError(combo_District, "A district must be selected." + vbNewLine + m_dataUtil.lastError)
                     isValidated = False

@@ -595,8 +595,8 @@ Public Class frmExplorer
         Dim currentAdviser As New Data.Adviser
         Dim managementTree As New Data.Folder("", 0)
         With managementTree
-            .addNode(Contact.TreeTitle, New Contact)
-            .addNode(GrowingSeasonCrop.TreeTitle, New GrowingSeasonCrop)
+            .addNode("Contacts", New Contact)
+            .addNode("Growing Seasons", New SeasonYear)
             .addNode("Other Products", New OtherBlend)
             If g_currentUserLicenceDetail.ShowRALTEVIA Then
                 .addNode("Evaluation Model Parameters", New EvaluationModelParameter)
@@ -607,23 +607,23 @@ Public Class frmExplorer
 
         Dim labTestProcessingTree As New Folder("", 0)
         With labTestProcessingTree
-            .addNode(LabTestPrelogged.TreeTitle_Prelogged, New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged))
-            .addNode(Data.LabTest.TreeTitle_Unmatched, New Data.LabTest(Data.LabTest.ResultSources.SoilMate))
-            .addNode(LabTestPrelogged.TreeTitle_Matched, New LabTestPrelogged(LabTestPrelogged.ListModes.Matched))
+            .addNode("Sample Logging", New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged))
+            .addNode("Unmatched Lab Tests", New Data.LabTest(Data.LabTest.ResultSources.SoilMate))
+            .addNode("Lab Tests Matched", New LabTestPrelogged(LabTestPrelogged.ListModes.Matched))
         End With
 
 
         ' Panel order decides the indexes in m_treeViews and in the navigation buttons, and the
         ' first panel is the one selected at start. The lab test processing pane depends on the
         ' licence, so the pane count can vary.
-        AddNavigationPanel(Organisation.TreeTitle_Trading, New Organisation, , True)
+        AddNavigationPanel("Trading Names", New Organisation, , True)
 
         If g_currentUserLicenceDetail.ShowSMEA() Then
             AddNavigationPanel("Lab Test Processing - All", labTestProcessingTree, My.Resources.SoilMate.ToBitmap(), False)
         End If
-        AddNavigationPanel(LabTestGroup.TreeTitle_All, New LabTestGroup, , True)
-        AddNavigationPanel(Data.Recommendation.TreeTitle_All, New Data.Recommendation, , True)
-        AddNavigationPanel(managementTree.DisplayName, managementTree, g_iconManagementFolder.ToBitmap, False)
+        AddNavigationPanel("Lab Tests - All", New LabTestGroup, , True)
+        AddNavigationPanel("Recommendations", New Data.Recommendation, , True)
+        AddNavigationPanel("Management", managementTree, g_iconManagementFolder.ToBitmap, False)
 
         navigation_Tree.RecalcLayout()
 

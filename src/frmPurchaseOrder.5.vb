@@ -54,6 +54,28 @@ Partial Public Class frmPurchaseOrder
 
 #End Region
 
+    ''' <summary>
+    ''' Validates the order number and laboratory, then saves the order's items under them.
+    ''' Returns False with m_lastError set when validation or the save fails.
+    ''' </summary>
+    Private Function saveDetail() As Boolean
+        If validatePurchaseOrder() = False Then
+            m_lastError = "Validation errors"
+            Return False
+        End If
+
+        Try
+            m_PO.PONo = Me.txtPurchaseOrderNo.Text
+            m_PO.LabID = Me.cboLaboratory.SelectedValue
+            m_PO.SaveOrder()
+        Catch ex As Exception
+            m_lastError = ex.Message
+            Return False
+        End Try
+
+        Return True
+    End Function
+
 
     Private Sub closeOrder()
         If MsgBox("Proceed to close the Order form?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Order") = MsgBoxResult.Yes Then

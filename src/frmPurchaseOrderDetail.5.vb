@@ -61,7 +61,7 @@ Partial Public Class frmPurchaseOrderDetail
 			End If
 		Else
 			Select Case m_POItem.EvalModel
-				Case EvalModelType.GrainEval
+				Case Recommendation.EvalModels.SoilMate_NPlanNGrain
 					myPUM1PastPaddockCropID = m_POItem.GrainData.PUM1PastPaddockCropID
 					myPUM2PastPaddockCropID = m_POItem.GrainData.PUM2PastPaddockCropID
 					myPUM3PastPaddockCropID = m_POItem.GrainData.PUM3PastPaddockCropID
@@ -79,7 +79,7 @@ Partial Public Class frmPurchaseOrderDetail
 					myPUM4ManureRate = m_POItem.GrainData.PUM4ManureRate
 				' Cotton data supplies no past paddock crops, so the three crop values stay
 				' Nothing for this model.
-				Case EvalModelType.CottonEval
+				Case Recommendation.EvalModels.SoilMate_NPlanNCotton
 					myPUM1ManureTypeID = m_POItem.CottonData.PUM1ManureTypeID
 					myPUM1ManureApplicationID = m_POItem.CottonData.PUM1ManureApplicationID
 					myPUM1ManureRate = m_POItem.CottonData.PUM1ManureRate

@@ -84,6 +84,56 @@ Partial Public Class frmRecommendationSearch
 
     End Sub
 
+    ''' <summary>
+    ''' Lists the recommendations, newest first, one row each with the evaluation, barcode and
+    ''' location of its first evaluated lab test, keeping rows where the name, barcode, trading
+    ''' name, farm or paddock contains the search text.
+    ''' </summary>
+    Private Sub loadLTList()
+        Dim dataUtil As New Data.DataUtil
+        Me.Cursor = Cursors.WaitCursor
+        grid_R.Rows.Count = grid_R.Rows.Fixed
+
+        Dim recommendations = (From x In _smDB.Recommendations Order By x.DateModified Descending Select x).ToList
+        For Each reco In recommendations
+            Dim recoEval = (From x In reco.RecommendationEvaluations Where x.LabTest IsNot Nothing Order By x.RecommendationEvaluationID Select x).FirstOrDefault
+            Dim barcode As String = "", tradingName As String = "", farm As String = "", paddock As String = "", evaluation As String = ""
+            If recoEval IsNot Nothing Then
+                barcode = recoEval.LabTest.Barcode
+                With recoEval.LabTest.PaddockSection.ManagementZone.Paddock
+                    paddock = .PaddockName
+                    farm = .Farm.FarmName
+                    tradingName = .Farm.Organisation.OrganisationName
+                End With
+                If recoEval.Evaluation IsNot Nothing Then evaluation = recoEval.Evaluation.EvaluationName
+            End If
+
+            If _mSearch <> "" Then
+                Dim found As Boolean = False
+                For Each s As String In New String() {reco.RecommendationName, barcode, tradingName, farm, paddock}
+                    If s IsNot Nothing AndAlso s.IndexOf(_mSearch, StringComparison.OrdinalIgnoreCase) >= 0 Then found = True
+                Next
+                If Not found Then Continue For
+            End If
+
+            Dim row As C1.Win.C1FlexGrid.Row = grid_R.Rows.Add()
+            row(RGridColIndex.delete) = False
+            row(RGridColIndex.Name) = reco.RecommendationName
+            row(RGridColIndex.Evaluation) = evaluation
+            row(RGridColIndex.Barcode) = barcode
+            row(RGridColIndex.TradingName) = tradingName
+            row(RGridColIndex.Farm) = farm
+            row(RGridColIndex.Paddock) = paddock
+            row(RGridColIndex.Adviser) = dataUtil.getRefText("vw_Adviser_List", "AdviserID", reco.AdviserID, "Name")
+            row(RGridColIndex.Created) = reco.DateCreated
+            row(RGridColIndex.RecommendationID) = reco.RecommendationID
+            row(RGridColIndex.Modified) = reco.DateModified
+            row(RGridColIndex.AdviserID) = reco.AdviserID
+            setCellStyle(row.Index, RGridColIndex.Name, "underlined")
+        Next
+        Me.Cursor = Cursors.Default
+    End Sub
+
     Private Sub setAddEdit()
         ' Limited-access users cannot add, delete or take ownership. Locking the tick column also
         ' means no row can be ticked for either bulk action.

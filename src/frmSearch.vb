@@ -132,6 +132,19 @@ Partial Public Class frmSearch
         m_loadCtr = 1
     End Sub
 
+    ''' <summary>
+    ''' Lists the active evaluations by name; with favourites only, just the adviser's favourites.
+    ''' </summary>
+    Private Sub listEvals()
+        Dim _e = From x In _smDB.Evaluations _
+                 Where x.Active = True And (m_favouritesOnly = False Or _smDB.AdviserEvaluations.Any(Function(a) a.AdviserID = g_currentUserAdviserID And a.EvaluationID = x.EvaluationID)) _
+                 Order By x.EvaluationName _
+                 Select x.EvaluationID, x.EvaluationName
+        cboSearch.DataSource = _e.ToList
+        cboSearch.DisplayMember = "EvaluationName"
+        cboSearch.ValueMember = "EvaluationID"
+    End Sub
+
     Private Sub saveSelection()
 
         ' With nothing selected, the dialog stays open and DialogResult is not set.

@@ -199,6 +199,76 @@ Partial Public Class frmTradingNameSearch
         Next
     End Sub
 
+    ''' <summary>
+    ''' Lists each paddock under its farm and trading name (a farm without paddocks and a trading
+    ''' name without farms get a row of their own), keeping rows where any of the three names
+    ''' contains the search text. The rows are then grouped into collapsed trading-name and farm
+    ''' nodes, each showing its unit count and dates.
+    ''' </summary>
+    Private Sub loadTNList()
+        Me.Cursor = Cursors.WaitCursor
+        grid_TN.Rows.Count = grid_TN.Rows.Fixed
+
+        Dim orgs = (From x In _smDB.Organisations Order By x.OrganisationName, x.OrganisationID Select x).ToList
+        For Each tradingName In orgs
+            Dim farms = (From x In tradingName.Farms Order By x.FarmName, x.FarmID Select x).ToList
+            If farms.Count = 0 Then addTNRow(tradingName, Nothing, Nothing)
+            For Each farm In farms
+                Dim paddocks = (From x In farm.Paddocks Order By x.PaddockName, x.PaddockID Select x).ToList
+                If paddocks.Count = 0 Then addTNRow(tradingName, farm, Nothing)
+                For Each paddock In paddocks
+                    addTNRow(tradingName, farm, paddock)
+                Next
+            Next
+        Next
+
+        GroupBy("TradingName", 0, "TradingNameID")
+        GroupBy("FarmName", 1, "FarmID")
+
+        For i As Integer = grid_TN.Rows.Fixed To grid_TN.Rows.Count - 1
+            If grid_TN.Rows(i).IsNode Then
+                Dim detail As OrgDetail
+                If grid_TN(i, TNGridColIndex.HasButton) = CellButtonType.Farm Then
+                    detail = getTNDetail(grid_TN(i, TNGridColIndex.TradingNameID), OrgType.TradingName)
+                Else
+                    detail = getTNDetail(grid_TN(i, TNGridColIndex.FarmID), OrgType.Farm)
+                End If
+                If detail IsNot Nothing Then
+                    grid_TN(i, TNGridColIndex.OrgUnits) = detail.OrgUnitCount
+                    grid_TN(i, TNGridColIndex.DateCreated) = detail.DateCreated
+                    grid_TN(i, TNGridColIndex.DateModified) = detail.DateModified
+                End If
+            End If
+        Next
+
+        setCollapsedView()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub addTNRow(ByVal tradingName As Linq.Organisation, ByVal farm As Linq.Farm, ByVal paddock As Linq.Paddock)
+        If _mSearch <> "" Then
+            Dim found As Boolean = tradingName.OrganisationName.IndexOf(_mSearch, StringComparison.OrdinalIgnoreCase) >= 0
+            If farm IsNot Nothing Then found = found Or farm.FarmName.IndexOf(_mSearch, StringComparison.OrdinalIgnoreCase) >= 0
+            If paddock IsNot Nothing Then found = found Or paddock.PaddockName.IndexOf(_mSearch, StringComparison.OrdinalIgnoreCase) >= 0
+            If Not found Then Exit Sub
+        End If
+
+        Dim row As C1.Win.C1FlexGrid.Row = grid_TN.Rows.Add()
+        row(TNGridColIndex.TradingName) = tradingName.OrganisationName
+        row(TNGridColIndex.TradingNameID) = tradingName.OrganisationID
+        If farm IsNot Nothing Then
+            row(TNGridColIndex.FarmName) = farm.FarmName
+            row(TNGridColIndex.FarmID) = farm.FarmID
+        End If
+        If paddock IsNot Nothing Then
+            row(TNGridColIndex.PaddockName) = paddock.PaddockName
+            row(TNGridColIndex.PaddockID) = paddock.PaddockID
+            row(TNGridColIndex.Area) = paddock.Area
+            row(TNGridColIndex.DateCreated) = paddock.DateCreated
+            row(TNGridColIndex.DateModified) = paddock.DateModified
+        End If
+    End Sub
+
     Private Sub setCollapsedView()
         ' Collapse all nodes
         For Each r As C1.Win.C1FlexGrid.Row In Me.grid_TN.Rows

@@ -505,7 +505,7 @@ Public Class frmWizardFertilizerSelection
             ' by its position in m_requiredPaddockSection.
             Dim localRecommendationEvaluationItemIdx As Integer = m_localRecommendation.localRecommendationEvaluationCollection.IndexOf(localRecommendationEvaluation)
 
-            Dim blendAmount As Double = localRecommendationEvaluation.localBlendRequiredRateCollection(blendAnalysisNutrientIdx).Rate
+            Dim blendAmount As Double = localRecommendationEvaluation.localBlendRequiredRateCollection.Item(blendAnalysisNutrientIdx).Rate
             ' A section whose required amount is 0 gets no rate.
             If blendAmount <> 0 Then
 

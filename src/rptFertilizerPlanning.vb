@@ -181,6 +181,25 @@ Public Class rptFertilizerPlanning
 
     End Function
 
+    ''' <summary>
+    ''' One row per product and timing applied on the paddock in the season, grouped by crop
+    ''' cycle. On failure the message is shown and an empty table is returned.
+    ''' </summary>
+    Private Function loadApplicationInfo(ByVal paddockID As Integer) As DataTable
+        Dim parms(1) As SqlParameter
+        Dim dt As DataTable
+
+        parms(0) = New SqlParameter("@SeasonYearID", m_seasonYearID)
+        parms(1) = New SqlParameter("@PaddockID", paddockID)
+        dt = m_dataUtil.GetDataSP("sp_rpt_FarmPlanning_FertilizerPlanning_ApplicationInfo", parms)
+        If dt Is Nothing Then
+            MsgBox("Error executing sp_rpt_FarmPlanning_FertilizerPlanning_ApplicationInfo - " & m_dataUtil.lastError)
+            Return New DataTable
+        End If
+
+        Return dt
+    End Function
+
     Private Function getPaddockCropInfo(ByVal paddockID As Integer) As String
         Dim parms(1) As SqlParameter
         Dim dt As DataTable

@@ -18,6 +18,9 @@ Partial Public Class rptHortiNutrientTiming
 
     End Sub
 
+    Private Const c_product As String = "Product"
+    Private Const c_timing As String = "Timing"
+
     Private m_dataUtil As New SoilMate.Data.DataUtil
 
     Private _smDB As New Linq.SoilMate_LinqDataContext(g_connectionString)

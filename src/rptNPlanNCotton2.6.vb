@@ -386,7 +386,7 @@ Partial Public Class rptNPlanNCotton2
         Dim commentsBB As String = ""
 
         ' Each "[" starts after a blank line, so "a [b] c [d]" prints as three blocks.
-        text_Comments.Text = Replace(m_localRecommendationSoilMate.Comments, "[", vbNewLine & vbNewLine & "[")
+        text_Comments.Text = Strings.Replace(m_localRecommendationSoilMate.Comments, "[", vbNewLine & vbNewLine & "[")
 
         'LabMate MKIII Changes
         If g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = PrimaryIndustry.Nursery Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = PrimaryIndustry.Pasture Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = PrimaryIndustry.Lawns Or g_currentUserLicenceDetail.ShowLabMatePlus Or g_currentUserLicenceDetail.ShowLabMate Then

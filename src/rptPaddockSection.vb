@@ -401,7 +401,7 @@ Public Class rptPaddockSection
                     GPSHelper.getGPSValues(DataUtil.convNullableDouble(le2.LatitudeGPS), DataUtil.convNullableDouble(le2.LongitudeGPS), datum.Datum, grid.Grid, gpsFormatItem.GPSFormat, LatitudeGPS, LongitudeGPS, ZoneGPS)
                     If Not DataUtil.isBlank(LatitudeGPS) And Not DataUtil.isBlank(LongitudeGPS) Then
                         Select Case gpsFormatItem.GPSFormat
-                            Case GPSHelper.GPSFormats.DatumDD
+                            Case GPSHelper.GPSFormats.DecimalDegrees
                                 'Degrees
                                 rowGPSDatum.rowCells(xx).cellValue = datum.ToString
                                 rowGPSLat.rowCells(xx).cellValue = LatitudeGPS
@@ -673,7 +673,7 @@ Public Class rptPaddockSection
                     ' rows.
                     gpsValues.Add("GPS Format", gpsFormatItem.GPSFormat.ToString)
                     Select Case gpsFormatItem.GPSFormat
-                        Case GPSHelper.GPSFormats.DatumDD
+                        Case GPSHelper.GPSFormats.DecimalDegrees
                             'Degrees
                             gpsValues.Add("GPS Datum", datum.ToString)
                             gpsValues.Add("GPS Latitude", LatitudeGPS)

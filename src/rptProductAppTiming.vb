@@ -833,7 +833,7 @@ Inherits DataDynamics.ActiveReports.ActiveReport3
             Next
         End If
 
-        If Me.m_reportParameters.ReportParameter_NutrientRatesInProductRec1.Selected Then
+        If Me.m_reportParameters.ReportParameter_NutrientRatesInProductRec2.Selected Then
             For Each row In m_localRecommendation.dtNutrients.Rows
                 ' Add nutrients to Work area
                 Dim nutrientID As Integer = CInt(row("NutrientID"))

@@ -177,6 +177,25 @@ Partial Public Class rptProductVolumes
 
     End Sub
 
+    ''' <summary>
+    ''' One row per product and crop cycle applied on the farm in the season. On failure the
+    ''' message is shown and an empty table is returned.
+    ''' </summary>
+    Private Function loadProductVolumeInfo() As DataTable
+        Dim parms(1) As System.Data.SqlClient.SqlParameter
+        Dim dt As DataTable
+
+        parms(0) = New System.Data.SqlClient.SqlParameter("@SeasonYearID", m_seasonYearID)
+        parms(1) = New System.Data.SqlClient.SqlParameter("@FarmID", m_farmID)
+        dt = m_dataUtil.GetDataSP("sp_rpt_FarmPlanning_ProductVolumes", parms)
+        If dt Is Nothing Then
+            MsgBox("Error executing sp_rpt_FarmPlanning_ProductVolumes - " & m_dataUtil.lastError)
+            Return New DataTable
+        End If
+
+        Return dt
+    End Function
+
     Private Sub ShowTextBoxBorders(ByRef txtControl As DataDynamics.ActiveReports.TextBox, ByVal showBorders As Boolean)
         '   Conditionally turn control borders on or off
         Dim borderStyle As DataDynamics.ActiveReports.BorderLineStyle

@@ -44,21 +44,33 @@ Partial Public Class rptRecommend
             With m_reportParameters
                 If reportParameter Is .ReportParameter_SoilMateTitle Then addSubReport(pageBreak, New rptSoilMateTitle(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_ReportTitle Then addSubReport(pageBreak, New rptCoverPage(m_localRecommendation, m_reportParameters, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_AnalysisResults Then addSubReport(pageBreak, New rptPaddockSection(m_localRecommendation, m_reportParameters, False, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_AnalysisResults Then addSubReport(pageBreak, New rptAnalysisResults(m_localRecommendation, m_reportParameters, False, Me.PrintWidth))
+                If reportParameter Is .ReportParameter_AnalysisResults Then
+                    addSubReport(pageBreak, New rptPaddockSection(m_localRecommendation, m_reportParameters, False, Me.PrintWidth))
+                    ' Plant tissue tests print the tissue results of each evaluation.
+                    If m_isTissue Then
+                        For Each localRecommendationEvaluation As Recommendation.localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
+                            addSubReport(False, New rptAnalysisResultsPTA(localRecommendationEvaluation, m_reportParameters, Me.PrintWidth))
+                        Next
+                    Else
+                        addSubReport(False, New rptAnalysisResults(m_localRecommendation, m_reportParameters, False, Me.PrintWidth))
+                    End If
+                End If
                 If reportParameter Is .ReportParameter_EvaluationStatuses Then addSubReport(pageBreak, New rptNutrientStatus(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_NutrientRequirements Then addSubReport(pageBreak, New rptNutrientReq(m_localRecommendation, m_reportParameters, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_Recommendation Then addSubReport(pageBreak, New rptProductAppTiming(m_localRecommendation, m_reportParameters, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_NutrientRatesPerTiming Then addSubReport(pageBreak, New rptProductAppTimingRates(m_localRecommendation, m_reportParameters, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_FertilizerUseAssumptions Then addSubReport(pageBreak, New rptNutrientRateAssum(m_localRecommendation, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_SoilAmendmentAssumptions Then addSubReport(pageBreak, New rptSoilAmendAssum(m_localRecommendation, Me.PrintWidth))
+                If reportParameter Is .ReportParameter_SoilAmendmentAssumptions Then
+                    addSubReport(pageBreak, New rptSoilAmendAssum(m_localRecommendation, Me.PrintWidth))
+                    addSoilAmendmentsWorkings()
+                End If
                 If reportParameter Is .ReportParameter_EconomicAssumptions Then addSubReport(pageBreak, New rptRecommendAssum(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_RotationDetails Then addSubReport(pageBreak, New rptEvalRotation(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_CotNPlan Then addSubReport(pageBreak, New rptNPlanNCotton2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
                 If reportParameter Is .ReportParameter_GrainNPlan Then addSubReport(pageBreak, New rptNPlanNGrain2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
                 If reportParameter Is .ReportParameter_WABAcreGrain Then addSubReport(pageBreak, New rptWABAcreGrain(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_WABAcrePasture Then addSubReport(pageBreak, New rptWABAcrePasture(m_localRecommendation, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_WANPKS Then addSubReport(pageBreak, New rptGrainNPKS(m_localRecommendation, Me.PrintWidth))
+                If reportParameter.Name.ToLower = "wanpks" Then addSubReport(pageBreak, New rptGrainNPKS(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_RecommendationComments Then addSubReport(pageBreak, New rptRecommendComments(m_localRecommendation, Me.PrintWidth))
             End With
         Next
@@ -85,6 +97,22 @@ Partial Public Class rptRecommend
 
     Private Sub PageHeader_BeforePrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageHeader.BeforePrint
         Me.txtPageDetail.Text = "Page " & Me.txtPageNumber.Text & " of " & Me.txtPageCount.Text
+    End Sub
+
+    ''' <summary>
+    ''' The LimeMate or SodiCalc workings, whichever the soil amendments model of the first evaluation
+    ''' chose; nothing when that model was not loaded.
+    ''' </summary>
+    Private Sub addSoilAmendmentsWorkings()
+        If m_localRecommendation.localRecommendationEvaluationCollection.Count = 0 Then Exit Sub
+        Dim soilAmendments As EvaluationModel.EvaluationModelSMSoilAmendments = m_localRecommendation.localRecommendationEvaluationCollection(0).Extra.EvaluationModelSMSoilAmendments
+        If soilAmendments Is Nothing Then Exit Sub
+        Select Case soilAmendments.SoilAmendmentsModel
+            Case EvaluationModel.EvaluationModelSMSoilAmendments.SoilAmendmentsModels.LimeMate
+                addSubReport(False, New rptLimeMate(m_localRecommendation.localRecommendationEvaluationCollection, 1))
+            Case EvaluationModel.EvaluationModelSMSoilAmendments.SoilAmendmentsModels.SodiCalc
+                addSubReport(False, New rptSodiCalc(m_localRecommendation.localRecommendationEvaluationCollection, 1))
+        End Select
     End Sub
 
 End Class

@@ -109,4 +109,30 @@ Partial Public Class rptRecommendQuickPTAEval
 
 #End Region
 
+#Region "Private Routines"
+
+    ''' <summary>
+    ''' The same details as rptRecommendPTAEval, two label and value pairs to a line.
+    ''' </summary>
+    Private Sub SetupDataCollection()
+        Dim evaluationName As String = ""
+        If m_localRecommendationEvaluation.Evaluation IsNot Nothing Then
+            evaluationName = m_localRecommendationEvaluation.Evaluation.EvaluationName
+        End If
+        Dim sampleNumberCaption As String = "RALTEVIA laboratory sample number"
+        If g_currentUserLicenceDetail.ShowSMEA() Then sampleNumberCaption = "Laboratory sample number"
+
+        m_reportRowCollection.Add(New ReportRow("Paddock Name", m_localRecommendationEvaluation.PaddockName(), _
+                                                "Paddock Section", m_localRecommendationEvaluation.PaddockSection.PaddockSectionName))
+        m_reportRowCollection.Add(New ReportRow("Area (ha)", Data.DataUtil.convDecimal(m_localRecommendationEvaluation.PaddockSection.Area, 0D).ToString("0"), _
+                                                "Evaluation table", evaluationName))
+        m_reportRowCollection.Add(New ReportRow("Crop", m_localRecommendationEvaluation.Extra.CropText(), _
+                                                "Variety", m_localRecommendationEvaluation.Extra.cropVariety))
+        m_reportRowCollection.Add(New ReportRow(sampleNumberCaption, m_localRecommendationEvaluation.LabTest.ReportRef, _
+                                                "Sampling Date", m_localRecommendationEvaluation.SampleDateText()))
+        m_reportRowCollection.Add(New ReportRow("Received Date", m_localRecommendationEvaluation.ReceivedDateText(), "", ""))
+    End Sub
+
+#End Region
+
 End Class

@@ -375,41 +375,41 @@ Public Class rptSodiCalcProduct
 
         Dim reportRow As ReportRow
 
-        reportRow = m_reportRowCollection.addRow(, True)
+        reportRow = m_reportRowCollection.addRow("", True)
         ' Arguments come in product triples of label, value and unit: gypsum first, then lime,
         ' then the blend. PopulateCells reorders them by the selected product.
         PopulateCells(reportRow, "Commercial Gypsum", PropertyValue(m_evaluationModelSMSoilAmendments.RateGypsum_SodiCalc_Calc, "0"), "kg/ha",
                                  "Lime Rate", PropertyValue(m_evaluationModelSMSoilAmendments.RateLime_SodiCalc_Calc, "0"), "kg/ha",
                                  "Lime % Mix", (m_evaluationModelSMSoilAmendments.LimePcntMix * 100R).ToString("0.00"), "%")
 
-        reportRow = m_reportRowCollection.addRow(, True)
+        reportRow = m_reportRowCollection.addRow("", True)
         PopulateCells(reportRow, "Gypsum Purity", m_localRecommendationSoilMate.getGypsumPurity.ToString("0"), "%",
                                  "Effective Neutralising Value", m_localRecommendationSoilMate.getLimeEffectiveNeutralisingValue.ToString("0"), "%",
                                  "Gypsum % Mix", (m_evaluationModelSMSoilAmendments.GypsumPcntMix * 100R).ToString("0.00"), "%")
 
-        reportRow = m_reportRowCollection.addRow(, True)
+        reportRow = m_reportRowCollection.addRow("", True)
         PopulateCells(reportRow, "Product Cost", m_localRecommendationSoilMate.getGypsumProductCost.ToString("0"), "$/t",
                                  "Product Cost", m_localRecommendationSoilMate.getLimeProductCost.ToString("0"), "$/t",
                                  "Lime Rate", PropertyValue(m_evaluationModelSMSoilAmendments.RateLime_SodiCalc, "0"), "kg/ha")
 
-        reportRow = m_reportRowCollection.addRow(, True)
+        reportRow = m_reportRowCollection.addRow("", True)
         PopulateCells(reportRow, "Delivery Cost", m_localRecommendationSoilMate.getGypsumDeliveryCost.ToString("0"), "$/t",
                                  "Delivery Cost", m_localRecommendationSoilMate.getLimeDeliveryCost.ToString("0"), "$/t",
                                  "Gypsum Rate", PropertyValue(m_evaluationModelSMSoilAmendments.RateGypsum_SodiCalc, "0"), "kg/ha")
 
-        reportRow = m_reportRowCollection.addRow(, True)
+        reportRow = m_reportRowCollection.addRow("", True)
         PopulateCells(reportRow, "Spread Cost", m_localRecommendationSoilMate.getGypsumSpreadCost.ToString("0"), "$/t",
                                  "Spread Cost", m_localRecommendationSoilMate.getLimeSpreadCost.ToString("0"), "$/t",
                                  "Combined Product Rate", m_evaluationModelSMSoilAmendments.CombinedRate.ToString("0"), "kg/ha")
 
-        reportRow = m_reportRowCollection.addRow(, True)
+        reportRow = m_reportRowCollection.addRow("", True)
         ' The blend group has no entry on this and the next row, so empty strings fill its three
         ' cells.
         PopulateCells(reportRow, "Blend Cost", m_localRecommendationSoilMate.getGypsumBlendCost.ToString("0"), "$/t",
                                  "Total Cost", m_evaluationModelSMSoilAmendments.LimeTotalCost_SodiCalc.ToString("0"), "$/t", "", "", "")
 
 
-        reportRow = m_reportRowCollection.addRow(, True)
+        reportRow = m_reportRowCollection.addRow("", True)
         PopulateCells(reportRow, "Total Cost", m_evaluationModelSMSoilAmendments.GypsumTotalCost_SodiCalc.ToString("0"), "$/t",
                                  "Est Lime Efficiency", (m_evaluationModelSMSoilAmendments.EstimatedLimeEfficency * 100R).ToString("0"), "%", "", "", "")
 

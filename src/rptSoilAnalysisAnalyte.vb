@@ -415,7 +415,7 @@ Partial Public Class rptSoilAnalysisAnalyte
                 returnFormat &= "." & StrDup(Me.ReportDecimalPlaces, "0")
             End If
             If Not ResultValue Is DBNull.Value Then
-                Return Format(ResultValue, returnFormat)
+                Return Strings.Format(ResultValue, returnFormat)
             Else
                 Return "-"
             End If

@@ -104,6 +104,26 @@ Partial Public Class rptTimingComments
         grpCycle.Text = Fields("CropCycle").Value
     End Sub
 
+    ''' <summary>
+    ''' The timing comments used by the farm's applications in the season, ordered by crop cycle.
+    ''' </summary>
+    Private Sub SetupDataCollection()
+        Dim parms(1) As System.Data.SqlClient.SqlParameter
+        Dim dt As DataTable
+
+        parms(0) = New System.Data.SqlClient.SqlParameter("@SeasonYearID", m_seasonYearID)
+        parms(1) = New System.Data.SqlClient.SqlParameter("@FarmID", m_farmID)
+        dt = m_dataUtil.GetDataSP("sp_rpt_FarmPlanning_TimingComments", parms)
+        If dt Is Nothing Then
+            MsgBox("Error executing sp_rpt_FarmPlanning_TimingComments - " & m_dataUtil.lastError)
+            Exit Sub
+        End If
+
+        For Each row As DataRow In dt.Rows
+            addRow(row("Abbreviation"), row("TimingCommentName"), row("CropCycle"))
+        Next
+    End Sub
+
 #Region "ActiveReports Designer generated code"
     Private WithEvents ReportHeader As DataDynamics.ActiveReports.ReportHeader = Nothing
     Private WithEvents Detail As DataDynamics.ActiveReports.Detail = Nothing

@@ -228,7 +228,7 @@ Public Class FPD_Blend
         Dim getListRowsData As DataTable = New DataTable
         Dim db As New SoilMate_LinqDataContext(g_connectionString)
         Select Case BlendSelectionMode
-            Case BlendSelectionModes.OtherBlend
+            Case SoilMate.Recommendation.BlendSelectionModes.Choose_a_product_Other_Products_List, SoilMate.Recommendation.BlendSelectionModes.Optimise_Other_Product
                 ' The adviser's primary enterprise is stamped on every row so other blends carry
                 ' the same EnterpriseID column as FPD rows.
                 Dim enterpriseID As Integer = CInt(g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID)
@@ -295,7 +295,7 @@ Public Class FPD_Blend
         Dim getBlendAnalysisData As DataTable = New DataTable
         Dim db As New SoilMate_LinqDataContext(g_connectionString)
         Select Case BlendSelectionMode
-            Case BlendSelectionModes.OtherBlend
+            Case SoilMate.Recommendation.BlendSelectionModes.Choose_a_product_Other_Products_List, SoilMate.Recommendation.BlendSelectionModes.Optimise_Other_Product
                 ' This enterprise comes from the first licensed enterprise, not the primary one
                 ' used in getListRows. First throws if the licence lists none.
                 Dim enterpriseID As Integer = Val(g_currentUserLicenceDetail.LicencedEnterprises().First())

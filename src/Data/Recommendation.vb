@@ -62,6 +62,13 @@ Namespace Data
          PaddockID
       End Enum
 
+      ''' <summary>
+      ''' Ref_RecommendationStatus.RecommendationStatusID values.
+      ''' </summary>
+      Public Enum RecommendationStatusIDs
+         Draft = 1
+      End Enum
+
       'Public methods
       Public Sub New()
          ' Nothing converts to KeyCols.None. With no key column, the list is filtered only on

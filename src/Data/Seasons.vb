@@ -4,6 +4,7 @@ Namespace Data
 		''' <summary>
 		''' Values run from 1 to 4, so 0 is not a season and shows an unset variable.
 		''' </summary>
+		Unknown = 0
 		Summer = 1
 		Autumn = 2
 		Winter = 3

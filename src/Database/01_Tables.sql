@@ -1173,7 +1173,7 @@ GO
 
 CREATE TABLE [dbo].[TestType] (
     [TestTypeID] int NOT NULL,
-    [SampleTypeID] int NOT NULL DEFAULT (0),
+    [SampleTypeID] int NULL DEFAULT (0),
     [Name] varchar(max) NULL,
     [Code] varchar(max) NULL,
     [LabID] int NOT NULL DEFAULT (0),
@@ -1527,7 +1527,7 @@ CREATE TABLE [dbo].[LabTestPrelogged] (
     [Sequence] int NOT NULL DEFAULT (0),
     [LabID] int NULL,
     [LabTestPreloggedIDBatch] int NULL,
-    [PreLogTypeID] int NOT NULL DEFAULT (0),
+    [PreLogTypeID] int NULL,
     [DateCreated] datetime NOT NULL DEFAULT (getdate()),
     [Description] varchar(100) NULL,
     [EvaluationID] int NULL,

@@ -208,10 +208,10 @@ Public Class LabTestImportSoilMateUtil
 
             ' create a structure with the minimum values required for SoilMate analyte
             Dim ta As New LabTestAnalyte
-            ' Only Numeric and Descriptive analytes are kept; any other type is skipped silently
+            ' Only Nutrient and Descriptive analytes are kept; any other type is skipped silently
             ' and is not checked for duplicates or counted.
             Select Case CType(rowAnalyte.Item("AnalyteTypeID"), SoilMate.Data.AnalyteTypes)
-                Case SoilMate.Data.AnalyteTypes.Numeric, SoilMate.Data.AnalyteTypes.Descriptive
+                Case SoilMate.Data.AnalyteTypes.Nutrient, SoilMate.Data.AnalyteTypes.Descriptive
 
                     ' load analyte
                     ta.AnalyteID = rowAnalyte.Item("AnalyteID")

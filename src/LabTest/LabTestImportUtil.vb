@@ -879,7 +879,7 @@ Public Class LabTestImportUtil
 
 
                 Select Case analyteType
-                    Case Data.AnalyteTypes.Descriptive, Data.AnalyteTypes.Numeric
+                    Case Data.AnalyteTypes.Descriptive, Data.AnalyteTypes.Nutrient
                         '/ Valid analyte type for this import -- proceed
 
                     Case Else

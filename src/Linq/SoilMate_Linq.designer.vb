@@ -5341,7 +5341,7 @@ Namespace Linq
         Private _PaddockSectionID As System.Nullable(Of Integer)
         Private _ParentLabTestPreloggedID As System.Nullable(Of Integer)
         Private _PlantingDate As System.Nullable(Of Date)
-        Private _PreLogTypeID As Integer
+        Private _PreLogTypeID As System.Nullable(Of Integer)
         Private _PUm1ManureApplicationID As System.Nullable(Of Integer)
         Private _PUm1ManureRate As System.Nullable(Of Decimal)
         Private _PUm1ManureTypeID As System.Nullable(Of Integer)
@@ -6053,13 +6053,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_PreLogTypeID", DbType:="Int NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property PreLogTypeID() As Integer
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_PreLogTypeID", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property PreLogTypeID() As System.Nullable(Of Integer)
             Get
                 Return Me._PreLogTypeID
             End Get
             Set
-                If ((Me._PreLogTypeID = value) = false) Then
+                If (Me._PreLogTypeID.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._PreLogTypeID = value
                     Me.SendPropertyChanged("PreLogTypeID")
@@ -16486,7 +16486,7 @@ Namespace Linq
         Private _Deleted As Boolean
         Private _LabID As Integer
         Private _Name As String
-        Private _SampleTypeID As Integer
+        Private _SampleTypeID As System.Nullable(Of Integer)
         Private _TestTypeID As Integer
         Private _LabTests As EntitySet(Of LabTest)
         Private _LabTestPreloggeds As EntitySet(Of LabTestPrelogged)
@@ -16574,13 +16574,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_SampleTypeID", DbType:="Int NOT NULL")>  _
-        Public Property SampleTypeID() As Integer
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_SampleTypeID", DbType:="Int")>  _
+        Public Property SampleTypeID() As System.Nullable(Of Integer)
             Get
                 Return Me._SampleTypeID
             End Get
             Set
-                If ((Me._SampleTypeID = value) = false) Then
+                If (Me._SampleTypeID.Equals(value) = false) Then
                     If Me._Ref_SampleType.HasLoadedOrAssignedValue Then
                         Throw New System.Data.Linq.ForeignKeyReferenceAlreadyHasValueException()
                     End If
@@ -16668,7 +16668,7 @@ Namespace Linq
                         value.TestTypes.Add(Me)
                         Me._SampleTypeID = value.SampleTypeID
                     Else
-                        Me._SampleTypeID = CType(Nothing, Integer)
+                        Me._SampleTypeID = CType(Nothing, System.Nullable(Of Integer))
                     End If
                     Me.SendPropertyChanged("Ref_SampleType")
                 End If

@@ -176,7 +176,7 @@ Public Class localRecommendationBlend
     ''' Recommendation is an index into the recommendation's evaluation collection. A read gives 0
     ''' for a bad index or when no rate row exists yet.
     ''' </summary>
-    Public Property Rate(ByVal Recommendation As Integer) As Double
+    Public Property Rate(ByVal Recommendation As Integer) As Double Implements ILocalBlendSelection.Rate
         Get
             Dim localRecommendationEvaluation As localRecommendationEvaluation = getlocalRecommendationEvaluation(Recommendation)
             Dim localRecommendationBlendRate As localRecommendationBlendRate

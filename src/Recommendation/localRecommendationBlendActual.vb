@@ -151,7 +151,7 @@ Public Class localRecommendationBlendActual
     ''' Recommendation indexes the recommendation's evaluation collection. Reads give 0 for a bad
     ''' index or a missing row.
     ''' </summary>
-    Public Property Rate(ByVal Recommendation As Integer) As Double
+    Public Property Rate(ByVal Recommendation As Integer) As Double Implements ILocalBlendSelection.Rate
         Get
             Dim localRecommendationEvaluation As localRecommendationEvaluation = getlocalRecommendationEvaluation(Recommendation)
             Dim localRecommendationBlendActualRate As localRecommendationBlendActualRate

@@ -92,6 +92,16 @@ Namespace Global.DataDynamics.ActiveReports
             Execute()
         End Sub
 
+        ''' <summary>Runs the report and shows its pages in a preview window, as the Viewer shows them.</summary>
+        Public Sub Show()
+            Run()
+            Dim frm As New Form() With {.Text = Name, .Size = New Size(900, 700), .StartPosition = FormStartPosition.CenterScreen}
+            Dim v As New Global.DataDynamics.ActiveReports.Viewer.Viewer() With {.Dock = DockStyle.Fill}
+            frm.Controls.Add(v)
+            v.Document = Document
+            frm.Show()
+        End Sub
+
         ''' <summary>Runs the report as a sub-report: every section below the one before, with no pages.</summary>
         Friend Function RunAsBand(ByVal width As Single) As Band
             m_bandMode = True

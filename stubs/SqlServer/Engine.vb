@@ -174,7 +174,8 @@ Public Class Catalog
     Public Shared Sub Restore(name As String, backup As String, moveTo As String)
         backup = LocalPath(backup)
         If Not File.Exists(backup) Then Throw New SqlError(3201, "Cannot open backup device '" & backup & "'. Operating system error 2(The system cannot find the file specified.).")
-        CloseCat(name)
+        ' restored in place the catalog stays open for its sessions; moved, it is reopened at its new file
+        If moveTo IsNot Nothing OrElse OfflineNames.Contains(name) Then CloseCat(name)
         SyncLock All
             OfflineNames.Remove(name)
             If moveTo IsNot Nothing Then

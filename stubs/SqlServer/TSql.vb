@@ -313,7 +313,7 @@ Public Class Parser
                     If prev.IsWord("ON") AndAlso t.IsWord("DELETE", "UPDATE") Then cont = True
                     If prev2 IsNot Nothing AndAlso prev2.IsWord("ON") AndAlso t.IsWord("SET") Then cont = True
                     If first.IsWord("GRANT", "DENY", "REVOKE") AndAlso toks.Count < 3 Then cont = True
-                    If first.IsWord("ALTER") AndAlso toks(1).IsWord("DATABASE") Then cont = True ' SET OFFLINE WITH ROLLBACK IMMEDIATE
+                    If first.IsWord("ALTER") AndAlso toks.Count > 1 AndAlso toks(1).IsWord("DATABASE") Then cont = True ' SET OFFLINE WITH ROLLBACK IMMEDIATE
                     If first.IsWord("BEGIN", "COMMIT", "ROLLBACK", "SAVE") AndAlso t.IsWord("TRAN", "TRANSACTION") Then cont = True
                     If t.IsWord("END") AndAlso caseDepth > 0 Then cont = True
                     If Not cont Then Exit While
@@ -559,7 +559,9 @@ Public Class Translator
     Private Function IsDateOperand(toks As List(Of Tok), i As Integer, a As Integer, b As Integer) As Boolean
         Dim isOp = Function(j As Integer) j >= a AndAlso j < b AndAlso toks(j).Kind = TK.Op AndAlso CompareOps.Contains(toks(j).Text)
         If isOp(i - 1) AndAlso IsDateCol(toks, i - 2, a, b) Then Return True
-        If isOp(i + 1) AndAlso IsDateCol(toks, i + 2, a, b) AndAlso Not (i + 3 < b AndAlso toks(i + 3).Kind = TK.Dot) Then Return True
+        Dim k = i + 2
+        While k + 2 < b AndAlso toks(k + 1).Kind = TK.Dot : k += 2 : End While
+        If isOp(i + 1) AndAlso IsDateCol(toks, k, a, b) Then Return True
         If i - 2 >= a AndAlso toks(i - 1).IsWord("BETWEEN") AndAlso IsDateCol(toks, i - 2, a, b) Then Return True
         Return i - 4 >= a AndAlso toks(i - 1).IsWord("AND") AndAlso toks(i - 3).IsWord("BETWEEN") AndAlso IsDateCol(toks, i - 4, a, b)
     End Function

@@ -289,7 +289,7 @@ End Class
 Public Module Conv
     Public ReadOnly Inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
     Public Const DateFormat As String = "yyyy-MM-dd HH:mm:ss.fff"
-    Private ReadOnly DateFormats As String() = {"yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-ddTHH:mm:ss.FFFFFFF", "yyyy-MM-dd", "yyyyMMdd", "yyyy-MM-dd HH:mm", "yyyyMMdd HH:mm:ss", "yyyy-MM-ddTHH:mm:ss.FFFFFFFK"}
+    Private ReadOnly DateFormats As String() = {"yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-ddTHH:mm:ss.FFFFFFF", "yyyy-MM-dd", "yyyyMMdd", "yyyy-MM-dd HH:mm", "yyyyMMdd HH:mm:ss", "yyyyMMdd HH:mm", "yyyy-MM-ddTHH:mm:ss.FFFFFFFK"}
 
     Public Function ToLong(v As Object, ByRef isNull As Boolean) As Long
         If isNull Then Return 0

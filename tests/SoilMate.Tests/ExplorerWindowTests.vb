@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>J8: the Trading Names window the dashboard opens, under Xvfb.</summary>
+''' <summary>J7 main window and dashboard, J8 explorer windows, J24 recommendation search; under Xvfb.</summary>
 <Collection("Session")>
 Public Class ExplorerWindowTests
 
@@ -29,6 +29,27 @@ Public Class ExplorerWindowTests
             Assert.Contains(list.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Any(Function(c) c.Text = "Explorer Pty"))
             window.Close()
         End Using
+    End Sub
+
+    ' J7: the main window opens the dashboard; its Recommendations (J24) and Management (J8)
+    ' buttons open their windows inside it.
+    <Fact>
+    Public Sub MainWindowDashboardOpensItsWindows()
+        Dim main As New form_MainRibbon
+        main.Show()
+        Application.DoEvents()
+        Dim dashboard As frmWorkflow = CType(GetGlobal("g_frmWorkFlow"), frmWorkflow)
+        Assert.NotNull(dashboard)
+        Assert.Same(main, dashboard.MdiParent)
+        Assert.True(dashboard.Visible)
+
+        CallMember(dashboard, "ButtonX1_Click", dashboard, EventArgs.Empty)
+        CallMember(dashboard, "btnXMgmt_Click", dashboard, EventArgs.Empty)
+        Application.DoEvents()
+        Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmRecommendationSearch AndAlso f.Visible)
+        Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmTradingName AndAlso CType(f, frmTradingName).TreeListType = 2 AndAlso f.Visible)
+        ' Closing the dashboard ends the application, so the window is only hidden here.
+        main.Hide()
     End Sub
 
 End Class
