@@ -173,6 +173,9 @@ Public Class EvalModelRows
         m_grdModel.Rows(oEvalModelRow.Row).AllowEditing = AllowEditing
         Me.Item(RowID, col) = Value
     End Sub
+    Public Sub setEditing(ByVal RowID As Integer, ByVal col As Integer, ByVal AllowEditing As Boolean)
+        m_grdModel.Rows(getEvalModelRow(RowID).Row).AllowEditing = AllowEditing
+    End Sub
 
     ''' <summary>
     ''' An unknown RowID throws, and so does the RowID of a blank separator row.

@@ -199,9 +199,9 @@ Partial Public Class form_CottonPetioleExportWizard
                 colIndex = m_analyteIDCollection.IndexOf(EvalAnalytes.AnalyteID) + 9 - OutputMode
             End If
 
-            ' Soil and plant analytes export the measured result. Every other type exports the
+            ' Analytes of soil and plant tests export the measured result. Every other sample type exports the
             ' actual applied amount.
-            Dim analyteType As AnalyteTypes = EvalAnalytes.AnalyteTypeID
+            Dim analyteType As AnalyteTypes = EvalAnalytes.EvalLabTest.TestType.SampleTypeID
             Select Case analyteType
                 Case AnalyteTypes.Soil, AnalyteTypes.Plant
                     c1xlSheet(RowCount, colIndex).Value = EvalAnalytes.AnalyteResult

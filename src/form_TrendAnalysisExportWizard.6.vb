@@ -192,9 +192,9 @@ Partial Public Class form_TrendAnalysisExportWizard
             End If
 
 
-            ' Soil and advisory analytes show the lab result. Every other type shows the
+            ' Analytes of soil and advisory tests show the lab result. Every other sample type shows the
             ' evaluation's actual apply amount, which is blank when no evaluation row matched.
-            Dim analyteType As AnalyteTypes = element.AnalyteTypeID
+            Dim analyteType As AnalyteTypes = element.LTLabTest.TestType.SampleTypeID
             Select Case analyteType
                 Case AnalyteTypes.Soil, AnalyteTypes.Advisory
                     sheet(R, C2).Value = element.AnalyteResult

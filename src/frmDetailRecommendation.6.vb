@@ -92,7 +92,7 @@ Partial Public Class frmDetailRecommendation
 
         'once a recommendation has been assigned to paddock configurations, 
         'the recipe cannot be revised
-        If hasEval(Recommendation.EvalIDs.Evaluation) Then
+        If hasEval(Recommendation.EvalModels.SoilMate_Sugarcane) Then
 
             Dim soilMateLinqDataContext As New Linq.SoilMate_LinqDataContext(g_connectionString)
 
@@ -392,8 +392,8 @@ Partial Public Class frmDetailRecommendation
 
             Case Else
                 Dim evalform As frmDetailRecommendationEvaluation
-                ' Every other detail row opens the evaluation editor for the General group.
-                evalform = New frmDetailRecommendationEvaluation(m_localRecommendation.localRecommendationEvaluationCollection(e.Col - 1), Recommendation.GroupIDs.General)
+                ' Every other detail row opens the evaluation editor on its one scenario.
+                evalform = New frmDetailRecommendationEvaluation(m_localRecommendation.localRecommendationEvaluationCollection(e.Col - 1), 1)
                 rtn = evalform.ShowDialog
                 evalform.Dispose()
                 If rtn = System.Windows.Forms.DialogResult.OK Then

@@ -194,9 +194,9 @@ Partial Public Class frmEvaluationParameter
         Dim cropType As Integer? = _smDB.Evaluations.Where(Function(x) x.EvaluationID = m_evaluationID).Select(Function(x) x.Ref_Crop.CropTypeID).FirstOrDefault()
         ' text_HarvestIndex is set here whatever the protein lookup found. It does not always
         ' match the returned value.
-        If cropType = Enums.CropType.Legume Then
+        If cropType = Recommendation.CropTypes.Winter_Cereal Then
             text_HarvestIndex.Text = 45
-        ElseIf cropType = Enums.CropType.Pulses Then
+        ElseIf cropType = Recommendation.CropTypes.Legume_Oilseeds_Fibres Then
             text_HarvestIndex.Text = 30
         Else
             text_HarvestIndex.Text = myHI

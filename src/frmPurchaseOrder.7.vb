@@ -338,7 +338,7 @@ Partial Public Class frmPurchaseOrder
             m_POItem.SeasonYear = Year(Now) + 1
         End If
 
-        m_POItem.Status = ItemStatus.NewItem
+        m_POItem.Status = 0
     End Sub
 
     Private Sub setDefaultSampleDate()

@@ -302,6 +302,82 @@ Partial Public Class rptHortiNutrientTiming
     End Sub
 
     ''' <summary>
+    ''' One row per product of the recommendation (test types left out), ordered by crop cycle and
+    ''' then by blend order. A nutrient cell holds the rate of the first evaluation times the
+    ''' product's nutrient percent, e.g. 200 kg/ha at 10% N gives 20, and adds to the nutrient's
+    ''' total.
+    ''' </summary>
+    Private Sub SetupDataCollection()
+        Dim blendList As New ArrayList
+
+        For Each localRecommendationBlend As Recommendation.localRecommendationBlend In m_localRecommendation.localRecommendationBlendCollection
+            If localRecommendationBlend.Blend Is Nothing OrElse localRecommendationBlend.IsTestType Then Continue For
+
+            Dim rate As Double = localRecommendationBlend.Rate(0)
+            Dim nutrientRates As New NutrientRates
+            For Each dr As DataRow In localRecommendationBlend.Blend.dtBlendAnalysisNutrient.Rows
+                Dim amount As Decimal = CDec(rate * dr("NutrientPercent") / 100)
+                Select Case CInt(dr("NutrientID"))
+                    Case ENutrients.N : nutrientRates.N = amount
+                    Case ENutrients.P : nutrientRates.P = amount
+                    Case ENutrients.K : nutrientRates.K = amount
+                    Case ENutrients.S : nutrientRates.S = amount
+                    Case ENutrients.Ca : nutrientRates.Ca = amount
+                    Case ENutrients.Mg : nutrientRates.Mg = amount
+                    Case ENutrients.Zn : nutrientRates.Zn = amount
+                    Case ENutrients.Cu : nutrientRates.Cu = amount
+                    Case ENutrients.Mn : nutrientRates.Mn = amount
+                    Case ENutrients.Fe : nutrientRates.Fe = amount
+                    Case ENutrients.Mo : nutrientRates.Mo = amount
+                    Case ENutrients.B : nutrientRates.B = amount
+                End Select
+            Next
+
+            blendList.Add(New myBlend(Data.DataUtil.convInteger(localRecommendationBlend.CropCycleID, 0), _
+                                      localRecommendationBlend.TimingComment.timingCommentName, _
+                                      localRecommendationBlend.Blend.BlendName, _
+                                      localRecommendationBlend.Blend.ApplicationApplyRatePerAreaText(rate, localRecommendationBlend.FPDApplicationTypeID), _
+                                      localRecommendationBlend.ApplicationComment.applicationCommentName, _
+                                      "", blendList.Count, _
+                                      localRecommendationBlend.Blend.GetApplicationTypeUnitPerArea(localRecommendationBlend.FPDApplicationTypeID), _
+                                      nutrientRates))
+        Next
+
+        blendList.Sort(New SimpleComparer("SortColumn"))
+
+        For Each blend As myBlend In blendList
+            Dim reportRow As ReportRow = addRow(blend.Product, blend.Timing, blend.NutrientRates)
+            With blend.NutrientRates
+                reportRow.rowCells(ReportCellIndex.N).cellValue = If(.N.HasValue, CStr(.N.Value), "")
+                reportRow.rowCells(ReportCellIndex.P).cellValue = If(.P.HasValue, CStr(.P.Value), "")
+                reportRow.rowCells(ReportCellIndex.K).cellValue = If(.K.HasValue, CStr(.K.Value), "")
+                reportRow.rowCells(ReportCellIndex.S).cellValue = If(.S.HasValue, CStr(.S.Value), "")
+                reportRow.rowCells(ReportCellIndex.Ca).cellValue = If(.Ca.HasValue, CStr(.Ca.Value), "")
+                reportRow.rowCells(ReportCellIndex.Mg).cellValue = If(.Mg.HasValue, CStr(.Mg.Value), "")
+                reportRow.rowCells(ReportCellIndex.Zn).cellValue = If(.Zn.HasValue, CStr(.Zn.Value), "")
+                reportRow.rowCells(ReportCellIndex.Cu).cellValue = If(.Cu.HasValue, CStr(.Cu.Value), "")
+                reportRow.rowCells(ReportCellIndex.Mn).cellValue = If(.Mn.HasValue, CStr(.Mn.Value), "")
+                reportRow.rowCells(ReportCellIndex.Fe).cellValue = If(.Fe.HasValue, CStr(.Fe.Value), "")
+                reportRow.rowCells(ReportCellIndex.Mo).cellValue = If(.Mo.HasValue, CStr(.Mo.Value), "")
+                reportRow.rowCells(ReportCellIndex.B).cellValue = If(.B.HasValue, CStr(.B.Value), "")
+                m_totalN += .N.GetValueOrDefault
+                m_totalP += .P.GetValueOrDefault
+                m_totalK += .K.GetValueOrDefault
+                m_totalS += .S.GetValueOrDefault
+                m_totalCa += .Ca.GetValueOrDefault
+                m_totalMg += .Mg.GetValueOrDefault
+                m_totalZn += .Zn.GetValueOrDefault
+                m_totalCu += .Cu.GetValueOrDefault
+                m_totalMn += .Mn.GetValueOrDefault
+                m_totalFe += .Fe.GetValueOrDefault
+                m_totalMo += .Mo.GetValueOrDefault
+                m_totalB += .B.GetValueOrDefault
+            End With
+            reportRow.rowCells(ReportCellIndex.Rate).cellValue = blend.Rate
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Only the captions are set here. The row's cells are left for the caller to fill.
     ''' </summary>
     Private Function addRow(ByVal captionProduct As String, ByVal captionTiming As String, ByVal myNutrientRates As NutrientRates) As ReportRow

@@ -389,7 +389,7 @@ Partial Public Class rptNPlanNCotton2
         text_Comments.Text = Strings.Replace(m_localRecommendationSoilMate.Comments, "[", vbNewLine & vbNewLine & "[")
 
         'LabMate MKIII Changes
-        If g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = PrimaryIndustry.Nursery Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = PrimaryIndustry.Pasture Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = PrimaryIndustry.Lawns Or g_currentUserLicenceDetail.ShowLabMatePlus Or g_currentUserLicenceDetail.ShowLabMate Then
+        If g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = 11 Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = 13 Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = 14 Or g_currentUserLicenceDetail.ShowLabMatePlus Or g_currentUserLicenceDetail.ShowLabMate Then
             picture_NMS.Visible = False
             text_NMSSupport.Visible = False
             text_NMSwww.Visible = False

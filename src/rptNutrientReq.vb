@@ -362,7 +362,7 @@ Public Class rptNutrientReq
                 ' types. Other crops, or a missing soil model, leave the cell blank.
                 If Not .EvaluationModelCSBPBNSSoil Is Nothing Then
                     Select Case .EvaluationModelCSBPBNSSoil.advPU0BacreCropID
-                        Case CropTypes.pasture_for_silage, CropTypes.pasture_for_hay, CropTypes.pasture_for_grazing
+                        Case clsBSN.CropTypes.Pasture, clsBSN.CropTypes.OversownPasture, clsBSN.CropTypes.SeededPasture
                             rptRow.rowCells(i).cellValue = CStr(.EvaluationModelCSBPBNSSoil.advPU0PastureLegumePercent) & ""
                         Case Else
                             'nop
@@ -380,7 +380,7 @@ Public Class rptNutrientReq
 
                 If Not .EvaluationModelCSBPBNSSoil Is Nothing Then
                     Select Case .EvaluationModelCSBPBNSSoil.advPU0BacreCropID
-                        Case CropTypes.pasture_for_silage, CropTypes.pasture_for_hay, CropTypes.pasture_for_grazing
+                        Case clsBSN.CropTypes.Pasture, clsBSN.CropTypes.OversownPasture, clsBSN.CropTypes.SeededPasture
                             rptRow.rowCells(i).cellValue = m_dataUtil.getRefText("Ref_RALTEVIASoilGrazing", .EvaluationModelCSBPBNSSoil.advPU0PastureGrazingUseID)
                         Case Else
                             'nop
@@ -398,7 +398,7 @@ Public Class rptNutrientReq
 
         ' There is one report row per nutrient row, in the order of dtNutrients.
         For Each dr In m_localRecommendation.dtNutrients.Rows
-            Dim NutrientID As Integer = dr(Nutrient.NutrientID)
+            Dim NutrientID As Integer = dr("NutrientID")
             Dim lAnalyteID As Integer = dr("AnalyteID")
             Dim strDescription As String = dr("Description")
             Dim lAnalyteTypeID As AnalyteTypes = dr("AnalyteTypeID")

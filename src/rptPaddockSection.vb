@@ -546,13 +546,13 @@ Public Class rptPaddockSection
                         ' and harvest index, and Pasture and Hay add production and legume
                         ' percent.
                         Select Case .advPUm1BacreCropID
-                            Case BacreCropNames.Cereal, BacreCropNames.Clover, BacreCropNames.NotRecorded
-                            Case BacreCropNames.Lupin
+                            Case clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Barley, clsBSN.CropTypes.Oats, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Subclover, clsBSN.CropTypes.Unknown
+                            Case clsBSN.CropTypes.Lupins
                                 ' "0.##" drops trailing zeros, e.g. 2 shows as "2" and 1.234 as
                                 ' "1.23".
                                 rowDetails2.rowCells(xx).cellValue = Format(.advPUm1LupinYield, "0.##")
                                 rowDetails3.rowCells(xx).cellValue = m_dataUtil.getRefText("Ref_RALTEVIASoilLupinHI", .advPUm1LupinHIID)
-                            Case BacreCropNames.Pasture, BacreCropNames.Hay
+                            Case clsBSN.CropTypes.Pasture, clsBSN.CropTypes.OversownPasture, clsBSN.CropTypes.SeededPasture, clsBSN.CropTypes.Hay
                                 ' Appending "" turns a Nothing value into an empty cell.
                                 rowDetails4.rowCells(xx).cellValue = .advPUm1PastureProduction & ""
                                 rowDetails5.rowCells(xx).cellValue = .advPUm1PastureLegumePercent & ""
@@ -562,11 +562,11 @@ Public Class rptPaddockSection
 
                         rowDetails6.rowCells(xx).cellValue = m_dataUtil.getRefText("Ref_RALTEVIABacreCrop", .advPUm2BacreCropID)
                         Select Case .advPUm2BacreCropID
-                            Case BacreCropNames.Cereal, BacreCropNames.Clover, BacreCropNames.NotRecorded
-                            Case BacreCropNames.Lupin
+                            Case clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Barley, clsBSN.CropTypes.Oats, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Subclover, clsBSN.CropTypes.Unknown
+                            Case clsBSN.CropTypes.Lupins
                                 rowDetails7.rowCells(xx).cellValue = Format(.advPUm2LupinYield, "0.##")
                                 rowDetails8.rowCells(xx).cellValue = m_dataUtil.getRefText("Ref_RALTEVIASoilLupinHI", .advPUm2LupinHIID)
-                            Case BacreCropNames.Pasture, BacreCropNames.Hay
+                            Case clsBSN.CropTypes.Pasture, clsBSN.CropTypes.OversownPasture, clsBSN.CropTypes.SeededPasture, clsBSN.CropTypes.Hay
                                 rowDetails9.rowCells(xx).cellValue = .advPUm2PastureProduction & ""
                                 rowDetails10.rowCells(xx).cellValue = .advPUm2PastureLegumePercent & ""
                             Case Else
@@ -595,7 +595,7 @@ Public Class rptPaddockSection
                         ' and to Crop Value otherwise. The legume percent is filled only for
                         ' Pasture and Hay.
                         Select Case .advPU0BacreCropID
-                            Case BacreCropNames.Pasture, BacreCropNames.Hay
+                            Case clsBSN.CropTypes.Pasture, clsBSN.CropTypes.OversownPasture, clsBSN.CropTypes.SeededPasture, clsBSN.CropTypes.Hay
                                 rowAssumptions2.rowCells(xx).cellValue = .Price & ""
                                 rowRotationDetils1.rowCells(xx).cellValue = .advPU0PastureLegumePercent & ""
                             Case Else

@@ -219,6 +219,52 @@ Partial Public Class rptProductAppTimingRates
 
     End Sub
 
+    ''' <summary>
+    ''' Builds the data source: a Timing column, then one column per nutrient the products supply,
+    ''' and one row per timing. A cell is the sum over that timing's products of the rate of the
+    ''' first evaluation times the nutrient percent, e.g. 200 kg/ha at 10% N gives 20. Test types
+    ''' are left out, and a nutrient a timing does not supply is blank.
+    ''' </summary>
+    Private Sub SetupDataCollection()
+        Dim myData As New List(Of NutrientRatesPerTiming)
+        Dim timings As New List(Of String)
+
+        _cols.Add(c_timing)
+        For Each localRecommendationBlend As Recommendation.localRecommendationBlend In m_localRecommendation.localRecommendationBlendCollection
+            If localRecommendationBlend.Blend Is Nothing OrElse localRecommendationBlend.IsTestType Then Continue For
+
+            Dim timing As String = localRecommendationBlend.TimingComment.timingCommentName
+            If Not columnExists(timing, timings) Then timings.Add(timing)
+
+            For Each dr As DataRow In localRecommendationBlend.Blend.dtBlendAnalysisNutrient.Rows
+                Dim nutrient As String = m_dataUtil.getRefText("Ref_Nutrient", CLng(dr("NutrientID")), "NutrientName")
+                If Not columnExists(nutrient, _cols) Then _cols.Add(nutrient)
+
+                Dim amount As Double = localRecommendationBlend.Rate(0) * dr("NutrientPercent") / 100
+                Dim entry As NutrientRatesPerTiming = myData.Find(Function(x) x.Timing = timing And x.Nutrient = nutrient)
+                If entry Is Nothing Then
+                    myData.Add(New NutrientRatesPerTiming With {.Timing = timing, .Nutrient = nutrient, .Rate = amount})
+                Else
+                    entry.Rate += amount
+                End If
+            Next
+        Next
+
+        For Each col As String In _cols
+            _datatable.Columns.Add(col)
+        Next
+        For Each timing As String In timings
+            Dim row As DataRow = _datatable.NewRow
+            row(c_timing) = timing
+            For Each col As String In _cols
+                If col = c_timing Then Continue For
+                Dim rate As Double = getRate(timing, col, myData)
+                row(col) = If(rate = 0, "", Format(rate, "0.##"))
+            Next
+            _datatable.Rows.Add(row)
+        Next
+    End Sub
+
     Private Function columnExists(ByVal ColumnName As String, ByVal ColumnList As List(Of String)) As Boolean
         Dim bolExists As Boolean = False
         For Each s As String In ColumnList

@@ -3,6 +3,8 @@ Partial Public Class rptSugar_Title
 
     Private WithEvents text_GpsCoordinates As DataDynamics.ActiveReports.TextBox
     Friend WithEvents text_Area As DataDynamics.ActiveReports.TextBox
+    Private picture_QUASAREN As DataDynamics.ActiveReports.Picture
+    Private text_QUASARENSupport As DataDynamics.ActiveReports.TextBox
 
     ''' <summary>
     ''' Creates the sections and the controls the code uses; the report code fills them in.
@@ -65,6 +67,8 @@ Partial Public Class rptSugar_Title
         Me.text_Legume = New DataDynamics.ActiveReports.TextBox
         Me.picture_NMS = New DataDynamics.ActiveReports.Picture
         Me.text_NMSSupport = New DataDynamics.ActiveReports.TextBox
+        Me.picture_QUASAREN = New DataDynamics.ActiveReports.Picture
+        Me.text_QUASARENSupport = New DataDynamics.ActiveReports.TextBox
         Me.text_NMSwww = New DataDynamics.ActiveReports.TextBox
         Me.Label8 = New DataDynamics.ActiveReports.Label
         Me.text_Farm = New DataDynamics.ActiveReports.TextBox
@@ -152,6 +156,8 @@ Partial Public Class rptSugar_Title
         CType(Me.text_Legume, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.picture_NMS, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.text_NMSSupport, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picture_QUASAREN, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.text_QUASARENSupport, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.text_NMSwww, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Label8, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.text_Farm, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -397,6 +403,17 @@ Partial Public Class rptSugar_Title
         Me.text_NMSSupport.Width = 4.5!
         Me.text_NMSSupport.Height = 0.2!
         Me.text_NMSSupport.Style = "font-size: 7pt; "
+        Me.picture_QUASAREN.Name = "picture_QUASAREN"
+        Me.picture_QUASAREN.Left = 0.0!
+        Me.picture_QUASAREN.Top = 0.0!
+        Me.picture_QUASAREN.Width = 0.3!
+        Me.picture_QUASAREN.Height = 0.3!
+        Me.text_QUASARENSupport.Name = "text_QUASARENSupport"
+        Me.text_QUASARENSupport.Left = 0.35!
+        Me.text_QUASARENSupport.Top = 0.05!
+        Me.text_QUASARENSupport.Width = 4.5!
+        Me.text_QUASARENSupport.Height = 0.2!
+        Me.text_QUASARENSupport.Style = "font-size: 7pt; "
         Me.text_NMSwww.Name = "text_NMSwww"
         Me.text_NMSwww.Left = 5.0!
         Me.text_NMSwww.Top = 0.05!
@@ -535,7 +552,7 @@ Partial Public Class rptSugar_Title
         '
         'PageFooter
         '
-        Me.PageFooter.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.picture_NMS, Me.text_NMSSupport, Me.text_NMSwww})
+        Me.PageFooter.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.picture_NMS, Me.text_NMSSupport, Me.picture_QUASAREN, Me.text_QUASARENSupport, Me.text_NMSwww})
         Me.PageFooter.Name = "PageFooter"
         Me.PageFooter.Height = 0.3!
         '
@@ -598,6 +615,8 @@ Partial Public Class rptSugar_Title
         CType(Me.text_Legume, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.picture_NMS, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.text_NMSSupport, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picture_QUASAREN, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.text_QUASARENSupport, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.text_NMSwww, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label8, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.text_Farm, System.ComponentModel.ISupportInitialize).EndInit()

@@ -127,9 +127,9 @@ Public Class rptWABAcre
 
 
         'Hide branding and QUASAREN for LabMate users
-        If g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = Enterprise.labMateMax _
-            Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = Enterprise.labMateHort _
-            Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = Enterprise.labMatePesticide _
+        If g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = 11 _
+            Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = 13 _
+            Or g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID = 14 _
             Or g_currentUserLicenceDetail.ShowLabMatePlus Or g_currentUserLicenceDetail.ShowLabMate Then
 
             ' This runs last, so it overrides the footer and brand settings made above.

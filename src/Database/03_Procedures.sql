@@ -4289,3 +4289,79 @@ BEGIN
     ORDER BY a.[AnalyteOrder]
 END
 GO
+
+-- Products applied on a paddock in a season, by crop cycle and timing (rptFertilizerPlanning.loadApplicationInfo).
+CREATE PROCEDURE [dbo].[sp_rpt_FarmPlanning_FertilizerPlanning_ApplicationInfo]
+    @SeasonYearID int = NULL,
+    @PaddockID int = NULL
+AS
+BEGIN
+    SELECT ISNULL(rb.[Sugar_CropCycleID], 0) AS [Sugar_CropCycleID], rb.[TimingCommentID], tc.[Abbreviation] AS [TimingCommentAbbrev],
+        rb.[FPDBlendID], rb.[OtherBlendID], fb.[BlendName], ob.[OtherBlendName], rb.[FPDApplicationTypeID],
+        SUM(rbr.[Rate] * ps.[Area]) AS [BlendRateByPaddockSectionArea]
+    FROM [RecommendationBlend] rb
+    INNER JOIN [Recommendation] r ON r.[RecommendationID] = rb.[RecommendationID]
+    INNER JOIN [RecommendationBlendRate] rbr ON rbr.[RecommendationBlendID] = rb.[RecommendationBlendID]
+    INNER JOIN [RecommendationEvaluation] re ON re.[RecommendationEvaluationID] = rbr.[RecommendationEvaluationID]
+    LEFT JOIN [LabTest] lt ON lt.[LabTestID] = re.[LabTestID]
+    INNER JOIN [PaddockSection] ps ON ps.[PaddockSectionID] = ISNULL(re.[PaddockSectionID], lt.[PaddockSectionID])
+    INNER JOIN [ManagementZone] mz ON mz.[ManagementZoneID] = ps.[ManagementZoneID]
+    LEFT JOIN [TimingComment] tc ON tc.[TimingCommentID] = rb.[TimingCommentID]
+    LEFT JOIN [FPD_Blend] fb ON fb.[FPDBlendID] = rb.[FPDBlendID]
+    LEFT JOIN [OtherBlend] ob ON ob.[OtherBlendID] = rb.[OtherBlendID]
+    WHERE mz.[PaddockID] = @PaddockID AND mz.[SeasonYearID] = @SeasonYearID
+        AND r.[RecommendationStatusID] = 2
+    GROUP BY ISNULL(rb.[Sugar_CropCycleID], 0), rb.[TimingCommentID], tc.[Abbreviation], tc.[ReportSequence], rb.[FPDBlendID], rb.[OtherBlendID],
+        fb.[BlendName], ob.[OtherBlendName], rb.[FPDApplicationTypeID]
+    ORDER BY ISNULL(rb.[Sugar_CropCycleID], 0), tc.[ReportSequence]
+END
+GO
+
+-- Total of each product applied on a farm in a season, by crop cycle (rptProductVolumes.loadProductVolumeInfo).
+CREATE PROCEDURE [dbo].[sp_rpt_FarmPlanning_ProductVolumes]
+    @SeasonYearID int = NULL,
+    @FarmID int = NULL
+AS
+BEGIN
+    SELECT ISNULL(rb.[Sugar_CropCycleID], 0) AS [Sugar_CropCycleID], ISNULL(fb.[BlendName], ob.[OtherBlendName]) AS [BlendName],
+        rb.[FPDApplicationTypeID], SUM(rbr.[Rate] * ps.[Area]) AS [SumBlendRateByPaddockSectionArea]
+    FROM [RecommendationBlend] rb
+    INNER JOIN [Recommendation] r ON r.[RecommendationID] = rb.[RecommendationID]
+    INNER JOIN [RecommendationBlendRate] rbr ON rbr.[RecommendationBlendID] = rb.[RecommendationBlendID]
+    INNER JOIN [RecommendationEvaluation] re ON re.[RecommendationEvaluationID] = rbr.[RecommendationEvaluationID]
+    LEFT JOIN [LabTest] lt ON lt.[LabTestID] = re.[LabTestID]
+    INNER JOIN [PaddockSection] ps ON ps.[PaddockSectionID] = ISNULL(re.[PaddockSectionID], lt.[PaddockSectionID])
+    INNER JOIN [ManagementZone] mz ON mz.[ManagementZoneID] = ps.[ManagementZoneID]
+    INNER JOIN [Paddock] p ON p.[PaddockID] = mz.[PaddockID]
+    LEFT JOIN [FPD_Blend] fb ON fb.[FPDBlendID] = rb.[FPDBlendID]
+    LEFT JOIN [OtherBlend] ob ON ob.[OtherBlendID] = rb.[OtherBlendID]
+    WHERE p.[FarmID] = @FarmID AND mz.[SeasonYearID] = @SeasonYearID
+        AND r.[RecommendationStatusID] = 2
+    GROUP BY ISNULL(rb.[Sugar_CropCycleID], 0), ISNULL(fb.[BlendName], ob.[OtherBlendName]), rb.[FPDApplicationTypeID]
+    ORDER BY ISNULL(rb.[Sugar_CropCycleID], 0), ISNULL(fb.[BlendName], ob.[OtherBlendName])
+END
+GO
+
+-- Timing comments used by a farm's applications in a season, by crop cycle (rptTimingComments.SetupDataCollection).
+CREATE PROCEDURE [dbo].[sp_rpt_FarmPlanning_TimingComments]
+    @SeasonYearID int = NULL,
+    @FarmID int = NULL
+AS
+BEGIN
+    SELECT DISTINCT tc.[Abbreviation], tc.[TimingCommentName], ISNULL(cc.[Description], '') AS [CropCycle],
+        ISNULL(rb.[Sugar_CropCycleID], 0) AS [Sugar_CropCycleID], tc.[ReportSequence]
+    FROM [RecommendationBlend] rb
+    INNER JOIN [Recommendation] r ON r.[RecommendationID] = rb.[RecommendationID]
+    INNER JOIN [RecommendationBlendRate] rbr ON rbr.[RecommendationBlendID] = rb.[RecommendationBlendID]
+    INNER JOIN [RecommendationEvaluation] re ON re.[RecommendationEvaluationID] = rbr.[RecommendationEvaluationID]
+    LEFT JOIN [LabTest] lt ON lt.[LabTestID] = re.[LabTestID]
+    INNER JOIN [PaddockSection] ps ON ps.[PaddockSectionID] = ISNULL(re.[PaddockSectionID], lt.[PaddockSectionID])
+    INNER JOIN [ManagementZone] mz ON mz.[ManagementZoneID] = ps.[ManagementZoneID]
+    INNER JOIN [Paddock] p ON p.[PaddockID] = mz.[PaddockID]
+    INNER JOIN [TimingComment] tc ON tc.[TimingCommentID] = rb.[TimingCommentID]
+    LEFT JOIN [Ref_Sugar_CropCycle] cc ON cc.[Sugar_CropCycleID] = rb.[Sugar_CropCycleID]
+    WHERE p.[FarmID] = @FarmID AND mz.[SeasonYearID] = @SeasonYearID
+        AND r.[RecommendationStatusID] = 2
+    ORDER BY [Sugar_CropCycleID], [ReportSequence]
+END
+GO

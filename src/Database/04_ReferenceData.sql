@@ -104,6 +104,7 @@ GO
 INSERT INTO [Ref_SampleType] ([SampleTypeID], [Description], [Active]) VALUES (1, 'Soil', 1)
 INSERT INTO [Ref_SampleType] ([SampleTypeID], [Description], [Active]) VALUES (2, 'Plant', 1)
 INSERT INTO [Ref_SampleType] ([SampleTypeID], [Description], [Active]) VALUES (3, 'Petiole', 1)
+INSERT INTO [Ref_SampleType] ([SampleTypeID], [Description], [Active]) VALUES (4, 'Water', 1)
 GO
 
 INSERT INTO [Ref_ResultSource] ([ResultSourceID], [Description], [Active]) VALUES (0, 'RALTEVIA', 1)

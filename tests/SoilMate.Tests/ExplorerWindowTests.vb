@@ -36,16 +36,23 @@ Public Class ExplorerWindowTests
     <Fact>
     Public Sub MainWindowDashboardOpensItsWindows()
         Dim main As New form_MainRibbon
+        IO.File.WriteAllText("/tmp/check/tests/step.txt", "before show")
         main.Show()
+        IO.File.WriteAllText("/tmp/check/tests/step.txt", "after show")
         Application.DoEvents()
+        IO.File.WriteAllText("/tmp/check/tests/step.txt", "after doevents")
         Dim dashboard As frmWorkflow = CType(GetGlobal("g_frmWorkFlow"), frmWorkflow)
         Assert.NotNull(dashboard)
         Assert.Same(main, dashboard.MdiParent)
         Assert.True(dashboard.Visible)
 
+        IO.File.WriteAllText("/tmp/check/tests/step.txt", "before x1")
         CallMember(dashboard, "ButtonX1_Click", dashboard, EventArgs.Empty)
+        IO.File.WriteAllText("/tmp/check/tests/step.txt", "before mgmt")
         CallMember(dashboard, "btnXMgmt_Click", dashboard, EventArgs.Empty)
+        IO.File.WriteAllText("/tmp/check/tests/step.txt", "before doevents2")
         Application.DoEvents()
+        IO.File.WriteAllText("/tmp/check/tests/step.txt", "after doevents2")
         Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmRecommendationSearch AndAlso f.Visible)
         Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmTradingName AndAlso CType(f, frmTradingName).TreeListType = 2 AndAlso f.Visible)
         ' Closing the dashboard ends the application, so the window is only hidden here.
