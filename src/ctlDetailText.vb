@@ -72,7 +72,7 @@ Public Class ctlDetailText
             ' Setting the property in the designer is ignored. At run time the buttons are
             ' refreshed to match the new content.
             If Not Me.DesignMode Then
-                richtext_Detail.Rtf = value
+                richtext_Detail.Rtf = If(value, "")
                 setButtons()
             End If
         End Set

@@ -142,7 +142,7 @@ Partial Public Class form_MainRibbon
         Dim oSM As New SoilMate.Linq.SoilMate_LinqDataContext(modMain.g_connectionString)
         lstTestTypeID = (From x In oSM.TestTypes _
         Where _
-        x.LabID = "AGV" _
+        x.LabID = 9 _
         And _
         x.TestTypeID <> 42 _
         Select x.TestTypeID).ToList

@@ -6,6 +6,7 @@ Partial Public Class rptCoverPage
 
     Private m_localRecommendation As Recommendation.localRecommendation
     Private m_reportParameters As Recommendation.ReportParameters
+    Protected m_defaultTitle As String = "Recommendation Report"
 
     Public Sub New(ByVal localRecommendation As Recommendation.localRecommendation, ByVal reportParameters As Recommendation.ReportParameters, ByVal PrintWidth As Single)
         MyBase.New()
@@ -21,7 +22,7 @@ Partial Public Class rptCoverPage
         Next
         With m_localRecommendation
             If .ReportTitle & "" = "" Then
-                lblReportTitle.Text = "Recommendation Report"
+                lblReportTitle.Text = m_defaultTitle
             Else
                 lblReportTitle.Text = .ReportTitle
             End If

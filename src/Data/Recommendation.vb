@@ -40,7 +40,6 @@ Namespace Data
 
       Private WithEvents m_recommendationRALTEVIA As RecommendationRALTEVIA
 
-      Private m_editMode As EditModes
       Protected m_keyCol As KeyCols
       Protected m_keyFarmID, m_keyPaddockID, m_keySeasonYearID As Long
 

@@ -650,6 +650,8 @@ GO
 CREATE TABLE [dbo].[Ref_GraphRange] (
     [GraphRangeID] int NOT NULL,
     [Description] varchar(255) NULL,
+    [NutrientDescription] varchar(max) NOT NULL DEFAULT '',
+    [SoilHealthDescription] varchar(max) NOT NULL DEFAULT '',
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Ref_GraphRange] PRIMARY KEY ([GraphRangeID])
 )

@@ -19,7 +19,7 @@ CREATE PROCEDURE [dbo].[sp_Adviser_Add]
 AS
 BEGIN
     INSERT INTO [Adviser] ([LoginName], [Password], [ContactID], [UniqueRefGlobal], [Licence], [Active], [UniqueRefLocal])
-    VALUES (@LoginName, @Password, @ContactID, @UniqueRefGlobal, @Licence, ISNULL(@Active, 0), @UniqueRefLocal)
+    VALUES (@LoginName, @Password, @ContactID, @UniqueRefGlobal, @Licence, ISNULL(@Active, 0), ISNULL(@UniqueRefLocal, NEWID()))
     SET @AdviserID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -39,7 +39,7 @@ AS
 BEGIN
     SET IDENTITY_INSERT [Adviser] ON
     INSERT INTO [Adviser] ([AdviserID], [LoginName], [Password], [ContactID], [UniqueRefGlobal], [Licence], [Active], [UniqueRefLocal])
-    VALUES (@AdviserID, @LoginName, @Password, @ContactID, @UniqueRefGlobal, @Licence, ISNULL(@Active, 0), @UniqueRefLocal)
+    VALUES (@AdviserID, @LoginName, @Password, @ContactID, @UniqueRefGlobal, @Licence, ISNULL(@Active, 0), ISNULL(@UniqueRefLocal, NEWID()))
     SET IDENTITY_INSERT [Adviser] OFF
     RETURN 0
 END
@@ -120,7 +120,7 @@ CREATE PROCEDURE [dbo].[sp_AdviserComment_Add]
 AS
 BEGIN
     INSERT INTO [AdviserComment] ([AdviserID], [AdviserCommentName], [Category], [Comment], [Favourite], [UniqueRefLocal])
-    VALUES (@AdviserID, @AdviserCommentName, @Category, @Comment, @Favourite, @UniqueRefLocal)
+    VALUES (@AdviserID, @AdviserCommentName, @Category, @Comment, @Favourite, ISNULL(@UniqueRefLocal, NEWID()))
     SET @AdviserCommentID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -340,7 +340,7 @@ CREATE PROCEDURE [dbo].[sp_ApplicationComment_Add]
 AS
 BEGIN
     INSERT INTO [ApplicationComment] ([AdviserID], [ApplicationCommentName], [Abbreviation], [UniqueRefLocal])
-    VALUES (@AdviserID, @ApplicationCommentName, @Abbreviation, @UniqueRefLocal)
+    VALUES (@AdviserID, @ApplicationCommentName, @Abbreviation, ISNULL(@UniqueRefLocal, NEWID()))
     SET @ApplicationCommentID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -391,7 +391,7 @@ CREATE PROCEDURE [dbo].[sp_Contact_Add]
 AS
 BEGIN
     INSERT INTO [Contact] ([Surname], [FirstName], [Company], [Address], [Branch], [City], [State], [Postcode], [Country], [PhoneWork], [PhoneHome], [PhoneMobile], [Fax], [Email], [UniqueRefLocal])
-    VALUES (@Surname, @FirstName, @Company, @Address, @Branch, @City, @State, @Postcode, @Country, @PhoneWork, @PhoneHome, @PhoneMobile, @Fax, @Email, @UniqueRefLocal)
+    VALUES (@Surname, @FirstName, @Company, @Address, @Branch, @City, @State, @Postcode, @Country, @PhoneWork, @PhoneHome, @PhoneMobile, @Fax, @Email, ISNULL(@UniqueRefLocal, NEWID()))
     SET @ContactID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -419,7 +419,7 @@ AS
 BEGIN
     SET IDENTITY_INSERT [Contact] ON
     INSERT INTO [Contact] ([ContactID], [Surname], [FirstName], [Company], [Address], [Branch], [City], [State], [Postcode], [Country], [PhoneWork], [PhoneHome], [PhoneMobile], [Fax], [Email], [UniqueRefLocal])
-    VALUES (@ContactID, @Surname, @FirstName, @Company, @Address, @Branch, @City, @State, @Postcode, @Country, @PhoneWork, @PhoneHome, @PhoneMobile, @Fax, @Email, @UniqueRefLocal)
+    VALUES (@ContactID, @Surname, @FirstName, @Company, @Address, @Branch, @City, @State, @Postcode, @Country, @PhoneWork, @PhoneHome, @PhoneMobile, @Fax, @Email, ISNULL(@UniqueRefLocal, NEWID()))
     SET IDENTITY_INSERT [Contact] OFF
     RETURN 0
 END
@@ -512,7 +512,7 @@ CREATE PROCEDURE [dbo].[sp_EvaluationModelParameter_Add]
 AS
 BEGIN
     INSERT INTO [EvaluationModelParameter] ([EvaluationModelParameterName], [NkgCost], [PkgCost], [KkgCost], [Price], [InterestRate], [LoanMonths], [OverheadCosts], [SummerRain], [GrainGradeID], [UniqueRefLocal])
-    VALUES (@EvaluationModelParameterName, @NkgCost, @PkgCost, @KkgCost, @Price, @InterestRate, @LoanMonths, @OverheadCosts, @SummerRain, @GrainGradeID, @UniqueRefLocal)
+    VALUES (@EvaluationModelParameterName, @NkgCost, @PkgCost, @KkgCost, @Price, @InterestRate, @LoanMonths, @OverheadCosts, @SummerRain, @GrainGradeID, ISNULL(@UniqueRefLocal, NEWID()))
     SET @EvaluationModelParameterID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -573,7 +573,7 @@ CREATE PROCEDURE [dbo].[sp_Farm_Add]
 AS
 BEGIN
     INSERT INTO [Farm] ([OrganisationID], [ContactID], [FarmName], [GeneralNotes], [FertilizerNotes], [UniqueRefOther], [UniqueRefGlobal], [GPSDatumID], [GPSGridID], [GPSFormatID], [UniqueRefLocal])
-    VALUES (ISNULL(@OrganisationID, 0), @ContactID, @FarmName, @GeneralNotes, @FertilizerNotes, @UniqueRefOther, @UniqueRefGlobal, @GPSDatumID, @GPSGridID, @GPSFormatID, @UniqueRefLocal)
+    VALUES (ISNULL(@OrganisationID, 0), @ContactID, @FarmName, @GeneralNotes, @FertilizerNotes, @UniqueRefOther, @UniqueRefGlobal, @GPSDatumID, @GPSGridID, @GPSFormatID, ISNULL(@UniqueRefLocal, NEWID()))
     SET @FarmID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -686,7 +686,7 @@ CREATE PROCEDURE [dbo].[sp_LabTest_Add]
 AS
 BEGIN
     INSERT INTO [LabTest] ([LabTestGroupID], [PaddockSectionID], [Sequence], [TestTypeID], [ReportRef], [SampleBagRef], [SampleDate], [PlantingDate], [CropID], [CropOther], [CropVariety], [GrowthStageID], [GrowthStageOther], [ResultSourceID], [Barcode], [AnalysisDate], [ReceivedDate], [Lab_LatitudeGPS], [Lab_LongitudeGPS], [Lab_Altitude], [Lab_GridReference], [LatitudeGPS], [LongitudeGPS], [UniqueRefLocal])
-    VALUES (ISNULL(@LabTestGroupID, 0), ISNULL(@PaddockSectionID, 0), ISNULL(@Sequence, 0), ISNULL(@TestTypeID, 0), @ReportRef, @SampleBagRef, @SampleDate, @PlantingDate, ISNULL(@CropID, 0), @CropOther, @CropVariety, ISNULL(@GrowthStageID, 0), @GrowthStageOther, @ResultSourceID, @Barcode, @AnalysisDate, @ReceivedDate, @Lab_LatitudeGPS, @Lab_LongitudeGPS, @Lab_Altitude, @Lab_GridReference, @LatitudeGPS, @LongitudeGPS, @UniqueRefLocal)
+    VALUES (ISNULL(@LabTestGroupID, 0), ISNULL(@PaddockSectionID, 0), ISNULL(@Sequence, 0), ISNULL(@TestTypeID, 0), @ReportRef, @SampleBagRef, @SampleDate, @PlantingDate, ISNULL(@CropID, 0), @CropOther, @CropVariety, ISNULL(@GrowthStageID, 0), @GrowthStageOther, @ResultSourceID, @Barcode, @AnalysisDate, @ReceivedDate, @Lab_LatitudeGPS, @Lab_LongitudeGPS, @Lab_Altitude, @Lab_GridReference, @LatitudeGPS, @LongitudeGPS, ISNULL(@UniqueRefLocal, NEWID()))
     SET @LabTestID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -807,7 +807,7 @@ CREATE PROCEDURE [dbo].[sp_LabTestGroup_Add]
 AS
 BEGIN
     INSERT INTO [LabTestGroup] ([ReportRef], [SampleMonth], [UniqueRefLocal])
-    VALUES (@ReportRef, ISNULL(@SampleMonth, 0), @UniqueRefLocal)
+    VALUES (@ReportRef, ISNULL(@SampleMonth, 0), ISNULL(@UniqueRefLocal, NEWID()))
     SET @LabTestGroupID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -860,7 +860,7 @@ CREATE PROCEDURE [dbo].[sp_LabTestGroupRALTEVIA_Add]
 AS
 BEGIN
     INSERT INTO [LabTestGroupRALTEVIA] ([LabTestGroupID], [GrowerAccount], [VRTCompound], [PatchOutTDFertilizers], [PatchOutTDAmendments], [VRTTDFertilizers], [VRTTDAmendments], [PastFertilizerUse], [OriginalVegetation], [IrrigationUsed], [FoliarSpray3Month], [FertilizerAmendment3Month], [GrowthProblemsObserved], [AddFert], [AddFertVRT], [Foliar], [FoliarPatchOut], [FertAmendThisSeason], [FertHerbInLastMonth], [UniqueRefLocal])
-    VALUES (@LabTestGroupID, @GrowerAccount, ISNULL(@VRTCompound, 0), ISNULL(@PatchOutTDFertilizers, 0), ISNULL(@patchOutTDAmendments, 0), ISNULL(@VRTTDFertilizers, 0), ISNULL(@VRTTDAmendments, 0), @PastFertilizerUse, @OriginalVegetation, ISNULL(@IrrigationUsed, 0), ISNULL(@FoliarSpray3Month, 0), ISNULL(@FertilizerAmendment3Month, 0), ISNULL(@GrowthProblemsObserved, 0), ISNULL(@AddFert, 0), ISNULL(@AddFertVRT, 0), ISNULL(@Foliar, 0), ISNULL(@FoliarPatchOut, 0), @FertAmendThisSeason, @FertHerbInLastMonth, @UniqueRefLocal)
+    VALUES (@LabTestGroupID, @GrowerAccount, ISNULL(@VRTCompound, 0), ISNULL(@PatchOutTDFertilizers, 0), ISNULL(@patchOutTDAmendments, 0), ISNULL(@VRTTDFertilizers, 0), ISNULL(@VRTTDAmendments, 0), @PastFertilizerUse, @OriginalVegetation, ISNULL(@IrrigationUsed, 0), ISNULL(@FoliarSpray3Month, 0), ISNULL(@FertilizerAmendment3Month, 0), ISNULL(@GrowthProblemsObserved, 0), ISNULL(@AddFert, 0), ISNULL(@AddFertVRT, 0), ISNULL(@Foliar, 0), ISNULL(@FoliarPatchOut, 0), @FertAmendThisSeason, @FertHerbInLastMonth, ISNULL(@UniqueRefLocal, NEWID()))
     RETURN 0
 END
 GO
@@ -1006,7 +1006,7 @@ CREATE PROCEDURE [dbo].[sp_LabTestPrelogged_Add]
 AS
 BEGIN
     INSERT INTO [LabTestPrelogged] ([ParentLabTestPreloggedID], [Sequence], [Description], [Barcode], [LabTestID], [LabID], [TestTypeID], [PurchaseOrderNo], [PaddockSectionID], [EvaluationID], [LocationID], [LocationSoilID], [SampleDate], [PlantingDate], [HarvestDate], [SampleDepthFrom], [SampleDepthTo], [BulkDensity], [TargetYield], [TargetProtein], [PUm1PastPaddockCropID], [PUm2PastPaddockCropID], [PUm3PastPaddockCropID], [PUm1ManureTypeID], [PUm1ManureApplicationID], [PUm1ManureRate], [PUm2ManureTypeID], [PUm2ManureApplicationID], [PUm2ManureRate], [PUm3ManureTypeID], [PUm3ManureApplicationID], [PUm3ManureRate], [PUm4ManureTypeID], [PUm4ManureApplicationID], [PUm4ManureRate], [CottonCropTypeID], [CottonCompactionFactorID], [CottonNAppliedPreplant], [UniqueRefLocal], [DateModified], [DistrictID], [DistrictYieldPotential], [AvgBlockYield], [AdjustedYieldPotential], [NonTestedNitricK], [Sugar_CropClassID], [Sugar_PlantTypeID], [Sugar_LegumeCropID], [LegumeCropHarvested], [Sugar_DryMass_RateID], [Irrigation], [IrrigationVolume], [N_Concentration], [N_Estimate], [S_Concentration], [S_Estimate], [K_Concentration], [K_Estimate], [Sugar_MillByProductID], [Sugar_MillByProduct_AppRate], [LatitudeGPS], [LongitudeGPS], [TargetYieldLow], [TargetYieldHigh], [TargetProteinLow], [TargetProteinHigh], [HarvestIndexAvg], [OverrideNTransferEfficiency], [InCropN], [ZaddocksDays], [CropInfo], [Cotton_PreviousCrop_FactorID], [Cotton_ProductionTypeID], [Cotton_SoilStructure_FactorID], [Cotton_SoilType_FactorID], [Cotton_GreenManure_FactorID], [Cotton_BuildUp_Period_P], [Cotton_BuildUp_Period_K], [ClimateID], [SodiumBaseSatPct], [ExchHPct])
-    VALUES (@ParentLabTestPreloggedID, ISNULL(@Sequence, 0), @Description, @Barcode, @LabTestID, @LabID, @TestTypeID, @PurchaseOrderNo, @PaddockSectionID, @EvaluationID, @LocationID, @LocationSoilID, @SampleDate, @PlantingDate, @HarvestDate, @SampleDepthFrom, @SampleDepthTo, @BulkDensity, @TargetYield, @TargetProtein, @PUm1PastPaddockCropID, @PUm2PastPaddockCropID, @PUm3PastPaddockCropID, @PUm1ManureTypeID, @PUm1ManureApplicationID, @PUm1ManureRate, @PUm2ManureTypeID, @PUm2ManureApplicationID, @PUm2ManureRate, @PUm3ManureTypeID, @PUm3ManureApplicationID, @PUm3ManureRate, @PUm4ManureTypeID, @PUm4ManureApplicationID, @PUm4ManureRate, @CottonCropTypeID, @CottonCompactionFactorID, @CottonNAppliedPreplant, @UniqueRefLocal, ISNULL(@DateModified, getdate()), @DistrictID, @DistrictYieldPotential, @AvgBlockYield, @AdjustedYieldPotential, @NonTestedNitricK, @Sugar_CropClassID, @Sugar_PlantTypeID, @Sugar_LegumeCropID, @LegumeCropHarvested, @Sugar_DryMass_RateID, @Irrigation, @IrrigationVolume, @N_Concentration, @N_Estimate, @S_Concentration, @S_Estimate, @K_Concentration, @K_Estimate, @Sugar_MillByProductID, @Sugar_MillByProduct_AppRate, @LatitudeGPS, @LongitudeGPS, ISNULL(@TargetYieldLow, 0), ISNULL(@TargetYieldHigh, 0), ISNULL(@TargetProteinLow, 0), ISNULL(@TargetProteinHigh, 0), ISNULL(@HarvestIndexAvg, 0), ISNULL(@OverrideNTransferEfficiency, 0), ISNULL(@InCropN, 0), ISNULL(@ZaddocksDays, 0), @CropInfo, ISNULL(@Cotton_PreviousCrop_FactorID, 0), ISNULL(@Cotton_ProductionTypeID, 0), ISNULL(@Cotton_SoilStructure_FactorID, 0), ISNULL(@Cotton_SoilType_FactorID, 0), ISNULL(@Cotton_GreenManure_FactorID, 0), ISNULL(@Cotton_BuildUp_Period_P, 0), ISNULL(@Cotton_BuildUp_Period_K, 0), ISNULL(@ClimateID, 0), ISNULL(@SodiumBaseSatPct, 0), ISNULL(@ExchHPct, 0))
+    VALUES (@ParentLabTestPreloggedID, ISNULL(@Sequence, 0), @Description, @Barcode, @LabTestID, @LabID, @TestTypeID, @PurchaseOrderNo, @PaddockSectionID, @EvaluationID, @LocationID, @LocationSoilID, @SampleDate, @PlantingDate, @HarvestDate, @SampleDepthFrom, @SampleDepthTo, @BulkDensity, @TargetYield, @TargetProtein, @PUm1PastPaddockCropID, @PUm2PastPaddockCropID, @PUm3PastPaddockCropID, @PUm1ManureTypeID, @PUm1ManureApplicationID, @PUm1ManureRate, @PUm2ManureTypeID, @PUm2ManureApplicationID, @PUm2ManureRate, @PUm3ManureTypeID, @PUm3ManureApplicationID, @PUm3ManureRate, @PUm4ManureTypeID, @PUm4ManureApplicationID, @PUm4ManureRate, @CottonCropTypeID, @CottonCompactionFactorID, @CottonNAppliedPreplant, ISNULL(@UniqueRefLocal, NEWID()), ISNULL(@DateModified, getdate()), @DistrictID, @DistrictYieldPotential, @AvgBlockYield, @AdjustedYieldPotential, @NonTestedNitricK, @Sugar_CropClassID, @Sugar_PlantTypeID, @Sugar_LegumeCropID, @LegumeCropHarvested, @Sugar_DryMass_RateID, @Irrigation, @IrrigationVolume, @N_Concentration, @N_Estimate, @S_Concentration, @S_Estimate, @K_Concentration, @K_Estimate, @Sugar_MillByProductID, @Sugar_MillByProduct_AppRate, @LatitudeGPS, @LongitudeGPS, ISNULL(@TargetYieldLow, 0), ISNULL(@TargetYieldHigh, 0), ISNULL(@TargetProteinLow, 0), ISNULL(@TargetProteinHigh, 0), ISNULL(@HarvestIndexAvg, 0), ISNULL(@OverrideNTransferEfficiency, 0), ISNULL(@InCropN, 0), ISNULL(@ZaddocksDays, 0), @CropInfo, ISNULL(@Cotton_PreviousCrop_FactorID, 0), ISNULL(@Cotton_ProductionTypeID, 0), ISNULL(@Cotton_SoilStructure_FactorID, 0), ISNULL(@Cotton_SoilType_FactorID, 0), ISNULL(@Cotton_GreenManure_FactorID, 0), ISNULL(@Cotton_BuildUp_Period_P, 0), ISNULL(@Cotton_BuildUp_Period_K, 0), ISNULL(@ClimateID, 0), ISNULL(@SodiumBaseSatPct, 0), ISNULL(@ExchHPct, 0))
     SET @LabTestPreloggedID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -1454,7 +1454,7 @@ CREATE PROCEDURE [dbo].[sp_ManagementZone_Add]
 AS
 BEGIN
     INSERT INTO [ManagementZone] ([PaddockID], [SeasonYearID], [ManagementZoneName], [GeneralNotes], [FertilizerNotes], [Area], [UniqueRefLocal])
-    VALUES (ISNULL(@PaddockID, 0), ISNULL(@SeasonYearID, 0), @ManagementZoneName, @GeneralNotes, @FertilizerNotes, @Area, @UniqueRefLocal)
+    VALUES (ISNULL(@PaddockID, 0), ISNULL(@SeasonYearID, 0), @ManagementZoneName, @GeneralNotes, @FertilizerNotes, @Area, ISNULL(@UniqueRefLocal, NEWID()))
     SET @ManagementZoneID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -1498,7 +1498,7 @@ CREATE PROCEDURE [dbo].[sp_Organisation_Add]
 AS
 BEGIN
     INSERT INTO [Organisation] ([OrganisationName], [UniqueRefLocal])
-    VALUES (@OrganisationName, @UniqueRefLocal)
+    VALUES (@OrganisationName, ISNULL(@UniqueRefLocal, NEWID()))
     SET @OrganisationID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -1575,7 +1575,7 @@ CREATE PROCEDURE [dbo].[sp_OtherBlend_Add]
 AS
 BEGIN
     INSERT INTO [OtherBlend] ([OtherBlendName], [FinenessPercent], [NeutralisingValue], [FPDApplicationTypeID], [IsTestType], [FPDSupplierID], [Cost], [Unit], [UniqueRefLocal])
-    VALUES (@OtherBlendName, @FinenessPercent, @NeutralisingValue, ISNULL(@FPDApplicationTypeID, 0), ISNULL(@IsTestType, 0), ISNULL(@FPDSupplierID, 0), ISNULL(@Cost, 0), @Unit, @UniqueRefLocal)
+    VALUES (@OtherBlendName, @FinenessPercent, @NeutralisingValue, ISNULL(@FPDApplicationTypeID, 0), ISNULL(@IsTestType, 0), ISNULL(@FPDSupplierID, 0), ISNULL(@Cost, 0), @Unit, ISNULL(@UniqueRefLocal, NEWID()))
     SET @OtherBlendID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -1625,7 +1625,7 @@ CREATE PROCEDURE [dbo].[sp_OtherBlendNutrient_Add]
 AS
 BEGIN
     INSERT INTO [OtherBlendNutrient] ([NutrientPercent], [OtherBlendID], [NutrientID], [UniqueRefLocal])
-    VALUES (ISNULL(@NutrientPercent, 0), @OtherBlendID, @NutrientID, @UniqueRefLocal)
+    VALUES (ISNULL(@NutrientPercent, 0), @OtherBlendID, @NutrientID, ISNULL(@UniqueRefLocal, NEWID()))
     SET @OtherBlendNutrientID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -1668,7 +1668,7 @@ CREATE PROCEDURE [dbo].[sp_Paddock_Add]
 AS
 BEGIN
     INSERT INTO [Paddock] ([FarmID], [PaddockName], [GeneralNotes], [FertilizerNotes], [Area], [UniqueRefLocal], [OrderID])
-    VALUES (ISNULL(@FarmID, 0), @PaddockName, @GeneralNotes, @FertilizerNotes, @Area, @UniqueRefLocal, @OrderID)
+    VALUES (ISNULL(@FarmID, 0), @PaddockName, @GeneralNotes, @FertilizerNotes, @Area, ISNULL(@UniqueRefLocal, NEWID()), @OrderID)
     SET @PaddockID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -1714,7 +1714,7 @@ CREATE PROCEDURE [dbo].[sp_PaddockPlan_Add]
 AS
 BEGIN
     INSERT INTO [PaddockPlan] ([PaddockID], [SeasonYearID], [Comment], [UniqueRefLocal])
-    VALUES (ISNULL(@PaddockID, 0), ISNULL(@SeasonYearID, 0), @comment, @UniqueRefLocal)
+    VALUES (ISNULL(@PaddockID, 0), ISNULL(@SeasonYearID, 0), @comment, ISNULL(@UniqueRefLocal, NEWID()))
     SET @PaddockPlanID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -1763,7 +1763,7 @@ CREATE PROCEDURE [dbo].[sp_PaddockSection_Add]
 AS
 BEGIN
     INSERT INTO [PaddockSection] ([ManagementZoneID], [PaddockSectionName], [CropID], [CropOther], [CropVariety], [LatitudeGPS], [LongitudeGPS], [Altitude], [GridReference], [Area], [AreaPercent], [SoilTextureID], [UniqueRefLocal])
-    VALUES (ISNULL(@ManagementZoneID, 0), @PaddockSectionName, ISNULL(@CropID, 0), @CropOther, @CropVariety, @LatitudeGPS, @LongitudeGPS, @Altitude, @GridReference, @Area, @AreaPercent, @SoilTextureID, @UniqueRefLocal)
+    VALUES (ISNULL(@ManagementZoneID, 0), @PaddockSectionName, ISNULL(@CropID, 0), @CropOther, @CropVariety, @LatitudeGPS, @LongitudeGPS, @Altitude, @GridReference, @Area, @AreaPercent, @SoilTextureID, ISNULL(@UniqueRefLocal, NEWID()))
     SET @PaddockSectionID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -1837,7 +1837,7 @@ CREATE PROCEDURE [dbo].[sp_Recommendation_Add]
 AS
 BEGIN
     INSERT INTO [Recommendation] ([RecommendationGroupID], [AdviserID], [RecommendationStatusID], [BaseRecommendationID], [RecommendationName], [EvaluationComments], [RecommendationComments], [ImplementationComments], [EvaluationComments2], [RecommendationComments2], [ImplementationComments2], [EvaluationComments3], [RecommendationComments3], [ImplementationComments3], [EvaluationComments4], [RecommendationComments4], [ImplementationComments4], [RecommendationVersion], [UpdatedRecommendationID], [UniqueRefLocal])
-    VALUES (@RecommendationGroupID, ISNULL(@AdviserID, 0), ISNULL(@RecommendationStatusID, 0), @BaseRecommendationID, @RecommendationName, @EvaluationComments, @RecommendationComments, @ImplementationComments, @EvaluationComments2, @RecommendationComments2, @ImplementationComments2, @EvaluationComments3, @RecommendationComments3, @ImplementationComments3, @EvaluationComments4, @RecommendationComments4, @ImplementationComments4, ISNULL(@RecommendationVersion, 0), @UpdatedRecommendationID, @UniqueRefLocal)
+    VALUES (@RecommendationGroupID, ISNULL(@AdviserID, 0), ISNULL(@RecommendationStatusID, 0), @BaseRecommendationID, @RecommendationName, @EvaluationComments, @RecommendationComments, @ImplementationComments, @EvaluationComments2, @RecommendationComments2, @ImplementationComments2, @EvaluationComments3, @RecommendationComments3, @ImplementationComments3, @EvaluationComments4, @RecommendationComments4, @ImplementationComments4, ISNULL(@RecommendationVersion, 0), @UpdatedRecommendationID, ISNULL(@UniqueRefLocal, NEWID()))
     SET @RecommendationID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -2460,7 +2460,7 @@ CREATE PROCEDURE [dbo].[sp_RecommendationGroup_Add]
 AS
 BEGIN
     INSERT INTO [RecommendationGroup] ([RecommendationGroupName], [UniqueRefLocal])
-    VALUES (@RecommendationGroupName, @UniqueRefLocal)
+    VALUES (@RecommendationGroupName, ISNULL(@UniqueRefLocal, NEWID()))
     SET @RecommendationGroupID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -3025,7 +3025,7 @@ CREATE PROCEDURE [dbo].[sp_TimingComment_Add]
 AS
 BEGIN
     INSERT INTO [TimingComment] ([AdviserID], [TimingCommentName], [Abbreviation], [ReportSequence], [UniqueRefLocal])
-    VALUES (@AdviserID, @TimingCommentName, @Abbreviation, @ReportSequence, @UniqueRefLocal)
+    VALUES (@AdviserID, @TimingCommentName, @Abbreviation, @ReportSequence, ISNULL(@UniqueRefLocal, NEWID()))
     SET @TimingCommentID = SCOPE_IDENTITY()
     RETURN 0
 END
@@ -3210,12 +3210,6 @@ CREATE PROCEDURE [dbo].[sp_LabTestGroup_Delete]
     @ErrorMsg varchar(255) = NULL OUTPUT
 AS
 BEGIN
-    IF ISNULL(@ForceDelete, 0) = 0 AND (EXISTS (SELECT 1 FROM [LabTest] WHERE [LabTestGroupID] = @LabTestGroupID)
-        OR EXISTS (SELECT 1 FROM [LabTestGroupRALTEVIA] WHERE [LabTestGroupID] = @LabTestGroupID))
-    BEGIN
-        SET @ErrorMsg = 'The LabTestGroup has related details; delete them first.'
-        RETURN 1
-    END
     DELETE FROM [LabTestAnalyte] WHERE [LabTestID] IN (SELECT [LabTestID] FROM [LabTest] WHERE [LabTestGroupID] = @LabTestGroupID)
     DELETE FROM [LabTestRALTEVIA] WHERE [LabTestID] IN (SELECT [LabTestID] FROM [LabTest] WHERE [LabTestGroupID] = @LabTestGroupID)
     DELETE FROM [LabTestRALTEVIASoil] WHERE [LabTestID] IN (SELECT [LabTestID] FROM [LabTest] WHERE [LabTestGroupID] = @LabTestGroupID)

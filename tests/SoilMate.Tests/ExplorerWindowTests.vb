@@ -5,17 +5,10 @@ Imports System.Reflection
 Public Class ExplorerWindowTests
 
     Private ReadOnly S As SessionFixture
-    Private Shared s_initialised As Boolean
 
     Public Sub New(ByVal session As SessionFixture)
         S = session
-        If Not s_initialised Then
-            ' The icons and settings the windows use are loaded by the program's own start step.
-            Assert.True(CBool(CallMember(App(), "doInitVars")))
-            SetGlobal("g_appPath", S.AppFolder & "\")
-            SetGlobal("g_currentUserAdviserID", S.AdviserID)
-            s_initialised = True
-        End If
+        SetWindowGlobals()
     End Sub
 
     <Fact>
@@ -25,6 +18,7 @@ Public Class ExplorerWindowTests
             window.TreeListType = frmTradingName.ENUM_TreeListType.Organisation
             window.Show()
             Application.DoEvents()
+            AssertNoUiErrors()
             Dim list As ListView = CType(window.GetType().GetProperty("list_Explorer", BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(window), ListView)
             Assert.Contains(list.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Any(Function(c) c.Text = "Explorer Pty"))
             window.Close()
@@ -36,23 +30,18 @@ Public Class ExplorerWindowTests
     <Fact>
     Public Sub MainWindowDashboardOpensItsWindows()
         Dim main As New form_MainRibbon
-        IO.File.WriteAllText("/tmp/check/tests/step.txt", "before show")
         main.Show()
-        IO.File.WriteAllText("/tmp/check/tests/step.txt", "after show")
         Application.DoEvents()
-        IO.File.WriteAllText("/tmp/check/tests/step.txt", "after doevents")
+        AssertNoUiErrors()
         Dim dashboard As frmWorkflow = CType(GetGlobal("g_frmWorkFlow"), frmWorkflow)
         Assert.NotNull(dashboard)
         Assert.Same(main, dashboard.MdiParent)
         Assert.True(dashboard.Visible)
 
-        IO.File.WriteAllText("/tmp/check/tests/step.txt", "before x1")
         CallMember(dashboard, "ButtonX1_Click", dashboard, EventArgs.Empty)
-        IO.File.WriteAllText("/tmp/check/tests/step.txt", "before mgmt")
         CallMember(dashboard, "btnXMgmt_Click", dashboard, EventArgs.Empty)
-        IO.File.WriteAllText("/tmp/check/tests/step.txt", "before doevents2")
         Application.DoEvents()
-        IO.File.WriteAllText("/tmp/check/tests/step.txt", "after doevents2")
+        AssertNoUiErrors()
         Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmRecommendationSearch AndAlso f.Visible)
         Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmTradingName AndAlso CType(f, frmTradingName).TreeListType = 2 AndAlso f.Visible)
         ' Closing the dashboard ends the application, so the window is only hidden here.

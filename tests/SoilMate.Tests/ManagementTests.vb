@@ -44,9 +44,10 @@ Public Class ManagementTests
         Assert.False(bad.updateDetail())
         Assert.Equal("Invalid FinenessPercent value", bad.LastError)
 
+        Dim name As String = "Test lime " & Environment.TickCount
         Dim blend As New OtherBlend
         blend.loadDetail(EditModes.Add, 0)
-        blend.OtherBlendName = "Test lime"
+        blend.OtherBlendName = name
         blend.FinenessPercent = 80
         blend.NeutralisingValue = 95
         blend.FPDApplicationTypeID = 1
@@ -54,14 +55,14 @@ Public Class ManagementTests
 
         Dim doc As OtherBlendDoc = New OtherBlend().getOtherBlendDoc()
         Assert.NotNull(doc)
-        Dim detail As OtherBlendDetail = doc.OtherBlendDetails.Single(Function(d) d.OtherBlendName = "Test lime")
+        Dim detail As OtherBlendDetail = doc.OtherBlendDetails.Single(Function(d) d.OtherBlendName = name)
         Assert.Equal(1, detail.FPDApplicationTypeID)
 
         Dim xml As New StringWriter
         Dim serializer As New XmlSerializer(GetType(OtherBlendDoc))
         serializer.Serialize(xml, doc)
         Dim back As OtherBlendDoc = CType(serializer.Deserialize(New StringReader(xml.ToString())), OtherBlendDoc)
-        Assert.Contains(back.OtherBlendDetails, Function(d) d.OtherBlendName = "Test lime" AndAlso d.FPDApplicationTypeID = 1)
+        Assert.Contains(back.OtherBlendDetails, Function(d) d.OtherBlendName = name AndAlso d.FPDApplicationTypeID = 1)
     End Sub
 
     ' J49: an adviser comment needs name and category and is listed under its adviser.

@@ -33,10 +33,19 @@ Public Module Program
         End Try
     End Function
 
-    ''' <summary>The program's My.Application object.</summary>
-    Public Function App() As Object
-        Return Friendly("SoilMate.My.MyProject").GetProperty("Application", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing)
-    End Function
+    ''' <summary>
+    ''' The window globals the start step (MyApplication.doInitVars) loads: icons, main image and the
+    ''' adviser comment font. Blank stand-ins here: the program's application object is not made in
+    ''' tests, since its unhandled-exception handler would end the test run.
+    ''' </summary>
+    Public Sub SetWindowGlobals()
+        Dim modMain As Type = Friendly("SoilMate.modMain")
+        For Each f As FieldInfo In modMain.GetFields(BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static)
+            If f.FieldType Is GetType(Icon) AndAlso f.GetValue(Nothing) Is Nothing Then f.SetValue(Nothing, SystemIcons.Application)
+        Next
+        If GetGlobal("g_imageMain") Is Nothing Then SetGlobal("g_imageMain", New Bitmap(16, 16))
+        If GetGlobal("g_defaultAdviserCommentFont") Is Nothing Then SetGlobal("g_defaultAdviserCommentFont", New Font("Arial", 10))
+    End Sub
 
     Public Function Friendly(ByVal typeName As String) As Type
         Return GetType(SoilMate.DatabaseHelper).Assembly.GetType(typeName, True)
@@ -47,15 +56,33 @@ End Module
 ''' <summary>
 ''' A test must not hang on a message box the program raises on a path it did not expect: every
 ''' few seconds any open message box is closed (its answer is then Cancel/No) and its text kept.
+''' An exception thrown in a window's event handler is kept in UiErrors instead of going to the
+''' runtime's error dialog (whose Quit would end the run).
 ''' </summary>
 Public Module DialogWatchdog
 
     Public ReadOnly Closed As New List(Of String)
+    Public ReadOnly UiErrors As New List(Of Exception)
     Private s_timer As Threading.Timer
 
     Public Sub Start()
         If s_timer IsNot Nothing Then Return
+        AddHandler Application.ThreadException, Sub(sender, e)
+                                                    SyncLock UiErrors
+                                                        UiErrors.Add(e.Exception)
+                                                    End SyncLock
+                                                End Sub
         s_timer = New Threading.Timer(AddressOf Tick, Nothing, 3000, 3000)
+    End Sub
+
+    ''' <summary>Fails with the first exception a window's handlers threw since the last call.</summary>
+    Public Sub AssertNoUiErrors()
+        Dim errors As Exception()
+        SyncLock UiErrors
+            errors = UiErrors.ToArray()
+            UiErrors.Clear()
+        End SyncLock
+        If errors.Length > 0 Then Throw New Exception("Window event handler failed: " & errors(0).ToString(), errors(0))
     End Sub
 
     Private Sub Tick(ByVal state As Object)
@@ -81,6 +108,7 @@ End Module
 ''' No licence is made or decrypted: the logon refuses every licence here.
 ''' </summary>
 Public Class SessionFixture
+    Implements IDisposable
 
     Public ReadOnly AdviserID As Integer
     Public ReadOnly AppFolder As String
@@ -160,6 +188,14 @@ Public Class SessionFixture
     Public Function Rows(ByVal query As String) As DataTable
         Return New DataUtil().getData(query)
     End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(AppFolder, True)
+        Catch
+            ' a file still open; the temp folder is cleared by the system later
+        End Try
+    End Sub
 
 End Class
 

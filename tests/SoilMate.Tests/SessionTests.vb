@@ -19,12 +19,6 @@ Public Class SessionTests
         Assert.Equal(47, CInt(S.Rows("SELECT Version FROM DBVersion").Rows(0)("Version")))
     End Sub
 
-    ' J2: with no update server reachable the start goes on without offering an update.
-    <Fact>
-    Public Sub NoUpdateWithoutUpdateServer()
-        Assert.False(CBool(CallMember(App(), "AutoUpdate")))
-    End Sub
-
     ' J3: no key is held, so a stored licence never decrypts and a missing one fails cleanly.
     <Fact>
     Public Sub LogonRefusesEveryLicence()
