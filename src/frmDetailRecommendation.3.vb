@@ -201,7 +201,7 @@ Partial Public Class frmDetailRecommendation
                 farmPaddockNames.Add(s)
             End If
             If g_currentUserLicenceDetail.ShowSMEA() Then
-                If recEvaluationLocal.LabTest.ID.ToString <> "" Then
+                If recEvaluationLocal.LabTestID.ToString <> "" Then
                     labNo.Visible = False
                     category.Visible = False
                 End If
@@ -346,7 +346,7 @@ Partial Public Class frmDetailRecommendation
                     Case EvaluationDetails.Sampling_Date
                         value = rec.SampleDateText
                     Case EvaluationDetails.Profile_Sampled
-                        value = rec.ProfileSampledText(rec.LabTest.ID, m_localRecommendation.Recommendation.ID)
+                        value = rec.ProfileSampledText(rec.LabTestID, m_localRecommendation.Recommendation.ID)
                     Case EvaluationDetails.Target_Production
                         value = rec.Extra.targetYield
                     Case EvaluationDetails.Area

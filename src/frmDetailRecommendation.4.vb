@@ -193,7 +193,7 @@ Partial Public Class frmDetailRecommendation
                         'subdepth grid.
                         '-------------------------------------------------
                         '
-                        If isSubDepth(recEv.LabTest.ID) Then
+                        If isSubDepth(recEv.LabTestID) Then
                             ' The detail grid has one column per evaluation, offset by 1, so it is
                             ' sized to match the result column. The adjusted column is hidden.
                             Me.grdEvaluationDetail.Cols(iCount + 1).Width = grdEvaluationAnalyte.Cols(iColIndex).Width

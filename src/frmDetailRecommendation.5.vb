@@ -58,7 +58,7 @@ Partial Public Class frmDetailRecommendation
                     nutrientValue = localRecommendationEvaluation.getActualAmount(dr("NutrientID"))
                     ' For a sub-depth test, the apply column is shrunk to width 1 and the actual
                     ' column is hidden, leaving only the top-depth figures readable.
-                    If isSubDepth(localRecommendationEvaluation.LabTest.ID) Then
+                    If isSubDepth(localRecommendationEvaluation.LabTestID) Then
                         grdRecommendationNutrient.Cols(fillCol).Width = 1
                         grdRecommendationNutrient.Cols(fillCol + 1).Visible = False
                         hasSubDepth = True

@@ -50,8 +50,8 @@ Partial Public Class frmDetailRecommendation
 #End Region
 
 #Region "Extra Attributes"
-    Private m_evaluationComments As List(Of String)
-    Private m_recommendationComments As List(Of String)
+    Private m_evaluationComments As New List(Of String)
+    Private m_recommendationComments As New List(Of String)
     Private m_depthIndex As Integer
 #End Region
 

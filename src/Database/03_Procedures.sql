@@ -1668,7 +1668,7 @@ CREATE PROCEDURE [dbo].[sp_Paddock_Add]
 AS
 BEGIN
     INSERT INTO [Paddock] ([FarmID], [PaddockName], [GeneralNotes], [FertilizerNotes], [Area], [UniqueRefLocal], [OrderID])
-    VALUES (ISNULL(@FarmID, 0), @PaddockName, @GeneralNotes, @FertilizerNotes, @Area, ISNULL(@UniqueRefLocal, NEWID()), @OrderID)
+    VALUES (ISNULL(@FarmID, 0), @PaddockName, @GeneralNotes, @FertilizerNotes, @Area, ISNULL(@UniqueRefLocal, NEWID()), ISNULL(@OrderID, 2147483647))
     SET @PaddockID = SCOPE_IDENTITY()
     RETURN 0
 END

@@ -52,7 +52,7 @@ Namespace C1.Win.C1FlexGrid
         Public Event AfterSort(ByVal sender As Object, ByVal e As SortColEventArgs)
 
         Public Sub New()
-            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
+            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.ResizeRedraw Or ControlStyles.Selectable Or ControlStyles.SupportsTransparentBackColor, True)
             _styles = New CellStyleCollection(Me)
             _tree = New GridTree(Me)
             _merged = New CellRangeCollection(Me)

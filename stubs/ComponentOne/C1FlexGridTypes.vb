@@ -329,7 +329,8 @@ Namespace C1.Win.C1FlexGrid
         End Function
         Public Property Font As Font
             Get
-                Return GetV(Of Font)("Font", Nothing)
+                ' an unset font is inherited, as the grid draws it
+                Return GetV(Of Font)("Font", If(_grid IsNot Nothing, _grid.Font, Nothing))
             End Get
             Set(ByVal value As Font)
                 SetV("Font", value)

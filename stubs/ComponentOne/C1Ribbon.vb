@@ -89,6 +89,18 @@ Namespace C1.Win.C1Ribbon
                 Next
             End Set
         End Property
+        ' Mono raises MdiChildActivate again when a handler activates the child that is already
+        ' active; .NET does not. One raise per activation, as on .NET.
+        Private _inMdiChildActivate As Boolean
+        Protected Overrides Sub OnMdiChildActivate(ByVal e As EventArgs)
+            If _inMdiChildActivate Then Return
+            _inMdiChildActivate = True
+            Try
+                MyBase.OnMdiChildActivate(e)
+            Finally
+                _inMdiChildActivate = False
+            End Try
+        End Sub
     End Class
 
     ''' Items collection of a ribbon group, menu, toolbar, combo box or gallery; tells its owner when it changes.
