@@ -94,7 +94,7 @@ Partial Public Class form_MainRibbon
                 Exit Sub
             End Try
 
-            SaveSetting(ApplicationTitle, "System", "AdviserBitmapPath" & getDBName(), System.IO.Path.GetDirectoryName(sFile))
+            SaveSetting(ApplicationTitle, "System", "AdviserBitmapPath" & g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID, System.IO.Path.GetDirectoryName(sFile))
 
             sOldFile = getAdviserBitmapFilename(nIndex)
 

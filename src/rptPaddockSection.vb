@@ -373,7 +373,7 @@ Public Class rptPaddockSection
 
         Row = m_reportRowCollection.addRow("Profile sampled (cm)", False)
         For xx = 0 To m_labTestCt - 1
-            Row.rowCells(xx).cellValue = m_localRecommendation.localRecommendationEvaluationCollection(xx).ProfileSampledText(m_localRecommendation.localRecommendationEvaluationCollection(xx).LabTest.ID, m_localRecommendation.Recommendation.ID)
+            Row.rowCells(xx).cellValue = m_localRecommendation.localRecommendationEvaluationCollection(xx).ProfileSampledText(m_localRecommendation.localRecommendationEvaluationCollection(xx).LabTestID, m_localRecommendation.Recommendation.ID)
         Next
 
         'GPS

@@ -89,6 +89,18 @@ Namespace C1.Win.C1Ribbon
                 Next
             End Set
         End Property
+        ' Mono raises FormClosing again when a FormClosing handler calls Application.Exit; .NET
+        ' does not. One raise per close, as on .NET.
+        Private _inFormClosing As Boolean
+        Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
+            If _inFormClosing Then Return
+            _inFormClosing = True
+            Try
+                MyBase.OnFormClosing(e)
+            Finally
+                _inFormClosing = False
+            End Try
+        End Sub
         ' Mono raises MdiChildActivate again when a handler activates the child that is already
         ' active; .NET does not. One raise per activation, as on .NET.
         Private _inMdiChildActivate As Boolean
