@@ -256,7 +256,8 @@ Public Class frmWorkflow
     ''' </summary>
     Private Sub frmWorkflow_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
-            Application.Exit()
+            ' Application.Exit closes this form again; Mono, unlike .NET, raises FormClosing for it.
+            If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
         Catch ex As Exception
         End Try
     End Sub

@@ -283,16 +283,12 @@ LEFT JOIN [Paddock] p ON p.[PaddockID] = mz.[PaddockID]
 GO
 
 CREATE VIEW [dbo].[vw_GrowingSeasonCrop_List] AS
-SELECT mz.[SeasonYearID], p.[FarmID], lta.[LabTestAnalyteID], a.[Description] AS [Analyte], lta.[ResultValue], lta.[ResultText],
-    lta.[DateCreated], lta.[DateModified], c.[Description] AS [Crop], lt.[CropOther], lt.[CropVariety], p.[PaddockName],
-    ps.[PaddockSectionName], ps.[Area], ps.[AreaPercent], lta.[LabTestID], lt.[LabTestGroupID]
-FROM [LabTestAnalyte] lta
-INNER JOIN [LabTest] lt ON lt.[LabTestID] = lta.[LabTestID]
-INNER JOIN [Ref_Analyte] a ON a.[AnalyteID] = lta.[AnalyteID]
-INNER JOIN [PaddockSection] ps ON ps.[PaddockSectionID] = lt.[PaddockSectionID]
+SELECT mz.[SeasonYearID], p.[FarmID], ps.[PaddockSectionID], c.[Description] AS [Crop], ps.[CropOther], ps.[CropVariety], p.[PaddockName],
+    ps.[PaddockSectionName], ps.[Area], ps.[AreaPercent], ps.[DateCreated], ps.[DateModified], ps.[ManagementZoneID]
+FROM [PaddockSection] ps
 INNER JOIN [ManagementZone] mz ON mz.[ManagementZoneID] = ps.[ManagementZoneID]
 INNER JOIN [Paddock] p ON p.[PaddockID] = mz.[PaddockID]
-LEFT JOIN [Ref_Crop] c ON c.[CropID] = lt.[CropID]
+LEFT JOIN [Ref_Crop] c ON c.[CropID] = ps.[CropID]
 GO
 
 CREATE VIEW [dbo].[vw_LabTestAnalyte_Report] AS
@@ -309,7 +305,7 @@ CREATE VIEW [dbo].[vw_LabTestGroup_List] AS
 SELECT DISTINCT g.[LabTestGroupID], p.[FarmID], mz.[SeasonYearID], g.[ReportRef], o.[OrganisationName], f.[FarmName], p.[PaddockName],
     (SELECT COUNT(DISTINCT re.[RecommendationID]) FROM [RecommendationEvaluation] re INNER JOIN [LabTest] x ON x.[LabTestID] = re.[LabTestID]
      WHERE x.[LabTestGroupID] = g.[LabTestGroupID]) AS [RecommendationCount],
-    g.[DateCreated], g.[DateModified], f.[OrganisationID], p.[PaddockID]
+    g.[DateCreated], g.[DateModified], f.[OrganisationID], p.[PaddockID], tt.[SampleTypeID]
 FROM [LabTestGroup] g
 INNER JOIN [LabTest] lt ON lt.[LabTestGroupID] = g.[LabTestGroupID]
 INNER JOIN [PaddockSection] ps ON ps.[PaddockSectionID] = lt.[PaddockSectionID]
@@ -317,6 +313,7 @@ INNER JOIN [ManagementZone] mz ON mz.[ManagementZoneID] = ps.[ManagementZoneID]
 INNER JOIN [Paddock] p ON p.[PaddockID] = mz.[PaddockID]
 INNER JOIN [Farm] f ON f.[FarmID] = p.[FarmID]
 LEFT JOIN [Organisation] o ON o.[OrganisationID] = f.[OrganisationID]
+LEFT JOIN [TestType] tt ON tt.[TestTypeID] = lt.[TestTypeID]
 GO
 
 CREATE VIEW [dbo].[vw_LabTestGroup_Merge_Paddock] AS
