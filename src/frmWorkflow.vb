@@ -255,9 +255,12 @@ Public Class frmWorkflow
     ''' Closing this dashboard ends the whole application, including every MDI child opened from it.
     ''' </summary>
     Private Sub frmWorkflow_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Application.Exit closes this form again; Mono, unlike .NET, raises FormClosing for it.
+        Static exiting As Boolean
+        If exiting Then Exit Sub
+        exiting = True
         Try
-            ' Application.Exit closes this form again; Mono, unlike .NET, raises FormClosing for it.
-            If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
+            Application.Exit()
         Catch ex As Exception
         End Try
     End Sub
