@@ -337,7 +337,7 @@ Public Class PurchaseOrder
                         .ParentLabTestPreloggedID = getPreloggedID(pPOItem.ParentBarcode)
 
                         .PreLogTypeID = 4
-                        .Sequence = pPOItem.Sequence
+                        .Sequence = pPOItem.Sequence.GetValueOrDefault()
                         ' ToList takes a snapshot so points can be removed from the EntitySet
                         ' while looping. Removing from the live set during enumeration would
                         ' throw.
@@ -445,7 +445,8 @@ Public Class PurchaseOrder
                 End If
 
                 .Barcode = pPOItem.BarCode
-                .LabID = pPOItem.LabID
+                .LabID = _labID
+                .PurchaseOrderNo = _poNO
                 .TestTypeID = pPOItem.TestTypeID
                 .BulkDensity = pPOItem.BulkDensity
                 .CropInfo = pPOItem.CropInfo
@@ -460,7 +461,7 @@ Public Class PurchaseOrder
                 .ParentLabTestPreloggedID = getPreloggedID(pPOItem.ParentBarcode)
 
                 .PreLogTypeID = 4
-                .Sequence = pPOItem.Sequence
+                .Sequence = pPOItem.Sequence.GetValueOrDefault()
                 For Each g In .LabTestGPs
                     .LabTestGPs.Remove(g)
                 Next

@@ -1523,7 +1523,7 @@ CREATE TABLE [dbo].[LabTestPrelogged] (
     [ParentLabTestPreloggedID] int NULL,
     [PaddockSectionID] int NULL,
     [Barcode] varchar(20) NULL,
-    [UniqueRefLocal] uniqueidentifier NULL,
+    [UniqueRefLocal] uniqueidentifier NULL DEFAULT (newid()),
     [PurchaseOrderNo] varchar(20) NULL,
     [TestTypeID] int NULL,
     [Sequence] int NOT NULL DEFAULT (0),

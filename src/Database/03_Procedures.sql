@@ -3177,12 +3177,7 @@ CREATE PROCEDURE [dbo].[sp_LabTest_Delete]
     @ErrorMsg varchar(255) = NULL OUTPUT
 AS
 BEGIN
-    IF ISNULL(@ForceDelete, 0) = 0 AND (EXISTS (SELECT 1 FROM [LabTestAnalyte] WHERE [LabTestID] = @LabTestID)
-        OR EXISTS (SELECT 1 FROM [LabTestRALTEVIA] WHERE [LabTestID] = @LabTestID)
-        OR EXISTS (SELECT 1 FROM [LabTestRALTEVIASoil] WHERE [LabTestID] = @LabTestID)
-        OR EXISTS (SELECT 1 FROM [LabTestRALTEVIAPlant] WHERE [LabTestID] = @LabTestID)
-        OR EXISTS (SELECT 1 FROM [RecommendationEvaluation] WHERE [LabTestID] = @LabTestID)
-        OR EXISTS (SELECT 1 FROM [LabTestPrelogged] WHERE [LabTestID] = @LabTestID))
+    IF ISNULL(@ForceDelete, 0) = 0 AND EXISTS (SELECT 1 FROM [RecommendationEvaluation] WHERE [LabTestID] = @LabTestID)
     BEGIN
         SET @ErrorMsg = 'The LabTest has related details; delete them first.'
         RETURN 1

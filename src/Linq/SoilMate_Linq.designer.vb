@@ -5624,7 +5624,7 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_DateCreated", DbType:="DateTime NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_DateCreated", AutoSync:=AutoSync.OnInsert, DbType:="DateTime NOT NULL", IsDbGenerated:=true, UpdateCheck:=UpdateCheck.Never)>  _
         Public Property DateCreated() As Date
             Get
                 Return Me._DateCreated
@@ -6574,7 +6574,7 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_UniqueRefLocal", DbType:="UniqueIdentifier", UpdateCheck:=UpdateCheck.Never)>  _
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_UniqueRefLocal", AutoSync:=AutoSync.OnInsert, DbType:="UniqueIdentifier", IsDbGenerated:=true, UpdateCheck:=UpdateCheck.Never)>  _
         Public Property UniqueRefLocal() As System.Nullable(Of System.Guid)
             Get
                 Return Me._UniqueRefLocal
