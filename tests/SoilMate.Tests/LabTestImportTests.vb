@@ -14,7 +14,7 @@ Public Class LabTestImportTests
     End Sub
 
     ''' <summary>An LDF as "Make SoilMate LDF" writes it: a LabResultSoilMate through XmlSerializer.</summary>
-    Private Shared Function Ldf(ByVal barcode As String, ByVal reportNo As String, ParamArray analytes() As String) As Byte()
+    Friend Shared Function Ldf(ByVal barcode As String, ByVal reportNo As String, ParamArray analytes() As String) As Byte()
         Dim doc As New LabResultSoilMate
         doc.Orgin = "SoilMate"
         doc.TargetApp = "SoilMate"
@@ -116,14 +116,14 @@ Public Class LabTestImportTests
         Dim util As New LabTestImportSoilMateUtil
         Dim message As String = Nothing
         Dim doc As LabResultSoilMate = CType(New XmlSerializer(GetType(LabResultSoilMate)).Deserialize(New MemoryStream(
-            Ldf("X1", "X1", "3=12*", "4=Insufficient Sample", "7=<0.5", "1=Brown"))), LabResultSoilMate)
+            Ldf("X1", "X1", "9=12*", "27=Insufficient Sample", "7=<0.5", "1=Brown"))), LabResultSoilMate)
         Dim list As ArrayList = util.LoadAnalytes(doc.LabTest(0), message)
         Assert.True(list IsNot Nothing, message)
         Dim byID As Dictionary(Of Long, LabTestImportSoilMateUtil.LabTestAnalyte) =
             list.Cast(Of LabTestImportSoilMateUtil.LabTestAnalyte)().ToDictionary(Function(a) a.AnalyteID)
-        Assert.Equal(12.0, CDbl(byID(3).ResultValue))
-        Assert.Equal("12*", byID(3).ResultText)
-        Assert.Equal(9999999.0, CDbl(byID(4).ResultValue))
+        Assert.Equal(12.0, CDbl(byID(9).ResultValue))
+        Assert.Equal("12*", byID(9).ResultText)
+        Assert.Equal(9999999.0, CDbl(byID(27).ResultValue))
         Assert.Equal(0.25, CDbl(byID(7).ResultValue))
         Assert.Equal("Brown", byID(1).ResultText)
         Assert.Null(byID(1).ResultValue)

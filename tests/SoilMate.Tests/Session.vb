@@ -29,7 +29,9 @@ Public Module Program
         Try
             Return m.Invoke(If(TypeOf target Is Type, Nothing, target), args)
         Catch ex As TargetInvocationException
-            Throw ex.InnerException
+            ' Rethrown with the program's own stack trace.
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Throw
         End Try
     End Function
 
@@ -90,7 +92,9 @@ Public Module DialogWatchdog
             For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                 If f.GetType().Name.Contains("MessageBox") Then
                     SyncLock Closed
-                        Closed.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                        ' Mono's message box draws its text itself and keeps it in msgbox_text.
+                        Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                        Closed.Add(f.Text & ": " & If(message IsNot Nothing, message.GetValue(f) & " ", "") & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
                     End SyncLock
                     f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
                 End If
@@ -98,6 +102,30 @@ Public Module DialogWatchdog
         Catch
             ' the form list changed while it was read; try again on the next tick
         End Try
+    End Sub
+
+End Module
+
+''' <summary>
+''' Answers the next Open/Save file dialog the program shows, as a user would: the file name typed
+''' into Mono's dialog and its Open/Save button pressed. Call before the code that shows it.
+''' </summary>
+Public Module FileDialogs
+
+    Public Sub AnswerNext(ByVal fileName As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       Dim owner As FieldInfo = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                       Dim dialog As FileDialog = If(owner Is Nothing, Nothing, TryCast(owner.GetValue(f), FileDialog))
+                                       If dialog Is Nothing OrElse Not f.Visible Then Continue For
+                                       timer.Dispose()
+                                       CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), ComboBox).Text = fileName
+                                       CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Button).PerformClick()
+                                       Return
+                                   Next
+                               End Sub
+        timer.Start()
     End Sub
 
 End Module
@@ -183,6 +211,56 @@ Public Class SessionFixture
         Dim util As New DataUtil
         Assert.True(util.executeSP("sp_SeasonYear_Add", {id, New SqlClient.SqlParameter("@GrowingYear", year), New SqlClient.SqlParameter("@SeasonID", seasonID)}), util.lastError)
         Return CInt(id.Value)
+    End Function
+
+    ''' <summary>A management zone in the 2025 season 1 on the paddock, with one paddock section.</summary>
+    Public Function NewSection(ByVal paddockID As Integer) As PaddockSection
+        Dim zone As New ManagementZone(ManagementZone.KeyCols.SeasonYearID_PaddockID, SeasonYearID(2025, 1), paddockID)
+        zone.loadDetail(EditModes.Add, 0)
+        zone.ManagementZoneName = "Zone"
+        Assert.True(zone.updateDetail(), zone.LastError)
+        Dim section As New PaddockSection(PaddockSection.KeyCols.ManagementZoneID, zone.ID)
+        section.loadDetail(EditModes.Add, 0)
+        section.PaddockSectionName = "Section"
+        Assert.True(section.updateDetail(), section.LastError)
+        Return section
+    End Function
+
+    ''' <summary>A sample logged on a paddock section as frmDetailLabTestPrelogged1 saves it.</summary>
+    Public Function NewLoggedSample(ByVal po As String, ByVal barcode As String, ByVal sectionID As Integer) As LabTestPrelogged
+        Dim sample As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
+        Assert.True(sample.loadDetail(EditModes.Add, 0), sample.LastError)
+        sample.PurchaseOrderNo = po
+        sample.Barcode = barcode
+        sample.Description = "Sample " & barcode
+        sample.LabID = 1
+        sample.TestTypeID = 1
+        sample.PaddockSectionID = sectionID
+        sample.SampleDate = New Date(2025, 3, 4)
+        Assert.True(sample.updateDetail(), sample.LastError)
+        Return sample
+    End Function
+
+    ''' <summary>
+    ''' The lab results of a logged sample imported from a SoilMate LDF (J63): the new lab test is
+    ''' matched to the sample and lies on its paddock section. Returns the lab test's ID.
+    ''' </summary>
+    Public Function ImportLabTest(ByVal sample As LabTestPrelogged, ParamArray analytes() As String) As Integer
+        Dim util As New LabTest.LabTestImportSoilMateUtil
+        Dim message As String = Nothing
+        Dim doc As LabResultSoilMate = CType(New LabTest.LabTestImport().loadImportFileXML(GetType(LabResultSoilMate), LabTestImportTests.Ldf(sample.Barcode, "R" & sample.Barcode, analytes), New ArrayList), LabResultSoilMate)
+        Dim row As New LabTest.LabTestImportSoilMateUtil.ImportRow
+        row.LabTest = doc.LabTest(0)
+        row.LabTestAnalyteCollection = util.LoadAnalytes(doc.LabTest(0), message)
+        row.Prelogged = True
+        row.LabTestPreloggedID = sample.ID
+        Dim err As String = Nothing
+        Dim trn As SqlClient.SqlTransaction = DataUtil.OpenTransaction(err)
+        Dim ok As Boolean = util.doImport(False, trn, New ArrayList From {row}, message)
+        If ok Then trn.Commit() Else trn.Rollback()
+        DataUtil.CloseTransaction(trn)
+        Assert.True(ok, message)
+        Return CInt(Rows("SELECT LabTestID FROM LabTest WHERE Barcode = '" & sample.Barcode & "'").Rows(0)(0))
     End Function
 
     Public Function Rows(ByVal query As String) As DataTable

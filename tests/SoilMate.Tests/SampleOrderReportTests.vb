@@ -1,0 +1,105 @@
+Imports System.IO
+Imports SoilMate.Data
+Imports SoilMate.LabTest
+
+''' <summary>J16 sample orders, J17 sample order form and J21 lab results report of a matched sample.</summary>
+<Collection("Session")>
+Public Class SampleOrderReportTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+    End Sub
+
+    Private Function NewSection(ByVal name As String) As Integer
+        Return S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID).ID
+    End Function
+
+    ''' <summary>
+    ''' The report the program's printPreview has just shown, saved through the preview window's
+    ''' Export button; returns the PDF's bytes as text.
+    ''' </summary>
+    Private Function PreviewedReportAsPdf() As String
+        Application.DoEvents()
+        AssertNoUiErrors()
+        Dim preview As frmPrintPreview = Application.OpenForms.OfType(Of frmPrintPreview)().Last()
+        Dim file As String = Path.Combine(S.AppFolder, "report" & Environment.TickCount & ".pdf")
+        FileDialogs.AnswerNext(file)
+        CallMember(preview, "exportReport")
+        preview.Close()
+        Dim bytes As Byte() = IO.File.ReadAllBytes(file)
+        Dim text As String = System.Text.Encoding.GetEncoding(28591).GetString(bytes)
+        Assert.StartsWith("%PDF-", text)
+        Return text
+    End Function
+
+    ' J16: an order's samples are saved under its number, load again as that order, and the order is deleted.
+    <Fact>
+    Public Sub SampleOrderSavedLoadedDeleted()
+        Dim po As String = "PO" & Environment.TickCount Mod 1000000
+        Dim section As Integer = NewSection("Ordered")
+        Dim order As New SoilMate.Data.PurchaseOrder
+        order.PONo = po
+        order.LabID = 1
+        Dim item As New SoilMate.Data.PurchaseOrder.PurchaseOrderItem
+        item.BarCode = po & "A"
+        item.TestTypeID = 1
+        item.LabID = 1
+        item.PaddockSectionID = section
+        item.SampleDate = New Date(2025, 3, 4)
+        item.Description = "Top soil"
+        ' As frmPurchaseOrder.viewOrderDetail adds a barcode and saveDetail saves the order.
+        order.AddItem(item)
+        order.resetSequence()
+        order.SaveOrder()
+        Assert.True(String.IsNullOrEmpty(order.ErrorMessage), order.ErrorMessage)
+
+        Dim again As New SoilMate.Data.PurchaseOrder(po)
+        Assert.True(String.IsNullOrEmpty(again.ErrorMessage), again.ErrorMessage)
+        Dim loaded As SoilMate.Data.PurchaseOrder.PurchaseOrderItem = again.POItemCollection.Single()
+        Assert.Equal(po & "A", loaded.BarCode)
+        Assert.Equal(section, loaded.PaddockSectionID)
+        Assert.Equal(1, again.LabID)
+
+        Assert.True(again.deletePO(po))
+        Assert.Equal(0, S.Rows("SELECT * FROM LabTestPrelogged WHERE Barcode = '" & po & "A'").Rows.Count)
+    End Sub
+
+    ' J17: "Print SOF/SIF" on logged samples previews one form per order, holding its samples.
+    <Fact>
+    Public Sub SampleOrderFormListsTheOrdersSamples()
+        Dim po As String = "SOF" & Environment.TickCount Mod 1000000
+        Dim section As Integer = NewSection("Form")
+        Dim first As LabTestPrelogged = S.NewLoggedSample(po, po & "X", section)
+        Dim second As LabTestPrelogged = S.NewLoggedSample(po, po & "Y", section)
+        Dim other As LabTestPrelogged = S.NewLoggedSample(po & "Z", po & "Q", section)
+
+        LabTestPreloggedUtil.PrintSIFSOF(New List(Of Integer) From {first.ID, second.ID}, True)
+        Dim pdf As String = PreviewedReportAsPdf()
+        Assert.Contains(po & "X", pdf)
+        Assert.Contains(po & "Y", pdf)
+        Assert.Contains("Sample " & po & "Y", pdf)
+        Assert.DoesNotContain(po & "Q", pdf)
+    End Sub
+
+    ' J21: a lab test imported for a logged sample is matched to it, and "Preview Lab Results" shows its values.
+    <Fact>
+    Public Sub LabResultsReportOfAMatchedSample()
+        Dim barcode As String = "LR" & Environment.TickCount Mod 1000000
+        Dim sample As LabTestPrelogged = S.NewLoggedSample("PO" & barcode, barcode, NewSection("Results"))
+
+        S.ImportLabTest(sample, "3=5.6")
+        Dim matched As New LabTestPrelogged(LabTestPrelogged.ListModes.Matched)
+        Assert.True(matched.loadDetail(EditModes.Edit, sample.ID), matched.LastError)
+        Assert.True(matched.LabTestID.HasValue)
+
+        LabTestPreloggedUtil.PrintLabTest(sample.ID, True)
+        Dim pdf As String = PreviewedReportAsPdf()
+        Assert.Contains(barcode, pdf)
+        Assert.Contains("R" & barcode, pdf)
+        Assert.Contains("5.6", pdf)
+    End Sub
+
+End Class

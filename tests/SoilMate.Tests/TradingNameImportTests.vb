@@ -1,0 +1,65 @@
+Imports System.Reflection
+Imports DevComponents.DotNetBar
+
+''' <summary>J45: Data Import/Export - import trading names, farms, paddocks and farm contacts from CSV.</summary>
+<Collection("Session")>
+Public Class TradingNameImportTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+    End Sub
+
+    ''' <summary>frmTradingNameImport.loadImport after its file dialog: each line of the file parsed, then the contact page filled.</summary>
+    Private Shared Function Loaded(ByVal form As frmTradingNameImport, ParamArray lines() As String) As Boolean
+        For Each line As String In lines
+            CallMember(form, "parseLine", line)
+        Next
+        Return CBool(CallMember(form, "initWizardPageDefineContactFormat"))
+    End Function
+
+    ' Trading name/farm/paddock lines and a contact line become one trading name with its farm, the
+    ' farm's contact and two paddocks, once the wizard's pages are passed.
+    <Fact>
+    Public Sub CsvImportsTradingNameFarmPaddocksAndContact()
+        Dim name As String = "Smith Grazing " & Environment.TickCount Mod 100000
+        Using form As New frmTradingNameImport
+            Assert.True(Loaded(form, name & ",Home,North", name & ",Home,""South, lower""", name & ",,Smithers,John"))
+            form.Show()
+            Dim wizard As Wizard = CType(GetType(frmTradingNameImport).GetProperty("wzdTradingNameImport", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), Wizard)
+            Dim selectPage As Object = GetType(frmTradingNameImport).GetProperty("wpSelectItem", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
+            While wizard.SelectedPage IsNot selectPage
+                Dim before As Object = wizard.SelectedPage
+                wizard.NavigateNext()
+                Assert.NotSame(before, wizard.SelectedPage)
+            End While
+            wizard.NavigateNext()
+            AssertNoUiErrors()
+            form.Close()
+        End Using
+
+        Dim org As DataTable = S.Rows("SELECT OrganisationID FROM Organisation WHERE OrganisationName = '" & name & "'")
+        Assert.Equal(1, org.Rows.Count)
+        Dim farm As DataRow = S.Rows("SELECT * FROM Farm WHERE OrganisationID = " & CInt(org.Rows(0)(0))).Rows.Cast(Of DataRow)().Single()
+        Assert.Equal("Home", CStr(farm("FarmName")))
+        Assert.Equal("Smithers", CStr(S.Rows("SELECT Surname FROM Contact WHERE ContactID = " & CInt(farm("ContactID"))).Rows(0)(0)))
+        Dim paddocks As String() = S.Rows("SELECT PaddockName FROM Paddock WHERE FarmID = " & CInt(farm("FarmID")) & " ORDER BY PaddockName").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray()
+        Assert.Equal({"North", "South, lower"}, paddocks)
+    End Sub
+
+    ' A file without contact lines, or without trading name lines, is refused before the wizard opens.
+    <Fact>
+    Public Sub CsvWithoutContactsIsRefused()
+        Using form As New frmTradingNameImport
+            Assert.False(Loaded(form, "Only Names,Farm,Paddock"))
+        End Using
+        Using form As New frmTradingNameImport
+            Assert.True(Loaded(form, "Nobody,,Smith,John"))
+            Dim names As IDictionary = CType(GetType(frmTradingNameImport).GetField("m_dictTradingNames", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), IDictionary)
+            Assert.Equal(0, names.Count)
+        End Using
+    End Sub
+
+End Class
