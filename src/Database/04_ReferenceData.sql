@@ -330,8 +330,8 @@ INSERT INTO [Location] ([LocationID], [LocationName]) VALUES (1, 'Local')
 GO
 
 -- A soil and a plant evaluation open to every enterprise; the soil one rates pH, nitrate and Colwell P by range.
-INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [IsDeleted]) VALUES (1, 'Soil - Wheat', 'SW1', 1, 1, 1, 0, 0, 0)
-INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [IsDeleted]) VALUES (2, 'Plant - Wheat', 'PW1', 1, 2, 1, 0, 0, 0)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (1, 'Soil - Wheat', 'SW1', 1, 1, 1, 0, 0, '2.5', 0)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (2, 'Plant - Wheat', 'PW1', 1, 2, 1, 0, 0, '2.5', 0)
 GO
 
 INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (1, 1, 1)

@@ -109,6 +109,11 @@ Namespace Global.DataDynamics.ActiveReports.Viewer
     Public Class Viewer
         Inherits UserControl
 
+        ' The viewer scrolls its pages; it does not grow to fit them, whatever AutoSize says.
+        Public Overrides Function GetPreferredSize(ByVal proposedSize As Size) As Size
+            Return Size
+        End Function
+
         Friend Enum BuiltIn
             Contents = 1
             Print = 2
