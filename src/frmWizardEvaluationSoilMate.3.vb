@@ -106,7 +106,7 @@ Partial Public Class frmWizardEvaluationSoilMate
     '''
     Private m_dataUtil As New Data.DataUtil
     Private WithEvents m_generate As SoilMate.Recommendation.Generate
-    Private m_rptRecommendation As SoilMate.rptRecommendation
+    Private m_rptRecommendation As SoilMate.rptRecommend
 
     ' current input controls
     ' we need to maintain the locationSoilID of location of Recommendation
