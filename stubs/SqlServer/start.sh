@@ -15,7 +15,7 @@ for i in $(seq 200); do grep -q listening "$DATA/../sqlserver.log" && break; sle
 SQLCMD="dotnet stubs/SqlServer/sqlcmd/bin/Debug/net10.0/sqlcmd.dll -S 127.0.0.1,$PORT -U sa -P SoilMate -b"
 $SQLCMD -d master -Q "CREATE DATABASE SoilMate2010" >&2
 for f in src/Database/0*.sql; do $SQLCMD -d SoilMate2010 -i "$f" >&2; done
-REG=/etc/mono/registry/LocalMachine/software/jalrania/soilmate
+REG=${MONO_REGISTRY_PATH:-/etc/mono/registry}/LocalMachine/software/jalrania/soilmate
 mkdir -p $REG
 cat > $REG/values.xml <<XML
 <values>
