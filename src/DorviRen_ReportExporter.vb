@@ -39,7 +39,7 @@ Partial Public Class DorviRen_ReportExporter
 
 
         ' -1 marks Excel as not registered. createReport overwrites this once Excel starts.
-        If System.Type.GetTypeFromProgID("Excel.Application") Is Nothing Then
+        If GetTypeFromProgID("Excel.Application") Is Nothing Then
             m_nExcelVersion = -1
         End If
     End Sub

@@ -31,7 +31,7 @@ Partial Public Class form_CottonPetioleExportWizard
 
         ' GetTypeFromProgID returns Nothing when no Excel ProgID is registered, so -1 marks "no
         ' spreadsheet program" and the chart options are switched off before any tree loading.
-        If Type.GetTypeFromProgID("Excel.Application") Is Nothing Then
+        If GetTypeFromProgID("Excel.Application") Is Nothing Then
             m_nExcelVersion = -1
             disableChartOption()
         End If

@@ -171,7 +171,7 @@ Partial Public Class form_MainRibbon
     End Sub
 
     Private Sub rbbDataExportToExcel_Click(sender As System.Object, e As System.EventArgs) Handles rbbDataExportToExcel.Click
-        If Type.GetTypeFromProgID("Excel.Application") Is Nothing Then
+        If GetTypeFromProgID("Excel.Application") Is Nothing Then
             If MessageBox.Show("Microsoft Excel is not detected on this computer. It is required to plot the trend analysis charts." & vbCrLf & vbCrLf & _
                                "Continue to generate the spreadsheet without the charts?", _
                                ApplicationTitle, _
@@ -185,7 +185,7 @@ Partial Public Class form_MainRibbon
     End Sub
 
     Private Sub rbbCottonPetiole_Click(sender As System.Object, e As System.EventArgs) Handles rbbCottonPetiole.Click
-        If Type.GetTypeFromProgID("Excel.Application") Is Nothing Then
+        If GetTypeFromProgID("Excel.Application") Is Nothing Then
             If MessageBox.Show("Microsoft Excel is not detected on this computer. It is required to plot the trend analysis charts." & vbCrLf & vbCrLf & _
                                "Continue to generate the spreadsheet without the charts?", _
                                ApplicationTitle, _

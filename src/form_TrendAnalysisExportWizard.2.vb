@@ -25,7 +25,7 @@ Partial Public Class form_TrendAnalysisExportWizard
 
         ' GetTypeFromProgID returns Nothing when Excel is not registered. In that case charting is
         ' turned off and the version is marked as -1.
-        If Type.GetTypeFromProgID("Excel.Application") Is Nothing = True Then
+        If GetTypeFromProgID("Excel.Application") Is Nothing = True Then
             m_nExcelVersion = -1
             disableChartOption()
         End If

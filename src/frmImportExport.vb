@@ -10,7 +10,7 @@ Public Class frmImportExport
     Private Sub btnExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcel.Click
         ' GetTypeFromProgID returns Nothing when Excel is not registered; the user may still go on
         ' without charts.
-        If System.Type.GetTypeFromProgID("Excel.Application") Is Nothing Then
+        If GetTypeFromProgID("Excel.Application") Is Nothing Then
             ' No is the default button, so pressing Enter cancels the export.
             If MessageBox.Show("Microsoft Excel is not detected on this computer. It is required to plot the trend analysis charts." & vbCrLf & vbCrLf & _
                                                                              "Continue to generate the spreadsheet without the charts?", ApplicationTitle, _
@@ -25,7 +25,7 @@ Public Class frmImportExport
 
     Private Sub btnCottonPetiole_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCottonPetiole.Click
         ' Same Excel check as the test results export, also defaulting to No.
-        If System.Type.GetTypeFromProgID("Excel.Application") Is Nothing Then
+        If GetTypeFromProgID("Excel.Application") Is Nothing Then
             If MessageBox.Show("Microsoft Excel is not detected on this computer. It is required to plot the trend analysis charts." & vbCrLf & vbCrLf & _
                                                                              "Continue to generate the spreadsheet without the charts?", ApplicationTitle, _
                                                                             MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = DialogResult.No Then

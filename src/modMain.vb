@@ -576,5 +576,23 @@ Module modMain
         End If
     End Sub
 
+    ' Type.GetTypeFromProgID, and where the runtime has no COM (Mono throws NotImplementedException) the
+    ' class of the program's own assemblies whose ProgId attribute or full name fits, as CreateObject finds it.
+    Public Function GetTypeFromProgID(ByVal progID As String) As Type
+        Try
+            Return Type.GetTypeFromProgID(progID)
+        Catch ex As NotImplementedException
+            For Each name As System.Reflection.AssemblyName In System.Reflection.Assembly.GetExecutingAssembly().GetReferencedAssemblies()
+                Dim asm As System.Reflection.Assembly = System.Reflection.Assembly.Load(name)
+                If asm.GlobalAssemblyCache Then Continue For
+                For Each t As Type In asm.GetExportedTypes()
+                    Dim progIdAttribute As System.Runtime.InteropServices.ProgIdAttribute = CType(Attribute.GetCustomAttribute(t, GetType(System.Runtime.InteropServices.ProgIdAttribute)), System.Runtime.InteropServices.ProgIdAttribute)
+                    If t.FullName = progID OrElse (progIdAttribute IsNot Nothing AndAlso progIdAttribute.Value = progID) Then Return t
+                Next
+            Next
+            Return Nothing
+        End Try
+    End Function
+
 End Module
 #End Region

@@ -232,8 +232,17 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         Public Function SetData(ByVal row As Integer, ByVal col As Integer, ByVal value As Object) As Boolean
-            Dim d As CellData = Cell(row, col, True)
             If TypeOf value Is DBNull Then value = Nothing
+            ' A value is stored as the column's DataType (1 in a Boolean column is True); one that doesn't convert isn't stored.
+            Dim t As Type = If(row >= _rows.Fixed, GetStyleDisplay(row, col).DataType, Nothing)
+            If t IsNot Nothing AndAlso value IsNot Nothing AndAlso Not t.IsInstanceOfType(value) AndAlso Not "".Equals(value) Then
+                Try
+                    value = Convert.ChangeType(value, t)
+                Catch ex As Exception
+                    Return False
+                End Try
+            End If
+            Dim d As CellData = Cell(row, col, True)
             d.Value = value
             WriteBack(row, col, value)
             Invalidate()

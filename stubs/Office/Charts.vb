@@ -125,8 +125,9 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class ChartArea
         Public ReadOnly Property Border As New Border()
 
-        ' There is no clipboard to copy the chart picture to.
+        ' The chart goes to the clipboard; a sheet's Paste then places it as a chart shape.
         Public Sub Copy()
+            Shapes.Clipboard = "Chart"
         End Sub
     End Class
 
@@ -281,10 +282,14 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Shapes
         Implements IEnumerable
         Private ReadOnly m_list As New List(Of Shape)
+        ' Excel numbers the shapes of a sheet or chart with one counter, whatever their kind.
+        Private m_count As Integer
+        Friend Shared Property Clipboard As String
 
-        Private Function AddShape(ByVal prefix As String, ByVal Left As Single, ByVal Top As Single, ByVal Width As Single, ByVal Height As Single) As Shape
+        Friend Function AddShape(ByVal prefix As String, ByVal Left As Single, ByVal Top As Single, ByVal Width As Single, ByVal Height As Single) As Shape
             Dim s As New Shape(Me) With {.Left = Left, .Top = Top, .Width = Width, .Height = Height}
-            s.Name = prefix & " " & (m_list.Count + 1)
+            m_count += 1
+            s.Name = prefix & " " & m_count
             m_list.Add(s)
             Return s
         End Function
@@ -311,6 +316,14 @@ Namespace Microsoft.Office.Interop.Excel
                 Return m_list.Count
             End Get
         End Property
+
+        ' A copied sheet keeps its shapes, their names and sizes.
+        Friend Sub CopyFrom(ByVal source As Shapes)
+            For Each s As Shape In source.m_list
+                m_list.Add(New Shape(Me) With {.Name = s.Name, .Left = s.Left, .Top = s.Top, .Width = s.Width, .Height = s.Height, .PictureFile = s.PictureFile})
+            Next
+            m_count = source.m_count
+        End Sub
 
         Friend Sub Remove(ByVal s As Shape)
             m_list.Remove(s)

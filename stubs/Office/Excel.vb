@@ -348,11 +348,13 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         Public Sub Paste(Optional ByVal Destination As Object = Nothing, Optional ByVal Link As Object = Nothing)
+            If Shapes.Clipboard IsNot Nothing Then m_shapes.AddShape(Shapes.Clipboard, 0, 0, 400, 300)
         End Sub
 
         ' Copies this sheet (its cells) in front of Before, as Excel's Copy(Before) does.
         Public Sub Copy(Optional ByVal Before As Object = Nothing, Optional ByVal After As Object = Nothing)
             Dim clone As ISheet = m_book.Book.CloneSheet(m_book.Book.GetSheetIndex(Sheet))
+            m_book.Wrap(clone).Shapes.CopyFrom(m_shapes)
             Dim target As Worksheet = TryCast(If(Before, After), Worksheet)
             If target IsNot Nothing Then
                 Dim pos As Integer = m_book.Book.GetSheetIndex(target.Sheet)
@@ -516,7 +518,8 @@ Namespace Microsoft.Office.Interop.Excel
             Dim hasCol As Boolean = ColumnIndex IsNot Nothing AndAlso Not TypeOf ColumnIndex Is System.Reflection.Missing
             If hasCol Then
                 Dim c As Integer
-                If TypeOf ColumnIndex Is String Then c = CellReference.ConvertColStringToIndex(CStr(ColumnIndex)) + 1 Else c = CInt(ColumnIndex)
+                ' A column is a number, or letters ("B"); a number held as text counts as the number.
+                If TypeOf ColumnIndex Is String AndAlso Not IsNumeric(ColumnIndex) Then c = CellReference.ConvertColStringToIndex(CStr(ColumnIndex)) + 1 Else c = CInt(ColumnIndex)
                 Dim r As Integer = Row1 + CInt(RowIndex) - 1
                 c = Col1 + c - 1
                 Return New Range(m_sheet, r, c, r, c)
@@ -641,7 +644,14 @@ Namespace Microsoft.Office.Interop.Excel
         Private Shared Function ReadCell(ByVal cell As ICell) As Object
             If cell Is Nothing Then Return Nothing
             Dim type As CellType = cell.CellType
-            If type = CellType.Formula Then type = cell.CachedFormulaResultType
+            If type = CellType.Formula Then
+                ' Excel computes a formula when it is written: evaluate it before the result is read.
+                Try
+                    cell.Sheet.Workbook.GetCreationHelper().CreateFormulaEvaluator().EvaluateFormulaCell(cell)
+                Catch ex As Exception
+                End Try
+                type = cell.CachedFormulaResultType
+            End If
             Select Case type
                 Case CellType.Numeric
                     If DateUtil.IsCellDateFormatted(cell) Then Return cell.DateCellValue
@@ -650,6 +660,12 @@ Namespace Microsoft.Office.Interop.Excel
                 Case CellType.Boolean : Return cell.BooleanCellValue
             End Select
             Return Nothing
+        End Function
+
+        Private Shared Function R1C1Index(ByVal part As String, ByVal index As Integer) As Integer
+            If part = "" Then Return index
+            If part.StartsWith("[") Then Return index + CInt(part.Trim("["c, "]"c))
+            Return CInt(part) - 1
         End Function
 
         Private Shared Sub WriteCell(ByVal cell As ICell, ByVal value As Object)
@@ -665,8 +681,17 @@ Namespace Microsoft.Office.Interop.Excel
             Else
                 Dim s As String = value.ToString()
                 If s.StartsWith("=") AndAlso s.Length > 1 Then
+                    ' A one-cell LINEST shows its first element, the slope.
+                    Dim f As String = System.Text.RegularExpressions.Regex.Replace(s.Substring(1), "\bLINEST\(", "SLOPE(")
                     Try
-                        cell.SetCellFormula(s.Substring(1))
+                        cell.SetCellFormula(f)
+                        Return
+                    Catch ex As Exception
+                    End Try
+                    ' Excel also takes R1C1 references: R[n]C[m] counts from this cell, RnCm from the sheet's corner.
+                    Try
+                        cell.SetCellFormula(System.Text.RegularExpressions.Regex.Replace(f, "(?<![A-Za-z])R(\[-?\d+\]|\d+)?C(\[-?\d+\]|\d+)?(?![A-Za-z(])",
+                            Function(m) CellReference.ConvertNumToColString(R1C1Index(m.Groups(2).Value, cell.ColumnIndex)) & (R1C1Index(m.Groups(1).Value, cell.RowIndex) + 1)))
                         Return
                     Catch ex As Exception
                     End Try
