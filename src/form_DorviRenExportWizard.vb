@@ -194,7 +194,8 @@ Public Class form_DorvirenExportWizard
                     Dim l_cbo As DataGridViewComboBoxCell = DirectCast(l_gvRow.Cells("colTemplate"), DataGridViewComboBoxCell)
                     ' The combo cell's Value is the template's FileName, not the Description shown
                     ' to the user.
-                    Dim l_exporter As New DorviRen_ReportExporter(l_LT, l_cbo.Value)
+                    ' Mono's combo cell keeps the Description shown as its value, where .NET keeps the FileName.
+                    Dim l_exporter As New DorviRen_ReportExporter(l_LT, If(m_dsTemplates.Tables(0).Select("Description = '" & l_cbo.Value & "'").Select(Function(r) r("FileName")).FirstOrDefault(), l_cbo.Value))
 
                     ' The file name is built from the barcode and the template's displayed
                     ' Description with spaces removed. For example, barcode 12345 and template
