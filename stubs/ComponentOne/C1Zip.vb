@@ -155,10 +155,10 @@ Namespace C1.C1Zip
             End Using
         End Sub
 
-        ' Adds a file under its own name; an entry of that name is replaced.
+        ' Adds a file under its own name (after the last \ or /, as on Windows); an entry of that name is replaced.
         Public Sub Add(ByVal fileName As String)
             Using fs As New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
-                AddStream(fs, Path.GetFileName(fileName), File.GetLastWriteTime(fileName))
+                AddStream(fs, Path.GetFileName(fileName.Replace("\"c, "/"c)), File.GetLastWriteTime(fileName))
             End Using
         End Sub
 

@@ -75,8 +75,14 @@ Public Class Catalog
         Return Path.Combine(Folder, safe.ToLowerInvariant() & ".db")
     End Function
 
-    ''' <summary>A Windows path as the program gives it, as the place Mono's MONO_IOMAP gives the program: no drive letter, forward slashes.</summary>
+    ''' <summary>The program's working folder when the start step names it, else Nothing.</summary>
+    Public Shared ProgramFolder As String
+
+    ''' <summary>A Windows path as the program gives it, as the place the program reaches with it: with ProgramFolder set, where
+    ''' Mono 6.8 under MONO_IOMAP=all opens it for the program's FileStreams (C:\x\y.bak is C:/x/y.bak below the working folder);
+    ''' else no drive letter, forward slashes.</summary>
     Public Shared Function LocalPath(file As String) As String
+        If ProgramFolder IsNot Nothing Then Return Path.Combine(ProgramFolder, file.Replace("\"c, "/"c))
         If file.Length > 1 AndAlso file(1) = ":"c Then file = file.Substring(2)
         Return file.Replace("\"c, "/"c)
     End Function

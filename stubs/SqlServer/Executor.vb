@@ -220,6 +220,13 @@ Public Class Executor
         If k < 0 OrElse k + 2 >= t.Count Then Throw New SqlError(3201, "BACKUP/RESTORE needs DISK = 'file'.")
         Dim file = Catalog.LocalPath(valueAt(k + 2))
         If isBackup Then
+            If Catalog.ProgramFolder IsNot Nothing Then
+                ' SQL Server would append a set to an existing file (RESTORE takes the first), but the program's File.Delete before
+                ' each backup misses the file under Mono (it does not map the path as FileStream does), so the file starts afresh;
+                ' the folder is the one a Windows install has (C:\SoilMate\Database)
+                If IO.File.Exists(file) Then IO.File.Delete(file)
+                IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
+            End If
             If IO.File.Exists(file) Then Throw New SqlError(3201, "Cannot open backup device '" & file & "': the file exists.")
             Dim target = Catalog.Open(db)
             SyncLock target.Gate

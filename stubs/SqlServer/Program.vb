@@ -1,5 +1,5 @@
 ' Stands in for Microsoft SQL Server: listens on 127.0.0.1 and answers SqlClient's TDS requests from SQLite catalogs.
-' Usage: dotnet SqlServer.dll <port> <datafolder>
+' Usage: dotnet SqlServer.dll <port> <datafolder> [program's working folder] [-v]
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -12,13 +12,14 @@ Module Program
 
     Function Main(args As String()) As Integer
         If args.Length < 2 Then
-            Console.Error.WriteLine("usage: SqlServer <port> <datafolder> [-v]")
+            Console.Error.WriteLine("usage: SqlServer <port> <datafolder> [program folder] [-v]")
             Return 2
         End If
         Dim port = Integer.Parse(args(0))
         Verbose = args.Contains("-v")
         Directory.CreateDirectory(args(1))
         Catalog.Folder = Path.GetFullPath(args(1))
+        If args.Length > 2 AndAlso args(2) <> "-v" Then Catalog.ProgramFolder = Path.GetFullPath(args(2))
         SQLitePCL.Batteries_V2.Init()
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
