@@ -222,10 +222,8 @@ Public Class Executor
         If isBackup Then
             If Catalog.ProgramFolder IsNot Nothing Then
                 ' SQL Server would append a set to an existing file (RESTORE takes the first), but the program's File.Delete before
-                ' each backup misses the file under Mono (it does not map the path as FileStream does), so the file starts afresh;
-                ' the folder is the one a Windows install has (C:\SoilMate\Database)
+                ' each backup misses the file under Mono (it does not map the path as FileStream does), so the file starts afresh
                 If IO.File.Exists(file) Then IO.File.Delete(file)
-                IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
             End If
             If IO.File.Exists(file) Then Throw New SqlError(3201, "Cannot open backup device '" & file & "': the file exists.")
             Dim target = Catalog.Open(db)

@@ -181,6 +181,12 @@ Public Class TdsConnection
         Dim db = field(68)
         If db = "" Then db = "master"
         Dim t As New TokenWriter()
+        ' a SQL login needs a name, as SQL Server's does; an integrated login (fIntSecurity) carries none and any user is taken
+        If user = "" AndAlso (m(25) And &H80) = 0 Then
+            t.Error(18456, 14, "Login failed for user ''.")
+            t.Done(&HFD, 2, 0, 0)
+            Return t
+        End If
         Try
             If Not Catalog.Exists(db) Then Throw New SqlError(4060, "The database does not exist; create it with CREATE DATABASE.")
             S.Cat = Catalog.Open(db)

@@ -11,6 +11,8 @@ PORT=${1:-14330}; DATA=${2:-data/sql}; WORK=${3:-}
 dotnet build stubs/SqlServer/SqlServer.vbproj -v:q -clp:NoSummary >&2
 dotnet build stubs/SqlServer/sqlcmd/sqlcmd.vbproj -v:q -clp:NoSummary >&2
 rm -rf "$DATA"; mkdir -p "$DATA"
+# the program's install folder C:\SoilMate\Database (backups, update logs), where Mono puts it for the program
+[ -z "$WORK" ] || mkdir -p "$WORK/C:/SoilMate/Database"
 dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $PORT "$DATA" ${WORK:+"$WORK"} > "$DATA/../sqlserver.log" 2>&1 &
 PID=$!
 for i in $(seq 200); do grep -q listening "$DATA/../sqlserver.log" && break; sleep 0.1; done

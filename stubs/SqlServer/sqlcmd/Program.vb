@@ -40,6 +40,7 @@ Module Program
             For Each f In files
                 ' a Windows path (as the program passes it) names the place Mono's MONO_IOMAP gives it: no drive letter, forward slashes
                 If Not File.Exists(f) AndAlso f.Length > 1 AndAlso f(1) = ":"c Then f = f.Substring(2).Replace("\"c, "/"c)
+                If Not File.Exists(f) Then f = f.Replace("\"c, "/"c)
                 batches.AddRange(SplitGo(File.ReadAllText(f)))
             Next
         Catch ex As IOException
