@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports SoilMate.Data
 
-''' <summary>J52 Tools - Backup and Restore, J57 Tools - CornerPost - Open Database.</summary>
+''' <summary>J52 Tools - Backup and Restore, J57 Tools - CornerPost - Open Database, J55 Help - Database Updater.</summary>
 <Collection("Session")>
 Public Class DatabaseJobTests
 
@@ -69,15 +69,22 @@ Public Class DatabaseJobTests
         AssertNoUiErrors()
     End Sub
 
+    ''' <summary>A new catalog holding a copy of the session's, with its connection string.</summary>
+    Private Function CopyCatalog(ByVal prefix As String, ByRef connectionString As String) As String
+        Dim catalog As String = prefix & Environment.TickCount Mod 100000
+        Dim file As String = IO.Path.Combine(S.AppFolder, catalog & ".bak")
+        DatabaseHelper.BackupDB(modMainDBName(), file)
+        SqlHelper.ExecuteNonQuery(GetGlobal("g_connectionString").ToString(), CommandType.Text, "RESTORE DATABASE [" & catalog & "] FROM DISK = '" & file & "'")
+        connectionString = GetGlobal("g_connectionString").ToString().Replace("Initial Catalog=" & modMainDBName(), "Initial Catalog=" & catalog)
+        Return catalog
+    End Function
+
     ' Open Database connects with Integrated Security (NTLM here), lists the catalogs that hold a
     ' DBVersion table and switches the session to the one chosen: its trading names are read.
     <Fact>
     Public Sub OpenDatabaseSwitchesToTheChosenCatalog()
-        Dim catalog As String = "SoilMateOpen" & Environment.TickCount Mod 100000
-        Dim file As String = IO.Path.Combine(S.AppFolder, catalog & ".bak")
-        DatabaseHelper.BackupDB(modMainDBName(), file)
-        SqlHelper.ExecuteNonQuery(GetGlobal("g_connectionString").ToString(), CommandType.Text, "RESTORE DATABASE [" & catalog & "] FROM DISK = '" & file & "'")
-        Dim other As String = GetGlobal("g_connectionString").ToString().Replace("Initial Catalog=" & modMainDBName(), "Initial Catalog=" & catalog)
+        Dim other As String = Nothing
+        Dim catalog As String = CopyCatalog("SoilMateOpen", other)
         SqlHelper.ExecuteNonQuery(other, CommandType.Text, "INSERT INTO Organisation (OrganisationName) VALUES ('Only in " & catalog & "')")
 
         Dim session As String = GetGlobal("g_connectionString").ToString()
@@ -94,6 +101,40 @@ Public Class DatabaseJobTests
         Finally
             SetGlobal("g_connectionString", session)
             dialog.Dispose()
+        End Try
+        AssertNoUiErrors()
+    End Sub
+
+    ' Database Updater (J55): a login without a name is refused; an administrator login then runs
+    ' the update scripts of the program's Database folder with sqlcmd on the session's catalog.
+    <Fact>
+    Public Sub DatabaseUpdaterRunsTheUpdateScriptsOnTheSessionCatalog()
+        Dim other As String = Nothing
+        CopyCatalog("SoilMateUpdate", other)
+        IO.File.WriteAllText(IO.Path.Combine(S.AppFolder, "Database", "UpdaterCheck.sql"),
+                             "CREATE TABLE dbo.UpdaterCheck (Note nvarchar(50) NULL)" & vbLf & "GO" & vbLf & "INSERT INTO dbo.UpdaterCheck (Note) VALUES ('run')" & vbLf & "GO" & vbLf)
+        Dim session As String = GetGlobal("g_connectionString").ToString()
+        Dim refused As New form_MultiDBUpdate
+        Dim updater As New form_MultiDBUpdate
+        Try
+            SetGlobal("g_connectionString", other)
+            refused.Show()
+            CallMember(refused, "btnAdmin_Click", refused, EventArgs.Empty)
+            Assert.True(refused.IsDisposed)
+
+            updater.Show()
+            updater.Controls.Find("txtUsername", True)(0).Text = DatabaseHelper.User
+            updater.Controls.Find("txtPassword", True)(0).Text = DatabaseHelper.Password
+            CallMember(updater, "btnAdmin_Click", updater, EventArgs.Empty)
+            Assert.True(updater.Controls.Find("GroupBox2", True)(0).Visible)
+            CType(updater.Controls.Find("chkDBVersion", True)(0), CheckBox).Checked = True
+            CallMember(updater, "Button1_Click", updater, EventArgs.Empty)
+            Assert.Equal("Database version update completed.", updater.Controls.Find("lblStatus", True)(0).Text)
+            Assert.Equal("run", SqlHelper.ExecuteScalar(other, CommandType.Text, "SELECT Note FROM UpdaterCheck"))
+        Finally
+            SetGlobal("g_connectionString", session)
+            refused.Dispose()
+            updater.Dispose()
         End Try
         AssertNoUiErrors()
     End Sub
