@@ -12,7 +12,7 @@ PIDS=""
 PKGS=""
 need() { dpkg -s "$1" >/dev/null 2>&1 || PKGS="$PKGS $1"; }
 # -- packages --
-need gss-ntlmssp; need unixodbc; need odbc-mdbtools
+need gss-ntlmssp
 # NTLM user file for gss-ntlmssp: with NTLM_USER_FILE=<this file> in its environment, Mono's SqlClient logs in with
 # Integrated Security=True by NTLM (no domain); any user, as the SQL Server stand-in takes
 echo "WORKGROUP:$(id -un):SoilMate" > "$DATA/ntlm_user"
