@@ -9,6 +9,13 @@ Public NotInheritable Class SqlHelperAccess
     End Sub
 
     Public Shared Function ExecuteDataset(ByVal connectionString As String, ByVal commandType As CommandType, ByVal commandText As String, ByVal ParamArray commandParameters() As OleDbParameter) As DataSet
+        ' Jet is a Windows provider and Mono does not implement OleDb (a connection it made throws again from its finalizer,
+        ' which ends the program): the call fails as OLE DB fails on a machine without the provider
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            Dim builder As New Common.DbConnectionStringBuilder()
+            builder.ConnectionString = connectionString
+            Throw New InvalidOperationException("The '" & CStr(builder("Provider")) & "' provider is not registered on the local machine.")
+        End If
         Using connection As New OleDbConnection(connectionString)
             connection.Open()
             Using command As New OleDbCommand(commandText, connection)
