@@ -1,5 +1,5 @@
 ' Stands in for Microsoft SQL Server: listens on 127.0.0.1 and answers SqlClient's TDS requests from SQLite catalogs.
-' Usage: dotnet SqlServer.dll <port> <datafolder>
+' Usage: dotnet SqlServer.dll <port> <datafolder> [program's working folder] [-v]
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -12,13 +12,14 @@ Module Program
 
     Function Main(args As String()) As Integer
         If args.Length < 2 Then
-            Console.Error.WriteLine("usage: SqlServer <port> <datafolder> [-v]")
+            Console.Error.WriteLine("usage: SqlServer <port> <datafolder> [program folder] [-v]")
             Return 2
         End If
         Dim port = Integer.Parse(args(0))
         Verbose = args.Contains("-v")
         Directory.CreateDirectory(args(1))
         Catalog.Folder = Path.GetFullPath(args(1))
+        If args.Length > 2 AndAlso args(2) <> "-v" Then Catalog.ProgramFolder = Path.GetFullPath(args(2))
         SQLitePCL.Batteries_V2.Init()
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
@@ -180,6 +181,12 @@ Public Class TdsConnection
         Dim db = field(68)
         If db = "" Then db = "master"
         Dim t As New TokenWriter()
+        ' a SQL login needs a name, as SQL Server's does; an integrated login (fIntSecurity) carries none and any user is taken
+        If user = "" AndAlso (m(25) And &H80) = 0 Then
+            t.Error(18456, 14, "Login failed for user ''.")
+            t.Done(&HFD, 2, 0, 0)
+            Return t
+        End If
         Try
             If Not Catalog.Exists(db) Then Throw New SqlError(4060, "The database does not exist; create it with CREATE DATABASE.")
             S.Cat = Catalog.Open(db)
