@@ -1,8 +1,9 @@
 #!/bin/bash
 # Starts the stand-ins the program talks to on this machine (the README's start step and .ci/run use it):
 # installs the Debian packages they need where missing, then starts each one. Prints their PIDs on its last line.
-# Usage: stubs/start.sh [SQL port] [data folder]
+# Usage: stubs/start.sh [SQL port] [data folder] [the program's working folder, where it resolves C:\ paths]
 set -e
+WORK=${3:-$PWD}
 cd "$(dirname "$0")/.."
 PORT=${1:-14330}; DATA=${2:-data}
 mkdir -p "$DATA"
@@ -22,7 +23,7 @@ if [ -n "$PKGS" ]; then
 fi
 
 # SQL Server stand-in with the schema loaded and the program's registry override
-PIDS="$PIDS $(stubs/SqlServer/start.sh $PORT "$DATA/sql" | tail -1)"
+PIDS="$PIDS $(stubs/SqlServer/start.sh $PORT "$DATA/sql" "$WORK" | tail -1)"
 # -- services --
 
 echo $PIDS
