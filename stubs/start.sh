@@ -12,6 +12,9 @@ PIDS=""
 PKGS=""
 need() { dpkg -s "$1" >/dev/null 2>&1 || PKGS="$PKGS $1"; }
 # -- packages --
+need mono-fastcgi-server4; need lighttpd; need python3-pyftpdlib; need python3-aiosmtpd   # stubs/WebServer
+need cups; need printer-driver-cups-pdf                                                   # stubs/WebServer/printer.sh
+need xdg-utils; need mupdf                                   # Process.Start of a PDF or URL (xdg-open)
 if [ -n "$PKGS" ]; then
   export DEBIAN_FRONTEND=noninteractive
   apt-get update -qq >&2 && apt-get install -y -qq $PKGS >&2
@@ -20,5 +23,7 @@ fi
 # SQL Server stand-in with the schema loaded and the program's registry override
 PIDS="$PIDS $(stubs/SqlServer/start.sh $PORT "$DATA/sql" | tail -1)"
 # -- services --
+PIDS="$PIDS $(stubs/WebServer/start.sh "$DATA/webserver" | tail -1)"   # web (:80), FTP (:21), SMTP (:25)
+PIDS="$PIDS $(stubs/WebServer/printer.sh | tail -1)"                  # CUPS with the PDF printer
 
 echo $PIDS

@@ -1,0 +1,125 @@
+Imports System.IO
+
+''' <summary>
+''' Jobs that reach the other servers (stubs/WebServer/start.sh, data folder data/webserver): J19 barcodes from
+''' the lab's web service, J53 database upload to the support FTP site, J30 e-mail of a report, J2 the update
+''' offer at the start.
+''' </summary>
+<Collection("Session")>
+Public Class ServerJobTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+        KeepAppSettings()
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono, in a second AppDomain such as the test runner's (not in the program's own), the first web
+    ''' service client switches System.Configuration over to ASP.NET's configuration, which hides the program's
+    ''' appSettings for the rest of the domain. The switch is made here once and undone, so the tests see the
+    ''' settings as the program does.
+    ''' </summary>
+    Private Shared Sub KeepAppSettings()
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic
+        Dim system As Reflection.FieldInfo = GetType(Configuration.ConfigurationManager).GetField("configSystem", flags)
+        Dim legacy As Reflection.FieldInfo = GetType(Configuration.ConfigurationSettings).GetField("config", flags)
+        Dim saved As Object = system.GetValue(Nothing)
+        Dim savedLegacy As Object = legacy.GetValue(Nothing)
+        Dim client As Object = New BarcodesProxy.Barcodes
+        system.SetValue(Nothing, saved)
+        legacy.SetValue(Nothing, savedLegacy)
+    End Sub
+
+    ''' <summary>The web server stand-in's data folder: data/webserver of the repository.</summary>
+    Private Shared Function ServerData() As String
+        Dim folder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until Directory.Exists(Path.Combine(folder.FullName, "stubs", "WebServer"))
+            folder = folder.Parent
+        Loop
+        Return Path.Combine(folder.FullName, "data", "webserver")
+    End Function
+
+    ' J19: each download through the web service brings a page of barcodes never handed out before.
+    <Fact>
+    Public Sub BarcodeDownloadsBringNewBarcodesEachTime()
+        Dim batches As New List(Of String())
+        Using form As New frmDownloadBarcodes
+            CType(form.Controls.Find("UpDown_PageCount", True)(0), NumericUpDown).Value = 1
+            For i As Integer = 1 To 2
+                CallMember(form, "CallWebService")
+                Dim barcodes As BarcodesProxy.BarcodeDataset = CType(form.GetType().GetField("m_barcode", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form), BarcodesProxy.BarcodeDataset)
+                Assert.NotNull(barcodes)
+                batches.Add(barcodes.Barcode.Rows.Cast(Of BarcodesProxy.BarcodeDataset.BarcodeRow)().Select(Function(r) r.Barcode).ToArray())
+            Next
+        End Using
+        AssertNoUiErrors()
+        Assert.Equal(21, batches(0).Distinct().Count())
+        Assert.Equal(21, batches(1).Distinct().Count())
+        Assert.Empty(batches(0).Intersect(batches(1)))
+    End Sub
+
+    ' J53: Upload Database sends the chosen backup to the support site under the adviser's name.
+    <Fact>
+    Public Sub UploadDatabasePutsTheBackupOnTheSupportSite()
+        Dim backup As String = Path.Combine(S.AppFolder, "upload.smb")
+        Dim content As Byte() = Text.Encoding.ASCII.GetBytes("backup " & Guid.NewGuid().ToString())
+        File.WriteAllBytes(backup, content)
+        Dim site As New form_UploadDownload.FtpHelper
+        Dim before As List(Of String) = site.listBackups("Test Tester")
+        Using form As New form_UploadDownload(True)
+            form.Show()
+            FileDialogs.AnswerNext(backup)
+            CallMember(form, "button_Transfer_Click", form, EventArgs.Empty)
+            Assert.Equal(DialogResult.OK, form.DialogResult)
+        End Using
+        AssertNoUiErrors()
+        Dim uploaded As String = site.listBackups("Test Tester").Except(before).Single()
+        Assert.EndsWith(".smb", uploaded)
+        Dim fetched As String = Path.Combine(S.AppFolder, "fetched.smb")
+        site.downloadFile(uploaded, fetched)
+        Assert.Equal(content, File.ReadAllBytes(fetched))
+    End Sub
+
+    ' J30: e-mailing a report sends the report file, attached, to the address typed in the e-mail dialog.
+    <Fact>
+    Public Sub EmailedReportArrivesWithThePdfAttached()
+        Dim pdf As String = Path.Combine(S.AppFolder, "report.pdf")
+        File.WriteAllText(pdf, "%PDF-1.4 report")
+        Dim subject As String = "Report PDF " & Guid.NewGuid().ToString("N")
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog As Form = Application.OpenForms.OfType(Of frmEmail)().FirstOrDefault()
+                                   If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                                   timer.Stop()
+                                   dialog.Controls.Find("text_To", True)(0).Text = "grower@farm.example"
+                                   dialog.Controls.Find("text_Subject", True)(0).Text = subject
+                                   CType(dialog.Controls.Find("button_Send", True)(0), Button).PerformClick()
+                               End Sub
+        timer.Start()
+        Email.SendEmail(pdf, "Report.pdf", "", "Report PDF")
+        timer.Dispose()
+        AssertNoUiErrors()
+        Dim message As String = Directory.GetFiles(Path.Combine(ServerData(), "mail", "new")).Select(Function(f) File.ReadAllText(f)).Single(Function(m) m.Contains(subject))
+        Assert.Contains("To: grower@farm.example", message)
+        Assert.Contains("attachment; filename=report.pdf", message)
+        Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("%PDF-1.4 report")), message)
+    End Sub
+
+    ' J2: an Updater.xml on the update server that names a newer version makes the start offer it.
+    <Fact>
+    Public Sub UpdaterXmlOfANewerVersionIsOffered()
+        Dim updater As String = Path.Combine(ServerData(), "www", "SoilMate", "Updater.xml")
+        File.WriteAllText(updater, "<updater><version><corever>9.9.9.9</corever><soundver>1</soundver><url>http://127.0.0.1/SoilMate/Setup.exe</url></version></updater>")
+        Try
+            Dim app As Object = Activator.CreateInstance(Friendly("SoilMate.My.MyApplication"), True)
+            Assert.True(CBool(CallMember(app, "AutoUpdate")))
+            Assert.Equal("9.9.9.9", app.GetType().GetField("_newVersion", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(app))
+        Finally
+            File.Delete(updater)
+        End Try
+    End Sub
+
+End Class
