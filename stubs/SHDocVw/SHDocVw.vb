@@ -1,6 +1,7 @@
 ' Stands in for SHDocVw (Microsoft Internet Controls: InternetExplorer, ShellWindows). Internet Explorer
-' is a host program and is not rebuilt: Navigate2 opens the address in the system's web browser and the
-' window properties are kept as plain properties.
+' is a host program and is not rebuilt: Navigate2 opens the address in the system's web browser (xdg-open)
+' and the window properties are kept as plain properties. Where no browser can be started, the address is
+' kept and nothing is thrown, as Internet Explorer shows its own error page for an address it can't open.
 Namespace SHDocVw
 
     Public Class InternetExplorer
@@ -13,7 +14,11 @@ Namespace SHDocVw
         Public Sub Navigate2(ByRef URL As Object, Optional ByRef Flags As Object = Nothing, Optional ByRef TargetFrameName As Object = Nothing,
                              Optional ByRef PostData As Object = Nothing, Optional ByRef Headers As Object = Nothing)
             LocationURL = CStr(URL)
-            Process.Start(New ProcessStartInfo(LocationURL) With {.UseShellExecute = True})
+            Try
+                Process.Start(New ProcessStartInfo(LocationURL) With {.UseShellExecute = True})
+            Catch ex As ComponentModel.Win32Exception
+                ' no web browser on this machine
+            End Try
         End Sub
     End Class
 
