@@ -19,18 +19,16 @@ Public Class ServerJobTests
     ''' <summary>
     ''' Under Mono, in a second AppDomain such as the test runner's (not in the program's own), the first web
     ''' service client switches System.Configuration over to ASP.NET's configuration, which hides the program's
-    ''' appSettings for the rest of the domain. The switch is made here once and undone, so the tests see the
-    ''' settings as the program does.
+    ''' appSettings for the rest of the domain (a switch made once per domain). Here the switch is made, if no
+    ''' test made it yet, and the client configuration put back, so the tests see the settings as the program does.
     ''' </summary>
     Private Shared Sub KeepAppSettings()
-        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic
-        Dim system As Reflection.FieldInfo = GetType(Configuration.ConfigurationManager).GetField("configSystem", flags)
-        Dim legacy As Reflection.FieldInfo = GetType(Configuration.ConfigurationSettings).GetField("config", flags)
-        Dim saved As Object = system.GetValue(Nothing)
-        Dim savedLegacy As Object = legacy.GetValue(Nothing)
         Dim client As Object = New BarcodesProxy.Barcodes
-        system.SetValue(Nothing, saved)
-        legacy.SetValue(Nothing, savedLegacy)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic
+        Dim manager As Type = GetType(Configuration.ConfigurationManager)
+        manager.GetField("configSystem", flags).SetValue(Nothing, Activator.CreateInstance(manager.Assembly.GetType("System.Configuration.ClientConfigurationSystem"), True))
+        Dim legacy As Type = GetType(Configuration.ConfigurationSettings)
+        legacy.GetField("config", flags).SetValue(Nothing, legacy.Assembly.GetType("System.Configuration.DefaultConfig").GetMethod("GetInstance", flags Or Reflection.BindingFlags.Public).Invoke(Nothing, Nothing))
     End Sub
 
     ''' <summary>The web server stand-in's data folder: data/webserver of the repository.</summary>
