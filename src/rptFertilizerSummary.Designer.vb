@@ -126,6 +126,7 @@ Partial Public Class rptFertilizerSummary
         'rptFertilizerSummary
         '
         Me.MasterReport = False
+        Me.PageSettings.Orientation = DataDynamics.ActiveReports.Document.PageOrientation.Landscape
         Me.PrintWidth = 7.5!
         Me.Sections.Add(Me.ReportHeader)
         Me.Sections.Add(Me.PageHeader)

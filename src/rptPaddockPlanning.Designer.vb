@@ -12,6 +12,9 @@ Partial Public Class rptPaddockPlanning
     Private WithEvents txtPageCount As DataDynamics.ActiveReports.TextBox
     Private WithEvents lineHoriz As DataDynamics.ActiveReports.Line
     Private WithEvents subrptTemplate As DataDynamics.ActiveReports.SubReport
+    Private WithEvents txtSeason As DataDynamics.ActiveReports.TextBox
+    Private WithEvents txtPlanPaddock As DataDynamics.ActiveReports.TextBox
+    Private WithEvents txtPlanComment As DataDynamics.ActiveReports.RichTextBox
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -26,6 +29,9 @@ Partial Public Class rptPaddockPlanning
         Me.txtPageCount = New DataDynamics.ActiveReports.TextBox
         Me.lineHoriz = New DataDynamics.ActiveReports.Line
         Me.subrptTemplate = New DataDynamics.ActiveReports.SubReport
+        Me.txtSeason = New DataDynamics.ActiveReports.TextBox
+        Me.txtPlanPaddock = New DataDynamics.ActiveReports.TextBox
+        Me.txtPlanComment = New DataDynamics.ActiveReports.RichTextBox
         CType(Me.lblTitle, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtPageDetail, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtPageNumber, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -47,7 +53,7 @@ Partial Public Class rptPaddockPlanning
         '
         'Detail
         '
-        Me.Detail.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.subrptTemplate})
+        Me.Detail.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.subrptTemplate, Me.txtSeason, Me.txtPlanPaddock, Me.txtPlanComment})
         Me.Detail.Height = 0.15625!
         Me.Detail.Name = "Detail"
         '
@@ -123,9 +129,37 @@ Partial Public Class rptPaddockPlanning
         Me.subrptTemplate.Report = Nothing
         Me.subrptTemplate.CloseBorder = False
         '
+        'txtSeason
+        '
+        Me.txtSeason.Height = 0.3!
+        Me.txtSeason.Left = 0.0!
+        Me.txtSeason.Name = "txtSeason"
+        Me.txtSeason.Top = 0.05!
+        Me.txtSeason.Width = 7.5!
+        Me.txtSeason.Style = "font-weight: bold; font-size: 11pt; "
+        '
+        'txtPlanPaddock
+        '
+        Me.txtPlanPaddock.Height = 0.2!
+        Me.txtPlanPaddock.Left = 0.0!
+        Me.txtPlanPaddock.Name = "txtPlanPaddock"
+        Me.txtPlanPaddock.Top = 0.0!
+        Me.txtPlanPaddock.Width = 1.5!
+        Me.txtPlanPaddock.Style = "font-weight: bold; font-size: 9pt; "
+        '
+        'txtPlanComment
+        '
+        Me.txtPlanComment.Height = 0.2!
+        Me.txtPlanComment.Left = 1.6!
+        Me.txtPlanComment.Name = "txtPlanComment"
+        Me.txtPlanComment.Top = 0.0!
+        Me.txtPlanComment.Width = 5.9!
+        Me.txtPlanComment.Font = New System.Drawing.Font("Arial", 9.0!)
+        '
         'rptPaddockPlanning
         '
         Me.MasterReport = False
+        Me.PageSettings.Orientation = DataDynamics.ActiveReports.Document.PageOrientation.Landscape
         Me.PrintWidth = 7.5!
         Me.Sections.Add(Me.ReportHeader)
         Me.Sections.Add(Me.PageHeader)

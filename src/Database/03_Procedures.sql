@@ -4117,10 +4117,26 @@ CREATE PROCEDURE [dbo].[sp_rpt_FarmPlanning_FertilizerPlanning_PaddockInfo]
     @FarmID int = NULL
 AS
 BEGIN
-    SELECT DISTINCT p.[PaddockID], p.[PaddockName], p.[Area] AS [PaddockArea]
+    -- Paddocks of the farm with a management zone or a paddock plan in the season.
+    SELECT p.[PaddockID], p.[PaddockName], p.[Area] AS [PaddockArea]
     FROM [Paddock] p
-    INNER JOIN [ManagementZone] mz ON mz.[PaddockID] = p.[PaddockID]
-    WHERE p.[FarmID] = @FarmID AND mz.[SeasonYearID] = @SeasonYearID
+    WHERE p.[FarmID] = @FarmID
+        AND (EXISTS (SELECT 1 FROM [ManagementZone] mz WHERE mz.[PaddockID] = p.[PaddockID] AND mz.[SeasonYearID] = @SeasonYearID)
+            OR EXISTS (SELECT 1 FROM [PaddockPlan] pp WHERE pp.[PaddockID] = p.[PaddockID] AND pp.[SeasonYearID] = @SeasonYearID))
+    ORDER BY p.[PaddockName]
+END
+GO
+
+-- The plan comment (RTF) typed for each paddock of the farm in the season.
+CREATE PROCEDURE [dbo].[sp_rpt_FarmPlanning_PaddockPlan]
+    @SeasonYearID int = NULL,
+    @FarmID int = NULL
+AS
+BEGIN
+    SELECT p.[PaddockID], p.[PaddockName], pp.[Comment]
+    FROM [PaddockPlan] pp
+    INNER JOIN [Paddock] p ON p.[PaddockID] = pp.[PaddockID]
+    WHERE p.[FarmID] = @FarmID AND pp.[SeasonYearID] = @SeasonYearID AND pp.[Comment] IS NOT NULL
     ORDER BY p.[PaddockName]
 END
 GO

@@ -215,8 +215,8 @@ GO
 INSERT INTO [Ref_TestTypeType] ([TestTypeTypeID], [Description]) VALUES (1, 'Standard')
 GO
 
-INSERT INTO [Ref_Lab] ([LabID], [LabName], [Code], [Active], [Address], [City], [State], [PostCode], [Country]) VALUES (1, 'Soil and Plant Laboratory', 'SPL', 1, NULL, NULL, NULL, NULL, NULL)
-INSERT INTO [Ref_Lab] ([LabID], [LabName], [Code], [Active], [Address], [City], [State], [PostCode], [Country]) VALUES (9, 'Export Laboratory', 'EXL', 1, NULL, NULL, NULL, NULL, NULL)
+INSERT INTO [Ref_Lab] ([LabID], [LabName], [Code], [Active], [Address], [City], [State], [PostCode], [Country]) VALUES (1, 'Soil and Plant Laboratory', 'SPL', 1, '12 Laboratory Road', 'Perth', 'WA', '6000', 'Australia')
+INSERT INTO [Ref_Lab] ([LabID], [LabName], [Code], [Active], [Address], [City], [State], [PostCode], [Country]) VALUES (9, 'Export Laboratory', 'EXL', 1, '3 Export Street', 'Fremantle', 'WA', '6160', 'Australia')
 GO
 
 INSERT INTO [TestType] ([TestTypeID], [SampleTypeID], [Name], [Code], [LabID], [TestTypeTypeID], [Active], [Deleted]) VALUES (1, 1, 'Soil standard', 'S1', 1, 1, 1, 0)

@@ -1,0 +1,102 @@
+Imports System.IO
+Imports SoilMate.Data
+
+''' <summary>Farm reports: J15 paddock plan, J35 fertiliser summary, J42 SST export selection.</summary>
+<Collection("Session")>
+Public Class FarmReportTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+    End Sub
+
+    ''' <summary>The report printPreview has just shown, exported through the preview's Export button, as text.</summary>
+    Private Function PreviewedReportAsPdf() As String
+        Application.DoEvents()
+        AssertNoUiErrors()
+        Dim preview As frmPrintPreview = Application.OpenForms.OfType(Of frmPrintPreview)().Last()
+        Dim file As String = Path.Combine(S.AppFolder, "farm" & Environment.TickCount & ".pdf")
+        FileDialogs.AnswerNext(file)
+        CallMember(preview, "exportReport")
+        preview.Close()
+        Return System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(file))
+    End Function
+
+    Private Sub Execute(ByVal sql As String, ParamArray values() As Object)
+        Using cn As New SqlClient.SqlConnection(CStr(GetGlobal("g_connectionString")))
+            cn.Open()
+            Dim cmd As New SqlClient.SqlCommand(sql, cn)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ' J15: the paddock plan report lists a paddock that has only a plan in a later season, with the
+    ' plan comment typed on the paddock (kept as RTF).
+    <Fact>
+    Public Sub PaddockPlanPrintsPlanComments()
+        Dim name As String = "Planned " & Environment.TickCount Mod 1000000
+        Dim farm As Farm = S.NewFarm(name)
+        S.NewSection(S.NewPaddock(farm.ID, name & " north").ID)
+        Dim south As Paddock = S.NewPaddock(farm.ID, name & " south")
+        Dim season As Integer = S.SeasonYearID(2027, 1)
+        Dim plan As New PaddockPlan
+        plan.loadDetail(EditModes.Add, 0)
+        plan.PaddockID = south.ID
+        plan.SeasonYearID = season
+        plan.Comment = "{\rtf1\ansi{\fonttbl{\f0 Arial;}}\f0 Sow canola after wheat\par}"
+        Assert.True(plan.updateDetail(), plan.LastError)
+
+        Using window As New frmPaddockPlanning(farm.ID)
+            window.Show()
+            Application.DoEvents()
+            CallMember(window, "addSeasonYear", CLng(S.SeasonYearID(2025, 1)))
+            CallMember(window, "addSeasonYear", CLng(season))
+            CallMember(window, "btnReport_Click", window, EventArgs.Empty)
+        End Using
+        Dim pdf As String = PreviewedReportAsPdf()
+        Assert.Contains(name & " north", pdf)
+        Assert.Contains(name & " south", pdf)
+        Assert.Contains("Sow canola after wheat", pdf)
+    End Sub
+
+    ' J35: the fertiliser summary of a farm and season prints the whole heading and the volume of
+    ' each product of its recommendations.
+    <Fact>
+    Public Sub FertilizerSummaryPrintsProductVolumes()
+        Dim name As String = "Fertilised " & Environment.TickCount Mod 1000000
+        Dim farm As Farm = S.NewFarm(name)
+        Dim section As PaddockSection = S.NewSection(S.NewPaddock(farm.ID, name & " paddock").ID)
+        Execute("UPDATE PaddockSection SET Area = @p0 WHERE PaddockSectionID = @p1", 12.5, section.ID)
+        Dim reco As New Data.Recommendation
+        reco.loadDetail(EditModes.Add, 0)
+        reco.RecommendationName = name
+        reco.AdviserID = S.AdviserID
+        reco.RecommendationStatusID = 2
+        reco.BaseRecommendationID = DBNull.Value
+        reco.RecommendationVersion = 2
+        Assert.True(reco.updateDetail(Nothing), reco.LastError)
+        Dim evaluation As New RecommendationEvaluation
+        evaluation.loadDetail(EditModes.Add, 0)
+        evaluation.recommendationID = reco.ID
+        evaluation.PaddockSectionID = section.ID
+        evaluation.LabTestID = DBNull.Value
+        evaluation.EvaluationID = 1
+        evaluation.Sequence = 1
+        Assert.True(evaluation.updateDetail(Nothing), evaluation.LastError)
+        ' A product (Urea) on the recommendation at 100 kg/ha, as the recommendation's products grid saves it.
+        Execute("INSERT INTO RecommendationBlend (RecommendationID, Sequence, FPDBlendID, FPDApplicationTypeID) VALUES (@p0, 1, 1, 1)", reco.ID)
+        Execute("INSERT INTO RecommendationBlendRate (RecommendationBlendID, Rate, RecommendationEvaluationID, Selected) " &
+                "SELECT RecommendationBlendID, 100, @p0, 1 FROM RecommendationBlend WHERE RecommendationID = @p1", evaluation.ID, reco.ID)
+
+        CallMember(Friendly("SoilMate.modReportUtils"), "ReportFertilizerSummary", CLng(farm.ID), CLng(S.SeasonYearID(2025, 1)))
+        Dim pdf As String = PreviewedReportAsPdf()
+        Assert.Contains("Volumes and Comments", pdf)
+        Assert.Contains("Urea", pdf)
+    End Sub
+
+End Class
