@@ -34,6 +34,10 @@ Partial Public Class rptFertilizerSummary
         Me.lineHoriz.X2 = Me.PrintWidth
         Me.txtPageDetail.Left = Me.PrintWidth - Me.txtPageDetail.Width
         Me.lblTitle.Text = "Fertiliser Summary"
+        Dim farm As New SoilMate.Data.Farm
+        Dim season As New SoilMate.Data.SeasonYear
+        If farm.loadDetail(SoilMate.Data.EditModes.Edit, m_farmID) Then Me.lblTitle.Text &= ": " & farm.FarmName
+        If season.loadDetail(SoilMate.Data.EditModes.Edit, m_seasonYearID) Then Me.lblTitle.Text &= " - " & season.SeasonYearName
 
         addSubReport(False, New rptProductVolumes(m_seasonYearID, m_farmID, Me.PrintWidth))
         addSubReport(False, New rptTimingComments(m_seasonYearID, m_farmID, Me.PrintWidth))

@@ -81,8 +81,14 @@ Partial Public Class rptPaddockPlanning
                 MsgBox("Error executing sp_rpt_FarmPlanning_PaddockPlan - " & m_dataUtil.lastError)
                 Continue For
             End If
-            If dtPlans.Rows.Count > 0 Then addRow(False, Nothing, "Paddock Plans", Nothing)
+            Dim first As Boolean = True
             For Each plan As DataRow In dtPlans.Rows
+                ' The paddock window saves a plan for its selected season even when nothing was
+                ' typed; a plan without text prints nothing.
+                Me.txtPlanComment.RTF = Convert.ToString(plan.Item("Comment"))
+                If Me.txtPlanComment.Text.Trim = "" Then Continue For
+                If first Then addRow(False, Nothing, "Paddock Plans", Nothing)
+                first = False
                 addRow(False, Nothing, Convert.ToString(plan.Item("PaddockName")), Convert.ToString(plan.Item("Comment")))
             Next
         Next

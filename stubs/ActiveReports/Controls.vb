@@ -214,7 +214,13 @@ Namespace Global.DataDynamics.ActiveReports
         End Sub
 
         Friend Overrides Sub Bind(ByVal report As ActiveReport3)
-            If DataField = "" OrElse SummaryType = SummaryType.PageCount Then Return
+            ' A page number or page count box holds its value when its section is formatted, so code
+            ' that copies its Text gets the number; the pages fill the token in when they are known.
+            If SummaryType = SummaryType.PageCount Then
+                Text = If(SummaryRunning = SummaryRunning.None, "{PageCount}", "{PageNumber}")
+                Return
+            End If
+            If DataField = "" Then Return
             Dim sum As Object = report.SummaryValue(Me)
             If sum IsNot Nothing Then
                 m_value = sum
