@@ -305,6 +305,7 @@ CREATE VIEW [dbo].[vw_LabTestGroup_List] AS
 SELECT DISTINCT g.[LabTestGroupID], p.[FarmID], mz.[SeasonYearID], g.[ReportRef], o.[OrganisationName], f.[FarmName], p.[PaddockName],
     (SELECT COUNT(DISTINCT re.[RecommendationID]) FROM [RecommendationEvaluation] re INNER JOIN [LabTest] x ON x.[LabTestID] = re.[LabTestID]
      WHERE x.[LabTestGroupID] = g.[LabTestGroupID]) AS [RecommendationCount],
+    (SELECT MAX(x.[SampleDate]) FROM [LabTest] x WHERE x.[LabTestGroupID] = g.[LabTestGroupID]) AS [SampleDate],
     g.[DateCreated], g.[DateModified], f.[OrganisationID], p.[PaddockID], tt.[SampleTypeID]
 FROM [LabTestGroup] g
 INNER JOIN [LabTest] lt ON lt.[LabTestGroupID] = g.[LabTestGroupID]

@@ -99,4 +99,31 @@ Public Class FarmReportTests
         Assert.Contains("Urea", pdf)
     End Sub
 
+    ' J42: ticking a trading name in the SST export wizard and pressing Next lists the lab tests of
+    ' its paddocks, each with the recommendations made from it to choose from.
+    <Fact>
+    Public Sub SstExportListsTheTickedTradingNamesLabTests()
+        Dim barcode As String = "SS" & Environment.TickCount Mod 1000000
+        Dim name As String = "Exported " & barcode
+        Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
+        Dim labTestID As Integer = S.ImportLabTest(S.NewLoggedSample("PO" & barcode, barcode, section.ID), "3=5.6")
+
+        Using window As New form_SSTExportWizard
+            window.Show()
+            Application.DoEvents()
+            Dim tree As DevComponents.AdvTree.AdvTree = CType(window.Controls.Find("tree_Export", True)(0), DevComponents.AdvTree.AdvTree)
+            tree.Nodes.Cast(Of DevComponents.AdvTree.Node)().Single(Function(n) n.Text = name).Checked = True
+            Dim e As New System.ComponentModel.CancelEventArgs
+            CallMember(window, "page_SelectItems_NextButtonClick", window, e)
+            AssertNoUiErrors()
+            Assert.False(e.Cancel)
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grdSamples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal(2, grid.Rows.Count)
+            Assert.Equal(labTestID, CInt(grid(1, "labtestid")))
+            Assert.Equal(name & " farm", CStr(grid(1, "farm")))
+            Assert.Equal(barcode, CStr(grid(1, "barcode")))
+            window.Close()
+        End Using
+    End Sub
+
 End Class
