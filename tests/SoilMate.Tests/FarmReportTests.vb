@@ -62,6 +62,7 @@ Public Class FarmReportTests
         Assert.Contains(name & " north", pdf)
         Assert.Contains(name & " south", pdf)
         Assert.Contains("Sow canola after wheat", pdf)
+        Assert.Contains("Page 2 of 2", pdf)
     End Sub
 
     ' J35: the fertiliser summary of a farm and season prints the whole heading and the volume of
