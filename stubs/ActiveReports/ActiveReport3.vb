@@ -339,7 +339,7 @@ Namespace Global.DataDynamics.ActiveReports
             If (s.NewPage = NewPage.Before OrElse s.NewPage = NewPage.BeforeAfter) Then BreakPage()
             Dim d As Detail = TryCast(s, Detail)
             If d IsNot Nothing AndAlso d.ColumnCount > 1 Then
-                PlaceColumn(band, d)
+                PlaceColumn(band, d, (action And LayoutAction.MoveLayout) <> 0)
             Else
                 EndColumns()
                 PlaceBand(band, s.KeepTogether)
@@ -453,7 +453,7 @@ Namespace Global.DataDynamics.ActiveReports
         End Sub
 
         ''' <summary>Lays detail records side by side when the detail has more than one column.</summary>
-        Private Sub PlaceColumn(ByVal band As Band, ByVal d As Detail)
+        Private Sub PlaceColumn(ByVal band As Band, ByVal d As Detail, ByVal moveLayout As Boolean)
             Dim colWidth As Single = (m_width + d.ColumnSpacing) / d.ColumnCount
             If m_col = 0 AndAlso Not m_bandMode AndAlso m_y + band.Height > m_pageBottom + 0.001! AndAlso m_y > m_bodyTop + 0.001! Then
                 FinishPage()
@@ -468,6 +468,8 @@ Namespace Global.DataDynamics.ActiveReports
                 PutItems(band.Items, PageSettings.Margins.Left + m_col * colWidth, m_y)
             End If
             m_rowHeight = Math.Max(m_rowHeight, band.Height)
+            ' Without MoveLayout the next record is laid out in the same column place.
+            If Not moveLayout Then Return
             m_col += 1
             If m_col >= d.ColumnCount Then EndColumns()
         End Sub
