@@ -330,19 +330,19 @@ Partial Public Class frmWizardEvaluationSoilMate
 
         LoadCombo(combo_PUm1ManureTypeID, "Ref_ManureType", m_labTestPreloggedUtil.LabTestPrelogged.PUm1ManureTypeID)
         LoadCombo(combo_PUm1ManureApplicationID, "Ref_ManureApplication", m_labTestPreloggedUtil.LabTestPrelogged.PUm1ManureApplicationID)
-        text_PUm1ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm1ManureRate
+        text_PUm1ManureRate.Text = If(m_labTestPreloggedUtil.LabTestPrelogged.PUm1ManureRate, "")
 
         LoadCombo(combo_PUm2ManureTypeID, "Ref_ManureType", m_labTestPreloggedUtil.LabTestPrelogged.PUm2ManureTypeID)
         LoadCombo(combo_PUm2ManureApplicationID, "Ref_ManureApplication", m_labTestPreloggedUtil.LabTestPrelogged.PUm2ManureApplicationID)
-        text_PUm2ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm2ManureRate
+        text_PUm2ManureRate.Text = If(m_labTestPreloggedUtil.LabTestPrelogged.PUm2ManureRate, "")
 
         LoadCombo(combo_PUm3ManureTypeID, "Ref_ManureType", m_labTestPreloggedUtil.LabTestPrelogged.PUm3ManureTypeID)
         LoadCombo(combo_PUm3ManureApplicationID, "Ref_ManureApplication", m_labTestPreloggedUtil.LabTestPrelogged.PUm3ManureApplicationID)
-        text_PUm3ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm3ManureRate
+        text_PUm3ManureRate.Text = If(m_labTestPreloggedUtil.LabTestPrelogged.PUm3ManureRate, "")
 
         LoadCombo(combo_PUm4ManureTypeID, "Ref_ManureType", m_labTestPreloggedUtil.LabTestPrelogged.PUm4ManureTypeID)
         LoadCombo(combo_PUm4ManureApplicationID, "Ref_ManureApplication", m_labTestPreloggedUtil.LabTestPrelogged.PUm4ManureApplicationID)
-        text_PUm4ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm4ManureRate
+        text_PUm4ManureRate.Text = If(m_labTestPreloggedUtil.LabTestPrelogged.PUm4ManureRate, "")
 
         ' The evaluation and location details are displayed only after all crop tabs are filled,
         ' and the paddock list is reset last.

@@ -526,6 +526,7 @@ GO
 
 CREATE TABLE [dbo].[Ref_Cotton_PreviousCrop_Factor] (
     [Cotton_PreviousCrop_FactorID] int NOT NULL,
+    [Description] varchar(255) NULL,
     [avalue] decimal(18,2) NULL,
     [bvalue] decimal(18,2) NULL,
     [Cotton_ProductionTypeID] int NOT NULL DEFAULT (0),
@@ -545,6 +546,7 @@ GO
 
 CREATE TABLE [dbo].[Ref_Cotton_SoilStructure_Factor] (
     [Cotton_SoilStructure_FactorID] int NOT NULL,
+    [Description] varchar(255) NULL,
     [Factor] decimal(18,2) NOT NULL DEFAULT (0),
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Ref_Cotton_SoilStructure_Factor] PRIMARY KEY ([Cotton_SoilStructure_FactorID])
@@ -553,6 +555,7 @@ GO
 
 CREATE TABLE [dbo].[Ref_Cotton_SoilType_Factor] (
     [Cotton_SoilType_FactorID] int NOT NULL,
+    [Description] varchar(255) NULL,
     [Factor] decimal(18,2) NOT NULL DEFAULT (0),
     [MineralisationPct] decimal(18,2) NOT NULL DEFAULT (0),
     [UpdateVer] rowversion NOT NULL,
@@ -709,6 +712,7 @@ GO
 
 CREATE TABLE [dbo].[Ref_ManureApplication] (
     [ManureApplicationID] int NOT NULL,
+    [Description] varchar(255) NULL,
     [ApplicationIndexN] float NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Ref_ManureApplication] PRIMARY KEY ([ManureApplicationID])
@@ -717,6 +721,7 @@ GO
 
 CREATE TABLE [dbo].[Ref_ManureType] (
     [ManureTypeID] int NOT NULL,
+    [Description] varchar(255) NULL,
     [DMAnalysisPercentN] float NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Ref_ManureType] PRIMARY KEY ([ManureTypeID])
@@ -736,6 +741,7 @@ GO
 
 CREATE TABLE [dbo].[Ref_PastPaddockCrop] (
     [PastPaddockCropID] int NOT NULL,
+    [Description] varchar(255) NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Ref_PastPaddockCrop] PRIMARY KEY ([PastPaddockCropID])
 )
