@@ -100,8 +100,8 @@ GO
 
 CREATE TABLE [dbo].[Evaluation] (
     [EvaluationID] int NOT NULL,
-    [EvaluationName] varchar(max) NULL,
     [EvaluationRef] varchar(50) NULL,
+    [EvaluationName] varchar(max) NULL,
     [CropID] int NOT NULL DEFAULT (0),
     [SampleTypeID] int NOT NULL DEFAULT (0),
     [Active] bit NOT NULL DEFAULT (0),

@@ -90,6 +90,18 @@ Public Class Generate
 
         generateEvaluation()
 
+        ' saveRecommendation copies the stored soil header and associated samples onto each new
+        ' recommendation. A SoilMate recommendation made from a lab test has none stored yet, so
+        ' they are stored first, unattached, and removed once copied.
+        Dim templates As New List(Of Integer)
+        Dim soilMate As localRecommendationSoilMate = m_localRecommendation.localRecommendationSoilMate
+        If soilMate IsNot Nothing AndAlso soilMate.RecommendationSoilMateID = 0 Then
+            soilMate.RecommendationSoilMateID = storeTemplate(soilMate.LabTestPreloggedID, 1, templates)
+            For Each associated As localRecommendationSoilMateAssociated In soilMate.localRecommendationSoilMateAssociatedCollection
+                associated.RecommendationSoilMateID = storeTemplate(associated.LabTestPreloggedID, templates.Count + 1, templates)
+            Next
+        End If
+
         Dim saved As Boolean = False
         RaiseEvent Progress(0, 2)
         For scenarioID As Integer = 1 To ScenarioCount
@@ -111,14 +123,27 @@ Public Class Generate
             ' Every row of a generated recommendation is new, so it is saved as a copy.
             If Not m_localRecommendation.saveRecommendation(True, rec) Then
                 RaiseEvent Progress(0, 2)
+                If templates.Count > 0 Then Call New RecommendationSoilMate().deleteDetail(templates)
                 Return False
             End If
             m_localRecommendation.recommendationID(scenarioID) = rec.ID
             saved = True
             RaiseEvent Progress(scenarioID * 100.0 / ScenarioCount, 2)
         Next
+        If templates.Count > 0 Then Call New RecommendationSoilMate().deleteDetail(templates)
 
         Return saved
+    End Function
+
+    ''' <summary>An unattached soil header row of a sample, for saveRecommendation to copy; returns its ID.</summary>
+    Private Function storeTemplate(ByVal labTestPreloggedID As Integer, ByVal sequence As Integer, ByVal templates As List(Of Integer)) As Integer
+        Dim header As New RecommendationSoilMate(RecommendationSoilMate.KeyCols.RecommendationID, 0)
+        header.loadDetail(EditModes.Add, 0)
+        header.LabTestPreloggedID = labTestPreloggedID
+        header.Sequence = sequence
+        If Not header.updateDetail() Then Throw New ApplicationException("RecommendationSoilMate: " & header.LastError)
+        templates.Add(header.ID)
+        Return header.ID
     End Function
 
     ''' <summary>

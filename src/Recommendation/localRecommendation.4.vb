@@ -200,7 +200,7 @@ Partial Public Class localRecommendation
                 recommendationSoilMate.NonTestedECEC = m_localRecommendationSoilMate.NonTestedECEC
                 recommendationSoilMate.ClayType = m_localRecommendationSoilMate.ClayType
                 If SaveAs Then
-                    recommendationSoilMate.RecommendationID = m_recommendation.ID
+                    recommendationSoilMate.RecommendationID = Recommendation.ID
                     ret = recommendationSoilMate.SaveAsDetail(sqlTrans)
                 Else
                     ret = recommendationSoilMate.updateDetail(sqlTrans)
@@ -248,7 +248,7 @@ Partial Public Class localRecommendation
                     ' and the local child takes the new ID, so a later save updates the copy and
                     ' leaves the original alone.
                     If SaveAs Then
-                        recommendationSoilMate.RecommendationID = m_recommendation.ID
+                        recommendationSoilMate.RecommendationID = Recommendation.ID
                         ret = recommendationSoilMate.SaveAsDetail(sqlTrans)
                     Else
                         ret = recommendationSoilMate.updateDetail(sqlTrans)

@@ -1,0 +1,88 @@
+Imports SoilMate.Data
+
+''' <summary>J25: a recommendation made by the SoilMate evaluation wizard from a matched lab test.</summary>
+<Collection("Session")>
+Public Class EvaluationWizardTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+    End Sub
+
+    ' The wizard opens on a sample matched to its lab results (pH 5.6, nitrate N 12, Colwell P 20),
+    ' its surface grid shows the sample once its evaluation is confirmed, and Finish writes a
+    ' recommendation of the lab test with the sample kept alongside.
+    <Fact>
+    Public Sub WizardMakesRecommendationFromLabTest()
+        Dim name As String = "Wizard " & Environment.TickCount Mod 1000000
+        Dim barcode As String = "EW" & Environment.TickCount Mod 1000000
+        Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
+        ' Logged with its evaluation, depth, bulk density and targets, as a sample order logs it.
+        Dim logged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
+        Assert.True(logged.loadDetail(EditModes.Edit, S.NewLoggedSample("PO" & barcode, barcode, section.ID).ID), logged.LastError)
+        logged.EvaluationID = 1
+        logged.SampleDepthFrom = 0
+        logged.SampleDepthTo = 10
+        logged.BulkDensity = 1.3D
+        logged.TargetYield = 2.5D
+        logged.TargetProtein = 11
+        Assert.True(logged.updateDetail(), logged.LastError)
+        Dim sample As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
+        Assert.True(sample.loadDetail(EditModes.Edit, logged.ID), sample.LastError)
+        Dim labTestID As Integer = S.ImportLabTest(sample, "3=5.6", "7=12", "13=20")
+
+        ' As LabTestPreloggedUtil.LabTestRecommendation loads the sample before it shows the wizard.
+        Dim util As New LabTest.LabTestPreloggedUtil
+        Assert.True(util.LoadLabTestPrelogged(EditModes.Edit, sample.ID, Nothing, True, True), util.LastError)
+        Dim wizard As New frmWizardEvaluationSoilMate(util)
+        wizard.Show()
+        Application.DoEvents()
+        AssertNoUiErrors()
+        ' The evaluation is confirmed in its selection list; the surface profile then shows the sample.
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim list As Form = Application.OpenForms.OfType(Of frmListSelection)().FirstOrDefault()
+                                    If list Is Nothing OrElse Not list.Visible Then Return
+                                    answer.Stop()
+                                    CType(list.Controls.Find("button_OK", True)(0), Button).PerformClick()
+                                    If list.Visible Then list.Close()
+                                End Sub
+        ' The evaluations listed are those of the licence's enterprises (a licence lists them).
+        Dim licence As SoilMateWeb.LicenceDetail = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail)
+        Dim enterprises As String = licence.LicencedEnterprises
+        licence.LicencedEnterprises = "1"
+        Try
+            answer.Start()
+            CallMember(wizard, "button_EvaluationSelect_Click", wizard, EventArgs.Empty)
+        Finally
+            answer.Dispose()
+            licence.LicencedEnterprises = enterprises
+        End Try
+        AssertNoUiErrors()
+        Dim surface As C1.Win.C1FlexGrid.C1FlexGrid = CType(CallMember(wizard, "get_grid_grainSurface"), C1.Win.C1FlexGrid.C1FlexGrid)
+        Assert.Equal(barcode, surface(surface.Rows.Fixed, "BarCode"))
+        Assert.Equal("Soil - Wheat [1]", surface(surface.Rows.Fixed, "Evaluation"))
+
+        wizard.Controls.Find("text_RecommendationName", True)(0).Text = name
+        CType(CallMember(wizard, "get_combo_SoilTexture"), ComboBox).SelectedValue = 3
+        Dim main As DevComponents.DotNetBar.Wizard = CType(CallMember(wizard, "get_wizard_Main"), DevComponents.DotNetBar.Wizard)
+        main.NavigateNext()
+        Application.DoEvents()
+        CallMember(wizard, "wizard_Main_FinishButtonClick", main, New ComponentModel.CancelEventArgs)
+        AssertNoUiErrors()
+        Assert.True(wizard.DialogResult = DialogResult.OK, String.Join(" | ", DialogWatchdog.Closed))
+        Dim recommendationID As Integer = wizard.localRecommendation.recommendationID(1)
+        wizard.Dispose()
+
+        Assert.Equal(name, CStr(S.Rows("SELECT RecommendationName FROM Recommendation WHERE RecommendationID = " & recommendationID).Rows(0)(0)))
+        ' The evaluation of the lab test, with the target yield taken from the evaluation's typical yield.
+        Dim evaluation As DataRow = S.Rows("SELECT LabTestID, EvaluationID, TargetYield FROM RecommendationEvaluation WHERE RecommendationID = " & recommendationID).Rows(0)
+        Assert.Equal({labTestID, 1}, {CInt(evaluation(0)), CInt(evaluation(1))})
+        Assert.Equal(2.5, CDbl(evaluation(2)))
+        ' The sample is kept with the recommendation, and nothing is left unattached.
+        Assert.Equal({recommendationID}, S.Rows("SELECT RecommendationID FROM RecommendationSoilMate WHERE LabTestPreloggedID = " & sample.ID).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
+End Class
