@@ -121,31 +121,64 @@ Namespace C1.Win.C1FlexGrid
                     Dim b As Integer = spec.IndexOf("{"c)
                     If b <= 0 OrElse Not Integer.TryParse(spec.Substring(0, b), n) OrElse n >= _cols.Count Then Continue For
                     Dim c As Column = _cols(n)
-                    For Each kv As String In spec.Substring(b + 1).TrimEnd("}"c).Split(";"c)
-                        Dim k As Integer = kv.IndexOf(":"c)
-                        If k < 0 Then Continue For
-                        Dim key As String = kv.Substring(0, k).Trim()
-                        Dim v As String = kv.Substring(k + 1).Trim().Trim(""""c)
-                        Select Case key
-                            Case "Width" : If Integer.TryParse(v, n) Then c.Width = n
-                            Case "Name" : c.Name = v
-                            Case "Caption" : c.Caption = v
-                            Case "Visible" : c.Visible = (v.ToLower() <> "false")
-                            Case "AllowEditing" : c.AllowEditing = (v.ToLower() <> "false")
-                            Case "ComboList" : c.ComboList = v
-                            Case "DataType"
-                                Dim t As Type = Type.GetType(v, False, True)
-                                If t IsNot Nothing Then c.DataType = t
-                            Case "TextAlign"
-                                Try
-                                    c.TextAlign = CType([Enum].Parse(GetType(TextAlignEnum), v, True), TextAlignEnum)
-                                Catch ex As ArgumentException
-                                End Try
-                        End Select
+                    For Each kv As KeyValuePair(Of String, String) In ColumnInfoPairs(spec.Substring(b + 1).TrimEnd("}"c))
+                        ApplyColumnInfo(c, kv.Key, kv.Value)
                     Next
                 Next
             End Set
         End Property
+
+        ''' Pairs "key:value;" of a column spec; a quoted value ("" for a quote) may hold ";", as a Style's own pairs do.
+        Private Shared Function ColumnInfoPairs(ByVal text As String) As List(Of KeyValuePair(Of String, String))
+            Dim pairs As New List(Of KeyValuePair(Of String, String))
+            Dim i As Integer = 0
+            While i < text.Length
+                Dim k As Integer = text.IndexOf(":"c, i)
+                If k < 0 Then Exit While
+                Dim key As String = text.Substring(i, k - i).Trim()
+                Dim v As New System.Text.StringBuilder
+                i = k + 1
+                If i < text.Length AndAlso text(i) = """"c Then
+                    i += 1
+                    While i < text.Length AndAlso Not (text(i) = """"c AndAlso (i + 1 >= text.Length OrElse text(i + 1) <> """"c))
+                        If text(i) = """"c Then i += 1
+                        v.Append(text(i))
+                        i += 1
+                    End While
+                    i += 1
+                End If
+                Dim e As Integer = text.IndexOf(";"c, Math.Min(i, text.Length))
+                If e < 0 Then e = text.Length
+                If e > i Then v.Append(text.Substring(i, e - i).Trim())
+                i = e + 1
+                pairs.Add(New KeyValuePair(Of String, String)(key, v.ToString()))
+            End While
+            Return pairs
+        End Function
+
+        Private Shared Sub ApplyColumnInfo(ByVal c As Column, ByVal key As String, ByVal v As String)
+            Dim n As Integer
+            Select Case key
+                Case "Width" : If Integer.TryParse(v, n) Then c.Width = n
+                Case "Name" : c.Name = v
+                Case "Caption" : c.Caption = v
+                Case "Visible" : c.Visible = (v.ToLower() <> "false")
+                Case "AllowEditing" : c.AllowEditing = (v.ToLower() <> "false")
+                Case "ComboList" : c.ComboList = v
+                Case "Style"
+                    For Each kv As KeyValuePair(Of String, String) In ColumnInfoPairs(v)
+                        ApplyColumnInfo(c, kv.Key, kv.Value)
+                    Next
+                Case "DataType"
+                    Dim t As Type = Type.GetType(v, False, True)
+                    If t IsNot Nothing Then c.DataType = t
+                Case "TextAlign"
+                    Try
+                        c.TextAlign = CType([Enum].Parse(GetType(TextAlignEnum), v, True), TextAlignEnum)
+                    Catch ex As ArgumentException
+                    End Try
+            End Select
+        End Sub
 
         Public Property ExtendLastCol As Boolean
             Get

@@ -928,9 +928,11 @@ Namespace C1.Win.C1FlexGrid
                 Return _list(index)
             End Get
         End Property
+        ''' The column of that name, or Nothing when there is none (as the library returns).
         Default Public ReadOnly Property Item(ByVal name As String) As Column
             Get
-                Return _list(IndexOfName(name, True))
+                Dim i As Integer = IndexOfName(name, False)
+                Return If(i < 0, Nothing, _list(i))
             End Get
         End Property
         Friend Function IndexOfName(ByVal name As String, ByVal mustExist As Boolean) As Integer
