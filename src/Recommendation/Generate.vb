@@ -96,9 +96,9 @@ Public Class Generate
         Dim templates As New List(Of Integer)
         Dim soilMate As localRecommendationSoilMate = m_localRecommendation.localRecommendationSoilMate
         If soilMate IsNot Nothing AndAlso soilMate.RecommendationSoilMateID = 0 Then
-            soilMate.RecommendationSoilMateID = storeTemplate(soilMate.LabTestPreloggedID, 1, templates)
+            soilMate.RecommendationSoilMateID = storeTemplate(soilMate.LabTestPreloggedID, 1, templates, soilMate)
             For Each associated As localRecommendationSoilMateAssociated In soilMate.localRecommendationSoilMateAssociatedCollection
-                associated.RecommendationSoilMateID = storeTemplate(associated.LabTestPreloggedID, templates.Count + 1, templates)
+                associated.RecommendationSoilMateID = storeTemplate(associated.LabTestPreloggedID, templates.Count + 1, templates, Nothing)
             Next
         End If
 
@@ -135,12 +135,20 @@ Public Class Generate
         Return saved
     End Function
 
-    ''' <summary>An unattached soil header row of a sample, for saveRecommendation to copy; returns its ID.</summary>
-    Private Function storeTemplate(ByVal labTestPreloggedID As Integer, ByVal sequence As Integer, ByVal templates As List(Of Integer)) As Integer
+    ''' <summary>
+    ''' An unattached soil header row of a sample, for saveRecommendation to copy; returns its ID.
+    ''' The main header also carries the wizard's soil texture, which saveRecommendation copies
+    ''' from the stored row.
+    ''' </summary>
+    Private Function storeTemplate(ByVal labTestPreloggedID As Integer, ByVal sequence As Integer, ByVal templates As List(Of Integer), ByVal soilMate As localRecommendationSoilMate) As Integer
         Dim header As New RecommendationSoilMate(RecommendationSoilMate.KeyCols.RecommendationID, 0)
         header.loadDetail(EditModes.Add, 0)
         header.LabTestPreloggedID = labTestPreloggedID
         header.Sequence = sequence
+        If soilMate IsNot Nothing Then
+            header.SoilTextureID = soilMate.SoilTextureID
+            header.OverwriteSoilTexture = soilMate.OverwriteSoilTexture
+        End If
         If Not header.updateDetail() Then Throw New ApplicationException("RecommendationSoilMate: " & header.LastError)
         templates.Add(header.ID)
         Return header.ID

@@ -81,8 +81,8 @@ Public Class EvaluationWizardTests
         Dim evaluation As DataRow = S.Rows("SELECT LabTestID, EvaluationID, TargetYield FROM RecommendationEvaluation WHERE RecommendationID = " & recommendationID).Rows(0)
         Assert.Equal({labTestID, 1}, {CInt(evaluation(0)), CInt(evaluation(1))})
         Assert.Equal(2.5, CDbl(evaluation(2)))
-        ' The sample is kept with the recommendation, and nothing is left unattached.
-        Assert.Equal({recommendationID}, S.Rows("SELECT RecommendationID FROM RecommendationSoilMate WHERE LabTestPreloggedID = " & sample.ID).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToArray())
+        ' The sample is kept with the recommendation and the soil texture chosen, and nothing is left unattached.
+        Assert.Equal({recommendationID & " 3"}, S.Rows("SELECT RecommendationID, SoilTextureID FROM RecommendationSoilMate WHERE LabTestPreloggedID = " & sample.ID).Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & r(1)).ToArray())
     End Sub
 
 End Class
