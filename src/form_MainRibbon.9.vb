@@ -526,7 +526,7 @@ Partial Public Class form_MainRibbon
                                             "HelpDesk Support Application")
 
         If result = MsgBoxResult.Yes Then
-            Dim appPath As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).Replace("file:\\", "")
+            Dim appPath As String = System.IO.Path.GetDirectoryName(New Uri(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).LocalPath)
 
             If File.Exists(appPath + "\daltarexqs.exe") Then
             Else
