@@ -277,8 +277,10 @@ Public Class frmWorkflow
 
     End Sub
     Private Sub frmWorkflow_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Any restore or resize snaps the form straight back to maximized.
-        Me.WindowState = FormWindowState.Maximized
+        ' Any restore or resize snaps the form straight back to maximized. Mono, unlike .NET,
+        ' activates an MDI child maximized while another child is active, so the snap waits
+        ' until the dashboard is the active child again.
+        If Me.MdiParent Is Nothing OrElse Me.MdiParent.ActiveMdiChild Is Me Then Me.WindowState = FormWindowState.Maximized
     End Sub
     Private Sub frmWorkflow_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         Panel1.Dock = DockStyle.Fill

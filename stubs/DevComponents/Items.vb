@@ -391,11 +391,29 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
+        ' DotNetBar renders text markup (<b>, <i>, <u>, <font ...>, <br/>) in its labels; the label
+        ' here shows the text without the tags.
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                MyBase.Text = value
+                If HasToolStripItem Then ToolStripItem.Text = PlainText(MyBase.Text)
+            End Set
+        End Property
+
+        Private Shared Function PlainText(ByVal markup As String) As String
+            Dim lines As String = System.Text.RegularExpressions.Regex.Replace(markup, "<br\s*/?>", " ", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            Return System.Text.RegularExpressions.Regex.Replace(lines, "</?(b|i|u|font|a|span|div|p|strong|em)(\s[^>]*)?>", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        End Function
+
         Protected Overrides Function CreateToolStripItem() As ToolStripItem
             Return New ToolStripLabel()
         End Function
 
         Protected Overrides Sub SetupToolStripItem(ByVal item As ToolStripItem)
+            item.Text = PlainText(MyBase.Text)
             If Not m_foreColor.IsEmpty Then item.ForeColor = m_foreColor
             If Width > 0 Then
                 item.AutoSize = False
@@ -567,7 +585,9 @@ Namespace DevComponents.DotNetBar
             mi.DropDownItems.Add(New ToolStripSeparator())
             AddHandler mi.DropDownOpening, Sub(s, e)
                                                mi.DropDownItems.Clear()
+                                               ' The container is the MDI form or a control on it (a bar): its form lists the windows.
                                                Dim f As Form = TryCast(ContainerControl, Form)
+                                               If f Is Nothing AndAlso TypeOf ContainerControl Is Control Then f = CType(ContainerControl, Control).FindForm()
                                                If f Is Nothing Then Return
                                                For Each child As Form In f.MdiChildren
                                                    Dim c As Form = child
