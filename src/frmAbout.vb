@@ -23,6 +23,10 @@ Public Class frmAbout
 
         Dim myAsm As System.Reflection.Assembly
 
+        ' Mono takes the caption that Text adds after ControlBox = False out of the designed client
+        ' area, cutting off the Close button; .NET keeps the designed client size.
+        Me.ClientSize = New Size(Me.ClientSize.Width, Me.pnlLogon.Bottom + 12)
+
         Try
             loadSplash()
 
