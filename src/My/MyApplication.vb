@@ -315,7 +315,9 @@ Namespace My
 
         Private Sub MyApplication_Shutdown(sender As Object, e As EventArgs) Handles Me.Shutdown
             Dim frmCPAlert As New frmCPAlert
-            frmCPAlert.ShowDialog()
+            ' After Application.Exit .NET ends a modal loop at once; Mono runs it, and this window has
+            ' no button to close it. Shown while the upload below runs, then closed.
+            frmCPAlert.Show()
             Dim wu As SoilMate.WebUpdate.WebUpdateUtil = New SoilMate.WebUpdate.WebUpdateUtil
             wu.uploadToCP(frmCPAlert, 2)
             wu = Nothing

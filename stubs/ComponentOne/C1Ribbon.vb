@@ -101,6 +101,34 @@ Namespace C1.Win.C1Ribbon
                 _inFormClosing = False
             End Try
         End Sub
+        ' Mono's Application.Exit closes and disposes every form at once. Called from an MDI child's
+        ' FormClosing, it disposes this form while that child is still closing, and the child's close
+        ' then fails on its missing parent. .NET leaves the windows to the end of the message loop:
+        ' here this form is disposed once the closing child has closed.
+        Private _closingChildren As Integer
+        Private _disposeWhenChildClosed As Boolean
+        Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            If TypeOf e.Control Is MdiClient Then AddHandler e.Control.ControlAdded, AddressOf MdiChildAdded
+        End Sub
+        Private Sub MdiChildAdded(ByVal sender As Object, ByVal e As ControlEventArgs)
+            Dim child As Form = TryCast(e.Control, Form)
+            If child Is Nothing Then Return
+            AddHandler child.FormClosing, Sub(s, ce) If Not ce.Cancel Then _closingChildren += 1
+            AddHandler child.FormClosed,
+                Sub(s, ce)
+                    _closingChildren = Math.Max(_closingChildren - 1, 0)
+                    If _closingChildren = 0 AndAlso _disposeWhenChildClosed Then Dispose()
+                End Sub
+        End Sub
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing AndAlso _closingChildren > 0 Then
+                _disposeWhenChildClosed = True
+                Return
+            End If
+            _disposeWhenChildClosed = False
+            MyBase.Dispose(disposing)
+        End Sub
         ' Mono raises MdiChildActivate again when a handler activates the child that is already
         ' active; .NET does not. One raise per activation, as on .NET.
         Private _inMdiChildActivate As Boolean
