@@ -34,7 +34,8 @@ Public Class frmDetailPaddock
         ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
 
         If saveDetail() Then
-            ' The designer gives cmdOK a DialogResult of Cancel, so OK has to be set here.
+            ' cmdOK carries no DialogResult (Mono closes a modal form as soon as a button sets one,
+            ' before this handler could set None), so OK is set here.
             Me.DialogResult = Windows.Forms.DialogResult.OK
             If Me.Modal = False Then Me.Close()
         Else

@@ -120,9 +120,11 @@ INSERT INTO [Ref_GraphType] ([GraphTypeID], [Description]) VALUES (1, 'Nutrient'
 INSERT INTO [Ref_GraphType] ([GraphTypeID], [Description]) VALUES (2, 'Soil health')
 GO
 
-INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description]) VALUES (1, 'Standard')
-INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description]) VALUES (2, 'Narrow')
-INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description]) VALUES (3, 'Wide')
+INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description], [NutrientDescription], [SoilHealthDescription]) VALUES (1, 'Too Low', 'Low', 'Too Low')
+INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description], [NutrientDescription], [SoilHealthDescription]) VALUES (2, 'Low', 'Marginal', 'Low')
+INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description], [NutrientDescription], [SoilHealthDescription]) VALUES (3, 'Satisfactory', 'Sufficient', 'Satisfactory')
+INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description], [NutrientDescription], [SoilHealthDescription]) VALUES (4, 'High', 'High', 'High')
+INSERT INTO [Ref_GraphRange] ([GraphRangeID], [Description], [NutrientDescription], [SoilHealthDescription]) VALUES (5, 'Too High', 'Excess', 'Too High')
 GO
 
 INSERT INTO [Ref_Cotton_ProductionType] ([Cotton_ProductionTypeID], [Description]) VALUES (1, 'Irrigated')

@@ -568,7 +568,9 @@ Namespace C1.Win.C1Ribbon
                 _value = value
                 Dim nud As NumericUpDown = TryCast(_editor, NumericUpDown)
                 If nud IsNot Nothing AndAlso nud.Value <> value Then nud.Value = Math.Max(nud.Minimum, Math.Min(nud.Maximum, value))
-                RaiseEvent ValueChanged(Me, EventArgs.Empty)
+                ' A value given while the ribbon is initialized (designer code between BeginInit and
+                ' EndInit) raises no ValueChanged.
+                If C1Ribbon.s_initializing = 0 Then RaiseEvent ValueChanged(Me, EventArgs.Empty)
             End Set
         End Property
         Protected Overrides Function CreateEditor() As Control
@@ -1045,10 +1047,16 @@ Namespace C1.Win.C1Ribbon
             UpdateHeight()
         End Sub
 
+        ' Ribbons between BeginInit and EndInit on this thread: their items' values are being set by
+        ' the designer.
+        <ThreadStatic> Friend Shared s_initializing As Integer
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            s_initializing += 1
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            s_initializing = Math.Max(s_initializing - 1, 0)
             RebuildTabs()
             RebuildBar()
         End Sub
