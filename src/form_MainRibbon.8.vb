@@ -667,7 +667,9 @@ Partial Public Class form_MainRibbon
     Private Function loadImageFromFile(ByVal strFilename As String) As Image
         ' Returns Nothing when the file does not exist.
         If File.Exists(strFilename) Then
-            Return Image.FromFile(strFilename)
+            ' Mono hands Image.FromFile's path to the native library without mapping the backslashes
+            ' of the program's paths, so the file is not found there; read through a managed stream.
+            Return Image.FromStream(New MemoryStream(File.ReadAllBytes(strFilename)))
         End If
         Return Nothing
     End Function

@@ -1,0 +1,69 @@
+Imports System.Reflection
+Imports SoilMate.Data
+
+''' <summary>Issue 15 and J11: windows the dashboard opens, and a detail dialog's OK; under Xvfb.</summary>
+<Collection("Session")>
+Public Class WindowTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+    End Sub
+
+    Friend Shared Function Control(ByVal form As Form, ByVal name As String) As Control
+        Return form.Controls.Find(name, True)(0)
+    End Function
+
+    ' The dashboard stays maximized behind: the explorer it opens is the active MDI child on top.
+    <Fact>
+    Public Sub ExplorerFromDashboardIsTheActiveChild()
+        Dim main As New form_MainRibbon
+        main.Show()
+        Application.DoEvents()
+        Dim dashboard As frmWorkflow = CType(GetGlobal("g_frmWorkFlow"), frmWorkflow)
+        CallMember(dashboard, "ButtonX2_Click", dashboard, EventArgs.Empty)
+        Application.DoEvents()
+        AssertNoUiErrors()
+        Assert.IsType(Of frmTradingName)(main.ActiveMdiChild)
+        Assert.Equal(FormWindowState.Maximized, main.ActiveMdiChild.WindowState)
+        ' Closing the dashboard ends the application, so the window is only hidden here.
+        main.Hide()
+    End Sub
+
+    ' J11: OK with an empty name and a negative area keeps the dialog open with its input; OK with
+    ' valid input then saves the paddock and closes the dialog with OK.
+    <Fact>
+    Public Sub PaddockDetailStaysOpenOnValidationError()
+        Dim farm As Farm = S.NewFarm("Dialog Pty")
+        Dim dialog As Form = New Paddock(Paddock.KeyCols.FarmID, farm.ID).formDetail(EditModes.Add, 0)
+        Dim openAfterError As Boolean
+        Dim stepNo As Integer
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   stepNo += 1
+                                   If stepNo = 1 Then
+                                       Control(dialog, "txtPaddockName").Text = ""
+                                       Control(dialog, "txtArea").Text = "-5"
+                                       ' Its "Error updating details" box is closed by the watchdog.
+                                       CType(Control(dialog, "cmdOK"), Button).PerformClick()
+                                       timer.Start()
+                                   Else
+                                       openAfterError = dialog.Visible AndAlso Control(dialog, "txtArea").Text = "-5"
+                                       Control(dialog, "txtPaddockName").Text = "North"
+                                       Control(dialog, "txtArea").Text = "12"
+                                       CType(Control(dialog, "cmdOK"), Button).PerformClick()
+                                   End If
+                               End Sub
+        timer.Start()
+        Dim result As DialogResult = dialog.ShowDialog()
+        timer.Dispose()
+        AssertNoUiErrors()
+        Assert.True(openAfterError)
+        Assert.Equal(DialogResult.OK, result)
+        Assert.Equal(1, CInt(S.Rows("SELECT COUNT(*) FROM Paddock WHERE FarmID = " & farm.ID & " AND PaddockName = 'North' AND Area = 12").Rows(0)(0)))
+    End Sub
+
+End Class
