@@ -46,20 +46,23 @@ Public Class SettingsTests
         Dim main As New form_MainRibbon
         main.Show()
         Application.DoEvents()
-        FileDialogs.AnswerNext(bmp)
-        CallMember(main, "selectAdviserBitmap", 1)
-        AssertNoUiErrors()
-        Dim button As C1.Win.C1Ribbon.RibbonItem = CType(Item(main, "rbbReportsDealerBitmap1"), C1.Win.C1Ribbon.RibbonItem)
-        Assert.Equal(48, button.LargeImage.Width)
-        main.Hide()
+        Try
+            FileDialogs.AnswerNext(bmp)
+            CallMember(main, "selectAdviserBitmap", 1)
+            AssertNoUiErrors()
+            Assert.Equal(48, CType(Item(main, "rbbReportsDealerBitmap1"), C1.Win.C1Ribbon.RibbonItem).LargeImage.Width)
+            main.Hide()
 
-        Dim again As New form_MainRibbon
-        again.Show()
-        Application.DoEvents()
-        AssertNoUiErrors()
-        Assert.Equal(48, CType(Item(again, "rbbReportsDealerBitmap1"), C1.Win.C1Ribbon.RibbonItem).LargeImage.Width)
-        again.Hide()
-        File.Delete(CStr(CallMember(Friendly("SoilMate.modMain"), "getAdviserBitmapFilename", 1)))
+            Dim again As New form_MainRibbon
+            again.Show()
+            Application.DoEvents()
+            AssertNoUiErrors()
+            Assert.Equal(48, CType(Item(again, "rbbReportsDealerBitmap1"), C1.Win.C1Ribbon.RibbonItem).LargeImage.Width)
+            again.Hide()
+        Finally
+            main.Hide()
+            File.Delete(CStr(CallMember(Friendly("SoilMate.modMain"), "getAdviserBitmapFilename", 1)))
+        End Try
     End Sub
 
 End Class
