@@ -13,6 +13,10 @@ Namespace DevComponents.DotNetBar
             MyBase.New(New ToolStripItem() {})
             m_items = New SubItemsCollection(Me)
             GripStyle = ToolStripGripStyle.Hidden
+            ' A bar stands where its Location and Size put it unless it is docked (a ToolStrip
+            ' would dock at the top and size itself to its items).
+            Dock = DockStyle.None
+            AutoSize = False
         End Sub
 
         Public Shadows ReadOnly Property Items As SubItemsCollection
@@ -26,6 +30,15 @@ Namespace DevComponents.DotNetBar
         Public Property DockOffset As Integer
         Public Property DockSide As eDockSide
         Public Property DockOrientation As eOrientation
+            Get
+                Return m_orientation
+            End Get
+            Set(ByVal value As eOrientation)
+                m_orientation = value
+                LayoutStyle = If(value = eOrientation.Vertical, ToolStripLayoutStyle.VerticalStackWithOverflow, ToolStripLayoutStyle.HorizontalStackWithOverflow)
+            End Set
+        End Property
+        Private m_orientation As eOrientation
         Public Property LayoutType As eLayoutType
         Public Property GrabHandleStyle As eGrabHandleStyle
         Public Property WrapItemsDock As Boolean
