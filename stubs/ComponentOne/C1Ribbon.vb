@@ -899,7 +899,9 @@ Namespace C1.Win.C1Ribbon
         Public Property Tag As Object
         Public Sub New()
             _items = New RibbonItemCollection(Me)
-            _strip = New ToolStrip() With {.GripStyle = ToolStripGripStyle.Hidden, .Dock = DockStyle.None, .AutoSize = True, .RenderMode = ToolStripRenderMode.System, .CanOverflow = False, .Location = New Point(3, 16)}
+            ' Flow layout: Mono's stacked ToolStrip keeps every item one text line high, which hides
+            ' the large images shown above the text.
+            _strip = New ToolStrip() With {.GripStyle = ToolStripGripStyle.Hidden, .Dock = DockStyle.None, .AutoSize = True, .RenderMode = ToolStripRenderMode.System, .CanOverflow = False, .Location = New Point(3, 16), .LayoutStyle = ToolStripLayoutStyle.Flow}
             _box = New GroupBox() With {.Margin = New Padding(2), .Size = New Size(60, GroupHeight)}
             _box.Controls.Add(_strip)
             AddHandler _strip.SizeChanged, Sub(s, e) _box.Width = Math.Max(60, _strip.Width + 8)
