@@ -101,6 +101,34 @@ Namespace C1.Win.C1Ribbon
                 _inFormClosing = False
             End Try
         End Sub
+        ' Mono's Application.Exit closes and disposes every form at once. Called from an MDI child's
+        ' FormClosing, it disposes this form while that child is still closing, and the child's close
+        ' then fails on its missing parent. .NET leaves the windows to the end of the message loop:
+        ' here this form is disposed once the closing child has closed.
+        Private _closingChildren As Integer
+        Private _disposeWhenChildClosed As Boolean
+        Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            If TypeOf e.Control Is MdiClient Then AddHandler e.Control.ControlAdded, AddressOf MdiChildAdded
+        End Sub
+        Private Sub MdiChildAdded(ByVal sender As Object, ByVal e As ControlEventArgs)
+            Dim child As Form = TryCast(e.Control, Form)
+            If child Is Nothing Then Return
+            AddHandler child.FormClosing, Sub(s, ce) If Not ce.Cancel Then _closingChildren += 1
+            AddHandler child.FormClosed,
+                Sub(s, ce)
+                    _closingChildren = Math.Max(_closingChildren - 1, 0)
+                    If _closingChildren = 0 AndAlso _disposeWhenChildClosed Then Dispose()
+                End Sub
+        End Sub
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing AndAlso _closingChildren > 0 Then
+                _disposeWhenChildClosed = True
+                Return
+            End If
+            _disposeWhenChildClosed = False
+            MyBase.Dispose(disposing)
+        End Sub
         ' Mono raises MdiChildActivate again when a handler activates the child that is already
         ' active; .NET does not. One raise per activation, as on .NET.
         Private _inMdiChildActivate As Boolean
@@ -540,7 +568,9 @@ Namespace C1.Win.C1Ribbon
                 _value = value
                 Dim nud As NumericUpDown = TryCast(_editor, NumericUpDown)
                 If nud IsNot Nothing AndAlso nud.Value <> value Then nud.Value = Math.Max(nud.Minimum, Math.Min(nud.Maximum, value))
-                RaiseEvent ValueChanged(Me, EventArgs.Empty)
+                ' A value given while the ribbon is initialized (designer code between BeginInit and
+                ' EndInit) raises no ValueChanged.
+                If C1Ribbon.s_initializing = 0 Then RaiseEvent ValueChanged(Me, EventArgs.Empty)
             End Set
         End Property
         Protected Overrides Function CreateEditor() As Control
@@ -869,7 +899,9 @@ Namespace C1.Win.C1Ribbon
         Public Property Tag As Object
         Public Sub New()
             _items = New RibbonItemCollection(Me)
-            _strip = New ToolStrip() With {.GripStyle = ToolStripGripStyle.Hidden, .Dock = DockStyle.None, .AutoSize = True, .RenderMode = ToolStripRenderMode.System, .CanOverflow = False, .Location = New Point(3, 16)}
+            ' Flow layout: Mono's stacked ToolStrip keeps every item one text line high, which hides
+            ' the large images shown above the text.
+            _strip = New ToolStrip() With {.GripStyle = ToolStripGripStyle.Hidden, .Dock = DockStyle.None, .AutoSize = True, .RenderMode = ToolStripRenderMode.System, .CanOverflow = False, .Location = New Point(3, 16), .LayoutStyle = ToolStripLayoutStyle.Flow}
             _box = New GroupBox() With {.Margin = New Padding(2), .Size = New Size(60, GroupHeight)}
             _box.Controls.Add(_strip)
             AddHandler _strip.SizeChanged, Sub(s, e) _box.Width = Math.Max(60, _strip.Width + 8)
@@ -1017,10 +1049,16 @@ Namespace C1.Win.C1Ribbon
             UpdateHeight()
         End Sub
 
+        ' Ribbons between BeginInit and EndInit on this thread: their items' values are being set by
+        ' the designer.
+        <ThreadStatic> Friend Shared s_initializing As Integer
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            s_initializing += 1
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            s_initializing = Math.Max(s_initializing - 1, 0)
             RebuildTabs()
             RebuildBar()
         End Sub
