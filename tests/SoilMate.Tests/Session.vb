@@ -49,6 +49,21 @@ Public Module Program
         If GetGlobal("g_defaultAdviserCommentFont") Is Nothing Then SetGlobal("g_defaultAdviserCommentFont", New Font("Arial", 10))
     End Sub
 
+    ''' <summary>
+    ''' Under Mono, in a second AppDomain such as the test runner's (not in the program's own), the first web
+    ''' service client switches System.Configuration over to ASP.NET's configuration, which hides the program's
+    ''' appSettings for the rest of the domain (a switch made once per domain). Here the switch is made, if no
+    ''' test made it yet, and the client configuration put back, so the tests see the settings as the program does.
+    ''' </summary>
+    Public Sub KeepAppSettings()
+        Dim client As Object = New BarcodesProxy.Barcodes
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic
+        Dim manager As Type = GetType(Configuration.ConfigurationManager)
+        manager.GetField("configSystem", flags).SetValue(Nothing, Activator.CreateInstance(manager.Assembly.GetType("System.Configuration.ClientConfigurationSystem"), True))
+        Dim legacy As Type = GetType(Configuration.ConfigurationSettings)
+        legacy.GetField("config", flags).SetValue(Nothing, legacy.Assembly.GetType("System.Configuration.DefaultConfig").GetMethod("GetInstance", flags Or Reflection.BindingFlags.Public).Invoke(Nothing, Nothing))
+    End Sub
+
     Public Function Friendly(ByVal typeName As String) As Type
         Return GetType(SoilMate.DatabaseHelper).Assembly.GetType(typeName, True)
     End Function
@@ -142,6 +157,7 @@ Public Class SessionFixture
     Public ReadOnly AppFolder As String
 
     Public Sub New()
+        KeepAppSettings()
         DialogWatchdog.Start()
         If Not DatabaseHelper.determineConectionString() Then
             Throw New InvalidOperationException("No connection: start stubs/SqlServer/start.sh first")
