@@ -1,0 +1,1 @@
+<%@ WebService Language="VB" Class="SoilMateService" %>
