@@ -12,6 +12,8 @@ PIDS=""
 PKGS=""
 need() { dpkg -s "$1" >/dev/null 2>&1 || PKGS="$PKGS $1"; }
 # -- packages --
+need mono-fastcgi-server4
+need lighttpd
 if [ -n "$PKGS" ]; then
   export DEBIAN_FRONTEND=noninteractive
   apt-get update -qq >&2 && apt-get install -y -qq $PKGS >&2
@@ -20,5 +22,6 @@ fi
 # SQL Server stand-in with the schema loaded and the program's registry override
 PIDS="$PIDS $(stubs/SqlServer/start.sh $PORT "$DATA/sql" | tail -1)"
 # -- services --
+PIDS="$PIDS $(stubs/SoilMateService/start.sh "$DATA/soilmateservice" | tail -1)"
 
 echo $PIDS
