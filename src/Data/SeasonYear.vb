@@ -603,12 +603,12 @@ Public Class SeasonYear
         Dim keyCriteria As String = Nothing
         Dim sAnd As String = Nothing
 
-        ' The key criteria apply only to a root instance whose key column was set through
-        ' KeyColumn. The parameterless constructor leaves the column empty, so that list is
+        ' The key criteria apply only to a keyed (farm) instance: its list holds the seasons the
+        ' farm uses. The parameterless constructor leaves the column empty, so that list is
         ' unfiltered.
-        If m_root Then
+        If Not m_root Then
             If m_keyColumn <> "" Then
-                keyCriteria = m_keyColumn & "=" & m_keyID
+                keyCriteria = "SeasonYearID IN (SELECT SeasonYearID FROM vw_GrowingSeason_List WHERE " & m_keyColumn & "=" & m_keyID & ")"
                 sAnd = " AND"
             End If
         End If

@@ -152,19 +152,21 @@ LEFT JOIN [Contact] c ON c.[ContactID] = f.[ContactID]
 GO
 
 -- Season years a farm uses (through its paddocks' management zones or plans, or its comments).
+-- Growing seasons are shared by all farms: one row per season. vw_GrowingSeason_List gives a row per farm
+-- that uses the season (management zone, paddock plan or growing season comment).
 CREATE VIEW [dbo].[vw_SeasonYear_List] AS
-SELECT DISTINCT sy.[SeasonYearID], s.[Description] + ' ' + CONVERT(varchar(10), sy.[GrowingYear]) AS [Name], sy.[GrowingYear],
-    s.[Description] AS [Season], sy.[SeasonID], u.[FarmID]
+SELECT sy.[SeasonYearID], s.[Description] + ' ' + CONVERT(varchar(10), sy.[GrowingYear]) AS [Name], sy.[GrowingYear],
+    s.[Description] AS [Season], sy.[SeasonID]
 FROM [SeasonYear] sy
 INNER JOIN [Ref_Season] s ON s.[SeasonID] = sy.[SeasonID]
-INNER JOIN (SELECT mz.[SeasonYearID], p.[FarmID] FROM [ManagementZone] mz INNER JOIN [Paddock] p ON p.[PaddockID] = mz.[PaddockID]
-            UNION SELECT pp.[SeasonYearID], p.[FarmID] FROM [PaddockPlan] pp INNER JOIN [Paddock] p ON p.[PaddockID] = pp.[PaddockID]
-            UNION SELECT gsc.[SeasonYearID], gsc.[FarmID] FROM [GrowingSeasonComment] gsc) u ON u.[SeasonYearID] = sy.[SeasonYearID]
 GO
 
 CREATE VIEW [dbo].[vw_GrowingSeason_List] AS
-SELECT [SeasonYearID] AS [ID], [Name], [SeasonYearID], [FarmID], [GrowingYear], [SeasonID]
-FROM [vw_SeasonYear_List]
+SELECT DISTINCT l.[SeasonYearID] AS [ID], l.[Name], l.[SeasonYearID], u.[FarmID], l.[GrowingYear], l.[SeasonID]
+FROM [vw_SeasonYear_List] l
+INNER JOIN (SELECT mz.[SeasonYearID], p.[FarmID] FROM [ManagementZone] mz INNER JOIN [Paddock] p ON p.[PaddockID] = mz.[PaddockID]
+            UNION SELECT pp.[SeasonYearID], p.[FarmID] FROM [PaddockPlan] pp INNER JOIN [Paddock] p ON p.[PaddockID] = pp.[PaddockID]
+            UNION SELECT gsc.[SeasonYearID], gsc.[FarmID] FROM [GrowingSeasonComment] gsc) u ON u.[SeasonYearID] = l.[SeasonYearID]
 GO
 
 CREATE VIEW [dbo].[vw_GrowingSeasonComment_List] AS

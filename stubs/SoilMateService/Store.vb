@@ -148,7 +148,8 @@ Public Class Store
             For Each r In rows
                 If CInt(r(0)) = year AndAlso CInt(r(1)) = seasonID Then Return CInt(r(2))
             Next
-            Dim id As Integer = If(rows.Count = 0, 1, rows.Max(Function(r) CInt(r(2))) + 1)
+            ' The central numbering starts at 100001, above the IDs a desktop gives seasons it saves offline.
+            Dim id As Integer = If(rows.Count = 0, 100001, rows.Max(Function(r) CInt(r(2))) + 1)
             AppendLine("seasons.txt", year.ToString, seasonID.ToString, id.ToString)
             Return id
         End SyncLock

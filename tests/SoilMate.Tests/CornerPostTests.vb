@@ -1,0 +1,120 @@
+Imports System.IO
+Imports SoilMate.Data
+
+''' <summary>
+''' The jobs that talk to the CornerPost service (J3 key range, J13 season save, J16 online order, J6 upload at
+''' close, J54 live reference update). They expect the service stand-in at the address in App.config
+''' (stubs/SoilMateService/start.sh, started by stubs/start.sh).
+''' </summary>
+<Collection("Session")>
+Public Class CornerPostTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+    End Sub
+
+    ''' <summary>The program's proxy, late bound (its base class lives in System.Web.Services).</summary>
+    Private Shared Function Service() As Object
+        Return Activator.CreateInstance(Friendly("SoilMate.SoilMateService.SoilMateService"))
+    End Function
+
+    Private Shared Function Unique() As Integer
+        Return Environment.TickCount And &HFFFFFF
+    End Function
+
+    ' J3: the logon step gets the adviser's own key block, the same on a later logon, with no message box.
+    <Fact>
+    Public Sub LogonGetsKeyRange()
+        Dim before = S.Rows("SELECT IDSeriesFrom, IDSeriesTo FROM DBVersion WHERE DBVersionID = 1").Rows(0)
+        Dim util As New DataUtil
+        Dim email As String = "range" & Unique() & "@127.0.0.1"
+        Dim messages As Integer = DialogWatchdog.Closed.Count
+        Try
+            util.ExecuteNonQuery("UPDATE DBVersion SET IDSeriesFrom = NULL, IDSeriesTo = NULL", Nothing)
+            DatabaseHelper.SetPrimaryKeyRange(email)
+            Dim range = S.Rows("SELECT IDSeriesFrom, IDSeriesTo FROM DBVersion WHERE DBVersionID = 1").Rows(0)
+            Dim block As Integer = Service().getStartKeyRange(email, False, "")
+            Assert.True(block > 0)
+            Assert.Equal(4000000L * block, CLng(range("IDSeriesTo")))
+            Assert.Equal(4000000L * block - 3999999, CLng(range("IDSeriesFrom")))
+            Assert.Equal(messages, DialogWatchdog.Closed.Count)
+        Finally
+            util.ExecuteNonQuery("UPDATE DBVersion SET IDSeriesFrom = " & If(IsDBNull(before(0)), "NULL", CStr(before(0))) &
+                                 ", IDSeriesTo = " & If(IsDBNull(before(1)), "NULL", CStr(before(1))), Nothing)
+        End Try
+    End Sub
+
+    ' J13: a new growing season is saved under the ID the server keeps for its year and season.
+    <Fact>
+    Public Sub GrowingSeasonSavedWithServerID()
+        Dim year As Integer = 2200 + Unique() Mod 700
+        Dim season As New SeasonYear
+        season.loadDetail(EditModes.Add, 0)
+        season.GrowingYear = year
+        season.SeasonID = 3
+        Assert.True(season.updateDetail(), season.LastError)
+        Dim serverID As Integer? = Service().checkGrowingSeason(3, year, "x@127.0.0.1")
+        Dim saved = S.Rows("SELECT SeasonYearID FROM SeasonYear WHERE GrowingYear = " & year & " AND SeasonID = 3")
+        Assert.Equal(1, saved.Rows.Count)
+        Assert.Equal(serverID.Value, CInt(saved.Rows(0)(0)))
+    End Sub
+
+    ' J16: a saved sample order is uploaded online and listed among the adviser's orders.
+    <Fact>
+    Public Sub SampleOrderUploadedAndListed()
+        Dim farm As Farm = S.NewFarm("CP order " & Unique())
+        Dim section As PaddockSection = S.NewSection(S.NewPaddock(farm.ID, "North").ID)
+        Dim po As String = "CP" & Unique()
+        Dim sample As LabTestPrelogged = S.NewLoggedSample(po, "B" & po, section.ID)
+        sample.CreateSoilMateWebPO(sample.ID)
+        Dim email As String = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail).licenceAdviser.email
+        Assert.Contains(po, CType(Service().getExistingPOs(email), String()))
+    End Sub
+
+    ' J6: at close the adviser's changed rows are pushed and come back from the server; the pushed
+    ' DeletedData files are removed and their deletions kept.
+    <Fact>
+    Public Sub CloseUploadsChangesAndDeletions()
+        Dim farm As Farm = S.NewFarm("CP push " & Unique())
+        Dim email As String = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail).licenceAdviser.email
+        Dim folder As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\DeletedData"
+        Directory.CreateDirectory(folder)
+        Dim file As String = folder & "\" & "cp" & Unique() & ".xml"
+        IO.File.WriteAllText(file, "<NewDataSet><DataDeleted><DataDeletedID>1</DataDeletedID><TableName>Paddock</TableName><RecordID>" & farm.ID & "</RecordID></DataDeleted></NewDataSet>")
+
+        Dim since As Date = DateTime.UtcNow.AddMinutes(-1)
+        Call New WebUpdate.WebUpdateUtil().uploadToCP(Nothing, 0)
+
+        Assert.False(IO.File.Exists(file))
+        Dim data() As Byte = Service().getSynchronisationDataBPSMUTC(email, since)
+        Assert.NotNull(data)
+        Dim zipFile As String = Path.Combine(S.AppFolder, "RestoreData" & Unique() & ".zip")
+        IO.File.WriteAllBytes(zipFile, data)
+        Dim zip As New C1.C1Zip.C1ZipFile(zipFile)
+        Dim ds As New DataSet
+        Using schema = zip.Entries("V3_Farm_Schema.xml").OpenReader(), rows = zip.Entries("V3_Farm_Data.xml").OpenReader()
+            ds.ReadXmlSchema(schema)
+            ds.ReadXml(rows)
+        End Using
+        zip.Close()
+        Assert.Contains(ds.Tables("Farm").Rows.Cast(Of DataRow), Function(r) CInt(r("FarmID")) = farm.ID)
+        Assert.Contains("Paddock|PaddockID|" & farm.ID, CType(Service().getDeletedData(-1), String()))
+    End Sub
+
+    ' J54: the live update loads the server's reference rows over local changes and stamps the date.
+    <Fact>
+    Public Sub LiveReferenceUpdateRestoresRowsAndStampsDate()
+        Dim util As New DataUtil
+        util.ExecuteNonQuery("UPDATE Ref_Season SET Description = 'Changed' WHERE SeasonID = 2", Nothing)
+        util.ExecuteNonQuery("UPDATE DBVersion SET LastUpdateReferenceData = '2001-01-01' WHERE DBVersionID = 1", Nothing)
+        Dim started As Date = Now.AddSeconds(-2)
+        Using form As New frmLiveUpdate
+            CallMember(form, "doLiveUpdate")
+        End Using
+        Assert.Equal("Autumn", CStr(S.Rows("SELECT Description FROM Ref_Season WHERE SeasonID = 2").Rows(0)(0)))
+        Assert.True(CDate(S.Rows("SELECT LastUpdateReferenceData FROM DBVersion WHERE DBVersionID = 1").Rows(0)(0)) >= started)
+    End Sub
+
+End Class
