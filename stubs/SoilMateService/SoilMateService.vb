@@ -35,7 +35,7 @@ Public Class SoilMateService
     ' Growing seasons (SeasonYear.updateDetail): one ID per growing year and season.
     <WebMethod()>
     Public Function checkGrowingSeason(ByVal pSeasonID As Integer, ByVal pYear As Integer, ByVal pEmail As String) As <XmlElement(IsNullable:=True)> Integer?
-        If pSeasonID <= 0 OrElse pYear <= 0 Then Return Nothing
+        If pSeasonID <= 0 OrElse pSeasonID >= 100 OrElse pYear <= 0 OrElse pYear > 9999 Then Return Nothing
         Return Store.Current.GrowingSeasonID(pYear, pSeasonID)
     End Function
 

@@ -148,8 +148,9 @@ Public Class Store
             For Each r In rows
                 If CInt(r(0)) = year AndAlso CInt(r(1)) = seasonID Then Return CInt(r(2))
             Next
-            ' The central numbering starts at 100001, above the IDs a desktop gives seasons it saves offline.
-            Dim id As Integer = If(rows.Count = 0, 100001, rows.Max(Function(r) CInt(r(2))) + 1)
+            ' A new pair is numbered GrowingYear * 100 + SeasonID (2027 Winter: 202703), far above the IDs a
+            ' desktop gives the seasons it saves offline, and distinct for every pair.
+            Dim id As Integer = year * 100 + seasonID
             AppendLine("seasons.txt", year.ToString, seasonID.ToString, id.ToString)
             Return id
         End SyncLock
