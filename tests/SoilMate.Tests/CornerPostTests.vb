@@ -61,6 +61,29 @@ Public Class CornerPostTests
         Assert.Equal(serverID.Value, CInt(saved.Rows(0)(0)))
     End Sub
 
+    ' J13 lists: the growing seasons list shows a season once however many farms use it; a farm's list
+    ' holds only the seasons that farm uses.
+    <Fact>
+    Public Sub SeasonListsOnceEachAndPerFarm()
+        Dim farmA As Farm = S.NewFarm("Seasons A " & Unique())
+        Dim farmB As Farm = S.NewFarm("Seasons B " & Unique())
+        S.NewSection(S.NewPaddock(farmA.ID, "A1").ID)
+        S.NewSection(S.NewPaddock(farmB.ID, "B1").ID)
+        Dim shared2025 As Integer = S.SeasonYearID(2025, 1)
+        Dim onlyB As Integer = S.SeasonYearID(2019, 2)
+        Dim zone As New ManagementZone(ManagementZone.KeyCols.SeasonYearID_PaddockID, onlyB, S.NewPaddock(farmB.ID, "B2").ID)
+        zone.loadDetail(EditModes.Add, 0)
+        zone.ManagementZoneName = "Zone"
+        Assert.True(zone.updateDetail(), zone.LastError)
+
+        Dim all = New SeasonYear().getListRows().Rows.Cast(Of DataRow)
+        Assert.Equal(1, all.Count(Function(r) CInt(r("SeasonYearID")) = shared2025))
+        Dim listA = New SeasonYear(SeasonYear.KeyCols.FarmID, farmA.ID).getListRows().Rows.Cast(Of DataRow).Select(Function(r) CInt(r("SeasonYearID"))).ToList
+        Dim listB = New SeasonYear(SeasonYear.KeyCols.FarmID, farmB.ID).getListRows().Rows.Cast(Of DataRow).Select(Function(r) CInt(r("SeasonYearID"))).ToList
+        Assert.Equal({shared2025}, listA.ToArray)
+        Assert.Equal({onlyB, shared2025}.OrderBy(Function(i) i), listB.OrderBy(Function(i) i))
+    End Sub
+
     ' J16: a saved sample order is uploaded online and listed among the adviser's orders.
     <Fact>
     Public Sub SampleOrderUploadedAndListed()
