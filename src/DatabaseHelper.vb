@@ -246,7 +246,8 @@ Public Class DatabaseHelper
             If iTries >= 10 Then
                 Return False
             Else
-                g_connectionString = "Data Source=" + Instance08 + ";Initial Catalog=" + NewUserName + ";Integrated Security=True;Connect Timeout=120"
+                ' The SQL login that smDBExists uses: Mono's SqlClient cannot sign in with Integrated Security.
+                g_connectionString = "Data Source=" + Instance08 + ";Initial Catalog=" + NewUserName + ";User ID=" + User + ";Password=" + Password + ";Connect Timeout=120"
             End If
 
         Catch ex As Exception

@@ -361,9 +361,10 @@ Public Class Store
                                 m_columns(m.Groups(1).Value) = current
                                 Continue For
                             End If
-                            m = Regex.Match(line, "^\s+\[(\w+)\] (\w+)")
+                            m = Regex.Match(line, "^\s+\[(\w+)\] (\w+).*?(?:DEFAULT \(?(.*?)\)?,?\s*$|$)")
                             If m.Success AndAlso current IsNot Nothing Then
-                                current.Add(New KeyValuePair(Of String, String)(m.Groups(1).Value, m.Groups(2).Value.ToLowerInvariant))
+                                ' Type and column default, e.g. "int|0", "datetime|getdate()", "varchar|''".
+                                current.Add(New KeyValuePair(Of String, String)(m.Groups(1).Value, m.Groups(2).Value.ToLowerInvariant & "|" & m.Groups(3).Value))
                             ElseIf line.StartsWith(")") Then
                                 current = Nothing
                             End If
@@ -406,7 +407,7 @@ Public Class Store
                             If Not ds.Tables.Contains(name) Then
                                 Dim t As New DataTable(name)
                                 For Each c In cols(name)
-                                    t.Columns.Add(c.Key, ClrType(c.Value))
+                                    t.Columns.Add(c.Key, ClrType(c.Value.Split("|"c)(0)))
                                 Next
                                 ds.Tables.Add(t)
                             End If
@@ -417,8 +418,13 @@ Public Class Store
                             For i As Integer = 0 To Math.Min(names.Length, values.Count) - 1
                                 If table.Columns.Contains(names(i)) Then row(names(i)) = Convert(values(i), table.Columns(names(i)).DataType, stamp)
                             Next
-                            For Each c As DataColumn In table.Columns
-                                If IsDBNull(row(c)) AndAlso (c.ColumnName = "DateCreated" OrElse c.ColumnName = "DateModified") Then row(c) = stamp
+                            ' A column the INSERT leaves out takes its default, as the database gives it.
+                            For Each c In cols(name)
+                                Dim d As String = c.Value.Substring(c.Value.IndexOf("|"c) + 1)
+                                If Not names.Contains(c.Key) AndAlso d <> "" Then
+                                    Dim v = SqlValues(d)
+                                    If v.Count = 1 Then row(c.Key) = Convert(v(0), table.Columns(c.Key).DataType, stamp)
+                                End If
                             Next
                             table.Rows.Add(row)
                         Next
