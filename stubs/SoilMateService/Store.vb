@@ -5,8 +5,9 @@
 '   seasons.txt       growing year, season ID, growing season ID    (checkGrowingSeason)
 '   orders.txt        order ID, e-mail, order number, enterprise, time; orders/<ID>_detail.xml, _prerec.xml
 '   pushes/<e-mail>/<UTC ticks>.zip   what PushSMDesktopData received (V3_<table>_Schema/Data.xml entries)
-'   deleted.txt       time, e-mail, table, record ID                (pushSoilMateSamplerData, getDeletedData)
-'   reference/01_Tables.sql, 04_ReferenceData.sql   the reference rows served (copied from src/Database at start)
+'   deleted.txt       time, e-mail, table, record ID                (pushSoilMateSamplerData)
+'   reference/01_Tables.sql, 04_ReferenceData.sql   the reference rows served (copied from src/Database at start);
+'   reference/served.txt, deleted.txt   keys of the rows served, and of rows served before that are gone (getDeletedData)
 Imports System.Globalization
 Imports System.IO.Compression
 Imports System.Text
@@ -331,17 +332,32 @@ Public Class Store
     End Function
 
     ''' <summary>
-    ''' Deletions pushed by the other advisers who share with this adviser (all pushed deletions when the
-    ''' adviser ID is not one this store gave), each as "table|ID column|record ID".
+    ''' Reference rows deleted centrally, each as "table|ID column|ID": rows an earlier seeding served
+    ''' (reference/served.txt) that the reference rows no longer hold (reference/deleted.txt).
     ''' </summary>
     Public Function DeletedFor(ByVal adviserID As Integer) As String()
+        Dim ds As DataSet = Reference
         SyncLock s_lock
-            Dim person = ReadLines("people.txt").FirstOrDefault(Function(r) CInt(r(1)) = adviserID)
-            Return (From r In ReadLines("deleted.txt")
-                    Where person Is Nothing OrElse (Not SameText(r(1), person(0)) AndAlso Domain(r(1)) = Domain(person(0)))
-                    Select r(2) & "|" & r(2) & "ID|" & r(3)).ToArray
+            Return ReadLines(Path.Combine("reference", "deleted.txt")).Select(Function(r) String.Join("|", r)).ToArray
         End SyncLock
     End Function
+
+    ''' <summary>Records the rows now served and, as deleted, those served before that are gone.</summary>
+    Private Sub NoteDeletedReference(ByVal ds As DataSet)
+        Dim current As New HashSet(Of String)
+        For Each t As DataTable In ds.Tables
+            For Each r As DataRow In t.Rows
+                current.Add(t.TableName & ControlChars.Tab & t.Columns(0).ColumnName & ControlChars.Tab & CStr(r(0)))
+            Next
+        Next
+        Dim served As String = Path.Combine(m_folder, "reference", "served.txt")
+        If IO.File.Exists(served) Then
+            For Each line In IO.File.ReadAllLines(served)
+                If line <> "" AndAlso Not current.Contains(line) Then IO.File.AppendAllText(Path.Combine(m_folder, "reference", "deleted.txt"), line & vbLf)
+            Next
+        End If
+        IO.File.WriteAllLines(served, current.ToArray)
+    End Sub
 #End Region
 
 #Region "Reference data"
@@ -429,6 +445,7 @@ Public Class Store
                             table.Rows.Add(row)
                         Next
                     End If
+                    NoteDeletedReference(ds)
                     m_reference = ds
                 End If
                 Return m_reference

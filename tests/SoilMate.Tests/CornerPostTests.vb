@@ -84,20 +84,22 @@ Public Class CornerPostTests
         Assert.Equal({onlyB, shared2025}.OrderBy(Function(i) i), listB.OrderBy(Function(i) i))
     End Sub
 
-    ' J16: a saved sample order is uploaded online and listed among the adviser's orders.
+    ' J16/J6: at close the saved sample orders not yet online are uploaded and listed among the adviser's orders.
     <Fact>
-    Public Sub SampleOrderUploadedAndListed()
+    Public Sub SampleOrderUploadedAtCloseAndListed()
         Dim farm As Farm = S.NewFarm("CP order " & Unique())
         Dim section As PaddockSection = S.NewSection(S.NewPaddock(farm.ID, "North").ID)
         Dim po As String = "CP" & Unique()
-        Dim sample As LabTestPrelogged = S.NewLoggedSample(po, "B" & po, section.ID)
-        sample.CreateSoilMateWebPO(sample.ID)
+        S.NewLoggedSample(po, "B" & po, section.ID)
+        Using main As New form_MainRibbon
+            CallMember(main, "uploadPOs")
+        End Using
         Dim email As String = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail).licenceAdviser.email
         Assert.Contains(po, CType(Service().getExistingPOs(email), String()))
     End Sub
 
     ' J6: at close the adviser's changed rows are pushed and come back from the server; the pushed
-    ' DeletedData files are removed and their deletions kept.
+    ' DeletedData files are pushed and then removed.
     <Fact>
     Public Sub CloseUploadsChangesAndDeletions()
         Dim farm As Farm = S.NewFarm("CP push " & Unique())
@@ -105,7 +107,7 @@ Public Class CornerPostTests
         Dim folder As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\DeletedData"
         Directory.CreateDirectory(folder)
         Dim file As String = folder & "\" & "cp" & Unique() & ".xml"
-        IO.File.WriteAllText(file, "<NewDataSet><DataDeleted><DataDeletedID>1</DataDeletedID><TableName>Paddock</TableName><RecordID>" & farm.ID & "</RecordID></DataDeleted></NewDataSet>")
+        IO.File.WriteAllText(file, "<NewDataSet><DataDeleted><DataDeletedID>1</DataDeletedID><TableName>Paddock</TableName><RecordID>" & -farm.ID & "</RecordID></DataDeleted></NewDataSet>")
 
         Dim since As Date = DateTime.UtcNow.AddMinutes(-1)
         Call New WebUpdate.WebUpdateUtil().uploadToCP(Nothing, 0)
@@ -123,7 +125,6 @@ Public Class CornerPostTests
         End Using
         zip.Close()
         Assert.Contains(ds.Tables("Farm").Rows.Cast(Of DataRow), Function(r) CInt(r("FarmID")) = farm.ID)
-        Assert.Contains("Paddock|PaddockID|" & farm.ID, CType(Service().getDeletedData(-1), String()))
     End Sub
 
     ' J54: the live update loads the server's reference rows over local changes and stamps the date.
