@@ -13,6 +13,13 @@ Public Class CornerPostTests
 
     Public Sub New(ByVal session As SessionFixture)
         S = session
+        ' On its first use, Mono's web service client puts System.Web's configuration system in
+        ' place, which reads the entry program's config (here the test runner's), so the program's
+        ' settings would be lost for the tests after this one. The client's system is put back.
+        Dim field As Reflection.FieldInfo = GetType(Configuration.ConfigurationManager).GetField("configSystem", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+        Dim client As Object = field?.GetValue(Nothing)
+        Service()
+        If client IsNot Nothing Then field.SetValue(Nothing, client)
     End Sub
 
     ''' <summary>The program's proxy, late bound (its base class lives in System.Web.Services).</summary>
