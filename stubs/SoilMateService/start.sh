@@ -12,6 +12,8 @@ DATA=${1:-data/soilmateservice}; PORT=${2:-82}; FCGI=${3:-9082}
 for p in mono-fastcgi-server4 lighttpd; do
   dpkg -s $p >/dev/null 2>&1 || { export DEBIAN_FRONTEND=noninteractive; apt-get update -qq >&2; apt-get install -y -qq $p >&2; }
 done
+# Debian's lighttpd package starts its own server on port 80 when installed; only ours is wanted.
+[ -f /run/lighttpd.pid ] && { service lighttpd stop >&2 || true; }
 dotnet build stubs/SoilMateService/SoilMateService.vbproj -v:q -clp:NoSummary >&2
 mkdir -p "$DATA/reference"
 DATA=$(cd "$DATA" && pwd)
