@@ -30,5 +30,6 @@ PIDS="$PIDS $(stubs/SqlServer/start.sh $PORT "$DATA/sql" "$WORK" | tail -1)"
 # -- services --
 PIDS="$PIDS $(stubs/WebServer/start.sh "$DATA/webserver" | tail -1)"   # web (:80), FTP (:21), SMTP (:25)
 PIDS="$PIDS $(stubs/WebServer/printer.sh | tail -1)"                  # CUPS with the PDF printer
+PIDS="$PIDS $(stubs/SoilMateService/start.sh "$DATA/soilmateservice" | tail -1)"
 
 echo $PIDS
