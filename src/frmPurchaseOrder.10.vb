@@ -244,6 +244,16 @@ Partial Public Class frmPurchaseOrder
             grid_Samples.Cursor = Cursors.Default
         End If
     End Sub
+    ''' <summary>
+    ''' Mono's Form.OnLayout sizes an AutoSize form to its preferred size (BoundsSpecified.None) also while it
+    ''' is maximized; its MDI layout then maximizes it again, and each raises frmPurchaseOrder_Resize, whose
+    ''' new heights lay the form out again without end. A maximized window keeps its bounds, as under .NET.
+    ''' </summary>
+    Protected Overrides Sub SetBoundsCore(x As Integer, y As Integer, width As Integer, height As Integer, specified As BoundsSpecified)
+        If specified = BoundsSpecified.None AndAlso Me.WindowState = FormWindowState.Maximized Then Exit Sub
+        MyBase.SetBoundsCore(x, y, width, height, specified)
+    End Sub
+
     Private Sub frmPurchaseOrder_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
         Dim w, h As Integer
         w = GroupBox5.Width

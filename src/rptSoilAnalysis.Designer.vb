@@ -123,6 +123,7 @@ Partial Public Class rptSoilAnalysis
         'rptSoilAnalysis
         '
         Me.MasterReport = False
+        Me.PageSettings.Orientation = DataDynamics.ActiveReports.Document.PageOrientation.Portrait
         Me.PrintWidth = 7.5!
         Me.Sections.Add(Me.ReportHeader)
         Me.Sections.Add(Me.Detail)

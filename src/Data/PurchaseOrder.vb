@@ -334,6 +334,9 @@ Public Class PurchaseOrder
                         .LatitudeGPS = pPOItem.LatitudeGPS
                         .LongitudeGPS = pPOItem.LongitudeGPS
                         .PaddockSectionID = pPOItem.PaddockSectionID
+                        .SampleDate = pPOItem.SampleDate
+                        .SampleDepthFrom = pPOItem.DepthFrom
+                        .SampleDepthTo = pPOItem.DepthTo
                         .ParentLabTestPreloggedID = getPreloggedID(pPOItem.ParentBarcode)
 
                         .PreLogTypeID = 4
@@ -458,6 +461,9 @@ Public Class PurchaseOrder
                 .LatitudeGPS = pPOItem.LatitudeGPS
                 .LongitudeGPS = pPOItem.LongitudeGPS
                 .PaddockSectionID = pPOItem.PaddockSectionID
+                .SampleDate = pPOItem.SampleDate
+                .SampleDepthFrom = pPOItem.DepthFrom
+                .SampleDepthTo = pPOItem.DepthTo
                 .ParentLabTestPreloggedID = getPreloggedID(pPOItem.ParentBarcode)
 
                 .PreLogTypeID = 4

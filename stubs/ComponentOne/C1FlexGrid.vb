@@ -233,7 +233,8 @@ Namespace C1.Win.C1FlexGrid
 
         Public Function SetData(ByVal row As Integer, ByVal col As Integer, ByVal value As Object) As Boolean
             Dim d As CellData = Cell(row, col, True)
-            If TypeOf value Is DBNull Then value = Nothing
+            ' As the grid keeps it: an empty string (like DBNull) leaves the cell empty, and reads back as Nothing.
+            If TypeOf value Is DBNull OrElse (TypeOf value Is String AndAlso CStr(value).Length = 0) Then value = Nothing
             d.Value = value
             WriteBack(row, col, value)
             Invalidate()
