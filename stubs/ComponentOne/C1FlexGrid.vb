@@ -235,6 +235,15 @@ Namespace C1.Win.C1FlexGrid
             Dim d As CellData = Cell(row, col, True)
             ' As the grid keeps it: an empty string (like DBNull) leaves the cell empty, and reads back as Nothing.
             If TypeOf value Is DBNull OrElse (TypeOf value Is String AndAlso CStr(value).Length = 0) Then value = Nothing
+            ' A value is converted to its column's DataType; one that does not convert leaves the cell as it was.
+            Dim t As Type = If(row >= _rows.Fixed, GetStyleDisplay(row, col).DataType, Nothing)
+            If value IsNot Nothing AndAlso t IsNot Nothing AndAlso t IsNot GetType(Object) AndAlso Not t.IsInstanceOfType(value) Then
+                Try
+                    value = Convert.ChangeType(value, t)
+                Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                    Return False
+                End Try
+            End If
             d.Value = value
             WriteBack(row, col, value)
             Invalidate()
@@ -989,6 +998,8 @@ Namespace C1.Win.C1FlexGrid
         Private Function StartEditing(ByVal row As Integer, ByVal col As Integer, ByVal firstChar As String) As Boolean
             If _editor IsNot Nothing AndAlso Not FinishEditing() Then Return False
             If Not CanEdit(row, col) Then Return False
+            ' an edit begun in the new-row template makes it a row (AfterAddRow) before the editor opens
+            AddRowIfNew(row)
             If row <> _row OrElse col <> _col Then [Select](row, col)
             Dim be As New RowColEventArgs(row, col)
             RaiseEvent BeforeEdit(Me, be)
@@ -1079,7 +1090,6 @@ Namespace C1.Win.C1FlexGrid
             CloseEditor()
             SetData(r, c, value)
             RaiseEvent AfterEdit(Me, New RowColEventArgs(r, c))
-            AddRowIfNew(r)
             Return True
         End Function
 
