@@ -1175,9 +1175,9 @@ GO
 
 CREATE TABLE [dbo].[TestType] (
     [TestTypeID] int NOT NULL,
+    [Code] varchar(max) NULL,
     [SampleTypeID] int NULL DEFAULT (0),
     [Name] varchar(max) NULL,
-    [Code] varchar(max) NULL,
     [LabID] int NOT NULL DEFAULT (0),
     [TestTypeTypeID] int NULL,
     [Active] bit NULL,

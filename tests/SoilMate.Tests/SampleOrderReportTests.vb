@@ -49,6 +49,8 @@ Public Class SampleOrderReportTests
         item.LabID = 1
         item.PaddockSectionID = section
         item.SampleDate = New Date(2025, 3, 4)
+        item.DepthFrom = 0
+        item.DepthTo = 10
         item.Description = "Top soil"
         ' As frmPurchaseOrder.viewOrderDetail adds a barcode and saveDetail saves the order.
         order.AddItem(item)
@@ -62,6 +64,18 @@ Public Class SampleOrderReportTests
         Assert.Equal(po & "A", loaded.BarCode)
         Assert.Equal(section, loaded.PaddockSectionID)
         Assert.Equal(1, again.LabID)
+        Assert.Equal(New Date(2025, 3, 4), loaded.SampleDate)
+        Assert.Equal(10, loaded.DepthTo)
+
+        ' Edited and saved again, the sample keeps its new date and depths.
+        loaded.SampleDate = New Date(2025, 4, 5)
+        loaded.DepthTo = 15
+        again.UpdateItem(loaded)
+        again.SaveOrder()
+        Dim saved As DataRow = S.Rows("SELECT SampleDate, SampleDepthFrom, SampleDepthTo FROM LabTestPrelogged WHERE Barcode = '" & po & "A'").Rows(0)
+        Assert.Equal(New Date(2025, 4, 5), CDate(saved(0)))
+        Assert.Equal(0D, CDec(saved(1)))
+        Assert.Equal(15D, CDec(saved(2)))
 
         Assert.True(again.deletePO(po))
         Assert.Equal(0, S.Rows("SELECT * FROM LabTestPrelogged WHERE Barcode = '" & po & "A'").Rows.Count)
@@ -99,7 +113,11 @@ Public Class SampleOrderReportTests
         Dim pdf As String = PreviewedReportAsPdf()
         Assert.Contains(barcode, pdf)
         Assert.Contains("R" & barcode, pdf)
-        Assert.Contains("5.6", pdf)
+        ' The value is drawn on the page: its left edge lies inside the page's width.
+        Dim value As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(pdf, "([\d.]+) [\d.]+ Td \(5\.6\) Tj")
+        Dim width As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(pdf, "/MediaBox \[0 0 ([\d.]+) ")
+        Assert.True(value.Success, "value 5.6 not drawn")
+        Assert.InRange(Double.Parse(value.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), 0, Double.Parse(width.Groups(1).Value, Globalization.CultureInfo.InvariantCulture) - 1)
     End Sub
 
 End Class
