@@ -265,17 +265,18 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         Public Function SetData(ByVal row As Integer, ByVal col As Integer, ByVal value As Object) As Boolean
-            If TypeOf value Is DBNull Then value = Nothing
-            ' A value is stored as the column's DataType (1 in a Boolean column is True); one that doesn't convert isn't stored.
+            Dim d As CellData = Cell(row, col, True)
+            ' As the grid keeps it: an empty string (like DBNull) leaves the cell empty, and reads back as Nothing.
+            If TypeOf value Is DBNull OrElse (TypeOf value Is String AndAlso CStr(value).Length = 0) Then value = Nothing
+            ' A value is converted to its column's DataType; one that does not convert leaves the cell as it was.
             Dim t As Type = If(row >= _rows.Fixed, GetStyleDisplay(row, col).DataType, Nothing)
-            If t IsNot Nothing AndAlso value IsNot Nothing AndAlso Not t.IsInstanceOfType(value) AndAlso Not "".Equals(value) Then
+            If value IsNot Nothing AndAlso t IsNot Nothing AndAlso t IsNot GetType(Object) AndAlso Not t.IsInstanceOfType(value) Then
                 Try
                     value = Convert.ChangeType(value, t)
-                Catch ex As Exception
+                Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
                     Return False
                 End Try
             End If
-            Dim d As CellData = Cell(row, col, True)
             d.Value = value
             WriteBack(row, col, value)
             Invalidate()
@@ -1030,6 +1031,8 @@ Namespace C1.Win.C1FlexGrid
         Private Function StartEditing(ByVal row As Integer, ByVal col As Integer, ByVal firstChar As String) As Boolean
             If _editor IsNot Nothing AndAlso Not FinishEditing() Then Return False
             If Not CanEdit(row, col) Then Return False
+            ' an edit begun in the new-row template makes it a row (AfterAddRow) before the editor opens
+            AddRowIfNew(row)
             If row <> _row OrElse col <> _col Then [Select](row, col)
             Dim be As New RowColEventArgs(row, col)
             RaiseEvent BeforeEdit(Me, be)
@@ -1120,7 +1123,6 @@ Namespace C1.Win.C1FlexGrid
             CloseEditor()
             SetData(r, c, value)
             RaiseEvent AfterEdit(Me, New RowColEventArgs(r, c))
-            AddRowIfNew(r)
             Return True
         End Function
 
