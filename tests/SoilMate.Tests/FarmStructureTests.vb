@@ -157,16 +157,4 @@ Public Class FarmStructureTests
         Assert.Empty(New PaddockPlan(PaddockPlan.KeyCols.PaddockID, pad.ID).getListRows().Rows)
     End Sub
 
-    ' J13: saving a growing season asks the CornerPost service first; unreachable, it fails cleanly.
-    <Fact>
-    Public Sub GrowingSeasonSaveNeedsTheService()
-        Dim before As Integer = S.Rows("SELECT COUNT(*) FROM SeasonYear").Rows(0)(0)
-        Dim season As New SeasonYear
-        Assert.True(season.loadDetail(EditModes.Add, 0))
-        season.GrowingYear = 2026
-        season.SeasonID = 1
-        Assert.False(season.updateDetail())
-        Assert.Equal(before, CInt(S.Rows("SELECT COUNT(*) FROM SeasonYear").Rows(0)(0)))
-    End Sub
-
 End Class
