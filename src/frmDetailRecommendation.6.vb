@@ -182,7 +182,7 @@ Partial Public Class frmDetailRecommendation
         With m_recommendation
             .RecommendationName = txtRecommendationName.Text
 
-            If g_currentUserLicenceDetail.ShowSMEA Then
+            If m_localRecommendation.localRecommendationSoilMate IsNot Nothing Then
 
                 Dim preloggedUtil As New LabTest.LabTestPreloggedUtil
                 preloggedUtil.LoadLabTestPrelogged(Data.EditModes.Edit, m_localRecommendation.localRecommendationSoilMate.LabTestPreloggedID, Nothing, True, False)

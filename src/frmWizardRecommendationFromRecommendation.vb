@@ -101,14 +101,14 @@ Public Class frmWizardRecommendationFromRecommendation
 
     ''' <summary>
     ''' Leaves DialogResult unset when saving the parent recommendation set m_recommendation to
-    ''' Nothing.
+    ''' Nothing, or when a check stopped the copy and m_recommendation still holds the source.
     ''' </summary>
     Private Sub wizard_Main_FinishButtonClick(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) _
                 Handles wizard_Main.FinishButtonClick
 
         Me.Cursor = Cursors.WaitCursor
         createRecommendationFromRecommendation()
-        If Not m_recommendation Is Nothing Then
+        If Not m_recommendation Is Nothing AndAlso m_recommendation IsNot m_localRecommendation.Recommendation Then
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
         Me.Cursor = Cursors.Arrow
@@ -331,6 +331,7 @@ Public Class frmWizardRecommendationFromRecommendation
                 With recommendationEvaluation
                     .loadDetail(Data.EditModes.Add, 0)
                     .recommendationID = m_recommendation.ID
+                    .PaddockSectionID = gridRecommendation.PaddockSection.ID
                     .TargetYield = gridRecommendation.localRecommendationEvaluation.Extra.targetYield
                     .cropID = gridRecommendation.localRecommendationEvaluation.Extra.cropID
                     .cropOther = gridRecommendation.localRecommendationEvaluation.Extra.cropOther

@@ -251,15 +251,20 @@ Public Class Executor
     ' ---------------- SELECT ----------------
 
     Private Sub ExecSelect(t As List(Of Tok))
-        ' SELECT @a = expr, @b = expr [FROM ...]
-        If t.Count > 2 AndAlso t(1).Kind = TK.Var AndAlso t(2).Kind = TK.Op AndAlso t(2).Text = "=" Then
-            Dim fromAt = FindTop(t, 1, "FROM", "WHERE", "ORDER", "GROUP", "UNION")
-            Dim items = Translator.SplitArgs(t, 1, fromAt)
-            Dim q As New List(Of Tok) From {t(0)}
+        ' SELECT [TOP n | TOP (n)] @a = expr, @b = expr [FROM ...]
+        Dim a = 1
+        If t.Count > 2 AndAlso t(1).IsWord("TOP") Then
+            a = 3
+            If t(2).Kind = TK.LParen Then a = Translator.Match(t, 2) + 1
+        End If
+        If t.Count > a + 1 AndAlso t(a).Kind = TK.Var AndAlso t(a + 1).Kind = TK.Op AndAlso t(a + 1).Text = "=" Then
+            Dim fromAt = FindTop(t, a, "FROM", "WHERE", "ORDER", "GROUP", "UNION")
+            Dim items = Translator.SplitArgs(t, a, fromAt)
+            Dim q As New List(Of Tok)(t.Take(a))
             Dim targets As New List(Of String)
             For Each it In items
                 targets.Add(it(0).Text)
-                If q.Count > 1 Then q.Add(New Tok(TK.Comma, ","))
+                If q.Count > a Then q.Add(New Tok(TK.Comma, ","))
                 q.AddRange(it.Skip(2))
             Next
             q.AddRange(t.Skip(fromAt))

@@ -1,0 +1,95 @@
+Imports SoilMate.Data
+
+''' <summary>Recommendations made without a lab test: J26/J28 save, J27 copy, J33 move.</summary>
+<Collection("Session")>
+Public Class RecommendationJobTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+    End Sub
+
+    ''' <summary>J26: frmWizardRecommendationBlank opened on a paddock section, finished with a name.</summary>
+    Private Function BlankRecommendation(ByVal name As String, ByVal sectionID As Integer) As Integer
+        Using wizard As New frmWizardRecommendationBlank(New PaddockSection, sectionID)
+            wizard.Show()
+            Application.DoEvents()
+            wizard.Controls.Find("txtRecommendationName", True)(0).Text = name
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            Assert.Equal(DialogResult.OK, wizard.DialogResult)
+            Return CInt(wizard.newRecommendationID)
+        End Using
+    End Function
+
+    ' J26/J28: a recommendation without a lab test saves from its window (Save runs doSave).
+    <Fact>
+    Public Sub RecommendationWithoutLabTestSaves()
+        Dim name As String = "Saved " & Environment.TickCount Mod 1000000
+        Dim id As Integer = BlankRecommendation(name, S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID).ID)
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        window.Controls.Find("txtRecommendationName", True)(0).Text = name & " edited"
+        CallMember(window, "btnSave_Click", window, EventArgs.Empty)
+        AssertNoUiErrors()
+        window.Dispose()
+        Assert.Equal(name & " edited", CStr(S.Rows("SELECT RecommendationName FROM Recommendation WHERE RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
+    ' J27: Finish with the name emptied keeps the wizard open; with a name it writes a copy whose
+    ' evaluation is on the row's paddock section, and the copy opens in its window.
+    <Fact>
+    Public Sub RecommendationFromRecommendationCopiesOntoItsSection()
+        Dim name As String = "Source " & Environment.TickCount Mod 1000000
+        Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
+        Dim id As Integer = BlankRecommendation(name, section.ID)
+        Dim source As New Data.Recommendation
+        Assert.True(source.loadDetail(EditModes.Edit, id), source.LastError)
+        Dim copyID As Long
+        Using wizard As New frmWizardRecommendationFromRecommendation(source)
+            wizard.Show()
+            Application.DoEvents()
+            Dim nameBox As Control = wizard.Controls.Find("txtRecommendationName", True)(0)
+            nameBox.Text = ""
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            Assert.Equal(DialogResult.None, wizard.DialogResult)
+            nameBox.Text = name & " copy"
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            Assert.Equal(DialogResult.OK, wizard.DialogResult)
+            copyID = wizard.newRecommendationID
+        End Using
+        Assert.NotEqual(CLng(id), copyID)
+        Assert.Equal(section.ID, CInt(S.Rows("SELECT PaddockSectionID FROM RecommendationEvaluation WHERE RecommendationID = " & copyID).Rows(0)(0)))
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, CInt(copyID))
+        window.Show()
+        Application.DoEvents()
+        AssertNoUiErrors()
+        Assert.Contains(name & " copy", window.Text)
+        window.Dispose()
+    End Sub
+
+    ' J33: the move wizard finds the recommendation's farm and moves its evaluation to a new
+    ' section of another paddock of that farm.
+    <Fact>
+    Public Sub RecommendationMovesToAnotherPaddockOfItsFarm()
+        Dim name As String = "Moved " & Environment.TickCount Mod 1000000
+        Dim farm As Farm = S.NewFarm(name)
+        Dim id As Integer = BlankRecommendation(name, S.NewSection(S.NewPaddock(farm.ID, name & " A").ID).ID)
+        Dim target As Paddock = S.NewPaddock(farm.ID, name & " B")
+        Assert.Equal(CLng(farm.ID), New Data.Recommendation().GetFarmID(id))
+        Using wizard As New frmWizardRecommendationMove(New Data.Recommendation, id, target.ID)
+            wizard.Show()
+            Application.DoEvents()
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            Assert.Equal(DialogResult.OK, wizard.DialogResult)
+        End Using
+        Assert.Equal(target.ID, CInt(S.Rows("SELECT mz.PaddockID FROM RecommendationEvaluation re JOIN PaddockSection ps ON ps.PaddockSectionID = re.PaddockSectionID " &
+                                          "JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE re.RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
+End Class
