@@ -1347,7 +1347,7 @@ Public Class DataUtil
             From x In dc.RecommendationEvaluations
             Where x.RecommendationID = RecommendationID
             Select x.Evaluation.Ref_Crop.Description
-            ).FirstOrDefault
+            ).FirstOrDefault & ""
 
         Return CropDescription
 

@@ -92,4 +92,30 @@ Public Class RecommendationJobTests
                                           "JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE re.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
+    ' J31: two recommendations made without a lab test export to one combined PDF holding both.
+    <Fact>
+    Public Sub BatchCombinedExportHoldsBothRecommendations()
+        Dim name As String = "Batch " & Environment.TickCount Mod 1000000
+        Dim farm As Farm = S.NewFarm(name)
+        Dim ids As Integer() = {BlankRecommendation(name & " one", S.NewSection(S.NewPaddock(farm.ID, name & " A").ID).ID),
+                                BlankRecommendation(name & " two", S.NewSection(S.NewPaddock(farm.ID, name & " B").ID).ID)}
+        Dim file As String = IO.Path.Combine(S.AppFolder, "batch" & ids(0) & ".pdf")
+        Dim before As Integer = DialogWatchdog.Closed.Count
+        Using window As New frmBatchRecommendationPrint()
+            window.Show()
+            Application.DoEvents()
+            Dim selected As ListView = CType(window.Controls.Find("lst_selectedItems", True)(0), ListView)
+            For Each row As DataRow In New Data.Recommendation().getListRows().Rows
+                If ids.Contains(CInt(row("RecommendationID"))) Then selected.Items.Add(New ListViewItem(CStr(row("RecommendationName"))) With {.Tag = row})
+            Next
+            FileDialogs.AnswerNext(file)
+            CallMember(window, "button_ExportCombined_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
+        Assert.DoesNotContain(DialogWatchdog.Closed.Skip(before), Function(m) m.Contains("error"))
+        Dim pdf As String = System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(file))
+        Assert.Contains(name & " A", pdf)
+        Assert.Contains(name & " B", pdf)
+    End Sub
+
 End Class
