@@ -413,7 +413,8 @@ GO
 
 CREATE VIEW [dbo].[vw_RecommendationBlend_List] AS
 SELECT rb.[RecommendationBlendID], ISNULL(b.[BlendName], ob.[OtherBlendName]) AS [BlendName], ac.[ApplicationCommentName],
-    tc.[TimingCommentName], at.[ApplicationTypeName], rb.[RecommendationID], rb.[Sequence], rb.[FPDBlendID], rb.[OtherBlendID]
+    tc.[TimingCommentName], at.[ApplicationTypeName], rb.[RecommendationID], rb.[Sequence], rb.[FPDBlendID], rb.[OtherBlendID],
+    rb.[ApplicationCommentID], rb.[TimingCommentID], rb.[FPDApplicationTypeID]
 FROM [RecommendationBlend] rb
 LEFT JOIN [FPD_Blend] b ON b.[FPDBlendID] = rb.[FPDBlendID]
 LEFT JOIN [OtherBlend] ob ON ob.[OtherBlendID] = rb.[OtherBlendID]

@@ -420,6 +420,8 @@ Namespace DevComponents.DotNetBar
 
         Public Overrides Property Text As String
             Get
+                ' Form's constructor reads Text before this class's fields are made.
+                If m_text Is Nothing Then Return ""
                 Return m_text.Text
             End Get
             Set(ByVal value As String)
