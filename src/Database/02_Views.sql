@@ -340,12 +340,15 @@ LEFT JOIN [LabTest] lt ON lt.[LabTestID] = lp.[LabTestID]
 GO
 
 -- Samples ordered for analysis; Associated = matched to a lab test.
+-- The list columns are never NULL (blank when unset): the selection list puts each through CStr.
 CREATE VIEW [dbo].[vw_LabTestPrelogged_List] AS
-SELECT lp.[LabTestPreloggedID], lp.[Barcode], CONVERT(bit, CASE WHEN lp.[LabTestID] IS NULL THEN 0 ELSE 1 END) AS [Associated],
-    lp.[PurchaseOrderNo],
+SELECT lp.[LabTestPreloggedID], ISNULL(lp.[Barcode], '') AS [Barcode], CONVERT(bit, CASE WHEN lp.[LabTestID] IS NULL THEN 0 ELSE 1 END) AS [Associated],
+    ISNULL(lp.[PurchaseOrderNo], '') AS [PurchaseOrderNo],
     (SELECT COUNT(DISTINCT rsm.[RecommendationID]) FROM [RecommendationSoilMate] rsm WHERE rsm.[LabTestPreloggedID] = lp.[LabTestPreloggedID]) AS [RecommendationCount],
-    o.[OrganisationName], f.[FarmName], p.[PaddockName], lp.[Description], lp.[SampleDepthFrom], lp.[SampleDepthTo], lp.[BulkDensity],
-    lp.[TargetYield], lp.[TargetProtein], lp.[DateCreated], lp.[DateModified], lp.[LabTestID], lp.[PaddockSectionID], p.[PaddockID],
+    ISNULL(o.[OrganisationName], '') AS [OrganisationName], ISNULL(f.[FarmName], '') AS [FarmName], ISNULL(p.[PaddockName], '') AS [PaddockName],
+    ISNULL(lp.[Description], '') AS [Description], ISNULL(CONVERT(nvarchar(20), lp.[SampleDepthFrom]), '') AS [SampleDepthFrom],
+    ISNULL(CONVERT(nvarchar(20), lp.[SampleDepthTo]), '') AS [SampleDepthTo], ISNULL(CONVERT(nvarchar(20), lp.[BulkDensity]), '') AS [BulkDensity],
+    ISNULL(CONVERT(nvarchar(20), lp.[TargetYield]), '') AS [TargetYield], ISNULL(CONVERT(nvarchar(20), lp.[TargetProtein]), '') AS [TargetProtein], lp.[DateCreated], lp.[DateModified], lp.[LabTestID], lp.[PaddockSectionID], p.[PaddockID],
     mz.[SeasonYearID], p.[FarmID], lp.[PreLogTypeID], lp.[ParentLabTestPreloggedID], lp.[Sequence], lp.[EvaluationID], lp.[TestTypeID], lp.[LabID]
 FROM [LabTestPrelogged] lp
 LEFT JOIN [PaddockSection] ps ON ps.[PaddockSectionID] = lp.[PaddockSectionID]

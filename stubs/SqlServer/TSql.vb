@@ -488,6 +488,10 @@ Public Class Translator
                     If u = "WITH" AndAlso isCall AndAlso i + 2 < b AndAlso Hints.Contains(toks(i + 2).Text) Then
                         i = Match(toks, i + 1) + 1 : Continue While
                     End If
+                    If (u = "OUTER" OrElse u = "CROSS") AndAlso nx IsNot Nothing AndAlso nx.IsWord("APPLY") AndAlso i + 2 < b AndAlso toks(i + 2).Kind = TK.LParen Then
+                        Dim applied = TranslateApply(toks, i, u = "OUTER")
+                        If applied IsNot Nothing Then o.AddRange(applied.Item1) : i = applied.Item2 : Continue While
+                    End If
                     If u = "COLLATE" AndAlso nx IsNot Nothing Then
                         o.Add("COLLATE NOCASE") : i += 2 : Continue While
                     End If
@@ -546,6 +550,54 @@ Public Class Translator
         End While
         If limits.ContainsKey(depth) Then o.Add(limits(depth))
         Return o
+    End Function
+
+    ''' <summary>
+    ''' SQLite has no APPLY. The shape LINQ to SQL sends, OUTER/CROSS APPLY (SELECT [TOP n] cols FROM table [AS] a [WHERE/ORDER BY ...]) [AS] x,
+    ''' becomes LEFT/INNER JOIN (SELECT cols, a.rowid FROM table AS a) AS x ON x.rowid IN (SELECT [TOP n] a.rowid FROM table AS a ...):
+    ''' the correlated filter and its limit pick the rows joined. Returns Nothing (left as it is) for any other shape;
+    ''' otherwise the SQL and the index after the alias.
+    ''' </summary>
+    Private Function TranslateApply(toks As List(Of Tok), i As Integer, outer As Boolean) As Tuple(Of List(Of String), Integer)
+        Dim e = Match(toks, i + 2)
+        Dim q = toks.GetRange(i + 3, e - i - 3)
+        If q.Count = 0 OrElse Not q(0).IsWord("SELECT") Then Return Nothing
+        Dim p = 1, top As New List(Of Tok)
+        If p < q.Count AndAlso q(p).IsWord("TOP") Then
+            Dim last = If(q(p + 1).Kind = TK.LParen, Match(q, p + 1), p + 1)
+            top = q.GetRange(p, last - p + 1) : p = last + 1
+        End If
+        Dim fromAt = -1, d = 0
+        For k = p To q.Count - 1
+            If q(k).Kind = TK.LParen Then d += 1
+            If q(k).Kind = TK.RParen Then d -= 1
+            If d = 0 AndAlso q(k).IsWord("FROM") Then fromAt = k : Exit For
+        Next
+        If fromAt < 0 OrElse fromAt + 2 >= q.Count Then Return Nothing
+        Dim tableEnd = fromAt + 2
+        While tableEnd < q.Count AndAlso q(tableEnd).Kind = TK.Dot : tableEnd += 2 : End While
+        If tableEnd < q.Count AndAlso q(tableEnd).IsWord("AS") Then tableEnd += 1
+        If tableEnd >= q.Count OrElse (q(tableEnd).Kind <> TK.Ident AndAlso q(tableEnd).Kind <> TK.Word) OrElse q(tableEnd).IsWord("WHERE", "ORDER") Then Return Nothing
+        Dim inner = q(tableEnd)
+        Dim rest = q.GetRange(tableEnd + 1, q.Count - tableEnd - 1)
+        If rest.Count > 0 AndAlso Not rest(0).IsWord("WHERE", "ORDER") Then Return Nothing
+        Dim source = q.GetRange(fromAt, tableEnd - fromAt + 1)
+        Dim n = e + 1
+        If n < toks.Count AndAlso toks(n).IsWord("AS") Then n += 1
+        If n >= toks.Count Then Return Nothing
+        Dim x = toks(n)
+        Dim rowid As New List(Of Tok) From {inner, New Tok(TK.Dot, "."), New Tok(TK.Word, "rowid")}
+        Dim joined As New List(Of Tok) From {New Tok(TK.Word, "SELECT")}
+        joined.AddRange(q.GetRange(p, fromAt - p)) : joined.Add(New Tok(TK.Comma, ",")) : joined.AddRange(rowid)
+        joined.Add(New Tok(TK.Word, "AS")) : joined.Add(New Tok(TK.Ident, "__applyrowid")) : joined.AddRange(source)
+        Dim picked As New List(Of Tok) From {New Tok(TK.Word, "SELECT")}
+        picked.AddRange(top) : picked.AddRange(rowid) : picked.AddRange(source) : picked.AddRange(rest)
+        Dim r As New List(Of String) From {If(outer, "LEFT JOIN (", "INNER JOIN (")}
+        r.AddRange(Tr(joined, 0, joined.Count))
+        r.Add(") AS " & Quote(x.Text) & " ON " & Quote(x.Text) & ".""__applyrowid"" IN (")
+        r.AddRange(Tr(picked, 0, picked.Count))
+        r.Add(")")
+        Return Tuple.Create(r, n + 1)
     End Function
 
     ' ---- a string compared with a datetime column is a date: it takes the form datetimes are stored in ----

@@ -64,6 +64,9 @@ Public Class EvaluationWizardTests
         Dim surface As C1.Win.C1FlexGrid.C1FlexGrid = CType(CallMember(wizard, "get_grid_grainSurface"), C1.Win.C1FlexGrid.C1FlexGrid)
         Assert.Equal(barcode, surface(surface.Rows.Fixed, "BarCode"))
         Assert.Equal("Soil - Wheat [1]", surface(surface.Rows.Fixed, "Evaluation"))
+        ' Next from the grain page: a single depth of 10 takes the crop's defaults (LINQ sends OUTER APPLY).
+        Assert.False(CBool(CallMember(wizard, "isGrainMultipleDepth")))
+        AssertNoUiErrors()
 
         wizard.Controls.Find("text_RecommendationName", True)(0).Text = name
         CType(CallMember(wizard, "get_combo_SoilTexture"), ComboBox).SelectedValue = 3
