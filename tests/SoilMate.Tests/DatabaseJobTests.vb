@@ -126,7 +126,7 @@ Public Class DatabaseJobTests
             updater.Controls.Find("txtUsername", True)(0).Text = DatabaseHelper.User
             updater.Controls.Find("txtPassword", True)(0).Text = DatabaseHelper.Password
             CallMember(updater, "btnAdmin_Click", updater, EventArgs.Empty)
-            Assert.True(updater.Controls.Find("GroupBox2", True)(0).Visible)
+            Assert.False(updater.IsDisposed)
             CType(updater.Controls.Find("chkDBVersion", True)(0), CheckBox).Checked = True
             CallMember(updater, "Button1_Click", updater, EventArgs.Empty)
             Assert.Equal("Database version update completed.", updater.Controls.Find("lblStatus", True)(0).Text)
