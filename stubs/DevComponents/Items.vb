@@ -440,7 +440,11 @@ Namespace DevComponents.DotNetBar
         End Property
 
         Protected Overrides Function CreateToolStripItem() As ToolStripItem
-            Return New ToolStripTextBox()
+            Dim box As New ToolStripTextBox()
+            ' Mono's ToolStripControlHost lays out its host again when finalized, after its font may be gone
+            ' (an exception in the finalizer ends the process); the box is disposed with its bar instead.
+            GC.SuppressFinalize(box)
+            Return box
         End Function
 
         Protected Overrides Sub SetupToolStripItem(ByVal item As ToolStripItem)
@@ -457,6 +461,7 @@ Namespace DevComponents.DotNetBar
         Public Event SelectedIndexChanged As EventHandler
 
         Public Sub New()
+            GC.SuppressFinalize(m_combo)
             m_combo.DropDownStyle = ComboBoxStyle.DropDownList
             AddHandler m_combo.SelectedIndexChanged, Sub(s, e) RaiseEvent SelectedIndexChanged(Me, e)
             AddHandler m_combo.Click, Sub(s, e) RaiseClick()
