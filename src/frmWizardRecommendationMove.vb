@@ -767,7 +767,7 @@ Public Class frmWizardRecommendationMove
         For Each ID In m_labTests
 
             ' -- Load the original lab tests
-            test = New Data.LabTest(Data.LabTest.KeyCols.LabTestGroupID)
+            test = New Data.LabTest(Data.LabTest.KeyCols.LabTestGroupID, 0)
             test.loadDetail(EditModes.Edit, ID)
 
             ' -- Update to the new Section
