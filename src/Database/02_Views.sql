@@ -387,8 +387,9 @@ LEFT JOIN [Adviser] a ON a.[AdviserID] = r.[AdviserID]
 LEFT JOIN [Contact] c ON c.[ContactID] = a.[ContactID]
 GO
 
+-- Listed by lab test or by paddock (Recommendation.getListRows), so recommendations made without a lab test show under their paddock.
 CREATE VIEW [dbo].[vw_Recommendation_List_LabTest] AS
-SELECT v.* FROM [vw_Recommendation_List] v WHERE v.[LabTestID] IS NOT NULL
+SELECT v.* FROM [vw_Recommendation_List] v
 GO
 
 CREATE VIEW [dbo].[vw_Recommendation_List_Favourites] AS
