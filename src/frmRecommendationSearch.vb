@@ -86,7 +86,7 @@ Partial Public Class frmRecommendationSearch
 
     ''' <summary>
     ''' Lists the recommendations, newest first, one row each with the evaluation, barcode and
-    ''' location of its first evaluated lab test, keeping rows where the name, barcode, trading
+    ''' location of its first evaluated lab test (or, without one, of its first evaluation's section), keeping rows where the name, barcode, trading
     ''' name, farm or paddock contains the search text.
     ''' </summary>
     Private Sub loadLTList()
@@ -106,6 +106,15 @@ Partial Public Class frmRecommendationSearch
                     tradingName = .Farm.Organisation.OrganisationName
                 End With
                 If recoEval.Evaluation IsNot Nothing Then evaluation = recoEval.Evaluation.EvaluationName
+            End If
+            ' A recommendation made without a lab test is placed through its evaluation's paddock section.
+            Dim sectionEval = (From x In reco.RecommendationEvaluations Where x.PaddockSectionID.HasValue Order By x.RecommendationEvaluationID Select x).FirstOrDefault
+            If recoEval Is Nothing AndAlso sectionEval IsNot Nothing Then
+                With _smDB.PaddockSections.Single(Function(x) x.PaddockSectionID = sectionEval.PaddockSectionID.Value).ManagementZone.Paddock
+                    paddock = .PaddockName
+                    farm = .Farm.FarmName
+                    tradingName = .Farm.Organisation.OrganisationName
+                End With
             End If
 
             If _mSearch <> "" Then
