@@ -39,6 +39,16 @@ Public Class RecommendationJobTests
         Assert.Equal(name & " edited", CStr(S.Rows("SELECT RecommendationName FROM Recommendation WHERE RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
+    ' J24: a paddock's Recommendations folder lists a recommendation made without a lab test.
+    <Fact>
+    Public Sub PaddockFolderListsRecommendationWithoutLabTest()
+        Dim name As String = "Folder " & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm(name).ID, name & " paddock")
+        Dim id As Integer = BlankRecommendation(name, S.NewSection(paddock.ID).ID)
+        Dim rows As DataTable = New Data.Recommendation(Data.Recommendation.KeyCols.PaddockID, paddock.ID).getListRows()
+        Assert.Contains(id, rows.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("RecommendationID"))))
+    End Sub
+
     ' J27: Finish with the name emptied keeps the wizard open; with a name it writes a copy whose
     ' evaluation is on the row's paddock section, and the copy opens in its window.
     <Fact>
