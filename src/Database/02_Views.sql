@@ -411,7 +411,8 @@ SELECT DISTINCT [PaddockID], [RecommendationID] FROM [vw_Recommendation_List] WH
 GO
 
 CREATE VIEW [dbo].[vw_Recommendation_Merge_LabTestGroupPaddock] AS
-SELECT DISTINCT [PaddockID], [RecommendationID] FROM [vw_Recommendation_List] WHERE [PaddockID] IS NOT NULL AND [LabTestID] IS NOT NULL
+SELECT DISTINCT v.[PaddockID], v.[RecommendationID], lt.[LabTestGroupID] FROM [vw_Recommendation_List] v
+INNER JOIN [LabTest] lt ON lt.[LabTestID] = v.[LabTestID] WHERE v.[PaddockID] IS NOT NULL
 GO
 
 CREATE VIEW [dbo].[vw_Recommendation_Merge_Prelogged] AS
