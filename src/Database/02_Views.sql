@@ -387,8 +387,9 @@ LEFT JOIN [Adviser] a ON a.[AdviserID] = r.[AdviserID]
 LEFT JOIN [Contact] c ON c.[ContactID] = a.[ContactID]
 GO
 
+-- Listed by lab test or by paddock (Recommendation.getListRows), so recommendations made without a lab test show under their paddock.
 CREATE VIEW [dbo].[vw_Recommendation_List_LabTest] AS
-SELECT v.* FROM [vw_Recommendation_List] v WHERE v.[LabTestID] IS NOT NULL
+SELECT v.* FROM [vw_Recommendation_List] v
 GO
 
 CREATE VIEW [dbo].[vw_Recommendation_List_Favourites] AS
@@ -410,7 +411,8 @@ SELECT DISTINCT [PaddockID], [RecommendationID] FROM [vw_Recommendation_List] WH
 GO
 
 CREATE VIEW [dbo].[vw_Recommendation_Merge_LabTestGroupPaddock] AS
-SELECT DISTINCT [PaddockID], [RecommendationID] FROM [vw_Recommendation_List] WHERE [PaddockID] IS NOT NULL AND [LabTestID] IS NOT NULL
+SELECT DISTINCT v.[PaddockID], v.[RecommendationID], lt.[LabTestGroupID] FROM [vw_Recommendation_List] v
+INNER JOIN [LabTest] lt ON lt.[LabTestID] = v.[LabTestID] WHERE v.[PaddockID] IS NOT NULL
 GO
 
 CREATE VIEW [dbo].[vw_Recommendation_Merge_Prelogged] AS
