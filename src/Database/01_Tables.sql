@@ -1819,7 +1819,7 @@ CREATE TABLE [dbo].[PaddockSection] (
     [PaddockSectionID] int IDENTITY(1,1) NOT NULL,
     [ManagementZoneID] int NOT NULL DEFAULT (0),
     [PaddockSectionName] varchar(100) NULL,
-    [UniqueRefLocal] uniqueidentifier NULL,
+    [UniqueRefLocal] uniqueidentifier NULL DEFAULT (newid()),
     [CropID] int NOT NULL DEFAULT (0),
     [CropOther] varchar(50) NULL,
     [CropVariety] varchar(50) NULL,

@@ -8930,7 +8930,7 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_UniqueRefLocal", DbType:="UniqueIdentifier", UpdateCheck:=UpdateCheck.Never)>  _
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_UniqueRefLocal", AutoSync:=AutoSync.OnInsert, DbType:="UniqueIdentifier", IsDbGenerated:=true, UpdateCheck:=UpdateCheck.Never)>  _
         Public Property UniqueRefLocal() As System.Nullable(Of System.Guid)
             Get
                 Return Me._UniqueRefLocal
