@@ -81,6 +81,16 @@ Public Class SampleOrderReportTests
         Assert.Equal(0, S.Rows("SELECT * FROM LabTestPrelogged WHERE Barcode = '" & po & "A'").Rows.Count)
     End Sub
 
+    ' J16/J7: the section a sample order makes for its paddock loads again, as the recommendation wizard loads it.
+    <Fact>
+    Public Sub OrderedPaddockSectionLoads()
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Zoned").ID, "Zoned paddock")
+        Dim sectionID As Integer? = New SoilMate.Data.PurchaseOrder().getPaddockSection(paddock.ID, S.SeasonYearID(2025, 1), paddock.PaddockName)
+        Assert.True(sectionID.HasValue)
+        Dim section As New PaddockSection
+        Assert.True(section.loadDetail(EditModes.Edit, sectionID.Value), section.LastError)
+    End Sub
+
     ' J17: "Print SOF/SIF" on logged samples previews one form per order, holding its samples.
     <Fact>
     Public Sub SampleOrderFormListsTheOrdersSamples()
