@@ -571,7 +571,15 @@ Namespace DevComponents.AdvTree
         Public Property ExpandWidth As Integer
         Public Property LicenseKey As String = ""
         Public Property SuspendPaint As Boolean
+        ' Drag and drop on the tree: it takes drops (the program starts the drag itself).
         Public Property DragDropEnabled As Boolean
+            Get
+                Return AllowDrop
+            End Get
+            Set(ByVal value As Boolean)
+                AllowDrop = value
+            End Set
+        End Property
         Public Property DragDropNodeCopyEnabled As Boolean
         Public Property MultiNodeDragCountVisible As Boolean
         Public Property MultiNodeDragDropAllowed As Boolean
