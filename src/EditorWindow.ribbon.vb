@@ -17,7 +17,7 @@ Partial Public Class form_MainRibbon
 
         If findPath <> "" Then
             Try
-                Process.Start(findPath)
+                StartDocument(findPath)
             Catch e As Exception
                 ' A launch failure resets the path, so it ends in the same not-found message as a
                 ' missing file.

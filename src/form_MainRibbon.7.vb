@@ -213,7 +213,7 @@ Partial Public Class form_MainRibbon
         ' The button Tag holds the file name, which is appended to the application path.
         sFileName = CStr(CType(sender, RibbonButton).Tag)
         Try
-            System.Diagnostics.Process.Start(ApplicationPath() & sFileName)
+            StartDocument(ApplicationPath() & sFileName)
         Catch ex As Exception
             MessageBox.Show("Unable to display Sample file " & sFileName & vbCrLf & _
                             "Ensure Adobe Acrobat has been installed on your system.", _

@@ -388,12 +388,26 @@ Module modMain
     End Sub
 
     ''' <summary>
+    ''' Process.Start of a document or web address, which Windows' shell opens in the program that takes it.
+    ''' Debian's Mono 6.8 finds xdg-open for a file it cannot run or an address, but returns before starting
+    ''' it (a runtime fault mended in later Mono), so there a file that exists or an address is handed to
+    ''' xdg-open, not waited for, as the shell does not wait; a missing file raises the error as before.
+    ''' </summary>
+    Public Function StartDocument(ByVal FileName As String) As Process
+        Try
+            Return Process.Start(FileName)
+        Catch ex As System.ComponentModel.Win32Exception When Environment.OSVersion.Platform = PlatformID.Unix AndAlso (IO.File.Exists(FileName) OrElse FileName.Contains("://"))
+            Return Process.Start("xdg-open", """" & If(IO.File.Exists(FileName), IO.Path.GetFullPath(FileName), FileName) & """")
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Failures are reported in a message box and never passed to the caller.
     ''' </summary>
     Public Sub ProcessStart(ByVal FileName As String)
         Try
             If Environment.OSVersion.Version.Major >= 5 And Environment.OSVersion.Version.Minor >= 1 Then
-                Process.Start(FileName)
+                StartDocument(FileName)
             Else
                 ' On this branch, web and mail links are opened through explorer.exe rather than
                 ' started directly.

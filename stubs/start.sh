@@ -13,6 +13,7 @@ PIDS=""
 PKGS=""
 need() { dpkg -s "$1" >/dev/null 2>&1 || PKGS="$PKGS $1"; }
 # -- packages --
+need dillo                                   # x-www-browser, which xdg-open starts for a web address
 need gss-ntlmssp
 # NTLM user file for gss-ntlmssp: with NTLM_USER_FILE=<this file> in its environment, Mono's SqlClient logs in with
 # Integrated Security=True by NTLM (no domain); any user, as the SQL Server stand-in takes
