@@ -1311,7 +1311,8 @@ Namespace Data
         ''' <summary>
         ''' Returns Nothing when loading fails, with m_lastError set. Otherwise the form type
         ''' follows the stored PreLogTypeID: 1 and 3 get their own detail forms, while 2, an unknown
-        ''' value or a null type opens frmPurchaseOrder.
+        ''' value or a null type opens frmPurchaseOrder on the sample's order (blank in Add mode, so
+        ''' a new order).
         ''' </summary>
         Public Overrides Function formDetail(editMode As EditModes, nodeID As Long) As Form
             If loadDetail(editMode, nodeID) Then
@@ -1336,7 +1337,7 @@ Namespace Data
                     Case PreLogAddMode.SingleDepthMultiFarm
                         Return New frmDetailLabTestPrelogged3(labTestPreloggedUtil)
                     Case Else
-                        Return New frmPurchaseOrder("")
+                        Return New frmPurchaseOrder(m_purchaseOrderNo)
                 End Select
 
             Else
