@@ -3230,12 +3230,11 @@ CREATE PROCEDURE [dbo].[sp_LabTestPrelogged_Delete]
     @ErrorMsg varchar(255) = NULL OUTPUT
 AS
 BEGIN
-    IF ISNULL(@ForceDelete, 0) = 0 AND (EXISTS (SELECT 1 FROM [LabTestGP] WHERE [LabTestPreloggedID] = @LabTestPreloggedID)
-        OR EXISTS (SELECT 1 FROM [LabTestPreloggedPaddock] WHERE [LabTestPreloggedID] = @LabTestPreloggedID)
-        OR EXISTS (SELECT 1 FROM [RecommendationSoilMate] WHERE [LabTestPreloggedID] = @LabTestPreloggedID)
+    -- The sample's own GPS points, associated paddocks and associated (child) samples go with it:
+    -- LabTestPrelogged.deleteDetail has told the user so and calls without @ForceDelete.
+    IF ISNULL(@ForceDelete, 0) = 0 AND (EXISTS (SELECT 1 FROM [RecommendationSoilMate] WHERE [LabTestPreloggedID] = @LabTestPreloggedID)
         OR EXISTS (SELECT 1 FROM [RecommendationWBAcreGrain] WHERE [LabTestPreloggedID] = @LabTestPreloggedID)
-        OR EXISTS (SELECT 1 FROM [RecommendationWBAcrePasture] WHERE [LabTestPreloggedID] = @LabTestPreloggedID)
-        OR EXISTS (SELECT 1 FROM [LabTestPrelogged] WHERE [ParentLabTestPreloggedID] = @LabTestPreloggedID))
+        OR EXISTS (SELECT 1 FROM [RecommendationWBAcrePasture] WHERE [LabTestPreloggedID] = @LabTestPreloggedID))
     BEGIN
         SET @ErrorMsg = 'The LabTestPrelogged has related details; delete them first.'
         RETURN 1

@@ -11,12 +11,12 @@ Public Class SampleLoggingTests
         SetWindowGlobals()
     End Sub
 
-    ' J16: Add opens a new order, Edit opens the logged sample's own order with its sample, Delete removes the sample.
+    ' J16: Add opens a new order, Edit opens the logged sample's own order with its sample, Delete removes the sample with its GPS point.
     <Fact>
     Public Sub SampleLoggingAddEditDelete()
         Dim po As String = "SL" & Environment.TickCount Mod 1000000
         Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Logged").ID, "Logged paddock")
-        ' A sample as the order window saves it.
+        ' A sample as the order window saves it, with an extra GPS point from its options.
         Dim order As New SoilMate.Data.PurchaseOrder
         order.PONo = po
         order.LabID = 1
@@ -25,6 +25,7 @@ Public Class SampleLoggingTests
         item.TestTypeID = 1
         item.PaddockSectionID = S.NewSection(paddock.ID).ID
         item.SampleDate = New Date(2025, 3, 4)
+        item.AdditionalGPS = New List(Of SoilMate.Data.PurchaseOrder.GPSPoint) From {New SoilMate.Data.PurchaseOrder.GPSPoint With {.Latitude = -31.9, .Longitude = 115.8}}
         order.AddItem(item)
         order.SaveOrder()
         Dim id As Integer = CInt(S.Rows("SELECT LabTestPreloggedID FROM LabTestPrelogged WHERE Barcode = '" & po & "A'").Rows(0)(0))
@@ -46,6 +47,7 @@ Public Class SampleLoggingTests
 
         Assert.True(list.deleteDetail(New List(Of Integer) From {id}), list.LastError)
         Assert.Equal(0, S.Rows("SELECT * FROM LabTestPrelogged WHERE LabTestPreloggedID = " & id).Rows.Count)
+        Assert.Equal(0, S.Rows("SELECT * FROM LabTestGP WHERE LabTestPreloggedID = " & id).Rows.Count)
     End Sub
 
 End Class
