@@ -377,6 +377,25 @@ INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID]
 INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (9, 1, 13, 14, 1, 50, 1000)
 GO
 
+-- The soil evaluation runs the grain N model (17): nitrate and ammonium N are its lab inputs, and its
+-- N rate is written on the nitrate analyte. The crop's protein-to-N factor and N transfer rows are
+-- those of the model's own comments (6.25; rows at 9, 11 and 13 % protein, NHI 0.75 x NFUE 0.6).
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (1, 1, 17)
+GO
+
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (1, 7, 17, 1, 1)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (2, 423, 17, 1, 2)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (3, 7, 17, 3, 20)
+GO
+
+INSERT INTO [CropLocation] ([CropLocationID], [CropID], [LocationID], [EnterpriseID], [ProteinToNConversion], [DefaultProtein], [DefaultYield]) VALUES (1, 1, NULL, NULL, 6.25, 11, 2.5)
+GO
+
+INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (1, 1, 9, 0.75, 0.6)
+INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (2, 1, 11, 0.75, 0.6)
+INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (3, 1, 13, 0.75, 0.6)
+GO
+
 -- Three straight fertilisers (nutrient content by ingredient) from one local supplier.
 INSERT INTO [FPD_Status] ([FPDStatusId], [StatusName]) VALUES ('A', 'Active')
 GO

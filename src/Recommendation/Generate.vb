@@ -137,8 +137,8 @@ Public Class Generate
 
     ''' <summary>
     ''' An unattached soil header row of a sample, for saveRecommendation to copy; returns its ID.
-    ''' The main header also carries the wizard's soil texture, which saveRecommendation copies
-    ''' from the stored row.
+    ''' The main header also carries the wizard's soil texture and its choice to run the N model,
+    ''' which saveRecommendation copies from the stored row.
     ''' </summary>
     Private Function storeTemplate(ByVal labTestPreloggedID As Integer, ByVal sequence As Integer, ByVal templates As List(Of Integer), ByVal soilMate As localRecommendationSoilMate) As Integer
         Dim header As New RecommendationSoilMate(RecommendationSoilMate.KeyCols.RecommendationID, 0)
@@ -148,6 +148,7 @@ Public Class Generate
         If soilMate IsNot Nothing Then
             header.SoilTextureID = soilMate.SoilTextureID
             header.OverwriteSoilTexture = soilMate.OverwriteSoilTexture
+            header.RunNModel = soilMate.RunNModel
         End If
         If Not header.updateDetail() Then Throw New ApplicationException("RecommendationSoilMate: " & header.LastError)
         templates.Add(header.ID)
