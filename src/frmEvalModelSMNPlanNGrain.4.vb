@@ -349,16 +349,16 @@ Partial Public Class frmEvalModelSMNPlanNGrain
         Me.LoadCombo(combo_PUm3PastPaddockCropID, "Ref_PastPaddockCrop", Me.m_localRecommendationSoilMate.PUm3PastPaddockCropID)
         Me.LoadCombo(combo_PUm1ManureTypeID, "Ref_ManureType", Me.m_localRecommendationSoilMate.PUm1ManureTypeID)
         Me.LoadCombo(combo_PUm1ManureApplicationID, "Ref_ManureApplication", Me.m_localRecommendationSoilMate.PUm1ManureApplicationID)
-        Me.text_PUm1ManureRate.Text = CStr(m_localRecommendationSoilMate.PUm1ManureRate)
+        Me.text_PUm1ManureRate.Text = If(m_localRecommendationSoilMate.PUm1ManureRate, "")
         Me.LoadCombo(combo_PUm2ManureTypeID, "Ref_ManureType", Me.m_localRecommendationSoilMate.PUm2ManureTypeID)
         Me.LoadCombo(combo_PUm2ManureApplicationID, "Ref_ManureApplication", Me.m_localRecommendationSoilMate.PUm2ManureApplicationID)
-        Me.text_PUm2ManureRate.Text = CStr(m_localRecommendationSoilMate.PUm2ManureRate)
+        Me.text_PUm2ManureRate.Text = If(m_localRecommendationSoilMate.PUm2ManureRate, "")
         Me.LoadCombo(combo_PUm3ManureTypeID, "Ref_ManureType", Me.m_localRecommendationSoilMate.PUm3ManureTypeID)
         Me.LoadCombo(combo_PUm3ManureApplicationID, "Ref_ManureApplication", Me.m_localRecommendationSoilMate.PUm3ManureApplicationID)
-        Me.text_PUm3ManureRate.Text = CStr(m_localRecommendationSoilMate.PUm3ManureRate)
+        Me.text_PUm3ManureRate.Text = If(m_localRecommendationSoilMate.PUm3ManureRate, "")
         Me.LoadCombo(combo_PUm4ManureTypeID, "Ref_ManureType", Me.m_localRecommendationSoilMate.PUm4ManureTypeID)
         Me.LoadCombo(combo_PUm4ManureApplicationID, "Ref_ManureApplication", Me.m_localRecommendationSoilMate.PUm4ManureApplicationID)
-        Me.text_PUm4ManureRate.Text = CStr(m_localRecommendationSoilMate.PUm4ManureRate)
+        Me.text_PUm4ManureRate.Text = If(m_localRecommendationSoilMate.PUm4ManureRate, "")
         If m_localRecommendationSoilMate.NonTestedOrganicC Is Nothing = False Then
             Me.text_NonTestedOrganicC.Text = m_localRecommendationSoilMate.NonTestedOrganicC.Value.ToString
         Else
