@@ -1,0 +1,125 @@
+Imports SoilMate.Data
+
+''' <summary>
+''' J25/J29: the Soil - Wheat evaluation runs the grain N model on the lab test's nitrate and ammonium
+''' N, and its model window (frmEvalModelSMNPlanNGrain) opens on the recommendation and saves.
+''' </summary>
+<Collection("Session")>
+Public Class EvaluationModelTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+    End Sub
+
+    ''' <summary>
+    ''' A recommendation made by the SoilMate wizard from a sample logged 0-10 cm for 2.5 t/ha at 11 %
+    ''' protein, matched to lab results of nitrate N 12 and ammonium N 5, with the N model run and a
+    ''' bulk density of 1.3.
+    ''' </summary>
+    Private Function WizardRecommendation(ByVal name As String) As Integer
+        Dim barcode As String = "EM" & Environment.TickCount Mod 1000000
+        Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
+        Dim logged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
+        Assert.True(logged.loadDetail(EditModes.Edit, S.NewLoggedSample("PO" & barcode, barcode, section.ID).ID), logged.LastError)
+        logged.EvaluationID = 1
+        logged.SampleDepthFrom = 0
+        logged.SampleDepthTo = 10
+        logged.TargetYield = 2.5D
+        logged.TargetProtein = 11
+        Assert.True(logged.updateDetail(), logged.LastError)
+        Dim sample As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
+        Assert.True(sample.loadDetail(EditModes.Edit, logged.ID), sample.LastError)
+        S.ImportLabTest(sample, "3=5.6", "7=12", "423=5", "13=20")
+
+        Dim util As New LabTest.LabTestPreloggedUtil
+        Assert.True(util.LoadLabTestPrelogged(EditModes.Edit, sample.ID, Nothing, True, True), util.LastError)
+        Using wizard As New frmWizardEvaluationSoilMate(util)
+            wizard.Show()
+            Application.DoEvents()
+            ' The sample's evaluation is confirmed in its selection list.
+            Dim answer As New Timer With {.Interval = 200}
+            AddHandler answer.Tick, Sub()
+                                        Dim list As Form = Application.OpenForms.OfType(Of frmListSelection)().FirstOrDefault()
+                                        If list Is Nothing OrElse Not list.Visible Then Return
+                                        answer.Stop()
+                                        CType(list.Controls.Find("button_OK", True)(0), Button).PerformClick()
+                                    End Sub
+            Dim licence As SoilMateWeb.LicenceDetail = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail)
+            Dim enterprises As String = licence.LicencedEnterprises
+            licence.LicencedEnterprises = "1"
+            Try
+                answer.Start()
+                CallMember(wizard, "button_EvaluationSelect_Click", wizard, EventArgs.Empty)
+            Finally
+                answer.Dispose()
+                licence.LicencedEnterprises = enterprises
+            End Try
+            ' "Run GrainN Plan Model" ticked, and the bulk density typed into the surface profile.
+            Dim runModel As CheckBox = CType(CallMember(wizard, "get_chkRunModel"), CheckBox)
+            runModel.Checked = True
+            CallMember(wizard, "chkRunModel_Click", runModel, EventArgs.Empty)
+            Dim surface As C1.Win.C1FlexGrid.C1FlexGrid = CType(CallMember(wizard, "get_grid_grainSurface"), C1.Win.C1FlexGrid.C1FlexGrid)
+            surface(surface.Rows.Fixed, "BulkDensity") = 1.3D
+            wizard.Controls.Find("text_RecommendationName", True)(0).Text = name
+            CType(CallMember(wizard, "get_combo_SoilTexture"), ComboBox).SelectedValue = 3
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            Assert.True(wizard.DialogResult = DialogResult.OK, String.Join(" | ", DialogWatchdog.Closed))
+            Return wizard.localRecommendation.recommendationID(1)
+        End Using
+    End Function
+
+    Private Function NitrateRow(ByVal recommendationID As Integer) As Object()
+        Return S.Rows("SELECT rea.AnalyteID, rea.AnalyteResult, rea.ActualApplyAmount, rea.AdjustedApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE re.RecommendationID = " & recommendationID).Rows.Cast(Of DataRow)().Single().ItemArray
+    End Function
+
+    ' J25: the N rate written on the nitrate analyte is the crop's N demand less the soil's mineral N:
+    ' 2.5 t/ha x 11 % x 10 / 6.25 = 44 kg grain N, / 0.45 transfer = 97.8; less 1 x 1.3 x (12 + (5 - 3))
+    ' = 18.2 kg/ha in the 0-10 cm layer; 79.6 rounds to 80.
+    <Fact>
+    Public Sub EvaluationComputesNitrogenRateFromNitrate()
+        Dim id As Integer = WizardRecommendation("N rate " & Environment.TickCount Mod 1000000)
+        Assert.Equal({7.0, 12.0, 80.0, 80.0}, NitrateRow(id).Select(Function(v) CDbl(v)).ToArray())
+    End Sub
+
+    ' J29: the grain N model window opens from the recommendation with its figures, takes a new
+    ' target yield of 3 t/ha (52.8 / 0.45 - 18.2 = 99), and the recommendation saves the adjusted rate.
+    <Fact>
+    Public Sub GrainNModelWindowRecalculatesAndSaves()
+        Dim id As Integer = WizardRecommendation("N window " & Environment.TickCount Mod 1000000)
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        Dim shown As String = Nothing
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    ' Its load warns that the lab test reports no organic carbon.
+                                    If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name.Contains("MessageBox")) Then Return
+                                    Dim model As Form = Application.OpenForms.OfType(Of frmEvalModelSMNPlanNGrain)().FirstOrDefault()
+                                    If model Is Nothing OrElse Not model.Visible Then Return
+                                    answer.Stop()
+                                    Dim summary As C1.Win.C1FlexGrid.C1FlexGrid = CType(model.Controls.Find("grdModel", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+                                    shown = String.Join("|", Enumerable.Range(summary.Rows.Fixed, summary.Rows.Count - summary.Rows.Fixed).Select(Function(r) summary(r, "Property") & "=" & summary(r, "Value")))
+                                    model.Controls.Find("text_TargetYield", True)(0).Text = "3"
+                                    CallMember(model, "button_Calculate_Click", model, EventArgs.Empty)
+                                    CallMember(model, "button_Close_Click", model, EventArgs.Empty)
+                                End Sub
+        Try
+            answer.Start()
+            CallMember(window, "loadEvalModel", Recommendation.EvalModels.SoilMate_NPlanNGrain)
+        Finally
+            answer.Dispose()
+        End Try
+        AssertNoUiErrors()
+        Assert.Contains("Crop N Recommendation=80", shown)
+        CallMember(window, "btnSave_Click", window, EventArgs.Empty)
+        AssertNoUiErrors()
+        window.Dispose()
+        Assert.Equal({80.0, 99.0}, NitrateRow(id).Skip(2).Select(Function(v) CDbl(v)).ToArray())
+        Assert.Equal(3D, CDec(S.Rows("SELECT TargetYield FROM RecommendationSoilMate WHERE RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
+End Class
