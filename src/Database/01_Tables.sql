@@ -116,6 +116,11 @@ GO
 
 CREATE TABLE [dbo].[EvaluationAnalyteEvalModel] (
     [EvaluationAnalyteEvalModelID] int NOT NULL,
+    [EvaluationID] int NOT NULL DEFAULT (0),
+    [AnalyteID] int NOT NULL DEFAULT (0),
+    [GraphRangeID] int NULL,
+    [ApplyAmount] float NULL,
+    [Comments] varchar(max) NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_EvaluationAnalyteEvalModel] PRIMARY KEY ([EvaluationAnalyteEvalModelID])
 )

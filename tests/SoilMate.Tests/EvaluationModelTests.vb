@@ -83,6 +83,8 @@ Public Class EvaluationModelTests
     Public Sub EvaluationComputesNitrogenRateFromNitrate()
         Dim id As Integer = WizardRecommendation("N rate " & Environment.TickCount Mod 1000000)
         Assert.Equal({7.0, 12.0, 80.0, 80.0}, NitrateRow(id).Select(Function(v) CDbl(v)).ToArray())
+        ' The wizard's "Run GrainN Plan Model" is kept with the recommendation (it shows the model's link).
+        Assert.True(CBool(S.Rows("SELECT RunNModel FROM RecommendationSoilMate WHERE RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
     ' J29: the grain N model window opens from the recommendation with its figures, takes a new
