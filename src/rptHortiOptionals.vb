@@ -36,10 +36,11 @@ Partial Public Class rptHortiOptionals
         Me.txtPageDetail.Left = Me.PrintWidth - Me.txtPageDetail.Width
         Me.lblTitle.Text = ""
 
+        ' The Quick report's parameters hold none of these sections (they are Nothing there).
         With m_reportParameters
-            If .ReportParameter_EconomicAssumptions.Selected Then addSubReport(False, New rptRecommendAssum(m_localRecommendation, Me.PrintWidth))
-            If .ReportParameter_FertilizerUseAssumptions.Selected Then addSubReport(False, New rptNutrientRateAssum(m_localRecommendation, Me.PrintWidth))
-            If .ReportParameter_SoilAmendmentAssumptions.Selected Then addSubReport(False, New rptSoilAmendAssum(m_localRecommendation, Me.PrintWidth))
+            If .ReportParameter_EconomicAssumptions IsNot Nothing AndAlso .ReportParameter_EconomicAssumptions.Selected Then addSubReport(False, New rptRecommendAssum(m_localRecommendation, Me.PrintWidth))
+            If .ReportParameter_FertilizerUseAssumptions IsNot Nothing AndAlso .ReportParameter_FertilizerUseAssumptions.Selected Then addSubReport(False, New rptNutrientRateAssum(m_localRecommendation, Me.PrintWidth))
+            If .ReportParameter_SoilAmendmentAssumptions IsNot Nothing AndAlso .ReportParameter_SoilAmendmentAssumptions.Selected Then addSubReport(False, New rptSoilAmendAssum(m_localRecommendation, Me.PrintWidth))
         End With
 
         m_report = 0

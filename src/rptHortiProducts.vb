@@ -36,7 +36,9 @@ Partial Public Class rptHortiProducts
         Me.txtPageDetail.Left = Me.PrintWidth - Me.txtPageDetail.Width
         Me.lblTitle.Text = "Products"
 
-        addSubReport(False, New rptProductAppTiming(m_localRecommendation, m_reportParameters, Me.PrintWidth))
+        ' The short product timings: the Quick report's parameters have no NutrientRatesInProductRec2
+        ' or SoilAmendmentAssumptions, which rptProductAppTiming reads and the short one checks for.
+        addSubReport(False, New rptProductAppTimingShort(m_localRecommendation, m_reportParameters, Me.PrintWidth))
         addSubReport(False, New rptProductAppTimingRates(m_localRecommendation, m_reportParameters, Me.PrintWidth))
 
         m_report = 0

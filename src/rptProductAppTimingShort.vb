@@ -594,8 +594,7 @@ Public Class rptProductAppTimingShort
 
                         If Not g_currentUserLicenceDetail.ShowRALTEVIA Then
                             Dim tmpArea As Double?
-                            ' A DBNull area becomes 0 only on this branch. The ShowRALTEVIA branch
-                            ' passes Area through as it is.
+                            ' A DBNull area becomes 0, on both branches.
                             If IsDBNull(.PaddockSection.Area) Then
                                 tmpArea = 0
                             Else
@@ -603,7 +602,7 @@ Public Class rptProductAppTimingShort
                             End If
                             myArea = Data.DataUtil.convDouble(.getPaddockArea(.PaddockSection.ID, tmpArea))
                         Else
-                            myArea = Data.DataUtil.convDouble(.getPaddockArea(.PaddockSection.ID, .PaddockSection.Area))
+                            myArea = Data.DataUtil.convDouble(.getPaddockArea(.PaddockSection.ID, Data.DataUtil.convDouble(.PaddockSection.Area, 0)))
                         End If
 
                         ' The quantity is area times rate. For example, an area of 12.5 and a rate

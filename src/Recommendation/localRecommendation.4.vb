@@ -317,6 +317,14 @@ Partial Public Class localRecommendation
                         .cropVariety = lrec.Extra.cropVariety
 
                         If .updateDetail(sqlTrans) Then
+                            ' A copy's product rates follow their evaluation to its new row.
+                            If SaveAs Then
+                                For Each lrecRecommendationBlend As localRecommendationBlend In m_localRecommendationBlendCollection
+                                    For Each lrecRecommendationBlendRate As localRecommendationBlendRate In lrecRecommendationBlend.localRecommendationBlendRateCollection
+                                        If lrecRecommendationBlendRate.RecommendationEvaluationID = lrec.RecommendationEvaluationID Then lrecRecommendationBlendRate.RecommendationEvaluationID = .ID
+                                    Next
+                                Next
+                            End If
                             lrec.RecommendationEvaluationID = .ID
                         Else
                             MsgBox("Error updating Recommendation Evaluation " & Chr(13) & Chr(10) & "Error: " & .LastError)
