@@ -1,0 +1,110 @@
+Imports System.IO
+Imports System.Text.RegularExpressions
+Imports SoilMate.Data
+
+''' <summary>J30: the report of a recommendation made from a lab test shows its analyte values and products.</summary>
+<Collection("Session")>
+Public Class RecommendationAnalyteReportTests
+
+    Private ReadOnly S As SessionFixture
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+    End Sub
+
+    Private Sub Execute(ByVal sql As String, ParamArray values() As Object)
+        Using cn As New SqlClient.SqlConnection(CStr(GetGlobal("g_connectionString")))
+            cn.Open()
+            Dim cmd As New SqlClient.SqlCommand(sql, cn)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>True when the PDF draws the text (as the PDF writes it) inside its page's width.</summary>
+    Private Shared Function OnPage(ByVal pdf As String, ByVal text As String) As Boolean
+        Dim width As Double = CDbl(Regex.Match(pdf, "/MediaBox \[0 0 ([\d.]+)").Groups(1).Value)
+        Return Regex.Matches(pdf, "([\d.]+) [\d.]+ Td \(" & Regex.Escape(text) & "\) Tj").Cast(Of Match)().Any(Function(m) CDbl(m.Groups(1).Value) < width)
+    End Function
+
+    ' A recommendation of a lab test (pH 5.6, nitrate N 12.4) on a paddock section with no area of
+    ' its own, with MAP at 100 kg/ha, as the evaluation wizard and the products grid save it: its
+    ' Short and Full reports, exported to PDF, show the paddock, the analyte values and the product
+    ' with its rate on the page.
+    <Fact>
+    Public Sub LabTestRecommendationReportShowsAnalytesAndProducts()
+        Dim barcode As String = "AR" & Environment.TickCount Mod 1000000
+        Dim name As String = "Analysed " & barcode
+        Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
+        Dim sample As LabTestPrelogged = S.NewLoggedSample("PO" & barcode, barcode, section.ID)
+        Dim labTestID As Integer = S.ImportLabTest(sample, "3=5.6", "7=12.4")
+
+        Dim reco As New Data.Recommendation
+        reco.loadDetail(EditModes.Add, 0)
+        reco.RecommendationName = name
+        reco.AdviserID = S.AdviserID
+        reco.RecommendationStatusID = 1
+        reco.BaseRecommendationID = DBNull.Value
+        reco.RecommendationVersion = 2
+        Assert.True(reco.updateDetail(Nothing), reco.LastError)
+        Dim evaluation As New RecommendationEvaluation
+        evaluation.loadDetail(EditModes.Add, 0)
+        evaluation.recommendationID = reco.ID
+        evaluation.PaddockSectionID = DBNull.Value
+        evaluation.LabTestID = labTestID
+        evaluation.EvaluationID = 1
+        evaluation.TargetYield = 2.5
+        evaluation.Sequence = 1
+        Assert.True(evaluation.updateDetail(Nothing), evaluation.LastError)
+        Dim soilMate As New RecommendationSoilMate(RecommendationSoilMate.KeyCols.RecommendationID, reco.ID)
+        Assert.True(soilMate.loadDetail(EditModes.Add, 0), soilMate.LastError)
+        soilMate.RecommendationID = reco.ID
+        soilMate.Sequence = 1
+        soilMate.LabTestPreloggedID = sample.ID
+        Assert.True(soilMate.updateDetail(), soilMate.LastError)
+        ' The analytes with the lab test's results, as saveRecommendation copies them into a new recommendation.
+        Execute("INSERT INTO RecommendationEvaluationAnalyte (RecommendationEvaluationID, AnalyteID, AnalyteSourceID, EvalModelIOModeID, AnalyteResult) " &
+                "SELECT @p0, AnalyteID, 2, 3, ResultValue FROM LabTestAnalyte WHERE LabTestID = @p1", evaluation.ID, labTestID)
+        Execute("INSERT INTO ApplicationComment (UniqueRefLocal, AdviserID, ApplicationCommentName, Abbreviation) VALUES (newid(), @p0, @p1, 'D')", S.AdviserID, "Drill " & barcode)
+        Execute("INSERT INTO TimingComment (UniqueRefLocal, AdviserID, TimingCommentName, Abbreviation, ReportSequence) VALUES (newid(), @p0, @p1, 'S', 1)", S.AdviserID, "Sow " & barcode)
+        Execute("INSERT INTO RecommendationBlend (RecommendationID, Sequence, FPDBlendID, FPDApplicationTypeID, ApplicationCommentID, TimingCommentID) " &
+                "SELECT @p0, 1, 2, 1, (SELECT MAX(ApplicationCommentID) FROM ApplicationComment WHERE ApplicationCommentName = @p1), " &
+                "(SELECT MAX(TimingCommentID) FROM TimingComment WHERE TimingCommentName = @p2)", reco.ID, "Drill " & barcode, "Sow " & barcode)
+        Execute("INSERT INTO RecommendationBlendRate (RecommendationBlendID, Rate, RecommendationEvaluationID, Selected) " &
+                "SELECT RecommendationBlendID, 100, @p0, 0 FROM RecommendationBlend WHERE RecommendationID = @p1", evaluation.ID, reco.ID)
+
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, reco.ID)
+        window.Show()
+        Application.DoEvents()
+        Dim titled As New Timer With {.Interval = 200}
+        AddHandler titled.Tick, Sub()
+                                    Dim dialog As Form = Application.OpenForms.OfType(Of frmDetailReportTitle)().FirstOrDefault()
+                                    If dialog IsNot Nothing AndAlso dialog.Visible Then CType(dialog.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+                                End Sub
+        titled.Start()
+        Dim reportType As Object = CallMember(window, "get_combo_ReportType")
+        For Each kind As String In {"Short", "Full"}
+            reportType.SelectedItem = CType(reportType.Items, IEnumerable).Cast(Of Object)().First(Function(i) CType(i, SoilMate.Recommendation.ReportTypeItem).Text = kind)
+            CallMember(window, "combo_ReportType_Click", window, EventArgs.Empty)
+            Dim file As String = Path.Combine(S.AppFolder, barcode & kind & ".pdf")
+            FileDialogs.AnswerNext(file)
+            Dim before As Integer = DialogWatchdog.Closed.Count
+            CallMember(window, "btnPDF_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+            Assert.DoesNotContain(DialogWatchdog.Closed.Skip(before), Function(m) m.Contains("Error"))
+            Dim pdf As String = System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(file))
+            Assert.True(OnPage(pdf, name & " paddock"), kind)
+            Assert.True(OnPage(pdf, "5.6"), kind)
+            Assert.True(OnPage(pdf, "MAP \(kg/ha\)"), kind)
+            Assert.True(OnPage(pdf, "100 kg/ha"), kind)
+        Next
+        ' The Short report shows the nutrient's value; the Full one shows its evaluated status instead.
+        Assert.True(OnPage(System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(Path.Combine(S.AppFolder, barcode & "Short.pdf"))), "12.4"))
+        titled.Dispose()
+        window.Dispose()
+    End Sub
+
+End Class
