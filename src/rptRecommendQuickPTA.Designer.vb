@@ -67,7 +67,7 @@ Partial Public Class rptRecommendQuickPTA
         Me.lblTitle.Left = 0.0!
         Me.lblTitle.Name = "lblTitle"
         Me.lblTitle.Top = 0.0!
-        Me.lblTitle.Width = 5.0!
+        Me.lblTitle.Width = 7.0!
         Me.lblTitle.Text = ""
         Me.lblTitle.Style = "font-weight: bold; font-size: 14pt; "
         '
