@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text.RegularExpressions
 Imports SoilMate.Data
 
-''' <summary>J30: the report of a recommendation made from a lab test shows its analyte values and products.</summary>
+''' <summary>J30: the report of a recommendation made from a lab test shows its analyte values and products; J27: its Save As copy keeps the products' rates.</summary>
 <Collection("Session")>
 Public Class RecommendationAnalyteReportTests
 
@@ -30,14 +30,11 @@ Public Class RecommendationAnalyteReportTests
         Return Regex.Matches(pdf, "([\d.]+) [\d.]+ Td \(" & Regex.Escape(text) & "\) Tj").Cast(Of Match)().Any(Function(m) CDbl(m.Groups(1).Value) < width)
     End Function
 
-    ' A recommendation of a lab test (pH 5.6, nitrate N 12.4) on a paddock section with no area of
-    ' its own, with MAP at 100 kg/ha, as the evaluation wizard and the products grid save it: its
-    ' Short and Full reports, exported to PDF, show the paddock, the analyte values and the product
-    ' with its rate on the page.
-    <Fact>
-    Public Sub LabTestRecommendationReportShowsAnalytesAndProducts()
-        Dim barcode As String = "AR" & Environment.TickCount Mod 1000000
-        Dim name As String = "Analysed " & barcode
+    ''' <summary>
+    ''' A recommendation of a lab test (pH 5.6, nitrate N 12.4) on a paddock section with no area of its
+    ''' own, with MAP at 100 kg/ha, as the evaluation wizard and the products grid save it. Returns its ID.
+    ''' </summary>
+    Private Function NewRecommendation(ByVal barcode As String, ByVal name As String) As Integer
         Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
         Dim sample As LabTestPrelogged = S.NewLoggedSample("PO" & barcode, barcode, section.ID)
         Dim labTestID As Integer = S.ImportLabTest(sample, "3=5.6", "7=12.4")
@@ -75,8 +72,18 @@ Public Class RecommendationAnalyteReportTests
                 "(SELECT MAX(TimingCommentID) FROM TimingComment WHERE TimingCommentName = @p2)", reco.ID, "Drill " & barcode, "Sow " & barcode)
         Execute("INSERT INTO RecommendationBlendRate (RecommendationBlendID, Rate, RecommendationEvaluationID, Selected) " &
                 "SELECT RecommendationBlendID, 100, @p0, 0 FROM RecommendationBlend WHERE RecommendationID = @p1", evaluation.ID, reco.ID)
+        Return reco.ID
+    End Function
 
-        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, reco.ID)
+    ' Its Short and Full reports, exported to PDF, show the paddock, the analyte values and the
+    ' product with its rate on the page.
+    <Fact>
+    Public Sub LabTestRecommendationReportShowsAnalytesAndProducts()
+        Dim barcode As String = "AR" & Environment.TickCount Mod 1000000
+        Dim name As String = "Analysed " & barcode
+        Dim id As Integer = NewRecommendation(barcode, name)
+
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
         window.Show()
         Application.DoEvents()
         Dim titled As New Timer With {.Interval = 200}
@@ -105,6 +112,26 @@ Public Class RecommendationAnalyteReportTests
         Assert.True(OnPage(System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(Path.Combine(S.AppFolder, barcode & "Short.pdf"))), "12.4"))
         titled.Dispose()
         window.Dispose()
+    End Sub
+
+    ' J27: a copy made with Save As keeps its product's rate on its own evaluation.
+    <Fact>
+    Public Sub SaveAsCopyKeepsProductRates()
+        Dim barcode As String = "SA" & Environment.TickCount Mod 1000000
+        Dim reco As New Data.Recommendation
+        Assert.True(reco.loadDetail(EditModes.Edit, NewRecommendation(barcode, "Rated " & barcode)), reco.LastError)
+        ' frmDetailRecommendation.doSave(True) after its Save As dialog.
+        Dim local As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
+        Assert.True(local.loadRecommendation(reco), local.LastError)
+        reco.RecommendationName = "Rated copy " & barcode
+        Assert.True(local.saveRecommendation(True, reco))
+        Assert.Equal(100.0, local.localRecommendationBlendCollection(0).Rate(0))
+
+        Dim copy As New Data.Recommendation
+        Assert.True(copy.loadDetail(EditModes.Edit, reco.ID), copy.LastError)
+        Dim copied As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
+        Assert.True(copied.loadRecommendation(copy), copied.LastError)
+        Assert.Equal(100.0, copied.localRecommendationBlendCollection(0).Rate(0))
     End Sub
 
 End Class
