@@ -67,7 +67,7 @@ Partial Public Class rptRecommend
         Me.lblTitle.Left = 0.0!
         Me.lblTitle.Name = "lblTitle"
         Me.lblTitle.Top = 0.0!
-        Me.lblTitle.Width = 5.0!
+        Me.lblTitle.Width = 7.0!
         Me.lblTitle.Text = ""
         Me.lblTitle.Style = "font-weight: bold; font-size: 14pt; "
         '
@@ -126,6 +126,11 @@ Partial Public Class rptRecommend
         'rptRecommend
         '
         Me.MasterReport = False
+        Me.PageSettings.DefaultPaperSize = False
+        Me.PageSettings.Orientation = DataDynamics.ActiveReports.Document.PageOrientation.Landscape
+        Me.PageSettings.PaperHeight = 11.69291!
+        Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
+        Me.PageSettings.PaperWidth = 8.268056!
         Me.PrintWidth = 7.5!
         Me.Sections.Add(Me.ReportHeader)
         Me.Sections.Add(Me.PageHeader)
