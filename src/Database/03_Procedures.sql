@@ -3900,7 +3900,7 @@ CREATE PROCEDURE [dbo].[sp_EvaluationAnalyteRangeAnalyteStatus_Select]
     @AnalyteID int = NULL
 AS
 BEGIN
-    SELECT r.[LowerLevel], r.[UpperLevel], s.[Description] AS [AnalyteStatus], s.[Rating], r.[Comments]
+    SELECT r.[LowerLevel], r.[UpperLevel], s.[Description] AS [AnalyteStatus], s.[Rating], ISNULL(r.[Comments], '') AS [Comments]
     FROM [EvaluationAnalyteRange] r
     INNER JOIN [Ref_AnalyteStatus] s ON s.[AnalyteStatusID] = r.[AnalyteStatusID]
     WHERE r.[EvaluationID] = @EvaluationID AND r.[AnalyteID] = @AnalyteID
