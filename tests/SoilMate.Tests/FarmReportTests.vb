@@ -127,4 +127,61 @@ Public Class FarmReportTests
         End Using
     End Sub
 
+    ' J42: Finish writes one SST file per paddock into the zip chosen, holding the lab test's values
+    ' and the recommendation chosen for it, valid against the schema it is checked with.
+    <Fact>
+    Public Sub SstExportWritesTheLabTestsAndRecommendation()
+        Dim barcode As String = "ST" & Environment.TickCount Mod 1000000
+        Dim name As String = "Exported " & barcode
+        Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
+        Dim labTestID As Integer = S.ImportLabTest(S.NewLoggedSample("PO" & barcode, barcode, section.ID), "3=5.6", "13=34")
+        Dim reco As New Data.Recommendation
+        reco.loadDetail(EditModes.Add, 0)
+        reco.RecommendationName = name
+        reco.AdviserID = S.AdviserID
+        reco.RecommendationStatusID = 2
+        reco.BaseRecommendationID = DBNull.Value
+        reco.RecommendationVersion = 2
+        Assert.True(reco.updateDetail(Nothing), reco.LastError)
+        Dim evaluation As New RecommendationEvaluation
+        evaluation.loadDetail(EditModes.Add, 0)
+        evaluation.recommendationID = reco.ID
+        evaluation.PaddockSectionID = section.ID
+        evaluation.LabTestID = labTestID
+        evaluation.EvaluationID = 1
+        evaluation.Sequence = 1
+        Assert.True(evaluation.updateDetail(Nothing), evaluation.LastError)
+        Execute("INSERT INTO RecommendationEvaluationAnalyte (RecommendationEvaluationID, AnalyteID, AdjustedApplyAmount) VALUES (@p0, 19, 12.4)", evaluation.ID)
+        For Each f As String In {"SSTSoilSample_1_3.xsd", "SSTAnalyteMapping.xml"}
+            File.Copy(f, Path.Combine(S.AppFolder, f), True)
+        Next
+
+        Dim zip As String = Path.Combine(S.AppFolder, barcode & ".zip")
+        Using window As New form_SSTExportWizard
+            window.Show()
+            Application.DoEvents()
+            Dim tree As DevComponents.AdvTree.AdvTree = CType(window.Controls.Find("tree_Export", True)(0), DevComponents.AdvTree.AdvTree)
+            tree.Nodes.Cast(Of DevComponents.AdvTree.Node)().Single(Function(n) n.Text = name).Checked = True
+            CallMember(window, "page_SelectItems_NextButtonClick", window, New System.ComponentModel.CancelEventArgs)
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grdSamples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            Dim choice As String = grid.GetCellRange(1, 7).Style.ComboList.Split("|"c).Last()
+            grid(1, "sampleID") = 7
+            grid(1, "Recommendation") = choice
+            FileDialogs.AnswerNext(zip)
+            CallMember(window, "wizard_Main_FinishButtonClick", window, New System.ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+        End Using
+        Dim xml As String
+        Dim archive As New C1.C1Zip.C1ZipFile(zip)
+        Using reader As New StreamReader(archive.Entries(barcode & ".xml").OpenReader())
+            xml = reader.ReadToEnd()
+        End Using
+        archive.Close()
+        Assert.Contains("<s:SampleID>7</s:SampleID>", xml)
+        Assert.Contains("<s:pH_CaCl2><s:Value>5.6</s:Value></s:pH_CaCl2>", xml)
+        Assert.Contains("<s:P><s:Value>34</s:Value><s:ExtractionMethod><s:MethodID>8</s:MethodID>", xml)
+        Assert.Contains("<s:P_Rec>12</s:P_Rec>", xml)
+        Assert.True(New SSTExporter(New List(Of Linq.LabTest)).ValidateXML(xml), String.Join(" / ", DialogWatchdog.Closed))
+    End Sub
+
 End Class
