@@ -114,7 +114,7 @@ INNER JOIN [Ref_AnalyteGroup] ag ON ag.[AnalyteGroupID] = aga.[AnalyteGroupID]
 GO
 
 CREATE VIEW [dbo].[vw_AnalyteLabImport] AS
-SELECT ali.[AnalyteLabImportID], ali.[LabID], ali.[ImportAlias], ali.[AnalyteID], a.[Description] AS [Analyte], a.[Unit]
+SELECT ali.[AnalyteLabImportID], ali.[LabID], ali.[ImportAlias], ali.[AnalyteID], a.[Description] AS [Analyte], a.[Unit], a.[AnalyteTypeID]
 FROM [AnalyteLabImport] ali
 INNER JOIN [Ref_Analyte] a ON a.[AnalyteID] = ali.[AnalyteID]
 GO

@@ -312,6 +312,26 @@ INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeI
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (428, 'Petiole potassium (H2O)', 'Petiole potassium (H', 3, '%', 7, 61, 1, 2)
 GO
 
+-- The RALTEVIA lab result import (LabTestImportUtil): its sample and broadacre/horticulture types, the
+-- test type each pair gives, and the lab's test names (RALTEVIA_<Test>~) with the analyte each holds.
+INSERT INTO [Ref_RALTEVIASampleType] ([RALTEVIASampleTypeID], [SampleType], [Description]) VALUES (1, 'Soil', 'Soil')
+INSERT INTO [Ref_RALTEVIASampleType] ([RALTEVIASampleTypeID], [SampleType], [Description]) VALUES (2, 'Plant', 'Plant tissue')
+INSERT INTO [Ref_RALTEVIABacreHortiType] ([RALTEVIABacreHortiTypeID], [BacreHortiType]) VALUES (1, 'Broadacre')
+INSERT INTO [Ref_RALTEVIABacreHortiType] ([RALTEVIABacreHortiTypeID], [BacreHortiType]) VALUES (2, 'Horticulture')
+INSERT INTO [Ref_RALTEVIATestType] ([RALTEVIATestTypeID], [RALTEVIASampleTypeID], [RALTEVIABacreHortiTypeID], [TestTypeID]) VALUES (1, 1, 1, 1)
+INSERT INTO [Ref_RALTEVIATestType] ([RALTEVIATestTypeID], [RALTEVIASampleTypeID], [RALTEVIABacreHortiTypeID], [TestTypeID]) VALUES (2, 1, 2, 1)
+INSERT INTO [Ref_RALTEVIATestType] ([RALTEVIATestTypeID], [RALTEVIASampleTypeID], [RALTEVIABacreHortiTypeID], [TestTypeID]) VALUES (3, 2, 1, 2)
+INSERT INTO [Ref_RALTEVIATestType] ([RALTEVIATestTypeID], [RALTEVIASampleTypeID], [RALTEVIABacreHortiTypeID], [TestTypeID]) VALUES (4, 2, 2, 2)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (1, 1, 'RALTEVIA_pH_CaCl2~', 3)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (2, 1, 'RALTEVIA_pH_H2O~', 4)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (3, 1, 'RALTEVIA_EC~', 36)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (4, 1, 'RALTEVIA_NO3_N~', 7)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (5, 1, 'RALTEVIA_P_Colwell~', 13)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (6, 1, 'RALTEVIA_K_Colwell~', 388)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (7, 1, 'RALTEVIA_S~', 9)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (8, 1, 'RALTEVIA_OM~', 400)
+GO
+
 INSERT INTO [Ref_AnalyteStatus] ([AnalyteStatusID], [Description], [Rating]) VALUES (5, 'Optimum', 3)
 INSERT INTO [Ref_AnalyteStatus] ([AnalyteStatusID], [Description], [Rating]) VALUES (9, 'Low', 1)
 INSERT INTO [Ref_AnalyteStatus] ([AnalyteStatusID], [Description], [Rating]) VALUES (10, 'Low', 1)

@@ -936,6 +936,10 @@ Namespace C1.Win.C1FlexGrid
                     TextRenderer.DrawText(g, "...", Font, br, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
                 End If
                 inner.Width -= br.Width
+            ElseIf r >= _rows.Fixed AndAlso c >= _cols.Fixed AndAlso (ShowButtons = ShowButtonsEnum.Always OrElse (r = _row AndAlso c = _col)) AndAlso HasDropDown(r, c) Then
+                Dim br As Rectangle = CellButtonRect(rc)
+                ControlPaint.DrawComboButton(g, br, ButtonState.Normal)
+                inner.Width -= br.Width
             End If
             If Not String.IsNullOrEmpty(text) Then
                 Dim flags As TextFormatFlags = TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis
@@ -1013,6 +1017,13 @@ Namespace C1.Win.C1FlexGrid
         Private Function HasCellButton(ByVal r As Integer, ByVal c As Integer) As Boolean
             Dim cl As String = ComboListFor(r, c)
             Return cl = "..." OrElse cl = "|..."
+        End Function
+
+        ' A cell with a list to pick from (ComboList or DataMap) shows a drop-down button, as C1's
+        ' ShowButtons does; a click on it opens the list.
+        Private Function HasDropDown(ByVal r As Integer, ByVal c As Integer) As Boolean
+            Dim cl As String = ComboListFor(r, c)
+            Return CanEdit(r, c) AndAlso (GetStyleDisplay(r, c).DataMap IsNot Nothing OrElse (Not String.IsNullOrEmpty(cl) AndAlso cl <> "..." AndAlso cl <> "|..."))
         End Function
 
         Private Function CellButtonRect(ByVal rc As Rectangle) As Rectangle
@@ -1228,6 +1239,8 @@ Namespace C1.Win.C1FlexGrid
                             Dim rc As Rectangle = CellRect(r, c)
                             If HasCellButton(r, c) AndAlso CellButtonRect(rc).Contains(e.Location) Then
                                 RaiseEvent CellButtonClick(Me, New RowColEventArgs(r, c))
+                            ElseIf HasDropDown(r, c) AndAlso CellButtonRect(rc).Contains(e.Location) Then
+                                If StartEditing(r, c) AndAlso TypeOf _editor Is ComboBox Then CType(_editor, ComboBox).DroppedDown = True
                             ElseIf GetCellCheck(r, c) <> CheckEnum.None AndAlso CanEdit(r, c) Then
                                 StartEditing(r, c)
                             End If
