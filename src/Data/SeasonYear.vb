@@ -332,6 +332,7 @@ Public Class SeasonYear
                 sql = sql & " VALUES (" & growingSeasonID.ToString & "," & m_growingYear.ToString & "," & m_seasonID.ToString & ") "
                 sql = sql & " SET IDENTITY_INSERT SeasonYear OFF "
                 m_dataUtil.ExecuteNonQuery(sql, transaction)
+                m_seasonYearID = growingSeasonID.Value
 
                 Return True
             End If

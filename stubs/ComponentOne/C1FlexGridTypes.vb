@@ -703,7 +703,8 @@ Namespace C1.Win.C1FlexGrid
     Public Class Column
         Inherits RowCol
         Friend _width As Integer = -1
-        Private _name As String
+        ' An unnamed column's Name is "", as C1's is.
+        Private _name As String = ""
         Private _caption As String
         Friend _comboList As String
         Friend _textAlign As TextAlignEnum = TextAlignEnum.GeneralCenter
