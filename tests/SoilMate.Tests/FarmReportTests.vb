@@ -1,7 +1,7 @@
 Imports System.IO
 Imports SoilMate.Data
 
-''' <summary>Farm reports: J15 paddock plan, J35 fertiliser summary, J42 SST export selection.</summary>
+''' <summary>Farm reports: J15 paddock plan, J35 fertiliser summary, J36 analyte summary, J42 SST export.</summary>
 <Collection("Session")>
 Public Class FarmReportTests
 
@@ -182,6 +182,50 @@ Public Class FarmReportTests
         Assert.Contains("<s:P><s:Value>34</s:Value><s:ExtractionMethod><s:MethodID>8</s:MethodID>", xml)
         Assert.Contains("<s:P_Rec>12</s:P_Rec>", xml)
         Assert.True(New SSTExporter(New List(Of Linq.LabTest)).ValidateXML(xml), String.Join(" / ", DialogWatchdog.Closed))
+    End Sub
+
+    ' J36: two soil tests of a farm imported from a RALTEVIA lab file, which keeps their sample
+    ' depths, print side by side in the farm's analyte summary, and its spreadsheet holds their values.
+    <Fact>
+    Public Sub AnalyteSummaryPrintsRalteviaSoilTests()
+        Dim name As String = "Analysed " & Environment.TickCount Mod 1000000
+        Dim ref As String = "AS" & Environment.TickCount Mod 1000000
+        Dim sample As Func(Of String, String, String, String, String) =
+            Function(labNo, paddock, depth, phosphorus) "<LabTest LabNo='" & labNo & "' SampleRef='" & labNo & "' SamplingDate='2025-03-04' PaddockName='" & paddock & "' PaddockSectionName='" & paddock & " flat'>" &
+                "<LabTestRALTEVIA AnalysisDate='2025-03-12' ReceivedDate='2025-03-07' SampleType='Soil' BacreHortiType='Broadacre' Zone='1' PU0BacreCrop='1' />" &
+                "<LabTestRALTEVIASoil " & depth & " /><Analyte Test='pH_CaCl2' Value='5.4' /><Analyte Test='P_Colwell' Value='" & phosphorus & "' /></LabTest>"
+        Dim xml As String = "<LabResult Orgin='RALTEVIA' Version='1'><LabTestGroup GrowerName='" & name & "' FarmName='" & name & " farm' CropYear='2025' CropSeason='1'>" &
+            "<LabTestGroupRALTEVIA GrowerAccount='" & ref & "' />" & sample(ref & "1", "Creek", "SampleDepthFrom='0' SampleDepthTo='10'", "28") &
+            sample(ref & "2", "Hill", "SampleDepthFrom='10' SampleDepthTo='30'", "19") & "</LabTestGroup></LabResult>"
+        Dim result As LabResult = CType(New Xml.Serialization.XmlSerializer(GetType(LabResult)).Deserialize(New StringReader(xml)), LabResult)
+        Using window As New frmImportLabTestManual(result, LabTest.ImportOrigins.RALTEVIA)
+            window.Show()
+            Application.DoEvents()
+            CallMember(window, "button_Import_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
+        Dim zone As DataRow = S.Rows("SELECT p.FarmID, m.SeasonYearID FROM Paddock p INNER JOIN ManagementZone m ON m.PaddockID = p.PaddockID " &
+                                     "INNER JOIN Farm f ON f.FarmID = p.FarmID WHERE f.FarmName = '" & name & " farm'").Rows(0)
+
+        Dim xls As String = Path.Combine(S.AppFolder, ref & ".xls")
+        Using window As New frmAnalyteSummary(CInt(zone("FarmID")), CInt(zone("SeasonYearID")))
+            window.Show()
+            Application.DoEvents()
+            CallMember(window, "button_Preview_Click", window, EventArgs.Empty)
+            Assert.True(Application.OpenForms.OfType(Of frmPrintPreview)().Any(), String.Join(" / ", DialogWatchdog.Closed))
+            Dim pdf As String = PreviewedReportAsPdf()
+            Assert.Contains("Creek flat", pdf)
+            Assert.Contains("Hill flat", pdf)
+            Assert.Contains("10 - 30", pdf)
+            Assert.Contains("28.00", pdf)
+            FileDialogs.AnswerNext(xls)
+            CallMember(window, "button_Export_Click_1", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
+        Dim book As New C1.C1Excel.C1XLBook
+        book.Load(xls)
+        Assert.Equal("0 - 10", CStr(book.Sheets(0)(8, 1).Value))
+        Assert.Equal(19.0, CDbl(book.Sheets(0)(11, 2).Value))
     End Sub
 
 End Class
