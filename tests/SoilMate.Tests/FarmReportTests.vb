@@ -1,7 +1,7 @@
 Imports System.IO
 Imports SoilMate.Data
 
-''' <summary>Farm reports: J15 paddock plan, J35 fertiliser summary, J42 SST export selection.</summary>
+''' <summary>Farm reports: J15 paddock plan, J35 fertiliser summary, J36 analyte summary, J42 SST export.</summary>
 <Collection("Session")>
 Public Class FarmReportTests
 
@@ -125,6 +125,107 @@ Public Class FarmReportTests
             Assert.Equal(barcode, CStr(grid(1, "barcode")))
             window.Close()
         End Using
+    End Sub
+
+    ' J42: Finish writes one SST file per paddock into the zip chosen, holding the lab test's values
+    ' and the recommendation chosen for it, valid against the schema it is checked with.
+    <Fact>
+    Public Sub SstExportWritesTheLabTestsAndRecommendation()
+        Dim barcode As String = "ST" & Environment.TickCount Mod 1000000
+        Dim name As String = "Exported " & barcode
+        Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
+        Dim labTestID As Integer = S.ImportLabTest(S.NewLoggedSample("PO" & barcode, barcode, section.ID), "3=5.6", "13=34")
+        Dim reco As New Data.Recommendation
+        reco.loadDetail(EditModes.Add, 0)
+        reco.RecommendationName = name
+        reco.AdviserID = S.AdviserID
+        reco.RecommendationStatusID = 2
+        reco.BaseRecommendationID = DBNull.Value
+        reco.RecommendationVersion = 2
+        Assert.True(reco.updateDetail(Nothing), reco.LastError)
+        Dim evaluation As New RecommendationEvaluation
+        evaluation.loadDetail(EditModes.Add, 0)
+        evaluation.recommendationID = reco.ID
+        evaluation.PaddockSectionID = section.ID
+        evaluation.LabTestID = labTestID
+        evaluation.EvaluationID = 1
+        evaluation.Sequence = 1
+        Assert.True(evaluation.updateDetail(Nothing), evaluation.LastError)
+        Execute("INSERT INTO RecommendationEvaluationAnalyte (RecommendationEvaluationID, AnalyteID, AdjustedApplyAmount) VALUES (@p0, 19, 12.4)", evaluation.ID)
+        For Each f As String In {"SSTSoilSample_1_3.xsd", "SSTAnalyteMapping.xml"}
+            File.Copy(f, Path.Combine(S.AppFolder, f), True)
+        Next
+
+        Dim zip As String = Path.Combine(S.AppFolder, barcode & ".zip")
+        Using window As New form_SSTExportWizard
+            window.Show()
+            Application.DoEvents()
+            Dim tree As DevComponents.AdvTree.AdvTree = CType(window.Controls.Find("tree_Export", True)(0), DevComponents.AdvTree.AdvTree)
+            tree.Nodes.Cast(Of DevComponents.AdvTree.Node)().Single(Function(n) n.Text = name).Checked = True
+            CallMember(window, "page_SelectItems_NextButtonClick", window, New System.ComponentModel.CancelEventArgs)
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grdSamples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            Dim choice As String = grid.GetCellRange(1, 7).Style.ComboList.Split("|"c).Last()
+            grid(1, "sampleID") = 7
+            grid(1, "Recommendation") = choice
+            FileDialogs.AnswerNext(zip)
+            CallMember(window, "wizard_Main_FinishButtonClick", window, New System.ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+        End Using
+        Dim xml As String
+        Dim archive As New C1.C1Zip.C1ZipFile(zip)
+        Using reader As New StreamReader(archive.Entries(barcode & ".xml").OpenReader())
+            xml = reader.ReadToEnd()
+        End Using
+        archive.Close()
+        Assert.Contains("<s:SampleID>7</s:SampleID>", xml)
+        Assert.Contains("<s:pH_CaCl2><s:Value>5.6</s:Value></s:pH_CaCl2>", xml)
+        Assert.Contains("<s:P><s:Value>34</s:Value><s:ExtractionMethod><s:MethodID>8</s:MethodID>", xml)
+        Assert.Contains("<s:P_Rec>12</s:P_Rec>", xml)
+        Assert.True(New SSTExporter(New List(Of Linq.LabTest)).ValidateXML(xml), String.Join(" / ", DialogWatchdog.Closed))
+    End Sub
+
+    ' J36: two soil tests of a farm imported from a RALTEVIA lab file, which keeps their sample
+    ' depths, print side by side in the farm's analyte summary, and its spreadsheet holds their values.
+    <Fact>
+    Public Sub AnalyteSummaryPrintsRalteviaSoilTests()
+        Dim name As String = "Analysed " & Environment.TickCount Mod 1000000
+        Dim ref As String = "AS" & Environment.TickCount Mod 1000000
+        Dim sample As Func(Of String, String, String, String, String) =
+            Function(labNo, paddock, depth, phosphorus) "<LabTest LabNo='" & labNo & "' SampleRef='" & labNo & "' SamplingDate='2025-03-04' PaddockName='" & paddock & "' PaddockSectionName='" & paddock & " flat'>" &
+                "<LabTestRALTEVIA AnalysisDate='2025-03-12' ReceivedDate='2025-03-07' SampleType='Soil' BacreHortiType='Broadacre' Zone='1' PU0BacreCrop='1' />" &
+                "<LabTestRALTEVIASoil " & depth & " /><Analyte Test='pH_CaCl2' Value='5.4' /><Analyte Test='P_Colwell' Value='" & phosphorus & "' /></LabTest>"
+        Dim xml As String = "<LabResult Orgin='RALTEVIA' Version='1'><LabTestGroup GrowerName='" & name & "' FarmName='" & name & " farm' CropYear='2025' CropSeason='1'>" &
+            "<LabTestGroupRALTEVIA GrowerAccount='" & ref & "' />" & sample(ref & "1", "Creek", "SampleDepthFrom='0' SampleDepthTo='10'", "28") &
+            sample(ref & "2", "Hill", "SampleDepthFrom='10' SampleDepthTo='30'", "19") & "</LabTestGroup></LabResult>"
+        Dim result As LabResult = CType(New Xml.Serialization.XmlSerializer(GetType(LabResult)).Deserialize(New StringReader(xml)), LabResult)
+        Using window As New frmImportLabTestManual(result, LabTest.ImportOrigins.RALTEVIA)
+            window.Show()
+            Application.DoEvents()
+            CallMember(window, "button_Import_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
+        Dim zone As DataRow = S.Rows("SELECT p.FarmID, m.SeasonYearID FROM Paddock p INNER JOIN ManagementZone m ON m.PaddockID = p.PaddockID " &
+                                     "INNER JOIN Farm f ON f.FarmID = p.FarmID WHERE f.FarmName = '" & name & " farm'").Rows(0)
+
+        Dim xls As String = Path.Combine(S.AppFolder, ref & ".xls")
+        Using window As New frmAnalyteSummary(CInt(zone("FarmID")), CInt(zone("SeasonYearID")))
+            window.Show()
+            Application.DoEvents()
+            CallMember(window, "button_Preview_Click", window, EventArgs.Empty)
+            Assert.True(Application.OpenForms.OfType(Of frmPrintPreview)().Any(), String.Join(" / ", DialogWatchdog.Closed))
+            Dim pdf As String = PreviewedReportAsPdf()
+            Assert.Contains("Creek flat", pdf)
+            Assert.Contains("Hill flat", pdf)
+            Assert.Contains("10 - 30", pdf)
+            Assert.Contains("28.00", pdf)
+            FileDialogs.AnswerNext(xls)
+            CallMember(window, "button_Export_Click_1", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
+        Dim book As New C1.C1Excel.C1XLBook
+        book.Load(xls)
+        Assert.Equal("0 - 10", CStr(book.Sheets(0)(8, 1).Value))
+        Assert.Equal(19.0, CDbl(book.Sheets(0)(11, 2).Value))
     End Sub
 
 End Class
