@@ -276,14 +276,14 @@ Namespace DevComponents.AdvTree
                 m_placeholder = New TreeNode()
                 TreeNode.Nodes.Add(m_placeholder)
             ElseIf Not wanted AndAlso m_placeholder IsNot Nothing Then
-                m_placeholder.Remove()
+                AdvTree.RemoveFromTree(m_placeholder)
                 m_placeholder = Nothing
             End If
         End Sub
 
         Friend Sub RemovePlaceholder()
             If m_placeholder IsNot Nothing Then
-                m_placeholder.Remove()
+                AdvTree.RemoveFromTree(m_placeholder)
                 m_placeholder = Nothing
             End If
         End Sub
@@ -482,7 +482,7 @@ Namespace DevComponents.AdvTree
 
         Public Sub Remove(ByVal node As Node)
             If Not m_nodes.Remove(node) Then Return
-            node.TreeNode.Remove()
+            AdvTree.RemoveFromTree(node.TreeNode)
             node.ParentCollection = Nothing
             If m_parent IsNot Nothing Then m_parent.UpdatePlaceholder()
         End Sub
@@ -493,7 +493,7 @@ Namespace DevComponents.AdvTree
 
         Public Sub Clear()
             For Each n As Node In m_nodes.ToArray()
-                n.TreeNode.Remove()
+                AdvTree.RemoveFromTree(n.TreeNode)
                 n.ParentCollection = Nothing
             Next
             m_nodes.Clear()
@@ -522,7 +522,7 @@ Namespace DevComponents.AdvTree
         Friend Sub Rebuild()
             Dim target As TreeNodeCollection = TreeNodes
             For Each n As Node In m_nodes
-                n.TreeNode.Remove()
+                AdvTree.RemoveFromTree(n.TreeNode)
             Next
             For Each n As Node In m_nodes
                 If n.Visible Then target.Add(n.TreeNode)
@@ -667,6 +667,19 @@ Namespace DevComponents.AdvTree
             MyBase.OnNodeMouseDoubleClick(e)
             Dim n As Node = TryCast(e.Node.Tag, Node)
             If n IsNot Nothing Then n.ClickLink(Me, e.Location)
+        End Sub
+
+        ''' <summary>
+        ''' Takes a TreeNode out of its tree. Mono's TreeView renumbers its rows from the row before the one taken
+        ''' out even when that row lies folded inside a collapsed node, so the rows after it took the places of rows
+        ''' above and were drawn on top of them; between BeginUpdate and EndUpdate it skips that and renumbers the whole
+        ''' tree once, when a shown row went.
+        ''' </summary>
+        Friend Shared Sub RemoveFromTree(ByVal tn As TreeNode)
+            Dim view As TreeView = tn.TreeView
+            If view IsNot Nothing Then view.BeginUpdate()
+            tn.Remove()
+            If view IsNot Nothing Then view.EndUpdate()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
