@@ -41,6 +41,17 @@ Public Class Generate
                             model.updateAnalyte(AnalyteUpdateModes.Add)
                         End If
                     Next
+                    ' The lab results that the evaluation rates by range join as Range analytes,
+                    ' unless a model has written them already; saving takes their lab values.
+                    For Each range As DataRow In lrec.Evaluation.dtEvaluationAnalyteRange.Rows
+                        Dim analyteID As Integer = CInt(range("AnalyteID"))
+                        If lrec(scenarioID).localRecommendationEvaluationAnalyteCollection.getAnalyte(analyteID) Is Nothing AndAlso lrec.getAnalyteValue(analyteID).HasValue Then
+                            With lrec(scenarioID).localRecommendationEvaluationAnalyteCollection.Add()
+                                .analyteID = analyteID
+                                .analyteSource = AnalyteSources.Range
+                            End With
+                        End If
+                    Next
                 End If
                 done += 1
                 RaiseEvent Progress(done * 100.0 / total, 1)

@@ -73,7 +73,7 @@ Public Class EvaluationModelTests
     End Function
 
     Private Function NitrateRow(ByVal recommendationID As Integer) As Object()
-        Return S.Rows("SELECT rea.AnalyteID, rea.AnalyteResult, rea.ActualApplyAmount, rea.AdjustedApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE re.RecommendationID = " & recommendationID).Rows.Cast(Of DataRow)().Single().ItemArray
+        Return S.Rows("SELECT rea.AnalyteID, rea.AnalyteResult, rea.ActualApplyAmount, rea.AdjustedApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 7 AND re.RecommendationID = " & recommendationID).Rows.Cast(Of DataRow)().Single().ItemArray
     End Function
 
     ' J25: the N rate written on the nitrate analyte is the crop's N demand less the soil's mineral N:

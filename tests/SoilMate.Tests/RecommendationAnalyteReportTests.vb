@@ -32,47 +32,29 @@ Public Class RecommendationAnalyteReportTests
 
     ''' <summary>
     ''' A recommendation of a lab test (pH 5.6, nitrate N 12.4) on a paddock section with no area of its
-    ''' own, with MAP at 100 kg/ha, as the evaluation wizard and the products grid save it. Returns its ID.
+    ''' own, generated as the evaluation wizard's Finish does, with MAP at 100 kg/ha as the products
+    ''' grid saves it. Returns its ID.
     ''' </summary>
     Private Function NewRecommendation(ByVal barcode As String, ByVal name As String) As Integer
         Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
         Dim sample As LabTestPrelogged = S.NewLoggedSample("PO" & barcode, barcode, section.ID)
-        Dim labTestID As Integer = S.ImportLabTest(sample, "3=5.6", "7=12.4")
-
-        Dim reco As New Data.Recommendation
-        reco.loadDetail(EditModes.Add, 0)
-        reco.RecommendationName = name
-        reco.AdviserID = S.AdviserID
-        reco.RecommendationStatusID = 1
-        reco.BaseRecommendationID = DBNull.Value
-        reco.RecommendationVersion = 2
-        Assert.True(reco.updateDetail(Nothing), reco.LastError)
-        Dim evaluation As New RecommendationEvaluation
-        evaluation.loadDetail(EditModes.Add, 0)
-        evaluation.recommendationID = reco.ID
-        evaluation.PaddockSectionID = DBNull.Value
-        evaluation.LabTestID = labTestID
+        Dim local As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.SoilMate)
+        Dim evaluation As New SoilMate.Recommendation.localRecommendationEvaluation
+        local.localRecommendationEvaluationCollection.Add(evaluation)
+        evaluation.LabTestID = S.ImportLabTest(sample, "3=5.6", "7=12.4")
         evaluation.EvaluationID = 1
-        evaluation.TargetYield = 2.5
-        evaluation.Sequence = 1
-        Assert.True(evaluation.updateDetail(Nothing), evaluation.LastError)
-        Dim soilMate As New RecommendationSoilMate(RecommendationSoilMate.KeyCols.RecommendationID, reco.ID)
-        Assert.True(soilMate.loadDetail(EditModes.Add, 0), soilMate.LastError)
-        soilMate.RecommendationID = reco.ID
-        soilMate.Sequence = 1
-        soilMate.LabTestPreloggedID = sample.ID
-        Assert.True(soilMate.updateDetail(), soilMate.LastError)
-        ' The analytes with the lab test's results, as saveRecommendation copies them into a new recommendation.
-        Execute("INSERT INTO RecommendationEvaluationAnalyte (RecommendationEvaluationID, AnalyteID, AnalyteSourceID, EvalModelIOModeID, AnalyteResult) " &
-                "SELECT @p0, AnalyteID, 2, 3, ResultValue FROM LabTestAnalyte WHERE LabTestID = @p1", evaluation.ID, labTestID)
+        evaluation(1).targetYield = 2.5
+        local.localRecommendationSoilMate.LabTestPreloggedID = sample.ID
+        Assert.True(New SoilMate.Recommendation.Generate(local).GenerateAndSave(False, name, "", 1, Nothing, Nothing, False, Nothing, Nothing, Nothing, Nothing))
+        Dim id As Integer = local.recommendationID(1)
         Execute("INSERT INTO ApplicationComment (UniqueRefLocal, AdviserID, ApplicationCommentName, Abbreviation) VALUES (newid(), @p0, @p1, 'D')", S.AdviserID, "Drill " & barcode)
         Execute("INSERT INTO TimingComment (UniqueRefLocal, AdviserID, TimingCommentName, Abbreviation, ReportSequence) VALUES (newid(), @p0, @p1, 'S', 1)", S.AdviserID, "Sow " & barcode)
         Execute("INSERT INTO RecommendationBlend (RecommendationID, Sequence, FPDBlendID, FPDApplicationTypeID, ApplicationCommentID, TimingCommentID) " &
                 "SELECT @p0, 1, 2, 1, (SELECT MAX(ApplicationCommentID) FROM ApplicationComment WHERE ApplicationCommentName = @p1), " &
-                "(SELECT MAX(TimingCommentID) FROM TimingComment WHERE TimingCommentName = @p2)", reco.ID, "Drill " & barcode, "Sow " & barcode)
+                "(SELECT MAX(TimingCommentID) FROM TimingComment WHERE TimingCommentName = @p2)", id, "Drill " & barcode, "Sow " & barcode)
         Execute("INSERT INTO RecommendationBlendRate (RecommendationBlendID, Rate, RecommendationEvaluationID, Selected) " &
-                "SELECT RecommendationBlendID, 100, @p0, 0 FROM RecommendationBlend WHERE RecommendationID = @p1", evaluation.ID, reco.ID)
-        Return reco.ID
+                "SELECT RecommendationBlendID, 100, (SELECT RecommendationEvaluationID FROM RecommendationEvaluation WHERE RecommendationID = @p0), 0 FROM RecommendationBlend WHERE RecommendationID = @p0", id)
+        Return id
     End Function
 
     ' Its Short and Full reports, exported to PDF, show the paddock, the analyte values and the
