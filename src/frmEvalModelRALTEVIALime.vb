@@ -89,7 +89,7 @@ Public Class frmEvalModelRALTEVIALime
 
         m_evalModelRows.Add(EvalModelRowIDs.Blank, "", EvalModelRowEditType.Blank, Nothing, False, True, False)
         m_evalModelRows.Add(EvalModelRowIDs.Rates, "RATES", EvalModelRowEditType.None, Nothing, False, True, True)
-        m_evalModelRows.Add(EvalModelRowIDs.Lime, "LIME (t/ha)", EvalModelRowEditType.None, Nothing, False, True, False)
+        m_evalModelRows.Add(EvalModelRowIDs.Lime, "LIME (kg/ha)", EvalModelRowEditType.None, Nothing, False, True, False)
 
         m_evalModelRows.Add(EvalModelRowIDs.Blank, "", EvalModelRowEditType.Blank, Nothing, False, True, False)
         m_evalModelRows.Add(EvalModelRowIDs.Analytes, "ANALYTES", EvalModelRowEditType.None, Nothing, False, True, True)

@@ -92,8 +92,8 @@ Public Class frmEvalModelSMSoilAmendments
 
         m_evalModelRows.Add(EvalModelRowIDs.Blank, "", EvalModelRowEditType.Blank, Nothing, False, True, False)
         m_evalModelRows.Add(EvalModelRowIDs.Rates, "RATES", EvalModelRowEditType.None, Nothing, False, True, True)
-        m_evalModelRows.Add(EvalModelRowIDs.Lime, "LIME (t/ha)", EvalModelRowEditType.None, Nothing, False, True, False)
-        m_evalModelRows.Add(EvalModelRowIDs.Gypsum, "GYPSUM (t/ha)", EvalModelRowEditType.None, Nothing, False, True, False)
+        m_evalModelRows.Add(EvalModelRowIDs.Lime, "LIME (kg/ha)", EvalModelRowEditType.None, Nothing, False, True, False)
+        m_evalModelRows.Add(EvalModelRowIDs.Gypsum, "GYPSUM (kg/ha)", EvalModelRowEditType.None, Nothing, False, True, False)
 
         m_evalModelRows.Add(EvalModelRowIDs.Blank, "", EvalModelRowEditType.Blank, Nothing, False, True, False)
         m_evalModelRows.Add(EvalModelRowIDs.Analytes, "ANALYTES", EvalModelRowEditType.None, Nothing, False, True, True)

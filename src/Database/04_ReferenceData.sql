@@ -455,3 +455,16 @@ INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID]) VALUES (1, 1)
 INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID]) VALUES (2, 1)
 INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID]) VALUES (3, 1)
 GO
+
+-- A soil evaluation that runs the soil amendments model (19) on the SoilMate wizard's soil texture:
+-- pH (CaCl2) and organic carbon are its lab inputs (analyte 6 is organic carbon, as the RALTEVIA lime
+-- model's OC_1 names it) and its lime rate is written on the pH analyte. Target pH, lime NV and costs
+-- are the model's own defaults. It is open to the enterprises of the Soil - Wheat evaluation.
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 6, 'Organic carbon', 'Organic carbon', 2, '%', NULL, 62, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 6)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (101, 'Soil - Amendments', 'SA1', 1, 1, 1, 0, 0, '2.5', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 100 + [EvaluationEnterpriseID], 101, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (101, 101, 19)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (101, 3, 19, 1, 7)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (102, 6, 19, 1, 5)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (103, 3, 19, 3, 31)
+GO

@@ -19,12 +19,12 @@ Public Class EvaluationModelTests
     ''' protein, matched to lab results of nitrate N 12 and ammonium N 5, with the N model run and a
     ''' bulk density of 1.3.
     ''' </summary>
-    Private Function WizardRecommendation(ByVal name As String) As Integer
+    Private Function WizardRecommendation(ByVal name As String, Optional ByVal evaluationID As Integer = 1, Optional ByVal analytes As String() = Nothing) As Integer
         Dim barcode As String = "EM" & Environment.TickCount Mod 1000000
         Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
         Dim logged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
         Assert.True(logged.loadDetail(EditModes.Edit, S.NewLoggedSample("PO" & barcode, barcode, section.ID).ID), logged.LastError)
-        logged.EvaluationID = 1
+        logged.EvaluationID = evaluationID
         logged.SampleDepthFrom = 0
         logged.SampleDepthTo = 10
         logged.TargetYield = 2.5D
@@ -32,7 +32,7 @@ Public Class EvaluationModelTests
         Assert.True(logged.updateDetail(), logged.LastError)
         Dim sample As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
         Assert.True(sample.loadDetail(EditModes.Edit, logged.ID), sample.LastError)
-        S.ImportLabTest(sample, "3=5.6", "7=12", "423=5", "13=20")
+        S.ImportLabTest(sample, If(analytes, {"3=5.6", "7=12", "423=5", "13=20"}))
 
         Dim util As New LabTest.LabTestPreloggedUtil
         Assert.True(util.LoadLabTestPrelogged(EditModes.Edit, sample.ID, Nothing, True, True), util.LastError)
@@ -57,12 +57,17 @@ Public Class EvaluationModelTests
                 answer.Dispose()
                 licence.LicencedEnterprises = enterprises
             End Try
-            ' "Run GrainN Plan Model" ticked, and the bulk density typed into the surface profile.
-            Dim runModel As CheckBox = CType(CallMember(wizard, "get_chkRunModel"), CheckBox)
-            runModel.Checked = True
-            CallMember(wizard, "chkRunModel_Click", runModel, EventArgs.Empty)
-            Dim surface As C1.Win.C1FlexGrid.C1FlexGrid = CType(CallMember(wizard, "get_grid_grainSurface"), C1.Win.C1FlexGrid.C1FlexGrid)
-            surface(surface.Rows.Fixed, "BulkDensity") = 1.3D
+            If evaluationID = 1 Then
+                ' "Run GrainN Plan Model" ticked, and the bulk density typed into the surface profile.
+                Dim runModel As CheckBox = CType(CallMember(wizard, "get_chkRunModel"), CheckBox)
+                runModel.Checked = True
+                CallMember(wizard, "chkRunModel_Click", runModel, EventArgs.Empty)
+                Dim surface As C1.Win.C1FlexGrid.C1FlexGrid = CType(CallMember(wizard, "get_grid_grainSurface"), C1.Win.C1FlexGrid.C1FlexGrid)
+                surface(surface.Rows.Fixed, "BulkDensity") = 1.3D
+            Else
+                ' The lab reports no texture: the soil amendments model takes the wizard's, ticked to overwrite.
+                CType(wizard.Controls.Find("check_OverwriteSoilTexture", True)(0), CheckBox).Checked = True
+            End If
             wizard.Controls.Find("text_RecommendationName", True)(0).Text = name
             CType(CallMember(wizard, "get_combo_SoilTexture"), ComboBox).SelectedValue = 3
             CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
@@ -122,6 +127,47 @@ Public Class EvaluationModelTests
         window.Dispose()
         Assert.Equal({80.0, 99.0}, NitrateRow(id).Skip(2).Select(Function(v) CDbl(v)).ToArray())
         Assert.Equal(3D, CDec(S.Rows("SELECT TargetYield FROM RecommendationSoilMate WHERE RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
+    ' J29: the soil amendments model (LimeMate) of the Soil - Amendments evaluation, on pH 4.5 and
+    ' organic carbon 1.2 % of a loam (clay 0 %, the texture's default): eCEC estimated 0.0204 x (87.5 +
+    ' 20.8 x 4.5) = 3.69, buffer (0.31 + 0.282 x 1.56 + 0.0546 x 3.69) x 0.857 = 0.815, lime to the
+    ' default target pH 5.2 (5.2 - 4.5) x 1.632 x 0.815 x 100 / 85 (default NV) x 1000 = 1095.8 kg/ha,
+    ' written on the pH analyte as 1096. Its window shows the figures and saves a new section area.
+    <Fact>
+    Public Sub SoilAmendmentsWindowShowsLimeRateAndSavesArea()
+        Dim id As Integer = WizardRecommendation("Amendments " & Environment.TickCount Mod 1000000, 101, {"3=4.5", "6=1.2"})
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        Dim shown As String = Nothing
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim model As Form = Application.OpenForms.OfType(Of frmEvalModelSMSoilAmendments)().FirstOrDefault()
+                                    If model Is Nothing OrElse Not model.Visible Then Return
+                                    answer.Stop()
+                                    Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(model.Controls.Find("grdModel", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+                                    shown = String.Join("|", Enumerable.Range(0, grid.Rows.Count).Select(Function(r) grid(r, 0) & "=" & grid(r, 1)))
+                                    ' A new area typed into the section's column.
+                                    grid(1, 1) = 12.5
+                                    CallMember(model, "grdModel_AfterEdit", grid, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1))
+                                    model.Close()
+                                End Sub
+        Try
+            answer.Start()
+            CallMember(window, "loadEvalModel", Recommendation.EvalModels.SoilMate_SoilAmendments)
+        Finally
+            answer.Dispose()
+        End Try
+        AssertNoUiErrors()
+        Assert.Contains("Model=LimeMate|=|RATES=|LIME (kg/ha)=1095.80", shown)
+        Assert.Contains("ECEC (meq/100g)=3.69", shown)
+        CallMember(window, "btnSave_Click", window, EventArgs.Empty)
+        AssertNoUiErrors()
+        window.Dispose()
+        Dim pH As DataRow = S.Rows("SELECT rea.AnalyteResult, rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 3 AND re.RecommendationID = " & id).Rows(0)
+        Assert.Equal({4.5, 1096.0}, pH.ItemArray.Select(Function(v) CDbl(v)).ToArray())
+        Assert.Equal(12.5, CDbl(S.Rows("SELECT ps.Area FROM PaddockSection ps INNER JOIN LabTest lt ON lt.PaddockSectionID = ps.PaddockSectionID INNER JOIN RecommendationEvaluation re ON re.LabTestID = lt.LabTestID WHERE re.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
 End Class
