@@ -2,7 +2,8 @@ Imports SoilMate.Data
 
 ''' <summary>
 ''' J25/J29: the Soil - Wheat evaluation runs the grain N model on the lab test's nitrate and ammonium
-''' N, and its model window (frmEvalModelSMNPlanNGrain) opens on the recommendation and saves.
+''' N, and its model window (frmEvalModelSMNPlanNGrain) opens on the recommendation and saves; the
+''' Soil - Amendments evaluation runs the soil amendments model and its window (frmEvalModelSMSoilAmendments).
 ''' </summary>
 <Collection("Session")>
 Public Class EvaluationModelTests
@@ -17,7 +18,7 @@ Public Class EvaluationModelTests
     ''' <summary>
     ''' A recommendation made by the SoilMate wizard from a sample logged 0-10 cm for 2.5 t/ha at 11 %
     ''' protein, matched to lab results of nitrate N 12 and ammonium N 5, with the N model run and a
-    ''' bulk density of 1.3.
+    ''' bulk density of 1.3; or, for another evaluation, on the analytes given and the wizard's loam texture.
     ''' </summary>
     Private Function WizardRecommendation(ByVal name As String, Optional ByVal evaluationID As Integer = 1, Optional ByVal analytes As String() = Nothing) As Integer
         Dim barcode As String = "EM" & Environment.TickCount Mod 1000000
