@@ -38,6 +38,9 @@ Partial Public Class frmDetailLabTestPrelogged1
 
             ' The designer size becomes the minimum before the saved form settings are applied.
             Me.MinimumSize = New Size(Me.Size.Width, Me.Size.Height)
+            ' Mono measures its default font wider than the designer's and scales the form at Load, so
+            ' a saved size restored here grew on every open; the scaling is done before the restore.
+            ApplyAutoScaling()
             RestoreFormSettings(Me, "", False)
         End If
     End Sub

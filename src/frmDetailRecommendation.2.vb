@@ -26,8 +26,10 @@ Partial Public Class frmDetailRecommendation
 
         Icon = g_iconRecommendation
 
-        ' Anchored left and right so the report bar stretches with the form's width.
-        barReports.Anchor = CType(AnchorStyles.Left Or AnchorStyles.Right, AnchorStyles)
+        ' Anchored left and right so the report bar stretches with the form's width, and to the top:
+        ' the group box keeps its height, and Mono moved a bar anchored neither top nor bottom up
+        ' (by half the group box's caption per layout) under the report sections grid.
+        barReports.Anchor = CType(AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right, AnchorStyles)
 
         'set context to parameter
         m_recommendation = Recommendation
