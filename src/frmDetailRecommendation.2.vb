@@ -38,7 +38,9 @@ Partial Public Class frmDetailRecommendation
         m_userLimitedAccess = g_currentUserLimitedAccess Or m_recommendation.AdviserID <> g_currentUserAdviserID
 
         ' The saved form settings are restored before Load. Load then sets WindowState from
-        ' g_maxRecommendationForm.
+        ' g_maxRecommendationForm. Mono measures its default font wider than the designer's and
+        ' scales the form at Load, so the restored size grew on every open; it scales here first.
+        ApplyAutoScaling()
         RestoreFormSettings(Me, "", False)
     End Sub
     Private Sub frmDetailRecommendation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
