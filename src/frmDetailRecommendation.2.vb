@@ -26,8 +26,10 @@ Partial Public Class frmDetailRecommendation
 
         Icon = g_iconRecommendation
 
-        ' Anchored left and right so the report bar stretches with the form's width.
-        barReports.Anchor = CType(AnchorStyles.Left Or AnchorStyles.Right, AnchorStyles)
+        ' Anchored left and right so the report bar stretches with the form's width, and to the top:
+        ' the group box keeps its height, and Mono moved a bar anchored neither top nor bottom up
+        ' (by half the group box's caption per layout) under the report sections grid.
+        barReports.Anchor = CType(AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right, AnchorStyles)
 
         'set context to parameter
         m_recommendation = Recommendation
@@ -36,7 +38,9 @@ Partial Public Class frmDetailRecommendation
         m_userLimitedAccess = g_currentUserLimitedAccess Or m_recommendation.AdviserID <> g_currentUserAdviserID
 
         ' The saved form settings are restored before Load. Load then sets WindowState from
-        ' g_maxRecommendationForm.
+        ' g_maxRecommendationForm. Mono measures its default font wider than the designer's and
+        ' scales the form at Load, so the restored size grew on every open; it scales here first.
+        ApplyAutoScaling()
         RestoreFormSettings(Me, "", False)
     End Sub
     Private Sub frmDetailRecommendation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
