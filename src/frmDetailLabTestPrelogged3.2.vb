@@ -42,6 +42,9 @@ Partial Public Class frmDetailLabTestPrelogged3
 
         'set initial minimum size of form to original designer size
         Me.MinimumSize = New Size(Me.Size.Width, Me.Size.Height)
+        ' Mono measures its default font wider than the designer's and scales the form at Load, so
+        ' a saved size restored here grew on every open; the scaling is done before the restore.
+        ApplyAutoScaling()
         RestoreFormSettings(Me, "", False)
 
     End Sub

@@ -35,6 +35,9 @@ Public Class frmListAdviserComment
             Me.rtbGeneralNotes.richtext_Detail.SelectionLength = SelectionLength
         End If
         ' The settings key includes the node name, so each explorer keeps its own window layout.
+        ' Mono measures its default font wider than the designer's and scales the form at Load, so
+        ' a saved size restored here grew on every open; the scaling is done before the restore.
+        ApplyAutoScaling()
         RestoreFormSettings(Me, Me.Name & " - " & m_explorer.NodeName, False)
     End Sub
     ''' <summary>

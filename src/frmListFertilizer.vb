@@ -57,6 +57,9 @@ Public Class frmListFertilizer
     Private Sub New()
         InitializeComponent()
         Me.Icon = My.Resources.SoilMate
+        ' Mono measures its default font wider than the designer's and scales the form at Load, so
+        ' a saved size restored here grew on every open; the scaling is done before the restore.
+        ApplyAutoScaling()
         RestoreFormSettings(Me)
     End Sub
     Public Sub New(selectMode As selectModes, localRecommendation As localRecommendation, Optional ID As Object = Nothing, Optional RequireComments As Boolean = True, Optional UseLastComment As Boolean = True)

@@ -47,6 +47,9 @@ Public Class frmListFertilizerLastUsed
 
         ' The settings key must match the one used in Closing. For example, it is the form name, "
         ' - ", and the node name.
+        ' Mono measures its default font wider than the designer's and scales the form at Load, so
+        ' a saved size restored here grew on every open; the scaling is done before the restore.
+        ApplyAutoScaling()
         RestoreFormSettings(Me, Me.Name & " - " & m_recommendation.NodeName, False)
     End Sub
 

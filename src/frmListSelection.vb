@@ -48,6 +48,9 @@ Public Class frmListSelection
 
         ' The settings key is form name plus node name, so each node type keeps its own layout;
         ' Load and Closing use the same key.
+        ' Mono measures its default font wider than the designer's and scales the form at Load, so
+        ' a saved size restored here grew on every open; the scaling is done before the restore.
+        ApplyAutoScaling()
         modMain.RestoreFormSettings(Me, Me.Name & " - " & m_explorer.NodeName, False)
 
     End Sub

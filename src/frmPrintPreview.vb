@@ -29,6 +29,9 @@ Public Class frmPrintPreview
         m_allowEmailButton = AllowEmailButton
         ' Runs after InitializeComponent so the saved size and position replace the designer's
         ' defaults.
+        ' Mono measures its default font wider than the designer's and scales the form at Load, so
+        ' a saved size restored here grew on every open; the scaling is done before the restore.
+        ApplyAutoScaling()
         RestoreFormSettings(Me, "", True)
     End Sub
 
