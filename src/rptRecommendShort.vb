@@ -41,14 +41,7 @@ Partial Public Class rptRecommendShort
             Dim pageBreak As Boolean = reportParameter.PrintPageBreak
             With m_reportParameters
                 If reportParameter Is .ReportParameter_SoilMateTitle Then
-                    ' The first evaluation's trading name and farm, as rptHortiQuick passes them: the
-                    ' shorter constructor finds them through a SoilMate sample, which a recommendation
-                    ' made without a lab test does not have.
-                    Dim zone As New Data.ManagementZone : zone.loadDetail(Data.EditModes.Edit, m_localRecommendation.localRecommendationEvaluationCollection(0).PaddockSection.ManagementZoneID)
-                    Dim paddock As New Data.Paddock : paddock.loadDetail(Data.EditModes.Edit, zone.PaddockID)
-                    Dim farm As New Data.Farm : farm.loadDetail(Data.EditModes.Edit, paddock.FarmID)
-                    Dim organisation As New Data.Organisation : organisation.loadDetail(Data.EditModes.Edit, farm.OrganisationID)
-                    addSubReport(pageBreak, New rptSoilMateTitle(m_localRecommendation, Me.PrintWidth, organisation, farm))
+                    addSubReport(pageBreak, rptRecommend.soilMateTitle(m_localRecommendation, Me.PrintWidth))
                 End If
                 If reportParameter Is .ReportParameter_ReportTitle Then addSubReport(pageBreak, New rptCoverPage(m_localRecommendation, m_reportParameters, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_AnalysisResults Then addSubReport(pageBreak, New rptPaddockSection(m_localRecommendation, m_reportParameters, True, Me.PrintWidth))
