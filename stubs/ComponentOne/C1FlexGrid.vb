@@ -1119,20 +1119,10 @@ Namespace C1.Win.C1FlexGrid
                 For Each k As Object In _editMap.Keys
                     If String.Equals(If(_editMap(k), "").ToString(), txt) Then value = k : Exit For
                 Next
-            Else
-                Dim t As Type = GetStyleDisplay(r, c).DataType
-                If txt = "" AndAlso t IsNot Nothing AndAlso t IsNot GetType(String) Then
-                    value = Nothing
-                ElseIf t IsNot Nothing AndAlso t IsNot GetType(String) AndAlso t IsNot GetType(Object) Then
-                    Try
-                        value = Convert.ChangeType(txt, t)
-                    Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
-                        Return False
-                    End Try
-                End If
             End If
+            ' SetData converts the text to the column's DataType; text that does not convert keeps the editor open.
+            If Not SetData(r, c, value) Then Return False
             CloseEditor()
-            SetData(r, c, value)
             RaiseEvent AfterEdit(Me, New RowColEventArgs(r, c))
             Return True
         End Function
