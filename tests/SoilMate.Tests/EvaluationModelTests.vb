@@ -102,15 +102,19 @@ Public Class EvaluationModelTests
         window.Show()
         Application.DoEvents()
         Dim shown As String = Nothing
+        Dim ticks As Integer = 0
         Dim answer As New Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
                                     ' Its load warns that the lab test reports no organic carbon.
                                     If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name.Contains("MessageBox")) Then Return
                                     Dim model As Form = Application.OpenForms.OfType(Of frmEvalModelSMNPlanNGrain)().FirstOrDefault()
                                     If model Is Nothing OrElse Not model.Visible Then Return
-                                    answer.Stop()
                                     Dim summary As C1.Win.C1FlexGrid.C1FlexGrid = CType(model.Controls.Find("grdModel", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
                                     shown = String.Join("|", Enumerable.Range(summary.Rows.Fixed, summary.Rows.Count - summary.Rows.Fixed).Select(Function(r) summary(r, "Property") & "=" & summary(r, "Value")))
+                                    ' Load fills the summary only after that notice closes (waits 5 s at most).
+                                    ticks += 1
+                                    If shown.Replace("=", "").Replace("|", "") = "" AndAlso ticks < 25 Then Return
+                                    answer.Stop()
                                     model.Controls.Find("text_TargetYield", True)(0).Text = "3"
                                     CallMember(model, "button_Calculate_Click", model, EventArgs.Empty)
                                     CallMember(model, "button_Close_Click", model, EventArgs.Empty)
