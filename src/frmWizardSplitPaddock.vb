@@ -44,7 +44,7 @@ Public Class frmWizardSplitPaddock
 	Private Sub frmWizardSplitPaddock_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 		Dim farm As New Data.Farm(Data.Farm.KeyCols.OrganisationID, m_farmID)
-		farm.loadDetail(Data.EditModes.Edit, m_nodeID)
+		farm.loadDetail(Data.EditModes.Edit, m_farmID)
 		displayDetail()
 
 		' Cleared so Finish needs a farm chosen by Select or Add New; the name shown at first is
