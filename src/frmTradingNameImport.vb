@@ -707,6 +707,7 @@ Public Class frmTradingNameImport
             With nodeTradingName
                 .Checked = bChecked
                 For Each nodeFarm As TreeNode In .Nodes
+                    nodeFarm.Checked = bChecked
                     checkSubTree(nodeFarm)
                 Next
             End With

@@ -21,7 +21,8 @@ Public Class TradingNameImportTests
     End Function
 
     ' Trading name/farm/paddock lines and a contact line become one trading name with its farm, the
-    ' farm's contact and two paddocks, once the wizard's pages are passed.
+    ' farm's contact and two paddocks, once the wizard's pages are passed (after Unselect All and
+    ' Select All on the item page).
     <Fact>
     Public Sub CsvImportsTradingNameFarmPaddocksAndContact()
         Dim name As String = "Smith Grazing " & Environment.TickCount Mod 100000
@@ -35,6 +36,8 @@ Public Class TradingNameImportTests
                 wizard.NavigateNext()
                 Assert.NotSame(before, wizard.SelectedPage)
             End While
+            CallMember(form, "btnUnselectAll_Click", form, EventArgs.Empty)
+            CallMember(form, "btnSelectAll_Click", form, EventArgs.Empty)
             wizard.NavigateNext()
             AssertNoUiErrors()
             form.Close()
