@@ -861,7 +861,7 @@ Public Class frmListFertilizer
                 Case .Cols.Count - 1
                     If m_dataUtil.validateDouble(ed, True, True) Then
                         For x As Integer = 1 To .Cols.Count - 2
-                            .Item(1, x) = CDbl(ed)
+                            .Item(1, x) = If(DataUtil.isBlank(ed), .Item(1, x), CDbl(ed))
                         Next
                         .Item(1, e.Col) = ""
                     Else
@@ -870,7 +870,7 @@ Public Class frmListFertilizer
                     End If
                 Case Else
                     If m_dataUtil.validateDouble(ed, True, True) Then
-                        .Item(1, e.Col) = CDbl(ed)
+                        .Item(1, e.Col) = DataUtil.doubleToNothing(ed)
                     Else
                         MsgBox("Invalid Rate entered - " & m_dataUtil.lastError, MsgBoxStyle.Exclamation)
                         e.Cancel = True
