@@ -4322,13 +4322,14 @@ END
 GO
 
 -- Total of each product applied on a farm in a season, by crop cycle (rptProductVolumes.loadProductVolumeInfo).
+-- The area is the section's, or its paddock's where the section has none (as getPaddockArea takes it).
 CREATE PROCEDURE [dbo].[sp_rpt_FarmPlanning_ProductVolumes]
     @SeasonYearID int = NULL,
     @FarmID int = NULL
 AS
 BEGIN
     SELECT ISNULL(rb.[Sugar_CropCycleID], 0) AS [Sugar_CropCycleID], ISNULL(fb.[BlendName], ob.[OtherBlendName]) AS [BlendName],
-        rb.[FPDApplicationTypeID], SUM(rbr.[Rate] * ps.[Area]) AS [SumBlendRateByPaddockSectionArea]
+        rb.[FPDApplicationTypeID], SUM(rbr.[Rate] * ISNULL(NULLIF(ps.[Area], 0), p.[Area])) AS [SumBlendRateByPaddockSectionArea]
     FROM [RecommendationBlend] rb
     INNER JOIN [Recommendation] r ON r.[RecommendationID] = rb.[RecommendationID]
     INNER JOIN [RecommendationBlendRate] rbr ON rbr.[RecommendationBlendID] = rb.[RecommendationBlendID]

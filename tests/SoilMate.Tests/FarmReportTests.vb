@@ -66,13 +66,15 @@ Public Class FarmReportTests
     End Sub
 
     ' J35: the fertiliser summary of a farm and season prints the whole heading and the volume of
-    ' each product of its recommendations.
+    ' each product of its recommendations; on the section a sample order makes (no area of its own)
+    ' the volume is taken on the paddock's area, as the recommendation takes it.
     <Fact>
     Public Sub FertilizerSummaryPrintsProductVolumes()
         Dim name As String = "Fertilised " & Environment.TickCount Mod 1000000
         Dim farm As Farm = S.NewFarm(name)
-        Dim section As PaddockSection = S.NewSection(S.NewPaddock(farm.ID, name & " paddock").ID)
-        Execute("UPDATE PaddockSection SET Area = @p0 WHERE PaddockSectionID = @p1", 12.5, section.ID)
+        Dim paddock As Paddock = S.NewPaddock(farm.ID, name & " paddock")
+        Execute("UPDATE Paddock SET Area = @p0 WHERE PaddockID = @p1", 20, paddock.ID)
+        Dim sectionID As Integer = CInt(New Data.PurchaseOrder().getPaddockSection(paddock.ID, S.SeasonYearID(2025, 1), paddock.PaddockName))
         Dim reco As New Data.Recommendation
         reco.loadDetail(EditModes.Add, 0)
         reco.RecommendationName = name
@@ -84,7 +86,7 @@ Public Class FarmReportTests
         Dim evaluation As New RecommendationEvaluation
         evaluation.loadDetail(EditModes.Add, 0)
         evaluation.recommendationID = reco.ID
-        evaluation.PaddockSectionID = section.ID
+        evaluation.PaddockSectionID = sectionID
         evaluation.LabTestID = DBNull.Value
         evaluation.EvaluationID = 1
         evaluation.Sequence = 1
@@ -98,6 +100,7 @@ Public Class FarmReportTests
         Dim pdf As String = PreviewedReportAsPdf()
         Assert.Contains("Volumes and Comments", pdf)
         Assert.Contains("Urea", pdf)
+        Assert.Contains("2.0t", pdf)
     End Sub
 
     ' J42: ticking a trading name in the SST export wizard and pressing Next lists the lab tests of
