@@ -192,7 +192,7 @@ INSERT INTO [Ref_RALTEVIASoilLupinHI] ([RALTEVIASoilLupinHIID], [Description]) V
 INSERT INTO [Ref_RALTEVIASoilLupinHI] ([RALTEVIASoilLupinHIID], [Description]) VALUES (3, 'High')
 GO
 
-INSERT INTO [RALTEVIA_GrainGrade] ([GrainGradeID], [Description], [Active]) VALUES (29, 'Hay', 1)
+INSERT INTO [RALTEVIA_GrainGrade] ([GrainGradeID], [Description], [BasePrice], [Active]) VALUES (29, 'Hay', 0, 1)
 GO
 
 INSERT INTO [Enterprise] ([EnterpriseID], [ProductName]) VALUES (1, 'RALTEVIA')
