@@ -24,6 +24,8 @@ Public Class ColType
     Public Kind As ColKind
     Public Precision As Byte = 18
     Public Scale As Byte = 0
+    ''' <summary>Declared length of a text column up to 4000 characters (e.g. varchar(10)); 0 for (max) and undeclared.</summary>
+    Public Length As Integer
 
     Public Sub New(k As ColKind, Optional p As Integer = 18, Optional s As Integer = 0)
         Kind = k
@@ -62,7 +64,9 @@ Public Class ColType
             Case "real" : Return New ColType(ColKind.Real)
             Case "money", "smallmoney" : Return New ColType(ColKind.Money)
             Case "char", "nchar", "varchar", "nvarchar", "text", "ntext", "xml", "sysname", "sql_variant", "time"
-                Return New ColType(ColKind.NVarChar)
+                Dim n As Integer
+                Dim sized = (d = "char" OrElse d = "nchar" OrElse d = "varchar" OrElse d = "nvarchar") AndAlso Integer.TryParse(args, n) AndAlso n > 0 AndAlso n <= 4000
+                Return New ColType(ColKind.NVarChar) With {.Length = If(sized, n, 0)}
             Case "binary", "varbinary", "image", "blob" : Return New ColType(ColKind.VarBinary)
             Case "timestamp", "rowversion" : Return New ColType(ColKind.Timestamp)
             Case "uniqueidentifier" : Return New ColType(ColKind.Guid)
@@ -158,7 +162,7 @@ Public Class TokenWriter
             Case ColKind.Float : B(&H6D) : B(8)
             Case ColKind.Real : B(&H6D) : B(4)
             Case ColKind.Money : B(&H6E) : B(8)
-            Case ColKind.NVarChar : B(&HE7) : U16(&HFFFF) : Bytes(Collation)
+            Case ColKind.NVarChar : B(&HE7) : U16(If(ct.Length > 0, ct.Length * 2, &HFFFF)) : Bytes(Collation)
             Case ColKind.VarBinary : B(&HA5) : U16(&HFFFF)
             Case ColKind.Timestamp : B(&HAD) : U16(8)
             Case ColKind.Guid : B(&H24) : B(16)
@@ -269,8 +273,13 @@ Public Class TokenWriter
                 Array.Copy(a, r, Math.Min(8, a.Length))
                 U16(8) : Bytes(r)
             Case ColKind.NVarChar
-                If isNull Then I64(-1) : Return
-                Plp(Encoding.Unicode.GetBytes(Conv.ToStr(v)))
+                If isNull Then
+                    If ct.Length > 0 Then U16(&HFFFF) Else I64(-1)
+                    Return
+                End If
+                Dim a = Encoding.Unicode.GetBytes(Conv.ToStr(v))
+                ' A sized column (nvarchar(n)) carries a two-byte length, as SQL Server sends it; (max) a PLP value.
+                If ct.Length > 0 Then U16(a.Length) : Bytes(a) Else Plp(a)
             Case ColKind.VarBinary
                 Dim a = Conv.ToBytes(v, isNull)
                 If isNull Then I64(-1) : Return
