@@ -351,7 +351,7 @@ Public Class DataUtil
         If IDName.ToLower.StartsWith("Ref_".ToLower) Then
             Return IDName.Remove(0, 4)
         ElseIf IDName.ToLower.StartsWith("RALTEVIA_".ToLower) Then
-            Return IDName.Remove(0, 5)
+            Return IDName.Remove(0, 9)
         ElseIf IDName.ToLower.StartsWith("FPD_".ToLower) Then
             IDName = IDName.Remove(0, 4)
             Return "FPD" & IDName

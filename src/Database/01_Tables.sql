@@ -199,6 +199,7 @@ GO
 CREATE TABLE [dbo].[FPD_BlendApplicationType] (
     [FPDBlendID] int NOT NULL,
     [FPDApplicationTypeID] int NOT NULL,
+    [FPDBlendApplicationTypeID] int NOT NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_FPD_BlendApplicationType] PRIMARY KEY ([FPDBlendID], [FPDApplicationTypeID])
 )
@@ -217,6 +218,7 @@ GO
 CREATE TABLE [dbo].[FPD_BlendRegion] (
     [FPDBlendID] int NOT NULL,
     [RegionID] int NOT NULL,
+    [FPDBlendRegionID] int NOT NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_FPD_BlendRegion] PRIMARY KEY ([FPDBlendID], [RegionID])
 )

@@ -446,14 +446,14 @@ INSERT INTO [FPD_BlendIngredient] ([FPDBlendIngredientID], [FPDBlendID], [FPDIng
 INSERT INTO [FPD_BlendIngredient] ([FPDBlendIngredientID], [FPDBlendID], [FPDIngredientID], [IngredientPercent]) VALUES (3, 3, 3, 100)
 GO
 
-INSERT INTO [FPD_BlendApplicationType] ([FPDBlendID], [FPDApplicationTypeID]) VALUES (1, 1)
-INSERT INTO [FPD_BlendApplicationType] ([FPDBlendID], [FPDApplicationTypeID]) VALUES (2, 1)
-INSERT INTO [FPD_BlendApplicationType] ([FPDBlendID], [FPDApplicationTypeID]) VALUES (3, 1)
+INSERT INTO [FPD_BlendApplicationType] ([FPDBlendID], [FPDApplicationTypeID], [FPDBlendApplicationTypeID]) VALUES (1, 1, 1)
+INSERT INTO [FPD_BlendApplicationType] ([FPDBlendID], [FPDApplicationTypeID], [FPDBlendApplicationTypeID]) VALUES (2, 1, 2)
+INSERT INTO [FPD_BlendApplicationType] ([FPDBlendID], [FPDApplicationTypeID], [FPDBlendApplicationTypeID]) VALUES (3, 1, 3)
 GO
 
-INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID]) VALUES (1, 1)
-INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID]) VALUES (2, 1)
-INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID]) VALUES (3, 1)
+INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID], [FPDBlendRegionID]) VALUES (1, 1, 1)
+INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID], [FPDBlendRegionID]) VALUES (2, 1, 2)
+INSERT INTO [FPD_BlendRegion] ([FPDBlendID], [RegionID], [FPDBlendRegionID]) VALUES (3, 1, 3)
 GO
 
 -- A soil evaluation that runs the soil amendments model (19) on the SoilMate wizard's soil texture:

@@ -134,18 +134,21 @@ Public Class CornerPostTests
         Assert.Contains(ds.Tables("Farm").Rows.Cast(Of DataRow), Function(r) CInt(r("FarmID")) = farm.ID)
     End Sub
 
-    ' J54: the live update loads the server's reference rows over local changes and stamps the date.
+    ' J54: the live update loads the server's reference rows over local changes, stamps the date and,
+    ' every table loaded, says so.
     <Fact>
     Public Sub LiveReferenceUpdateRestoresRowsAndStampsDate()
         Dim util As New DataUtil
         util.ExecuteNonQuery("UPDATE Ref_Season SET Description = 'Changed' WHERE SeasonID = 2", Nothing)
         util.ExecuteNonQuery("UPDATE DBVersion SET LastUpdateReferenceData = '2001-01-01' WHERE DBVersionID = 1", Nothing)
         Dim started As Date = Now.AddSeconds(-2)
+        Dim messages As Integer = DialogWatchdog.Closed.Count
         Using form As New frmLiveUpdate
             CallMember(form, "doLiveUpdate")
         End Using
         Assert.Equal("Autumn", CStr(S.Rows("SELECT Description FROM Ref_Season WHERE SeasonID = 2").Rows(0)(0)))
         Assert.True(CDate(S.Rows("SELECT LastUpdateReferenceData FROM DBVersion WHERE DBVersionID = 1").Rows(0)(0)) >= started)
+        Assert.Contains(DialogWatchdog.Closed.Skip(messages), Function(m) m.Contains("Live update completed successfully."))
     End Sub
 
 End Class
