@@ -251,8 +251,8 @@ GO
 -- Analytes the code names by ID (type 1 calculated, 2 descriptive, 3 nutrient).
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (1, 'Soil colour', 'Soil colour', 2, '', NULL, 1, 1, 0)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (2, 'Soil texture', 'Soil texture', 2, '', NULL, 2, 1, 0)
-INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (3, 'pH (CaCl2)', 'pH (CaCl2)', 2, '', NULL, 3, 1, 2)
-INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (4, 'pH (H2O)', 'pH (H2O)', 2, '', NULL, 4, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (3, 'pH (H2O)', 'pH (H2O)', 3, '', 16, 3, 1, 1)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (4, 'pH (CaCl2)', 'pH (CaCl2)', 3, '', 16, 4, 1, 1)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (7, 'Nitrate N', 'Nitrate N', 3, 'mg/kg', 4, 5, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (9, 'Sulfur', 'Sulfur', 3, 'mg/kg', 5, 6, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (12, 'Phosphorus (BSES)', 'Phosphorus (BSES)', 3, 'mg/kg', 6, 7, 1, 2)
@@ -322,8 +322,8 @@ INSERT INTO [Ref_RALTEVIATestType] ([RALTEVIATestTypeID], [RALTEVIASampleTypeID]
 INSERT INTO [Ref_RALTEVIATestType] ([RALTEVIATestTypeID], [RALTEVIASampleTypeID], [RALTEVIABacreHortiTypeID], [TestTypeID]) VALUES (2, 1, 2, 1)
 INSERT INTO [Ref_RALTEVIATestType] ([RALTEVIATestTypeID], [RALTEVIASampleTypeID], [RALTEVIABacreHortiTypeID], [TestTypeID]) VALUES (3, 2, 1, 2)
 INSERT INTO [Ref_RALTEVIATestType] ([RALTEVIATestTypeID], [RALTEVIASampleTypeID], [RALTEVIABacreHortiTypeID], [TestTypeID]) VALUES (4, 2, 2, 2)
-INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (1, 1, 'RALTEVIA_pH_CaCl2~', 3)
-INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (2, 1, 'RALTEVIA_pH_H2O~', 4)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (1, 1, 'RALTEVIA_pH_CaCl2~', 4)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (2, 1, 'RALTEVIA_pH_H2O~', 3)
 INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (3, 1, 'RALTEVIA_EC~', 36)
 INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (4, 1, 'RALTEVIA_NO3_N~', 7)
 INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (5, 1, 'RALTEVIA_P_Colwell~', 13)
@@ -458,13 +458,14 @@ GO
 
 -- A soil evaluation that runs the soil amendments model (19) on the SoilMate wizard's soil texture:
 -- pH (CaCl2) and organic carbon are its lab inputs (analyte 6 is organic carbon, as the RALTEVIA lime
--- model's OC_1 names it) and its lime rate is written on the pH analyte. Target pH, lime NV and costs
+-- model's OC_1 names it) and its lime rate is written on the pH (CaCl2) analyte. Target pH, NV and costs
 -- are the model's own defaults. It is open to the enterprises of the Soil - Wheat evaluation.
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 6, 'Organic carbon', 'Organic carbon', 2, '%', NULL, 62, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 6)
 INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (101, 'Soil - Amendments', 'SA1', 1, 1, 1, 0, 0, '2.5', 0)
 INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 100 + [EvaluationEnterpriseID], 101, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
 INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (101, 101, 19)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (101, 3, 19, 1, 7)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (101, 4, 19, 1, 7)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (102, 6, 19, 1, 5)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (103, 3, 19, 3, 31)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (103, 4, 19, 3, 31)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (4, 6, 17, 1, 5)
 GO

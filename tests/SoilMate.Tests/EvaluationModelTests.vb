@@ -141,7 +141,7 @@ Public Class EvaluationModelTests
     ' written on the pH analyte as 1096. Its window shows the figures and saves a new section area.
     <Fact>
     Public Sub SoilAmendmentsWindowShowsLimeRateAndSavesArea()
-        Dim id As Integer = WizardRecommendation("Amendments " & Environment.TickCount Mod 1000000, 101, {"3=4.5", "6=1.2"})
+        Dim id As Integer = WizardRecommendation("Amendments " & Environment.TickCount Mod 1000000, 101, {"4=4.5", "6=1.2"})
         Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
         window.Show()
         Application.DoEvents()
@@ -170,7 +170,7 @@ Public Class EvaluationModelTests
         CallMember(window, "btnSave_Click", window, EventArgs.Empty)
         AssertNoUiErrors()
         window.Dispose()
-        Dim pH As DataRow = S.Rows("SELECT rea.AnalyteResult, rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 3 AND re.RecommendationID = " & id).Rows(0)
+        Dim pH As DataRow = S.Rows("SELECT rea.AnalyteResult, rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 4 AND re.RecommendationID = " & id).Rows(0)
         Assert.Equal({4.5, 1096.0}, pH.ItemArray.Select(Function(v) CDbl(v)).ToArray())
         Assert.Equal(12.5, CDbl(S.Rows("SELECT ps.Area FROM PaddockSection ps INNER JOIN LabTest lt ON lt.PaddockSectionID = ps.PaddockSectionID INNER JOIN RecommendationEvaluation re ON re.LabTestID = lt.LabTestID WHERE re.RecommendationID = " & id).Rows(0)(0)))
     End Sub

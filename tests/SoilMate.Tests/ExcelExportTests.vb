@@ -81,7 +81,7 @@ Public Class ExcelExportTests
     Public Sub DorviRenReportFillsTheTemplateWithTheLabTest()
         Dim barcode As String = "DR" & Environment.TickCount Mod 1000000
         Dim farm As Farm = S.NewFarm("DorviRen " & barcode)
-        Dim labTestID As Integer = S.ImportLabTest(S.NewLoggedSample("PO" & barcode, barcode, S.NewSection(S.NewPaddock(farm.ID, "East").ID).ID), "3=6.1", "13=45")
+        Dim labTestID As Integer = S.ImportLabTest(S.NewLoggedSample("PO" & barcode, barcode, S.NewSection(S.NewPaddock(farm.ID, "East").ID).ID), "4=6.1", "13=45")
         Dim db As New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString")))
         db.LabTests.Single(Function(t) t.LabTestID = labTestID).TestTypeID = 4
         db.SubmitChanges()

@@ -134,7 +134,7 @@ Public Class FarmReportTests
         Dim barcode As String = "ST" & Environment.TickCount Mod 1000000
         Dim name As String = "Exported " & barcode
         Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
-        Dim labTestID As Integer = S.ImportLabTest(S.NewLoggedSample("PO" & barcode, barcode, section.ID), "3=5.6", "13=34")
+        Dim labTestID As Integer = S.ImportLabTest(S.NewLoggedSample("PO" & barcode, barcode, section.ID), "4=5.6", "13=34")
         Dim reco As New Data.Recommendation
         reco.loadDetail(EditModes.Add, 0)
         reco.RecommendationName = name

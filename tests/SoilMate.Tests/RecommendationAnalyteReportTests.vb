@@ -86,12 +86,12 @@ Public Class RecommendationAnalyteReportTests
             Assert.DoesNotContain(DialogWatchdog.Closed.Skip(before), Function(m) m.Contains("Error"))
             Dim pdf As String = System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(file))
             Assert.True(OnPage(pdf, name & " paddock"), kind)
-            Assert.True(OnPage(pdf, "5.6"), kind)
             Assert.True(OnPage(pdf, "MAP \(kg/ha\)"), kind)
             Assert.True(OnPage(pdf, "100 kg/ha"), kind)
         Next
-        ' The Short report shows the nutrient's value; the Full one shows its evaluated status instead.
-        Assert.True(OnPage(System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(Path.Combine(S.AppFolder, barcode & "Short.pdf"))), "12.4"))
+        ' The Short report shows the nutrients' values (pH and nitrate N); the Full one shows their evaluated status instead.
+        Dim shortReport As String = System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(Path.Combine(S.AppFolder, barcode & "Short.pdf")))
+        Assert.True(OnPage(shortReport, "5.6") AndAlso OnPage(shortReport, "12.4"))
         titled.Dispose()
         window.Dispose()
     End Sub
