@@ -469,3 +469,13 @@ INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalMode
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (103, 4, 19, 3, 31)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (4, 6, 17, 1, 5)
 GO
+
+-- A cotton petiole evaluation (sample type 3) that runs the cotton petiole model (22): petiole nitrate,
+-- phosphorus and potassium are read and rated (IO) against the model's day-after-sowing ranges.
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (200, 'Petiole - Cotton', 'PC1', 7, 3, 1, 0, 0, '10', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 200 + [EvaluationEnterpriseID], 200, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (200, 200, 22)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (200, 215, 22, 2, 1)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (201, 239, 22, 2, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (202, 426, 22, 2, 4)
+GO

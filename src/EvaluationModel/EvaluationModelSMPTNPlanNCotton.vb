@@ -244,7 +244,7 @@ L0:
     Private Function getAnalyteValue(ByVal evalModelParameter As SoilMate.Recommendation.EvalModelParameters) As Double
         Try
             Dim val As Object =
-                m_localRecommendationEvaluationScenario.localRecommendationEvaluation.getAnalyteValue(SoilMate.Recommendation.EvalModels.RALTEVIA_PTCanolaWholeTops, evalModelParameter, Nothing)
+                m_localRecommendationEvaluationScenario.localRecommendationEvaluation.getAnalyteValue(SoilMate.Recommendation.EvalModels.SoilMate_NPlanNCottonPT, evalModelParameter, Nothing)
 
             Return SoilMate.Data.DataUtil.getNullableDouble(val, 0)
         Catch ex As Exception

@@ -20,7 +20,7 @@ Public Class EvaluationModelTests
     ''' protein, matched to lab results of nitrate N 12 and ammonium N 5, with the N model run and a
     ''' bulk density of 1.3; or, for another evaluation, on the analytes given and the wizard's loam texture.
     ''' </summary>
-    Private Function WizardRecommendation(ByVal name As String, Optional ByVal evaluationID As Integer = 1, Optional ByVal analytes As String() = Nothing) As Integer
+    Private Function WizardRecommendation(ByVal name As String, Optional ByVal evaluationID As Integer = 1, Optional ByVal analytes As String() = Nothing, Optional ByVal modelPage As Action(Of frmWizardEvaluationSoilMate) = Nothing) As Integer
         Dim barcode As String = "EM" & Environment.TickCount Mod 1000000
         Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
         Dim logged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
@@ -58,7 +58,9 @@ Public Class EvaluationModelTests
                 answer.Dispose()
                 licence.LicencedEnterprises = enterprises
             End Try
-            If evaluationID = 1 Then
+            If modelPage IsNot Nothing Then
+                modelPage(wizard)
+            ElseIf evaluationID = 1 Then
                 ' "Run GrainN Plan Model" ticked, and the bulk density typed into the surface profile.
                 Dim runModel As CheckBox = CType(CallMember(wizard, "get_chkRunModel"), CheckBox)
                 runModel.Checked = True
@@ -173,6 +175,39 @@ Public Class EvaluationModelTests
         Dim pH As DataRow = S.Rows("SELECT rea.AnalyteResult, rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 4 AND re.RecommendationID = " & id).Rows(0)
         Assert.Equal({4.5, 1096.0}, pH.ItemArray.Select(Function(v) CDbl(v)).ToArray())
         Assert.Equal(12.5, CDbl(S.Rows("SELECT ps.Area FROM PaddockSection ps INNER JOIN LabTest lt ON lt.PaddockSectionID = ps.PaddockSectionID INNER JOIN RecommendationEvaluation re ON re.LabTestID = lt.LabTestID WHERE re.RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
+    ' J29: the cotton petiole model (22) of the Petiole - Cotton evaluation rates petiole phosphorus against
+    ' its range at 60 days after sowing (3 Jan to the sample's 4 Mar): middle (3772 - 5.69 x 60) / 10000 =
+    ' 0.343, low 0.343 - 0.08 = 0.263, high 0.343 + 0.3 = 0.643, so P 0.2 rates Low (status 10); its
+    ' window shows the range 0.26 - 0.64.
+    <Fact>
+    Public Sub CottonPetioleRatesPhosphorusByDaysAfterSowing()
+        Dim id As Integer = WizardRecommendation("Petiole " & Environment.TickCount Mod 1000000, 200, {"215=9000", "239=0.2", "426=3"},
+                                                 Sub(wizard) CType(wizard.Controls.Find("date_SowingCotPlant", True)(0), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(2025, 1, 3))
+        Assert.Equal(10, CInt(S.Rows("SELECT rea.ActualAnalyteStatus FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 239 AND re.RecommendationID = " & id).Rows(0)(0)))
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        Dim shown As String = Nothing
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim model As Form = Application.OpenForms.OfType(Of frmEvalModelSMPTNPlanNCotton)().FirstOrDefault()
+                                    If model Is Nothing OrElse Not model.Visible Then Return
+                                    answer.Stop()
+                                    Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(model.Controls.Find("grdModel", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+                                    shown = String.Join("|", Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Select(Function(r) String.Join(" ", Enumerable.Range(0, grid.Cols.Count).Select(Function(c) grid(r, c)))))
+                                    CallMember(model, "button_Close_Click", model, EventArgs.Empty)
+                                End Sub
+        Try
+            answer.Start()
+            CallMember(window, "loadEvalModel", Recommendation.EvalModels.SoilMate_NPlanNCottonPT)
+        Finally
+            answer.Dispose()
+        End Try
+        AssertNoUiErrors()
+        window.Dispose()
+        Assert.Contains(" P 0.26 0.64 %", shown)
     End Sub
 
 End Class
