@@ -7,7 +7,7 @@ Namespace com.rallaBex.Utility
     Public Class DBEnums
 
         Public Enum Analyte
-            pH_CaCL2 = 3
+            pH_CaCL2 = 4
             SULPHUR_S = 9
             Phosphorus_Olsen_P = 14
             CHLORIDES = 35
