@@ -104,7 +104,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
         validateDates()
         Me.text_SampleDepthFrom.Text = CStr(m_localRecommendationSoilMate.SampleDepthFrom)
         Me.text_SampleDepthTo.Text = CStr(m_localRecommendationSoilMate.SampleDepthTo)
-        Me.text_BulkDensity.Text = CStr(m_localRecommendationSoilMate.BulkDensity)
+        Me.text_BulkDensity.Text = If(m_localRecommendationSoilMate.BulkDensity, "")
         Me.text_TargetYield.Text = CStr(m_localRecommendationSoilMate.TargetYield)
         Me.text_TargetProtein.Text = CStr(m_localRecommendationSoilMate.TargetProtein)
         If m_localRecommendationSoilMate.InCropN Is Nothing Then
