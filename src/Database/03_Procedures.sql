@@ -3883,9 +3883,9 @@ CREATE PROCEDURE [dbo].[sp_EnterpriseAnalyte_Select]
 AS
 BEGIN
     SELECT ea.[AnalyteID], a.[Description] AS [Analyte], a.[Unit] AS [AnalyteUnit], ea.[Description], ea.[GraphRangeID], ea.[GraphTypeID],
-        gt.[Description] AS [GraphDescription], ea.[NutrientDescription], ea.[SoilHealthDescription], a.[ReportDecimalPlaces],
+        ea.[Description] AS [GraphDescription], ea.[NutrientDescription], ea.[SoilHealthDescription], a.[ReportDecimalPlaces],
         ea.[AssociatedAnalyteID], aa.[Description] AS [AnalyteAssociated], aa.[Unit] AS [AnalyteUnitAssociated],
-        gt.[Description] AS [AssociatedGraphDescription], aa.[ReportDecimalPlaces] AS [ReportDecimalPlacesAssociated]
+        aa.[Description] AS [AssociatedGraphDescription], aa.[ReportDecimalPlaces] AS [ReportDecimalPlacesAssociated]
     FROM [EnterpriseAnalyte] ea
     INNER JOIN [Ref_Analyte] a ON a.[AnalyteID] = ea.[AnalyteID]
     LEFT JOIN [Ref_Analyte] aa ON aa.[AnalyteID] = ea.[AssociatedAnalyteID]
@@ -3900,7 +3900,7 @@ CREATE PROCEDURE [dbo].[sp_EvaluationAnalyteRangeAnalyteStatus_Select]
     @AnalyteID int = NULL
 AS
 BEGIN
-    SELECT r.[LowerLevel], r.[UpperLevel], s.[Description] AS [AnalyteStatus], s.[Rating], ISNULL(r.[Comments], '') AS [Comments]
+    SELECT CAST(r.[LowerLevel] AS float) AS [LowerLevel], CAST(r.[UpperLevel] AS float) AS [UpperLevel], s.[Description] AS [AnalyteStatus], s.[Rating], ISNULL(r.[Comments], '') AS [Comments]
     FROM [EvaluationAnalyteRange] r
     INNER JOIN [Ref_AnalyteStatus] s ON s.[AnalyteStatusID] = r.[AnalyteStatusID]
     WHERE r.[EvaluationID] = @EvaluationID AND r.[AnalyteID] = @AnalyteID

@@ -386,15 +386,21 @@ INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [E
 INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (28, 2, 16)
 GO
 
-INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (1, 1, 3, 9, 1, 0, 5)
-INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (2, 1, 3, 5, 1, 5, 7)
-INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (3, 1, 3, 14, 1, 7, 14)
-INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (4, 1, 7, 9, 1, 0, 10)
-INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (5, 1, 7, 5, 1, 10, 30)
-INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (6, 1, 7, 14, 1, 30, 1000)
-INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (7, 1, 13, 9, 1, 0, 25)
-INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (8, 1, 13, 5, 1, 25, 50)
-INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (9, 1, 13, 14, 1, 50, 1000)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (1, 1, 3, 10, 1, 0, 5)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (2, 1, 3, 27, 3, 5, 7)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (3, 1, 3, 31, 4, 7, 14)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (4, 1, 7, 10, 1, 0, 10)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (5, 1, 7, 27, 3, 10, 30)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (6, 1, 7, 31, 4, 30, 1000)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (7, 1, 13, 10, 1, 0, 25)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (8, 1, 13, 27, 3, 25, 50)
+INSERT INTO [EvaluationAnalyteRange] ([EvaluationAnalyteRangeID], [EvaluationID], [AnalyteID], [AnalyteStatusID], [GraphRangeID], [LowerLevel], [UpperLevel]) VALUES (9, 1, 13, 31, 4, 50, 1000)
+GO
+
+-- The graph lines of the analytes rated by range, for the primary enterprise of a RALTEVIA licence.
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (130, 1, 3, 1, 'pH', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (131, 1, 7, 2, 'Nitrate N', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (132, 1, 13, 3, 'Phosphorus (Colwell)', 1)
 GO
 
 -- The soil evaluation runs the grain N model (17): nitrate and ammonium N are its lab inputs, and its

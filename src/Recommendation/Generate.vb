@@ -42,14 +42,22 @@ Public Class Generate
                         End If
                     Next
                     ' The lab results that the evaluation rates by range join as Range analytes,
-                    ' unless a model has written them already; saving takes their lab values.
-                    For Each range As DataRow In lrec.Evaluation.dtEvaluationAnalyteRange.Rows
+                    ' unless a model has written them already; saving takes their lab values. The
+                    ' first range (by lower level) that holds the value gives a Range analyte its
+                    ' status, as the reports rate it (sp_EvaluationAnalyteRangeAnalyteStatus_Select).
+                    For Each range As DataRow In lrec.Evaluation.dtEvaluationAnalyteRange.Select("", "LowerLevel")
                         Dim analyteID As Integer = CInt(range("AnalyteID"))
-                        If lrec(scenarioID).localRecommendationEvaluationAnalyteCollection.getAnalyte(analyteID) Is Nothing AndAlso lrec.getAnalyteValue(analyteID).HasValue Then
-                            With lrec(scenarioID).localRecommendationEvaluationAnalyteCollection.Add()
-                                .analyteID = analyteID
-                                .analyteSource = AnalyteSources.Range
-                            End With
+                        Dim value As Double? = lrec.getAnalyteValue(analyteID)
+                        Dim analyte As localRecommendationEvaluationAnalyte = lrec(scenarioID).localRecommendationEvaluationAnalyteCollection.getAnalyte(analyteID)
+                        If analyte Is Nothing AndAlso value.HasValue Then
+                            analyte = lrec(scenarioID).localRecommendationEvaluationAnalyteCollection.Add()
+                            analyte.analyteID = analyteID
+                            analyte.analyteSource = AnalyteSources.Range
+                        End If
+                        If analyte IsNot Nothing AndAlso analyte.analyteSource = AnalyteSources.Range AndAlso analyte.actualAnalyteStatus Is Nothing _
+                                AndAlso value >= CDbl(range("LowerLevel")) AndAlso value <= CDbl(range("UpperLevel")) Then
+                            analyte.actualAnalyteStatus = CInt(range("AnalyteStatusID"))
+                            analyte.adjustedAnalyteStatus = analyte.actualAnalyteStatus
                         End If
                     Next
                 End If
