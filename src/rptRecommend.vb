@@ -38,6 +38,8 @@ Partial Public Class rptRecommend
         Me.txtPageDetail.Left = Me.PrintWidth - Me.txtPageDetail.Width
         Me.lblTitle.Text = "Recommendation Report - " & m_localRecommendation.Recommendation.RecommendationName
 
+        ' The N model sections print where the wizard ran the model, as the window links it only then.
+        Dim ranNModel As Boolean = m_localRecommendation.localRecommendationSoilMate IsNot Nothing AndAlso m_localRecommendation.localRecommendationSoilMate.RunNModel.GetValueOrDefault
         For Each reportParameter As Recommendation.ReportParameter In m_reportParameters.OrderedParameters
             If Not reportParameter.Selected Then Continue For
             Dim pageBreak As Boolean = reportParameter.PrintPageBreak
@@ -57,6 +59,7 @@ Partial Public Class rptRecommend
                         addSubReport(False, New rptAnalysisResults(m_localRecommendation, m_reportParameters, False, Me.PrintWidth))
                     End If
                 End If
+                If reportParameter Is .ReportParameter_EvaluationGraphical Then addSubReport(pageBreak, evaluationGraphical())
                 If reportParameter Is .ReportParameter_EvaluationStatuses Then addSubReport(pageBreak, New rptNutrientStatus(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_NutrientRequirements Then addSubReport(pageBreak, New rptNutrientReq(m_localRecommendation, m_reportParameters, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_Recommendation Then addSubReport(pageBreak, New rptProductAppTiming(m_localRecommendation, m_reportParameters, Me.PrintWidth))
@@ -68,8 +71,8 @@ Partial Public Class rptRecommend
                 End If
                 If reportParameter Is .ReportParameter_EconomicAssumptions Then addSubReport(pageBreak, New rptRecommendAssum(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_RotationDetails Then addSubReport(pageBreak, New rptEvalRotation(m_localRecommendation, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_CotNPlan Then addSubReport(pageBreak, New rptNPlanNCotton2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
-                If reportParameter Is .ReportParameter_GrainNPlan Then addSubReport(pageBreak, New rptNPlanNGrain2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
+                If reportParameter.Name.ToLower = "cotn" AndAlso ranNModel Then addSubReport(pageBreak, New rptNPlanNCotton2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
+                If reportParameter.Name.ToLower = "grainn" AndAlso ranNModel Then addSubReport(pageBreak, New rptNPlanNGrain2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
                 If reportParameter Is .ReportParameter_WABAcreGrain Then addSubReport(pageBreak, New rptWABAcreGrain(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_WABAcrePasture Then addSubReport(pageBreak, New rptWABAcrePasture(m_localRecommendation, Me.PrintWidth))
                 If reportParameter.Name.ToLower = "wanpks" Then addSubReport(pageBreak, New rptGrainNPKS(m_localRecommendation, Me.PrintWidth))
@@ -100,6 +103,16 @@ Partial Public Class rptRecommend
     Private Sub PageHeader_BeforePrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageHeader.BeforePrint
         Me.txtPageDetail.Text = "Page " & Me.txtPageNumber.Text & " of " & Me.txtPageCount.Text
     End Sub
+
+    ''' <summary>
+    ''' The graphical evaluation of the analytes that carry a graph range, as the Status button previews it.
+    ''' </summary>
+    Private Function evaluationGraphical() As ActiveReport3
+        Dim nutrientCollection As ArrayList = Nothing
+        Dim soilHealthCollection As ArrayList = Nothing
+        m_localRecommendation.initGraphicalCollections(nutrientCollection, soilHealthCollection, m_isTissue)
+        Return New rptEvalGraphical(m_localRecommendation, m_reportParameters, nutrientCollection, soilHealthCollection, Me.PrintWidth)
+    End Function
 
     ''' <summary>
     ''' The LimeMate or SodiCalc workings, whichever the soil amendments model of the first evaluation

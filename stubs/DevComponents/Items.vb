@@ -463,8 +463,11 @@ Namespace DevComponents.DotNetBar
         Public Sub New()
             GC.SuppressFinalize(m_combo)
             m_combo.DropDownStyle = ComboBoxStyle.DropDownList
-            AddHandler m_combo.SelectedIndexChanged, Sub(s, e) RaiseEvent SelectedIndexChanged(Me, e)
-            AddHandler m_combo.Click, Sub(s, e) RaiseClick()
+            ' DotNetBar raises Click, then SelectedIndexChanged, when the selected item changes.
+            AddHandler m_combo.SelectedIndexChanged, Sub(s, e)
+                                                         RaiseClick()
+                                                         RaiseEvent SelectedIndexChanged(Me, e)
+                                                     End Sub
         End Sub
 
         Public Sub New(ByVal sName As String, ByVal ItemText As String)
