@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text.RegularExpressions
 Imports SoilMate.Data
 
-''' <summary>J30: the report of a recommendation made from a lab test shows its analyte values and products; J27: its Save As copy keeps the products' rates.</summary>
+''' <summary>J30: the report of a recommendation made from a lab test shows its analyte values and products; J29: a range analyte's status; J27: its copies keep the products' rates.</summary>
 <Collection("Session")>
 Public Class RecommendationAnalyteReportTests
 
@@ -114,6 +114,40 @@ Public Class RecommendationAnalyteReportTests
         Dim copied As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
         Assert.True(copied.loadRecommendation(copy), copied.LastError)
         Assert.Equal(100.0, copied.localRecommendationBlendCollection(0).Rate(0))
+    End Sub
+
+    ' J27: the copy made by "Recommendation from Recommendation..." keeps its product's rate on its own evaluation.
+    <Fact>
+    Public Sub RecommendationFromRecommendationKeepsProductRates()
+        Dim barcode As String = "RR" & Environment.TickCount Mod 1000000
+        Dim source As New Data.Recommendation
+        Assert.True(source.loadDetail(EditModes.Edit, NewRecommendation(barcode, "Source " & barcode)), source.LastError)
+        Dim copy As New Data.Recommendation
+        Using wizard As New frmWizardRecommendationFromRecommendation(source)
+            wizard.Show()
+            Application.DoEvents()
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            Assert.True(copy.loadDetail(EditModes.Edit, wizard.newRecommendationID), copy.LastError)
+        End Using
+        Dim copied As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
+        Assert.True(copied.loadRecommendation(copy), copied.LastError)
+        Assert.Equal(100.0, copied.localRecommendationBlendCollection(0).Rate(0))
+    End Sub
+
+    ' J29: pH 5.6 lies in the evaluation's 5-7 range, so the generated pH analyte carries that range's status and
+    ' graph range, which the Status preview draws as a soil health line.
+    <Fact>
+    Public Sub RangeAnalyteCarriesItsRangeStatus()
+        Dim barcode As String = "RS" & Environment.TickCount Mod 1000000
+        Dim reco As New Data.Recommendation
+        Assert.True(reco.loadDetail(EditModes.Edit, NewRecommendation(barcode, "Rated " & barcode)), reco.LastError)
+        Dim local As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
+        Assert.True(local.loadRecommendation(reco), local.LastError)
+        Assert.Equal("Satisfactory", local.localRecommendationEvaluationCollection(0).Extra.localRecommendationEvaluationAnalyteCollection.getAnalyte(3).adjustedAnalyteStatusDesc)
+        Dim nutrient As ArrayList = Nothing, soilHealth As ArrayList = Nothing
+        local.initGraphicalCollections(nutrient, soilHealth, False)
+        Assert.Single(soilHealth)
     End Sub
 
 End Class
