@@ -1610,7 +1610,7 @@ CREATE TABLE [dbo].[LabTestPrelogged] (
     [Cotton_ProductionTypeID] int NOT NULL DEFAULT (0),
     [Cotton_SoilStructure_FactorID] int NOT NULL DEFAULT (0),
     [Cotton_SoilType_FactorID] int NOT NULL DEFAULT (0),
-    [Cotton_GreenManure_FactorID] int NOT NULL DEFAULT (0),
+    [Cotton_GreenManure_FactorID] int NULL,
     [Cotton_BuildUp_Period_P] decimal(18,2) NOT NULL DEFAULT (0),
     [Cotton_BuildUp_Period_K] decimal(18,2) NOT NULL DEFAULT (0),
     [ClimateID] int NOT NULL DEFAULT (0),

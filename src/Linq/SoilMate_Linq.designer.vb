@@ -5302,7 +5302,7 @@ Namespace Linq
         Private _ClimateID As Integer
         Private _Cotton_BuildUp_Period_K As Decimal
         Private _Cotton_BuildUp_Period_P As Decimal
-        Private _Cotton_GreenManure_FactorID As Integer
+        Private _Cotton_GreenManure_FactorID As System.Nullable(Of Integer)
         Private _Cotton_PreviousCrop_FactorID As Integer
         Private _Cotton_ProductionTypeID As Integer
         Private _Cotton_SoilStructure_FactorID As Integer
@@ -5498,13 +5498,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_GreenManure_FactorID", DbType:="Int NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property Cotton_GreenManure_FactorID() As Integer
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_GreenManure_FactorID", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property Cotton_GreenManure_FactorID() As System.Nullable(Of Integer)
             Get
                 Return Me._Cotton_GreenManure_FactorID
             End Get
             Set
-                If ((Me._Cotton_GreenManure_FactorID = value) = false) Then
+                If (Me._Cotton_GreenManure_FactorID.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._Cotton_GreenManure_FactorID = value
                     Me.SendPropertyChanged("Cotton_GreenManure_FactorID")
