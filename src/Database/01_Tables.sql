@@ -503,6 +503,7 @@ GO
 
 CREATE TABLE [dbo].[Ref_Climate] (
     [ClimateID] int NOT NULL,
+    [Description] varchar(255) NULL,
     [Factor] decimal(18,2) NOT NULL DEFAULT (0),
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Ref_Climate] PRIMARY KEY ([ClimateID])

@@ -479,3 +479,42 @@ INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalMode
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (201, 239, 22, 2, 3)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (202, 426, 22, 2, 4)
 GO
+
+-- A cotton soil evaluation that runs the cotton N model (18). Nitrate, ammonium and organic carbon are read
+-- through the grain N model's rows (17) and the N rate is written on its nitrate output row; Colwell P and PBI,
+-- exchangeable K and ECEC, and sulfur are the cotton model's own inputs, with the P, K and S rates written on
+-- Colwell P, exchangeable K and sulfur. One row per factor table for one soil, climate region, structure and
+-- previous crop (irrigated); the month factor is read for the sample's month; the location soil gives the
+-- C:N ratio that turns organic carbon into the mineralisation credit.
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 440, 'PBI', 'PBI', 2, '', NULL, 63, 1, 0 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 440)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 600, 'ECEC', 'ECEC', 3, 'meq/100g', 15, 600, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 600)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 210, 'Exchangeable potassium', 'Exchangeable K', 3, 'meq/100g', 7, 65, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 210)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (210, 'Soil - Cotton', 'SC1', 7, 1, 1, 0, 0, '10', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 220 + [EvaluationEnterpriseID], 210, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (210, 210, 18)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (210, 13, 18, 1, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (211, 440, 18, 1, 41)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (212, 210, 18, 1, 43)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (213, 600, 18, 1, 23)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (214, 9, 18, 1, 9)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (215, 13, 18, 3, 21)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (216, 210, 18, 3, 22)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (217, 9, 18, 3, 32)
+INSERT INTO [Ref_Cotton_SoilType_Factor] ([Cotton_SoilType_FactorID], [Description], [Factor], [MineralisationPct]) VALUES (210, 'Vertosol', 1, 0.02)
+INSERT INTO [Ref_Climate] ([ClimateID], [Description], [Factor]) VALUES (1, 'Region 1', 1)
+INSERT INTO [Ref_Cotton_SoilStructure_Factor] ([Cotton_SoilStructure_FactorID], [Description], [Factor]) VALUES (210, 'Good', 1)
+INSERT INTO [Ref_Cotton_PreviousCrop_Factor] ([Cotton_PreviousCrop_FactorID], [Description], [avalue], [bvalue], [Cotton_ProductionTypeID], [Factor]) VALUES (210, 'Cotton', 0.5, 0.1, 1, 0)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (1, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (2, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (3, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (4, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (5, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (6, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (7, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (8, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (9, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (10, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (11, 1)
+INSERT INTO [Ref_Cotton_Month_Factor] ([Cotton_Month_FactorID], [Factor]) VALUES (12, 1)
+INSERT INTO [LocationSoil] ([LocationSoilID], [LocationID], [SoilName], [SoilCNRatio], [AnnualNMineralisation], [StartingOrganicC], [StartingOrganicN]) VALUES (210, 1, 'Vertosol', 12, 0, 1, 0)
+GO

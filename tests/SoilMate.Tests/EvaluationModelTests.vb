@@ -210,4 +210,32 @@ Public Class EvaluationModelTests
         Assert.Contains(" P 0.26 0.64 %", shown)
     End Sub
 
+    ' J29: the cotton N model (18) of the Soil - Cotton evaluation, 0-30 cm at bulk density 1.3 on the
+    ' Vertosol of location 1 (C:N 12), 10 bales/ha after cotton (0.5 + 0.1 x 10 = 1.5), all N preplant:
+    ' 10 x 13.5 / 1.5 = 90 less soil mineral N 3 x (10 + (5 - 3)) x 1.3 = 46.8 and the mineralisation
+    ' credit 1.2 / 12 x 0.02 x 1 x 10000 = 20: 23.2, written on the nitrate analyte as 23.
+    <Fact>
+    Public Sub CottonNModelRatesNitrogenFromSoilMineralN()
+        Dim id As Integer = WizardRecommendation("Cotton N " & Environment.TickCount Mod 1000000, 210, {"7=10", "423=5", "6=1.2", "13=20", "440=100", "210=0.2", "600=20", "9=8"},
+                                                 Sub(wizard)
+                                                     Dim location As New Location
+                                                     location.loadDetail(EditModes.Edit, 1)
+                                                     wizard.GetType().GetField("m_location", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(wizard, location)
+                                                     CallMember(wizard, "displayDetailLocation")
+                                                     CType(CallMember(wizard, "get_combo_LocationSoil"), ComboBox).SelectedValue = 210
+                                                     Dim runModel As CheckBox = CType(CallMember(wizard, "get_chkRunModel"), CheckBox)
+                                                     runModel.Checked = True
+                                                     CallMember(wizard, "chkRunModel_Click", runModel, EventArgs.Empty)
+                                                     Dim surface As C1.Win.C1FlexGrid.C1FlexGrid = CType(CallMember(wizard, "get_grid_CottonSurfaceProfile"), C1.Win.C1FlexGrid.C1FlexGrid)
+                                                     surface(surface.Rows.Fixed, "SampleDepthTo") = 30D
+                                                     surface(surface.Rows.Fixed, "BulkDensity") = 1.3D
+                                                     CType(CallMember(wizard, "get_date_CottonHarvestDate"), DevComponents.Editors.DateTimeAdv.DateTimeInput).Value = New Date(2025, 9, 30)
+                                                     CType(CallMember(wizard, "get_text_CottonTargetYield"), TextBox).Text = "10"
+                                                     For Each combo In {"combo_ProductionType=1", "combo_PreviousCropFactor=210", "combo_SoilTypeFactor=210", "combo_SoilStructureFactor=210", "combo_RegionClimate=1"}
+                                                         CType(CallMember(wizard, "get_" & combo.Split("="c)(0)), ComboBox).SelectedValue = CInt(combo.Split("="c)(1))
+                                                     Next
+                                                 End Sub)
+        Assert.Equal({7.0, 10.0, 23.0, 23.0}, NitrateRow(id).Select(Function(v) CDbl(v)).ToArray())
+    End Sub
+
 End Class
