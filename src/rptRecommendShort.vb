@@ -57,7 +57,7 @@ Partial Public Class rptRecommendShort
                 End If
                 If reportParameter Is .ReportParameter_EconomicAssumptions Then addSubReport(pageBreak, New rptRecommendAssum(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_RotationDetails Then addSubReport(pageBreak, New rptEvalRotation(m_localRecommendation, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_CotNPlan Then addSubReport(pageBreak, New rptNPlanNCotton2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
+                If reportParameter Is .ReportParameter_CotNPlan OrElse reportParameter.Name.ToLower = "cotn" Then addSubReport(pageBreak, New rptNPlanNCotton2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
                 If reportParameter Is .ReportParameter_GrainNPlan Then addSubReport(pageBreak, New rptNPlanNGrain2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
                 If reportParameter Is .ReportParameter_WABAcreGrain Then addSubReport(pageBreak, New rptWABAcreGrain(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_WABAcrePasture Then addSubReport(pageBreak, New rptWABAcrePasture(m_localRecommendation, Me.PrintWidth))

@@ -465,6 +465,8 @@ Namespace DevComponents.DotNetBar
             m_combo.DropDownStyle = ComboBoxStyle.DropDownList
             AddHandler m_combo.SelectedIndexChanged, Sub(s, e) RaiseEvent SelectedIndexChanged(Me, e)
             AddHandler m_combo.Click, Sub(s, e) RaiseClick()
+            ' A pick from the list is a click on the item: the program reads its new SelectedItem in Click.
+            AddHandler m_combo.ComboBox.SelectionChangeCommitted, Sub(s, e) RaiseClick()
         End Sub
 
         Public Sub New(ByVal sName As String, ByVal ItemText As String)
