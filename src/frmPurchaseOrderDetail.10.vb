@@ -446,7 +446,7 @@ Partial Public Class frmPurchaseOrderDetail
                             ' The mill by-product rate is taken only while its combo is enabled,
                             ' otherwise the property keeps its default. The rate default is still
                             ' written further down either way.
-                            If Combo_MillByProductRate.Enabled = True Then .MillByProductAppRate = Combo_MillByProductRate.SelectedValue
+                            If Combo_MillByProductRate.Enabled = True Then .MillByProductAppRate = CDec(Combo_MillByProductRate.SelectedValue)
                         End With
 
                         ' Save the paddock, district, yield potentials options
