@@ -298,13 +298,13 @@ Partial Public Class frmEvalModelSMSugar
         ' The yield potential comes from the stored district ID, not from the combo selection.
         text_DYP.Text = getDYP(m_localRecommendationSoilMate.Sugar_DistrictID)
 
-        text_ABY.Text = If(CStr(m_localRecommendationSoilMate.Sugar_AverageBlockYield), "")
+        text_ABY.Text = If(m_localRecommendationSoilMate.Sugar_AverageBlockYield, "")
         ' Setting the block yield fires text_ABY_TextChanged, which recalculates the adjusted
         ' yield potential. This line then replaces it with the stored value, so it must come after
         ' the block yield.
-        Text_ADYP.Text = If(CStr(m_localRecommendationSoilMate.Sugar_AdjustedYieldPotential), "")
+        Text_ADYP.Text = If(m_localRecommendationSoilMate.Sugar_AdjustedYieldPotential, "")
 
-        text_NonTestedNitricK.Text = If(CStr(m_localRecommendationSoilMate.NonTestedNitricK), "")
+        text_NonTestedNitricK.Text = If(m_localRecommendationSoilMate.NonTestedNitricK, "")
 
         ' When a lab K value exists, the non-tested nitric K box is locked so the lab result is
         ' used instead.
@@ -315,20 +315,20 @@ Partial Public Class frmEvalModelSMSugar
         End If
 
         'irrigation
-        text_IrrigationVolume.Text = If(CStr(m_localRecommendationSoilMate.Sugar_IrrigationVolume), "")
-        Text_NConcentration.Text = If(CStr(m_localRecommendationSoilMate.Sugar_NConcentration), "")
+        text_IrrigationVolume.Text = If(m_localRecommendationSoilMate.Sugar_IrrigationVolume, "")
+        Text_NConcentration.Text = If(m_localRecommendationSoilMate.Sugar_NConcentration, "")
         ' Setting the concentration above fires its TextChanged handler, which recalculates the
         ' estimate. Assigning the stored estimate afterwards makes the saved value win, so these
         ' two lines must stay in this order.
-        text_NEstimate.Text = If(CStr(m_localRecommendationSoilMate.Sugar_NEstimate), "")
-        Text_KConcentration.Text = If(CStr(m_localRecommendationSoilMate.Sugar_KConcentration), "")
+        text_NEstimate.Text = If(m_localRecommendationSoilMate.Sugar_NEstimate, "")
+        Text_KConcentration.Text = If(m_localRecommendationSoilMate.Sugar_KConcentration, "")
         ' Same order as for N: the stored K estimate replaces the one the concentration handler
         ' just calculated.
-        text_KEstimate.Text = If(CStr(m_localRecommendationSoilMate.Sugar_KEstimate), "")
-        Text_SConcentration.Text = If(CStr(m_localRecommendationSoilMate.Sugar_SConcentration), "")
+        text_KEstimate.Text = If(m_localRecommendationSoilMate.Sugar_KEstimate, "")
+        Text_SConcentration.Text = If(m_localRecommendationSoilMate.Sugar_SConcentration, "")
         ' Same order as for N: the stored S estimate replaces the one the concentration handler
         ' just calculated.
-        text_SEstimate.Text = If(CStr(m_localRecommendationSoilMate.Sugar_SEstimate), "")
+        text_SEstimate.Text = If(m_localRecommendationSoilMate.Sugar_SEstimate, "")
 
         ' A null value shows as empty text.
         If m_localRecommendationSoilMate.NonTestedNitricK.HasValue Then

@@ -76,10 +76,10 @@ Partial Public Class frmEvalModelSMSugar
         Dim myCurrentPropertyName As String = ""
 
         Try
-            ' If EvaluationModelSMSugarcane has not been instantiated, loads the results.
+            ' If EvaluationModelSMSugarcane has not been instantiated, takes the scenario's model
+            ' (loaded with its results), the one that recalculate updates.
             If m_evaluationModelSMSugarcane Is Nothing Then
-                m_evaluationModelSMSugarcane = New EvaluationModel.EvaluationModelSMSugarcane(m_localRecommendationEvaluation.Item(m_scenario))
-                Dim blnLoadOK As Boolean = m_evaluationModelSMSugarcane.loadResults()
+                m_evaluationModelSMSugarcane = m_localRecommendationEvaluation.Item(m_scenario).loadEvaluationModel(Recommendation.EvalModels.SoilMate_Sugarcane)
             End If
 
             ' Get evaluation results

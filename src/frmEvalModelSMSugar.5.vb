@@ -180,7 +180,7 @@ Partial Public Class frmEvalModelSMSugar
         ' When no rate is saved, the selection is left to the binding, which normally shows the
         ' first row, "[Select]".
         If m_localRecommendationSoilMate.Sugar_MillByProductRate IsNot Nothing Then
-            Combo_MillByProductRate.SelectedValue = m_localRecommendationSoilMate.Sugar_MillByProductRate
+            Combo_MillByProductRate.SelectedValue = CInt(m_localRecommendationSoilMate.Sugar_MillByProductRate)
         End If
 
         ' Sugar_MillByProductID is nullable, so a Nothing value makes this comparison Nothing,

@@ -273,10 +273,10 @@ Partial Public Class frmWizardEvaluationSoilMate
 
             ' These combos were filled by LoadSugarCombos above, so that call must come first for
             ' SelectedValue to find a matching item.
-            combo_District.SelectedValue = returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.DistrictID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_DistrictID", ""), True)
-            Combo_CropClass.SelectedValue = returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.CropClassID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_CropClassID", ""), True)
-            Combo_PlantType.SelectedValue = returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.PlantTypeID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_PlantTypeID", ""), True)
-            Combo_LegumeCrop.SelectedValue = returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.LegumeCropID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_LegumeCropID", ""), True)
+            combo_District.SelectedValue = CInt(returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.DistrictID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_DistrictID", ""), True))
+            Combo_CropClass.SelectedValue = CInt(returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.CropClassID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_CropClassID", ""), True))
+            Combo_PlantType.SelectedValue = CInt(returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.PlantTypeID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_PlantTypeID", ""), True))
+            Combo_LegumeCrop.SelectedValue = CInt(returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.LegumeCropID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_LegumeCropID", ""), True))
 
             ' Only the exact text "False" selects 0. Any other result, including an empty one,
             ' selects 1.
@@ -307,14 +307,14 @@ Partial Public Class frmWizardEvaluationSoilMate
                 Text_KConcentration.Text = returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.K_Concentration, GetSetting(ApplicationTitle(), Me.Name, "WSugar_KConcentration", ""), False)
                 text_KEstimate.Text = returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.K_Estimate, GetSetting(ApplicationTitle(), Me.Name, "WSugar_KEstimate", ""), False)
             End If
-            Combo_DryMassRating.SelectedValue = returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.DryMassRateID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_DryMass_RateID", ""), True)
-            combo_MillByProduct.SelectedValue = returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.MillByProductID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_MillByProductID", ""), True)
+            Combo_DryMassRating.SelectedValue = CInt(returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.DryMassRateID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_DryMass_RateID", ""), True))
+            combo_MillByProduct.SelectedValue = CInt(returnSavedParameter(m_labTestPreloggedUtil.LabTestPrelogged.MillByProductID, GetSetting(ApplicationTitle(), Me.Name, "WSugar_MillByProductID", ""), True))
             ' The rate is only set from a pre-logged value. When that value is null, the saved
             ' rate is never read.
             If m_labTestPreloggedUtil.LabTestPrelogged.MillByProductAppRate IsNot Nothing Then
                 ' Convert.ToInt32 rounds halves to the nearest even number, so 2.5 gives 2 and 3.5
                 ' gives 4.
-                Combo_MillByProductRate.SelectedValue = returnSavedParameter(Convert.ToInt32(m_labTestPreloggedUtil.LabTestPrelogged.MillByProductAppRate.Value), GetSetting(ApplicationTitle(), Me.Name, "WSugar_MillByProductRate", ""), True)
+                Combo_MillByProductRate.SelectedValue = CInt(returnSavedParameter(Convert.ToInt32(m_labTestPreloggedUtil.LabTestPrelogged.MillByProductAppRate.Value), GetSetting(ApplicationTitle(), Me.Name, "WSugar_MillByProductRate", ""), True))
             End If
         Catch ex As Exception
 

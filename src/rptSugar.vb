@@ -1,8 +1,9 @@
 Imports DataDynamics.ActiveReports
 
 ''' <summary>
-''' The sugarcane recommendation report: title, recommended rates and their nutrients, then the
-''' disclaimer.
+''' The sugarcane recommendation report: title, the analysis of each evaluation, recommended rates
+''' and their nutrients, comments, then the disclaimer. The sugarcane report parameters use the
+''' shared title, analysis and recommendation parameters.
 ''' Unbound report: ReportStart queues the subreports, and each Detail row shows the next one in
 ''' queue order, so the order of the addSubReport calls is the printed order.
 ''' </summary>
@@ -40,10 +41,16 @@ Partial Public Class rptSugar
             If Not reportParameter.Selected Then Continue For
             Dim pageBreak As Boolean = reportParameter.PrintPageBreak
             With m_reportParameters
-                If reportParameter Is .ReportParameter_SugarcaneTitle Then addSubReport(pageBreak, New rptSugar_Title(m_localRecommendation, m_reportParameters, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_AnalysisResults Then addSubReport(pageBreak, New rptAnalysisResults(m_localRecommendation, m_reportParameters, False, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_SugarcaneRecommendation Then addSubReport(pageBreak, New rptSugar_RecommendedRates(m_localRecommendation, m_reportParameters, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_SugarcaneRecommendation Then addSubReport(pageBreak, New rptSugar_ProductRecommendNutrients(m_localRecommendation, m_reportParameters, Me.PrintWidth))
+                If reportParameter Is .ReportParameter_ReportTitle Then addSubReport(pageBreak, New rptSugar_Title(m_localRecommendation, m_reportParameters, Me.PrintWidth))
+                If reportParameter Is .ReportParameter_AnalysisResults Then
+                    For Each localRecommendationEvaluation As Recommendation.localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
+                        addSubReport(pageBreak, New rptAnalysisResultsPTA(localRecommendationEvaluation, m_reportParameters, Me.PrintWidth))
+                    Next
+                End If
+                ' The rates are the sugarcane model's figures: its model is loaded if no window has loaded it.
+                If reportParameter Is .ReportParameter_Recommendation Then m_localRecommendation.localRecommendationEvaluationCollection.Item(0).Extra.loadEvaluationModel(Recommendation.EvalModels.SoilMate_Sugarcane)
+                If reportParameter Is .ReportParameter_Recommendation Then addSubReport(pageBreak, New rptSugar_RecommendedRates(m_localRecommendation, m_reportParameters, Me.PrintWidth))
+                If reportParameter Is .ReportParameter_Recommendation Then addSubReport(pageBreak, New rptSugar_ProductRecommendNutrients(m_localRecommendation, m_reportParameters, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_RecommendationComments Then addSubReport(pageBreak, New rptRecommendComments(m_localRecommendation, Me.PrintWidth))
             End With
         Next

@@ -479,3 +479,30 @@ INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalMode
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (201, 239, 22, 2, 3)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (202, 426, 22, 2, 4)
 GO
+
+-- A sugarcane soil evaluation that runs the sugarcane model (20): nitrate, ammonium and organic carbon
+-- give the N rate, BSES P and PBI the P rate, sulfur and organic carbon the S rate (written on those
+-- analytes), and the wizard's non-tested nitric K with its soil texture the K rate (written on
+-- potassium). One district, one N mineralisation index band, one P sorption class with its rate band,
+-- one K band for a loam and one sulfate band.
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 440, 'PBI', 'PBI', 2, '', NULL, 63, 1, 0 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 440)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (300, 'Soil - Sugarcane', 'SSC1', 8, 1, 1, 0, 0, '120', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 300 + [EvaluationEnterpriseID], 300, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (300, 300, 20)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (300, 7, 20, 1, 1)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (301, 423, 20, 1, 2)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (302, 6, 20, 1, 5)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (303, 12, 20, 1, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (304, 440, 20, 1, 41)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (305, 9, 20, 1, 9)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (306, 7, 20, 3, 20)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (307, 12, 20, 3, 21)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (308, 388, 20, 3, 22)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (309, 9, 20, 3, 32)
+INSERT INTO [Ref_SugarDistrict] ([SugarDistrictID], [DistrictName], [Baseline_N_AppRate], [YieldPotential], [GrassCropCredit]) VALUES (300, 'Herbert', 160, 120, 30)
+INSERT INTO [Ref_Sugar_NMineralisationIndex] ([Sugar_NMineralisationIndexID], [IndexCode], [OC_From], [OC_To]) VALUES (300, 'M', 0, 5)
+INSERT INTO [Ref_Sugar_Phosphorus_SorptionClass] ([P_Sorption_Class], [PBI_From], [PBI_To]) VALUES ('Low', 0, 280)
+INSERT INTO [Ref_Sugar_Phosphorus_AppRate] ([Sugar_Phosphorus_AppRateID], [BSES_From], [BSES_To], [P_Sorption_Class], [Plant_App_Rate], [Ratoon_App_Rate]) VALUES (300, 0, 20, 'Low', 30, 20)
+INSERT INTO [Ref_Sugar_Potassium_AppRate] ([Sugar_Potassium_AppRateID], [SoilTextureID], [NitricK_From], [NitricK_To], [ExchK_From], [ExchK_To], [Plant_App_Rate], [Ratoon_App_Rate]) VALUES (300, 3, 0, 1, 0, 0.2, 100, 120)
+INSERT INTO [Ref_Sugar_Sulphur_AppRate] ([Sugar_Sulphur_AppRateID], [Sugar_NMineralisationIndexID], [Sulphate_From], [Sulphate_To], [Base_Rate]) VALUES (300, 300, 0, 10, 25)
+GO

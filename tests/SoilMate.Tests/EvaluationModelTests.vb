@@ -210,4 +210,19 @@ Public Class EvaluationModelTests
         Assert.Contains(" P 0.26 0.64 %", shown)
     End Sub
 
+    ' J29: the sugarcane model (20) of the Soil - Sugarcane evaluation, for a plant crop after grass in
+    ' the Herbert district (baseline 160 kg/ha N at yield potential 120): organic carbon 1.0 % takes
+    ' 20 off (160 - (120 - 120) - 20 = 140) and the grass credit 30 more, so the plant crop's N rate
+    ' written on nitrate is 110.
+    <Fact>
+    Public Sub SugarcaneRatesNitrogenFromDistrictAndOrganicCarbon()
+        Dim id As Integer = WizardRecommendation("Sugar " & Environment.TickCount Mod 1000000, 300, {"7=10", "423=5", "6=1.0", "12=15", "440=100", "9=5"},
+                                                 Sub(wizard)
+                                                     CType(wizard.Controls.Find("combo_District", True)(0), ComboBox).SelectedValue = 300
+                                                     CType(wizard.Controls.Find("Combo_CropClass", True)(0), ComboBox).SelectedValue = 3
+                                                     CType(wizard.Controls.Find("Combo_PlantType", True)(0), ComboBox).SelectedValue = 1
+                                                 End Sub)
+        Assert.Equal({7.0, 10.0, 110.0, 110.0}, NitrateRow(id).Select(Function(v) CDbl(v)).ToArray())
+    End Sub
+
 End Class
