@@ -1921,7 +1921,7 @@ CREATE TABLE [dbo].[RecommendationBlendGeneric] (
     [FPDApplicationTypeID] int NOT NULL DEFAULT (0),
     [ApplicationCommentID] int NOT NULL DEFAULT (0),
     [ApplicationRate] decimal(18,2) NOT NULL DEFAULT (0),
-    [BaseFertiliser] decimal(18,2) NOT NULL DEFAULT (0),
+    [BaseFertiliser] varchar(100) NULL,
     [Cost] decimal(18,2) NOT NULL DEFAULT (0),
     [ElementBase] decimal(18,2) NOT NULL DEFAULT (0),
     [PctFactor] decimal(18,2) NOT NULL DEFAULT (0),

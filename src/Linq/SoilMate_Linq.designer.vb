@@ -9758,7 +9758,7 @@ Namespace Linq
 
         Private _ApplicationCommentID As Integer
         Private _ApplicationRate As Decimal
-        Private _BaseFertiliser As Decimal
+        Private _BaseFertiliser As String
         Private _Cost As Decimal
         Private _ElementBase As Decimal
         Private _FPDApplicationTypeID As Integer
@@ -9800,13 +9800,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_BaseFertiliser", DbType:="Decimal(18,2) NOT NULL")>  _
-        Public Property BaseFertiliser() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_BaseFertiliser", DbType:="VarChar(100)")>  _
+        Public Property BaseFertiliser() As String
             Get
                 Return Me._BaseFertiliser
             End Get
             Set
-                If ((Me._BaseFertiliser = value) = false) Then
+                If (String.Equals(Me._BaseFertiliser, value) = false) Then
                     Me.SendPropertyChanging
                     Me._BaseFertiliser = value
                     Me.SendPropertyChanged("BaseFertiliser")
