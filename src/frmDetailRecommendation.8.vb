@@ -541,7 +541,7 @@ Partial Public Class frmDetailRecommendation
                     Case EvalModels.SoilMate_NPlanNCotton
                         .loadResults()
                         .calculateModel()
-                    Case EvalModels.SoilMate_SoilAmendments
+                    Case EvalModels.SoilMate_SoilAmendments, EvalModels.SoilMate_SoilGenericLookup
                         .loadResults()
                         .calculateModel()
                 End Select

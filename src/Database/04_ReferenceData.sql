@@ -506,3 +506,18 @@ INSERT INTO [Ref_Sugar_Phosphorus_AppRate] ([Sugar_Phosphorus_AppRateID], [BSES_
 INSERT INTO [Ref_Sugar_Potassium_AppRate] ([Sugar_Potassium_AppRateID], [SoilTextureID], [NitricK_From], [NitricK_To], [ExchK_From], [ExchK_To], [Plant_App_Rate], [Ratoon_App_Rate]) VALUES (300, 3, 0, 1, 0, 0.2, 100, 120)
 INSERT INTO [Ref_Sugar_Sulphur_AppRate] ([Sugar_Sulphur_AppRateID], [Sugar_NMineralisationIndexID], [Sulphate_From], [Sulphate_To], [Base_Rate]) VALUES (300, 300, 0, 10, 25)
 GO
+
+-- A pasture soil evaluation that runs the generic lookup model (21) for a licence of enterprise 16:
+-- its desired Olsen and Bray 2 P, boron range and potassium factor for pasture. The model and its
+-- spreadsheet read the lab's exchange capacity, P desired/found/recovery, Ca/Mg/K desired and found,
+-- exchangeable H and the Ca/Mg/K/Na saturations from the lab test; the SoilMate LDF import keeps only
+-- nutrient and descriptive analytes, so these are descriptive (stored with their number).
+UPDATE [Ref_Analyte] SET [AnalyteTypeID] = 2 WHERE [AnalyteID] IN (380, 382, 383, 390, 391, 392, 393, 395, 402, 415, 416, 417, 418, 419, 420)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (350, 'Soil - Pasture (lookup)', 'SPL1', 4, 1, 1, 0, 0, '10', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 350 + [EvaluationEnterpriseID], 350, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (350, 350, 21)
+INSERT INTO [Ref_Generic_Lookup] ([Generic_LookupID], [EnterpriseID], [CropID], [AnalyteID], [Desired], [Low], [High]) VALUES (350, 16, 4, 14, 25, NULL, NULL)
+INSERT INTO [Ref_Generic_Lookup] ([Generic_LookupID], [EnterpriseID], [CropID], [AnalyteID], [Desired], [Low], [High]) VALUES (351, 16, 4, 406, 66.6, NULL, NULL)
+INSERT INTO [Ref_Generic_Lookup] ([Generic_LookupID], [EnterpriseID], [CropID], [AnalyteID], [Desired], [Low], [High]) VALUES (352, 16, 4, 46, 1, 0.5, 2)
+INSERT INTO [Ref_Generic_Lookup] ([Generic_LookupID], [EnterpriseID], [CropID], [AnalyteID], [Desired], [Low], [High]) VALUES (353, 16, 4, 388, 1, NULL, NULL)
+GO

@@ -225,4 +225,25 @@ Public Class EvaluationModelTests
         Assert.Equal({7.0, 10.0, 110.0, 110.0}, NitrateRow(id).Select(Function(v) CDbl(v)).ToArray())
     End Sub
 
+    ' J29: the generic lookup model (21) of the Soil - Pasture (lookup) evaluation, for a licence whose
+    ' primary enterprise is 16: the calcium deficit is the lab's desired less found calcium, 1800 - 1500
+    ' = 300, written as the rate on calcium.
+    <Fact>
+    Public Sub GenericLookupRatesCalciumDeficit()
+        Dim licence As SoilMateWeb.LicenceDetail = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail)
+        Dim primary As Integer = licence.licenceAdviser.primaryEnterpriseID
+        licence.licenceAdviser.primaryEnterpriseID = 16
+        Try
+            Dim lab As String() = {"3=6.2", "380=10", "400=5", "402=80", "401=60", "9=15", "14=20", "406=20", "382=30", "383=20", "415=1800", "416=1500", "417=240", "418=200", "419=300", "420=250", "403=40", "395=8", "390=65", "391=12", "392=4", "393=1.5"}
+            Dim id As Integer = WizardRecommendation("Lookup " & Environment.TickCount Mod 1000000, 350, lab,
+                                                     Sub(wizard)
+                                                         wizard.Controls.Find("text_SodiumBaseSaturation", True)(0).Text = "1"
+                                                         wizard.Controls.Find("text_ExchangeableHydrogen", True)(0).Text = "10"
+                                                     End Sub)
+            Assert.Equal(300.0, CDbl(S.Rows("SELECT rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 384 AND re.RecommendationID = " & id).Rows(0)(0)))
+        Finally
+            licence.licenceAdviser.primaryEnterpriseID = primary
+        End Try
+    End Sub
+
 End Class
