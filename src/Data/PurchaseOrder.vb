@@ -372,6 +372,7 @@ Public Class PurchaseOrder
     End Sub
     Private Function getPreloggedID(ByVal pBarcode As String) As Nullable(Of Integer)
         Dim llID As Nullable(Of Integer) = Nothing
+        If pBarcode <> "" Then llID = getLabTestPreloggedID(pBarcode)
         Return llID
 
 
@@ -621,10 +622,11 @@ Public Class PurchaseOrder
     ''' <summary>
     ''' Items are passed ByVal as structures, so an ID produced by addLT is not written back to
     ''' _poItemCollection. LabTestPreloggedID alone decides insert versus update for each item.
+    ''' Items without a parent barcode are saved first, so a child finds its parent's row by barcode.
     ''' </summary>
     Public Sub SaveOrder()
 
-        For Each lPO In _poItemCollection
+        For Each lPO In _poItemCollection.OrderBy(Function(x) x.ParentBarcode <> "")
 
             If lPO.LabTestPreloggedID.HasValue = True Then
                 'find record and delete
