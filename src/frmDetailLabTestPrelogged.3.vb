@@ -162,13 +162,14 @@ Partial Public Class frmDetailLabTestPrelogged
         LoadCombo(combo_SoilTexture, "Ref_SoilTexture", soilTextureID)
 
         ' New records start at depth 0 down to the default depth. The same stored depths fill the
-        ' main, grain and cotton tabs.
+        ' main, grain and cotton tabs. Stored values that may be empty go in through ToString, which
+        ' gives "" for an empty Nullable (converting one to String throws).
         If m_labTestPreloggedUtil.LabTestPrelogged.EditMode = EditModes.Add Then
             text_SampleDepthFrom.Text = 0
             text_SampleDepthTo.Text = m_labTestPreloggedUtil.DefaultDepthTo
         Else
-            text_SampleDepthFrom.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthFrom
-            text_SampleDepthTo.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthTo
+            text_SampleDepthFrom.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthFrom.ToString
+            text_SampleDepthTo.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthTo.ToString
         End If
 
         Dim gps As Explorer = Nothing
@@ -216,14 +217,14 @@ Partial Public Class frmDetailLabTestPrelogged
             text_GrainSampleDepthFrom.Text = 0
             text_GrainSampleDepthTo.Text = m_labTestPreloggedUtil.DefaultDepthTo
         Else
-            text_GrainSampleDepthFrom.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthFrom
-            text_GrainSampleDepthTo.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthTo
+            text_GrainSampleDepthFrom.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthFrom.ToString
+            text_GrainSampleDepthTo.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthTo.ToString
         End If
 
 
-        text_GrainBulkDensity.Text = m_labTestPreloggedUtil.LabTestPrelogged.BulkDensity
-        text_GrainTargetYield.Text = m_labTestPreloggedUtil.LabTestPrelogged.TargetYield
-        text_GrainTargetProtein.Text = m_labTestPreloggedUtil.LabTestPrelogged.TargetProtein
+        text_GrainBulkDensity.Text = m_labTestPreloggedUtil.LabTestPrelogged.BulkDensity.ToString
+        text_GrainTargetYield.Text = m_labTestPreloggedUtil.LabTestPrelogged.TargetYield.ToString
+        text_GrainTargetProtein.Text = m_labTestPreloggedUtil.LabTestPrelogged.TargetProtein.ToString
         displayAssociatedProfile(grid_GrainAssociatedProfile)
         SetControlDate(date_CottonSampleDate, m_labTestPreloggedUtil.LabTestPrelogged.SampleDate, Now.Date)
         SetControlDate(date_CottonPlantingDate, m_labTestPreloggedUtil.LabTestPrelogged.PlantingDate, Nothing)
@@ -233,11 +234,11 @@ Partial Public Class frmDetailLabTestPrelogged
             text_CottonSampleDepthFrom.Text = 0
             text_CottonSampleDepthTo.Text = m_labTestPreloggedUtil.DefaultDepthTo
         Else
-            text_CottonSampleDepthFrom.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthFrom
-            text_CottonSampleDepthTo.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthTo
+            text_CottonSampleDepthFrom.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthFrom.ToString
+            text_CottonSampleDepthTo.Text = m_labTestPreloggedUtil.LabTestPrelogged.SampleDepthTo.ToString
         End If
-        text_CottonBulkDensity.Text = m_labTestPreloggedUtil.LabTestPrelogged.BulkDensity
-        text_CottonTargetYield.Text = m_labTestPreloggedUtil.LabTestPrelogged.TargetYield
+        text_CottonBulkDensity.Text = m_labTestPreloggedUtil.LabTestPrelogged.BulkDensity.ToString
+        text_CottonTargetYield.Text = m_labTestPreloggedUtil.LabTestPrelogged.TargetYield.ToString
         displayAssociatedProfile(grid_CottonAssociatedProfile)
         ' With no stored preplant share, all nitrogen counts as preplant. Otherwise postplant is
         ' the remainder of 100, e.g. 70 preplant gives 30 postplant.
@@ -256,19 +257,19 @@ Partial Public Class frmDetailLabTestPrelogged
 
         LoadCombo(combo_PUm1ManureTypeID, "Ref_ManureType", m_labTestPreloggedUtil.LabTestPrelogged.PUm1ManureTypeID)
         LoadCombo(combo_PUm1ManureApplicationID, "Ref_ManureApplication", m_labTestPreloggedUtil.LabTestPrelogged.PUm1ManureApplicationID)
-        text_PUm1ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm1ManureRate
+        text_PUm1ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm1ManureRate.ToString
 
         LoadCombo(combo_PUm2ManureTypeID, "Ref_ManureType", m_labTestPreloggedUtil.LabTestPrelogged.PUm2ManureTypeID)
         LoadCombo(combo_PUm2ManureApplicationID, "Ref_ManureApplication", m_labTestPreloggedUtil.LabTestPrelogged.PUm2ManureApplicationID)
-        text_PUm2ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm2ManureRate
+        text_PUm2ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm2ManureRate.ToString
 
         LoadCombo(combo_PUm3ManureTypeID, "Ref_ManureType", m_labTestPreloggedUtil.LabTestPrelogged.PUm3ManureTypeID)
         LoadCombo(combo_PUm3ManureApplicationID, "Ref_ManureApplication", m_labTestPreloggedUtil.LabTestPrelogged.PUm3ManureApplicationID)
-        text_PUm3ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm3ManureRate
+        text_PUm3ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm3ManureRate.ToString
 
         LoadCombo(combo_PUm4ManureTypeID, "Ref_ManureType", m_labTestPreloggedUtil.LabTestPrelogged.PUm4ManureTypeID)
         LoadCombo(combo_PUm4ManureApplicationID, "Ref_ManureApplication", m_labTestPreloggedUtil.LabTestPrelogged.PUm4ManureApplicationID)
-        text_PUm4ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm4ManureRate
+        text_PUm4ManureRate.Text = m_labTestPreloggedUtil.LabTestPrelogged.PUm4ManureRate.ToString
 
         LoadCombo(cboLaboratory, "Ref_Lab", m_labTestPreloggedUtil.LabTestPrelogged.LabID, "LabID", "LabName")
         ' New records, or ones with no laboratory, offer every test type; otherwise only that
@@ -294,17 +295,17 @@ Partial Public Class frmDetailLabTestPrelogged
         ' they are.
         If m_labTestPreloggedUtil.LabTestPrelogged.EditMode = EditModes.Edit Then
 
-            text_DYP.Text = m_labTestPreloggedUtil.LabTestPrelogged.DistrictYieldPotential
-            text_ABY.Text = m_labTestPreloggedUtil.LabTestPrelogged.AvgBlockYield
-            Text_ADYP.Text = m_labTestPreloggedUtil.LabTestPrelogged.AdjustedYieldPotential
-            text_IrrigationVolume.Text = m_labTestPreloggedUtil.LabTestPrelogged.IrrigationVolume
-            Text_NConcentration.Text = m_labTestPreloggedUtil.LabTestPrelogged.N_Concentration
-            text_NEstimate.Text = m_labTestPreloggedUtil.LabTestPrelogged.N_Estimate
-            Text_SConcentration.Text = m_labTestPreloggedUtil.LabTestPrelogged.S_Concentration
-            text_SEstimate.Text = m_labTestPreloggedUtil.LabTestPrelogged.S_Estimate
-            Text_KConcentration.Text = m_labTestPreloggedUtil.LabTestPrelogged.K_Concentration
-            text_KEstimate.Text = m_labTestPreloggedUtil.LabTestPrelogged.K_Estimate
-            text_NonTestedNitricK.Text = m_labTestPreloggedUtil.LabTestPrelogged.NonTestedNitricK
+            text_DYP.Text = m_labTestPreloggedUtil.LabTestPrelogged.DistrictYieldPotential.ToString
+            text_ABY.Text = m_labTestPreloggedUtil.LabTestPrelogged.AvgBlockYield.ToString
+            Text_ADYP.Text = m_labTestPreloggedUtil.LabTestPrelogged.AdjustedYieldPotential.ToString
+            text_IrrigationVolume.Text = m_labTestPreloggedUtil.LabTestPrelogged.IrrigationVolume.ToString
+            Text_NConcentration.Text = m_labTestPreloggedUtil.LabTestPrelogged.N_Concentration.ToString
+            text_NEstimate.Text = m_labTestPreloggedUtil.LabTestPrelogged.N_Estimate.ToString
+            Text_SConcentration.Text = m_labTestPreloggedUtil.LabTestPrelogged.S_Concentration.ToString
+            text_SEstimate.Text = m_labTestPreloggedUtil.LabTestPrelogged.S_Estimate.ToString
+            Text_KConcentration.Text = m_labTestPreloggedUtil.LabTestPrelogged.K_Concentration.ToString
+            text_KEstimate.Text = m_labTestPreloggedUtil.LabTestPrelogged.K_Estimate.ToString
+            text_NonTestedNitricK.Text = m_labTestPreloggedUtil.LabTestPrelogged.NonTestedNitricK.ToString
         End If
 
     End Sub
