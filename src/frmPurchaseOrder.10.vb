@@ -294,7 +294,7 @@ Partial Public Class frmPurchaseOrder
 
     Private Sub btnAddPO_Click(sender As System.Object, e As System.EventArgs) Handles btnAddPO.Click
         If MsgBox("OK to create new PO?" + vbCrLf + "Changes made to the current PO will be discarded if it has not been saved. To save changes made to current PO, click 'Cancel', then save.", MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Order") = MsgBoxResult.Ok Then
-            m_editMode = EditModes.Add
+            m_editMode = 0 'new PO
             resetForm()
         End If
 

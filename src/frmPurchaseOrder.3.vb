@@ -6,6 +6,10 @@ Partial Public Class frmPurchaseOrder
         If m_PurchaseOrderNo <> "" Then m_editMode = True
         resetForm()
         LoadCombo(cboLaboratory, "Ref_Lab", "Active=1", Nothing, "LabID", "LabName")
+        ' On Windows a DrawMode.Normal list sizes its rows by its font and passes over the designer's
+        ' ItemHeight (13); Mono keeps 13 and draws no text in a row lower than its font's line. The
+        ' rows take the font's height and a 2-pixel margin here.
+        cboLaboratory.ItemHeight = cboLaboratory.Font.Height + 2
 
         ' --------------------------------------------------------------------------
         ' create cell styles images
@@ -52,6 +56,8 @@ Partial Public Class frmPurchaseOrder
 
             Else
                 Me.Text = "New PO"
+                ' An order opened for a paddock starts its first row on that paddock.
+                If m_PaddockID.HasValue Then displayOrgSelection(m_PaddockID, grid_Samples.Rows.Fixed)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
