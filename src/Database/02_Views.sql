@@ -339,7 +339,8 @@ INNER JOIN [LabTestPreloggedPaddock] lpp ON lpp.[LabTestPreloggedID] = lp.[LabTe
 LEFT JOIN [LabTest] lt ON lt.[LabTestID] = lp.[LabTestID]
 GO
 
--- Samples ordered for analysis; Associated = matched to a lab test.
+-- Samples ordered for analysis; Associated = matched to a lab test. The paddock is the attached lab test's
+-- section (Attach moves the section onto the lab test), else the sample's own.
 -- The list columns are never NULL (blank when unset): the selection list puts each through CStr.
 CREATE VIEW [dbo].[vw_LabTestPrelogged_List] AS
 SELECT lp.[LabTestPreloggedID], ISNULL(lp.[Barcode], '') AS [Barcode], CONVERT(bit, CASE WHEN lp.[LabTestID] IS NULL THEN 0 ELSE 1 END) AS [Associated],
@@ -351,7 +352,8 @@ SELECT lp.[LabTestPreloggedID], ISNULL(lp.[Barcode], '') AS [Barcode], CONVERT(b
     ISNULL(CONVERT(nvarchar(20), lp.[TargetYield]), '') AS [TargetYield], ISNULL(CONVERT(nvarchar(20), lp.[TargetProtein]), '') AS [TargetProtein], lp.[DateCreated], lp.[DateModified], lp.[LabTestID], lp.[PaddockSectionID], p.[PaddockID],
     mz.[SeasonYearID], p.[FarmID], lp.[PreLogTypeID], lp.[ParentLabTestPreloggedID], lp.[Sequence], lp.[EvaluationID], lp.[TestTypeID], lp.[LabID]
 FROM [LabTestPrelogged] lp
-LEFT JOIN [PaddockSection] ps ON ps.[PaddockSectionID] = lp.[PaddockSectionID]
+LEFT JOIN [LabTest] lt ON lt.[LabTestID] = lp.[LabTestID]
+LEFT JOIN [PaddockSection] ps ON ps.[PaddockSectionID] = ISNULL(lt.[PaddockSectionID], lp.[PaddockSectionID])
 LEFT JOIN [ManagementZone] mz ON mz.[ManagementZoneID] = ps.[ManagementZoneID]
 LEFT JOIN [LabTestPreloggedPaddock] lpp ON lpp.[LabTestPreloggedID] = lp.[LabTestPreloggedID] AND mz.[PaddockID] IS NULL
 LEFT JOIN [Paddock] p ON p.[PaddockID] = ISNULL(mz.[PaddockID], lpp.[PaddockID])
