@@ -694,6 +694,9 @@ Public Class frmTradingName
                 childNodeID = oExplorerNode.NodeID
 
                 If TreeItemIDCollection.ContainsKey(childNodeID) Then
+                    ' A folder holds the nodes found when it was built (a paddock's Lab Tests folder
+                    ' one node per sample type of its lab tests then), so it is built again here.
+                    If TypeOf oExplorerNode.NodeObject Is Data.Folder Then oExplorerNode.NodeObject = ExplorerNode.NodeObject.getChildNode(childNodeID)
                     ' node exists in tree, flag it as existing
                     ' check if description has changed
                     TreeItem = TreeItemIDCollection.Item(childNodeID)
@@ -1763,7 +1766,9 @@ Public Class frmTradingName
 
                     ' Proceed with the drag and drop, passing in the tree node.
                     Dim dropEffect As System.Windows.Forms.DragDropEffects = tree_explorer.DoDragDrop(m_treeDragNode, System.Windows.Forms.DragDropEffects.Move)
-                    ' clear selected node
+                    ' clear selected node; the drop took the mouse-up, so MouseUp does not clear the
+                    ' drag node (the refresh below may take its parent out of the tree)
+                    m_treeDragNode = Nothing
                     m_treeDropNode = Nothing
                     m_treeDropNodeLast = Nothing
                     m_treeDropNodeHover = Nothing
