@@ -13,7 +13,7 @@ Public Class DatabaseJobTests
     End Sub
 
     ''' <summary>Presses Yes on the next message box as soon as it waits for an answer.</summary>
-    Private Shared Function AnswerYes() As EventHandler
+    Friend Shared Function AnswerYes() As EventHandler
         Dim handler As EventHandler = Sub()
                                           For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                               If Not f.GetType().Name.Contains("MessageBox") Then Continue For

@@ -50,4 +50,59 @@ Public Class SampleLoggingTests
         Assert.Equal(0, S.Rows("SELECT * FROM LabTestGP WHERE LabTestPreloggedID = " & id).Rows.Count)
     End Sub
 
+    ' J16: a deeper sample saved with its parent's barcode keeps the link, also when the order lists it
+    ' before its parent, and the reopened order window shows that parent on its row again.
+    <Fact>
+    Public Sub DeepSampleKeepsItsParent()
+        Dim po As String = "DP" & Environment.TickCount Mod 1000000
+        Dim section As Integer = S.NewSection(S.NewPaddock(S.NewFarm("Deep").ID, "Deep paddock").ID).ID
+        Dim order As New SoilMate.Data.PurchaseOrder With {.PONo = po, .LabID = 1}
+        order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "B", .ParentBarcode = po & "A", .TestTypeID = 1, .PaddockSectionID = section, .SampleDate = New Date(2025, 3, 4), .DepthFrom = 10, .DepthTo = 30})
+        order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "A", .TestTypeID = 1, .PaddockSectionID = section, .SampleDate = New Date(2025, 3, 4), .DepthFrom = 0, .DepthTo = 10})
+        order.SaveOrder()
+        Dim rows As DataTable = S.Rows("SELECT LabTestPreloggedID, ParentLabTestPreloggedID FROM LabTestPrelogged WHERE PurchaseOrderNo = '" & po & "' ORDER BY Barcode")
+        Assert.Equal(rows.Rows(0)(0), rows.Rows(1)(1))
+
+        Using window As New frmPurchaseOrder(po)
+            window.Show()
+            Application.DoEvents()
+            AssertNoUiErrors()
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grid_Samples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            Dim deep As Integer = Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Single(Function(r) CStr(grid(r, "barcode")) = po & "B")
+            Assert.Equal(po & "A", CStr(grid(deep, "parentBarcode")))
+        End Using
+    End Sub
+
+    ' J20: a sample detached from its lab test and attached again stays in its paddock's Lab Tests
+    ' Matched list (attaching moves its section onto the lab test).
+    <Fact>
+    Public Sub DetachedSampleAttachedAgainStaysInItsPaddockList()
+        Dim barcode As String = "AT" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Attach").ID, "Attach paddock")
+        Dim sample As LabTestPrelogged = S.NewLoggedSample("PO" & barcode, barcode, S.NewSection(paddock.ID).ID)
+        S.ImportLabTest(sample, "3=6.1")
+        ' The lab test is picked in its selection list, as a user picks it.
+        Dim pick As New Timer With {.Interval = 200}
+        AddHandler pick.Tick, Sub()
+                                  Dim list As Form = Application.OpenForms.OfType(Of frmListSelection)().FirstOrDefault()
+                                  If list Is Nothing OrElse Not list.Visible Then Return
+                                  pick.Stop()
+                                  Dim view As ListView = CType(list.Controls.Find("list_Explorer", True)(0), ListView)
+                                  view.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = barcode).Selected = True
+                                  CType(list.Controls.Find("button_OK", True)(0), Button).PerformClick()
+                              End Sub
+        Dim yes As EventHandler = DatabaseJobTests.AnswerYes()
+        Try
+            LabTest.LabTestPreloggedUtil.DetachLabTest(sample.ID)
+            pick.Start()
+            LabTest.LabTestPreloggedUtil.AttachLabTest(sample.ID, Nothing)
+        Finally
+            RemoveHandler Application.Idle, yes
+            pick.Dispose()
+        End Try
+        AssertNoUiErrors()
+        Dim matched As DataTable = New LabTestPrelogged(LabTestPrelogged.ListModes.Matched, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).getListRows()
+        Assert.Equal(barcode, CStr(matched.Rows.Cast(Of DataRow)().Single()("Barcode")))
+    End Sub
+
 End Class
