@@ -101,16 +101,16 @@ Partial Public Class frmPurchaseOrderDetail
 		LoadCombo(combo_PUm3PastPaddockCropID, "Ref_PastPaddockCrop", myPUM3PastPaddockCropID)
 		LoadCombo(combo_PUm1ManureTypeID, "Ref_ManureType", myPUM1ManureTypeID)
 		LoadCombo(combo_PUm1ManureApplicationID, "Ref_ManureApplication", myPUM1ManureApplicationID)
-		text_PUm1ManureRate.Text = If(CStr(myPUM1ManureRate), "")
+		text_PUm1ManureRate.Text = If(myPUM1ManureRate, "")
 		LoadCombo(combo_PUm2ManureTypeID, "Ref_ManureType", myPUM2ManureTypeID)
 		LoadCombo(combo_PUm2ManureApplicationID, "Ref_ManureApplication", myPUM2ManureApplicationID)
-		text_PUm2ManureRate.Text = If(CStr(myPUM2ManureRate), "")
+		text_PUm2ManureRate.Text = If(myPUM2ManureRate, "")
 		LoadCombo(combo_PUm3ManureTypeID, "Ref_ManureType", myPUM3ManureTypeID)
 		LoadCombo(combo_PUm3ManureApplicationID, "Ref_ManureApplication", myPUM3ManureApplicationID)
-		text_PUm3ManureRate.Text = If(CStr(myPUM3ManureRate), "")
+		text_PUm3ManureRate.Text = If(myPUM3ManureRate, "")
 		LoadCombo(combo_PUm4ManureTypeID, "Ref_ManureType", myPUM4ManureTypeID)
 		LoadCombo(combo_PUm4ManureApplicationID, "Ref_ManureApplication", myPUM4ManureApplicationID)
-		text_PUm4ManureRate.Text = If(CStr(myPUM4ManureRate), "")
+		text_PUm4ManureRate.Text = If(myPUM4ManureRate, "")
 	End Sub
 
 	' Display selected Location details on the form

@@ -1601,7 +1601,7 @@ CREATE TABLE [dbo].[LabTestPrelogged] (
     [TargetYieldHigh] decimal(18,2) NOT NULL DEFAULT (0),
     [TargetProteinLow] decimal(18,2) NOT NULL DEFAULT (0),
     [TargetProteinHigh] decimal(18,2) NOT NULL DEFAULT (0),
-    [HarvestIndexAvg] decimal(18,2) NOT NULL DEFAULT (0),
+    [HarvestIndexAvg] decimal(18,2) NULL,
     [OverrideNTransferEfficiency] decimal(18,2) NOT NULL DEFAULT (0),
     [InCropN] bit NOT NULL DEFAULT (0),
     [ZaddocksDays] int NOT NULL DEFAULT (0),

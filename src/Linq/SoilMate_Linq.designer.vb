@@ -5319,7 +5319,7 @@ Namespace Linq
         Private _EvaluationID As System.Nullable(Of Integer)
         Private _ExchHPct As Decimal
         Private _HarvestDate As System.Nullable(Of Date)
-        Private _HarvestIndexAvg As Decimal
+        Private _HarvestIndexAvg As System.Nullable(Of Decimal)
         Private _InCropN As Boolean
         Private _Irrigation As System.Nullable(Of Boolean)
         Private _IrrigationVolume As System.Nullable(Of Decimal)
@@ -5739,13 +5739,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_HarvestIndexAvg", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property HarvestIndexAvg() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_HarvestIndexAvg", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property HarvestIndexAvg() As System.Nullable(Of Decimal)
             Get
                 Return Me._HarvestIndexAvg
             End Get
             Set
-                If ((Me._HarvestIndexAvg = value) = false) Then
+                If (Me._HarvestIndexAvg.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._HarvestIndexAvg = value
                     Me.SendPropertyChanged("HarvestIndexAvg")
