@@ -434,7 +434,7 @@ Public Class frmEvalModelWABAcreGrain
                     'Add the calculated Val now
                     .SWeightedMean = m_WABAcreGrain.SWeightedMean
                     .PAdjusted = m_WABAcreGrain.PAdjusted
-                    .KAdjusted = m_WABAcreGrain.PAdjusted
+                    .KAdjusted = m_WABAcreGrain.KAdjusted
                     .CropPrice = m_WABAcreGrain.CropPrice
                     .CFert_P = m_WABAcreGrain.ModelParameter.CFert_P
                     .Cst_P = m_WABAcreGrain.ModelParameter.Cst_P
@@ -470,7 +470,7 @@ Public Class frmEvalModelWABAcreGrain
                     'Add the calculated Val now
                     .SWeightedMean = m_WABAcreGrain.SWeightedMean
                     .PAdjusted = m_WABAcreGrain.PAdjusted
-                    .KAdjusted = m_WABAcreGrain.PAdjusted
+                    .KAdjusted = m_WABAcreGrain.KAdjusted
                     .CropPrice = m_WABAcreGrain.CropPrice
                     .CFert_P = m_WABAcreGrain.ModelParameter.CFert_P
                     .Cst_P = m_WABAcreGrain.ModelParameter.Cst_P

@@ -141,7 +141,7 @@ Partial Class frmWizardEvaluationSoilMate
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.WizardPage_WAGrain.AntiAlias = False
         Me.WizardPage_WAGrain.Controls.Add(Me.GroupBox8)
-        Me.WizardPage_WAGrain.FinishButtonEnabled = DevComponents.DotNetBar.eWizardButtonState.[False]
+        Me.WizardPage_WAGrain.FinishButtonEnabled = DevComponents.DotNetBar.eWizardButtonState.[True]
         Me.WizardPage_WAGrain.Location = New System.Drawing.Point(7, 72)
         Me.WizardPage_WAGrain.Name = "WizardPage_WAGrain"
         Me.WizardPage_WAGrain.NextButtonEnabled = DevComponents.DotNetBar.eWizardButtonState.[True]
@@ -545,7 +545,7 @@ Partial Class frmWizardEvaluationSoilMate
         Me.WizardPage_WAPasture.Controls.Add(Me.cboSoilTexture)
         Me.WizardPage_WAPasture.Controls.Add(Me.Label36)
         Me.WizardPage_WAPasture.Controls.Add(Me.Label37)
-        Me.WizardPage_WAPasture.FinishButtonEnabled = DevComponents.DotNetBar.eWizardButtonState.[False]
+        Me.WizardPage_WAPasture.FinishButtonEnabled = DevComponents.DotNetBar.eWizardButtonState.[True]
         Me.WizardPage_WAPasture.Location = New System.Drawing.Point(7, 72)
         Me.WizardPage_WAPasture.Name = "WizardPage_WAPasture"
         Me.WizardPage_WAPasture.NextButtonEnabled = DevComponents.DotNetBar.eWizardButtonState.[True]

@@ -201,9 +201,11 @@ Partial Public Class frmWizardEvaluationSoilMate
 
             ' Grain takes precedence over pasture, so at most one broadacre page is inserted.
             If recommendationEvaluation.EvalModelExists(SoilMate.Recommendation.EvalModels.SoilMate_WABAcreGrain) Then
+                displayDetailEvaluationRemovePage(WizardPage_WAPasture)
                 wizard_Main.WizardPages.Insert(intPaddockHistoryPageIndex, WizardPage_WAGrain)
                 initWABAcreGrain()
             ElseIf recommendationEvaluation.EvalModelExists(SoilMate.Recommendation.EvalModels.SoilMate_WABAcrePasture) Then
+                displayDetailEvaluationRemovePage(WizardPage_WAGrain)
                 wizard_Main.WizardPages.Insert(intPaddockHistoryPageIndex, WizardPage_WAPasture)
                 initWABAcrePasture()
             Else

@@ -479,3 +479,29 @@ INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalMode
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (201, 239, 22, 2, 3)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (202, 426, 22, 2, 4)
 GO
+
+-- A WA barley evaluation that runs the WA broadacre grain model (23): Colwell P, potassium (Colwell K),
+-- sulfur, PBI and gravel are its lab inputs and its P, K and S rates are written on the P, K and S
+-- analytes. One coefficient row and one grain price for barley, the crop the wizard offers for it. It
+-- runs the grain N model (17) as well: the WA pages take their target yields from its grain page, so
+-- barley has its crop location (defaults and one N efficiency row, as wheat's).
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 440, 'PBI', 'PBI', 2, '', NULL, 63, 1, 0 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 440)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 441, 'Gravel', 'Gravel', 2, '%', NULL, 64, 1, 0 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 441)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (400, 'Soil - WA Barley', 'WAB1', 2, 1, 1, 0, 0, '2.5', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 400 + [EvaluationEnterpriseID], 400, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (400, 400, 23)
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (401, 400, 17)
+INSERT INTO [CropLocation] ([CropLocationID], [CropID], [LocationID], [EnterpriseID], [ProteinToNConversion], [DefaultProtein], [DefaultYield]) VALUES (400, 2, NULL, NULL, 6.25, 11, 2.5)
+INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (400, 400, 13, 0.75, 0.6)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (400, 13, 23, 1, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (401, 388, 23, 1, 4)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (402, 9, 23, 1, 9)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (403, 440, 23, 1, 41)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (404, 441, 23, 1, 48)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (405, 13, 23, 3, 21)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (406, 388, 23, 3, 22)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (407, 9, 23, 3, 32)
+INSERT INTO [Ref_WA_BAcre_PKS] ([WA_BAcre_PKSID], [RALTEVIABacreCropID], [CFertP], [CstP], [PMaint], [CFertK], [CstK], [KMaint], [Int], [SoilCritS], [SpecSUpt], [SMaint]) VALUES (400, 2, 0.05, 0.05, 3, 0.02, 0.02, 5, 1, 8, 2, 2)
+INSERT INTO [Ref_WA_Crop_Price] ([WA_Crop_PriceID], [RALTEVIABacreCropID], [Price]) VALUES (400, 2, 300)
+GO
+

@@ -315,7 +315,7 @@ Namespace Recommendation
 
                         .SWeightedMean = CDec(iModel.SWeightedMean)
                         .PAdjusted = CDec(iModel.PAdjusted)
-                        .KAdjusted = CDec(iModel.PAdjusted)
+                        .KAdjusted = CDec(iModel.KAdjusted)
 
                         .CropPrice = CDec(iModel.CropPrice)
                         .CFert_P = CDec(iModel.ModelParameter.CFert_P)
@@ -352,7 +352,7 @@ Namespace Recommendation
 
                         .SWeightedMean = CDec(iModel.SWeightedMean)
                         .PAdjusted = CDec(iModel.PAdjusted)
-                        .KAdjusted = CDec(iModel.PAdjusted)
+                        .KAdjusted = CDec(iModel.KAdjusted)
 
                         .CropPrice = CDec(iModel.CropPrice)
                         .CFert_P = CDec(iModel.ModelParameter.CFert_P)

@@ -210,4 +210,21 @@ Public Class EvaluationModelTests
         Assert.Contains(" P 0.26 0.64 %", shown)
     End Sub
 
+    ' J29: the WA grain model (23) of the Soil - WA Barley evaluation on Colwell P 20 with 25 % gravel
+    ' (P 25) and PBI 100 (factor 0.7118 + 0.71 + 0.3 = 1.7218), barley's CstP and CFertP 0.05: b = 1 -
+    ' e^(-0.05 / 1.7218 x 25) = 0.5162, c = 0.02904; 2.5 t/ha at $300/t, P $3/kg, 8 % over 12 months,
+    ' 50 % future value: P rate = ln(2500 x 0.4838 x 0.3 x 0.02904 / (3 x 0.58)) / 0.02904 = 62.0 kg/ha.
+    <Fact>
+    Public Sub WAGrainModelRatesPhosphorusFromColwellP()
+        Dim id As Integer = WizardRecommendation("WA grain " & Environment.TickCount Mod 1000000, 400, {"13=20", "388=100", "9=6", "440=100", "441=25"},
+                                                 Sub(wizard)
+                                                     CType(wizard.Controls.Find("cboCropType", True)(0), ComboBox).SelectedValue = 2
+                                                     For Each box In {"txtTargetYieldLow=2", "txtTargetYield=2.5", "txtTargetYieldHigh=3", "txtInterestRate=8", "txtInterestPeriod=12", "txtExpectedPPrice=3", "txtExpectedKPrice=1.5", "txtFutureP=50", "txtFutureK=50"}
+                                                         wizard.Controls.Find(box.Split("="c)(0), True)(0).Text = box.Split("="c)(1)
+                                                     Next
+                                                 End Sub)
+        Dim p As DataRow = S.Rows("SELECT rea.AnalyteResult, rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 13 AND re.RecommendationID = " & id).Rows(0)
+        Assert.Equal({20.0, 62.0}, p.ItemArray.Select(Function(v) Math.Round(CDbl(v), 1)).ToArray())
+    End Sub
+
 End Class
