@@ -70,8 +70,8 @@ Partial Public Class rptRecommend
                 If reportParameter Is .ReportParameter_RotationDetails Then addSubReport(pageBreak, New rptEvalRotation(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_CotNPlan Then addSubReport(pageBreak, New rptNPlanNCotton2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
                 If reportParameter Is .ReportParameter_GrainNPlan Then addSubReport(pageBreak, New rptNPlanNGrain2(m_localRecommendation.localRecommendationEvaluationCollection, CInt(Me.PrintWidth)))
-                If reportParameter Is .ReportParameter_WABAcreGrain Then addSubReport(pageBreak, New rptWABAcreGrain(m_localRecommendation, Me.PrintWidth))
-                If reportParameter Is .ReportParameter_WABAcrePasture Then addSubReport(pageBreak, New rptWABAcrePasture(m_localRecommendation, Me.PrintWidth))
+                If reportParameter.Name.ToLower = "wabacregrain" Then addSubReport(pageBreak, New rptWABAcreGrain(m_localRecommendation, Me.PrintWidth))
+                If reportParameter.Name.ToLower = "wabacrepasture" Then addSubReport(pageBreak, New rptWABAcrePasture(m_localRecommendation, Me.PrintWidth))
                 If reportParameter.Name.ToLower = "wanpks" Then addSubReport(pageBreak, New rptGrainNPKS(m_localRecommendation, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_RecommendationComments Then addSubReport(pageBreak, New rptRecommendComments(m_localRecommendation, Me.PrintWidth))
             End With

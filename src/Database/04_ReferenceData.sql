@@ -505,3 +505,26 @@ INSERT INTO [Ref_WA_BAcre_PKS] ([WA_BAcre_PKSID], [RALTEVIABacreCropID], [CFertP
 INSERT INTO [Ref_WA_Crop_Price] ([WA_Crop_PriceID], [RALTEVIABacreCropID], [Price]) VALUES (400, 2, 300)
 GO
 
+-- A WA pasture evaluation that runs the WA broadacre pasture model (24): PBI, Colwell P, potassium
+-- (Colwell K) and sulfur are its lab inputs and its P, K and S rates are written on the P, K and S
+-- analytes. One pasture composition, one rainfall zone, the K factors of loam, the critical Colwell P
+-- and capital rate constants a to d the model reads, and one PBI status band.
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (420, 'Soil - WA Pasture', 'WAP1', 4, 1, 1, 0, 0, '', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 420 + [EvaluationEnterpriseID], 420, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (420, 420, 24)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (420, 13, 24, 1, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (421, 388, 24, 1, 4)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (422, 9, 24, 1, 9)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (423, 440, 24, 1, 41)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (424, 13, 24, 3, 21)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (425, 388, 24, 3, 22)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (426, 9, 24, 3, 32)
+INSERT INTO [Ref_WA_PastureComposition] ([WA_PastureCompositionID], [Description], [FactorCriticalK], [MaintenanceP], [TargetS]) VALUES (420, 'Annual pasture', 1.2, 0.5, 8)
+INSERT INTO [Ref_WA_RainfallZone] ([WA_RainfallZoneID], [Description], [a], [b], [Maint_S]) VALUES (420, 'Medium rainfall', 10, 1, 0.5)
+INSERT INTO [Ref_WA_TextureKFactor] ([WA_TextureKFactorID], [SoilTextureID], [Crit_K], [Capital_K], [Maint_K]) VALUES (420, 3, 50, 2, 0.5)
+INSERT INTO [Ref_WA_PastureConstant] ([WA_PastureConstantID], [Constant], [Crit_ColwellPBI], [Colwell_CapitalRate]) VALUES (420, 'a', 10, 2)
+INSERT INTO [Ref_WA_PastureConstant] ([WA_PastureConstantID], [Constant], [Crit_ColwellPBI], [Colwell_CapitalRate]) VALUES (421, 'b', 2, 100)
+INSERT INTO [Ref_WA_PastureConstant] ([WA_PastureConstantID], [Constant], [Crit_ColwellPBI], [Colwell_CapitalRate]) VALUES (422, 'c', 0.5, 6)
+INSERT INTO [Ref_WA_PastureConstant] ([WA_PastureConstantID], [Constant], [Crit_ColwellPBI], [Colwell_CapitalRate]) VALUES (423, 'd', 0, 1)
+INSERT INTO [Ref_WA_PBIStatus] ([WA_PBIStatusID], [PBI], [Status]) VALUES (420, 1000, 'Moderate')
+GO

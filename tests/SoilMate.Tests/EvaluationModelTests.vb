@@ -227,4 +227,22 @@ Public Class EvaluationModelTests
         Assert.Equal({20.0, 62.0}, p.ItemArray.Select(Function(v) Math.Round(CDbl(v), 1)).ToArray())
     End Sub
 
+    ' J29: the WA pasture model (24) of the Soil - WA Pasture evaluation on Colwell P 20 and PBI 100:
+    ' target P 10 + 2 x 100^0.5 = 30, capital (30 - 20) x (2 x 100 + 6 x 100) / (100 + 100) = 40 kg/ha over
+    ' 4 years = 10 a year, maintenance 10 DSE x 0.5 = 5: P rate 15 kg/ha.
+    <Fact>
+    Public Sub WAPastureModelRatesPhosphorusFromColwellPAndPBI()
+        Dim id As Integer = WizardRecommendation("WA pasture " & Environment.TickCount Mod 1000000, 420, {"13=20", "388=40", "9=4", "440=100"},
+                                                 Sub(wizard)
+                                                     For Each combo In {"cboPastureComposition=420", "cboSoilTexture=3", "cboRainfall=420"}
+                                                         CType(wizard.Controls.Find(combo.Split("="c)(0), True)(0), ComboBox).SelectedValue = CInt(combo.Split("="c)(1))
+                                                     Next
+                                                     For Each box In {"txtStockingRateTarget=10", "txtSoilBuildUpDepth=10", "txtBuildUpPd=4"}
+                                                         wizard.Controls.Find(box.Split("="c)(0), True)(0).Text = box.Split("="c)(1)
+                                                     Next
+                                                 End Sub)
+        Dim p As DataRow = S.Rows("SELECT rea.AnalyteResult, rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 13 AND re.RecommendationID = " & id).Rows(0)
+        Assert.Equal({20.0, 15.0}, p.ItemArray.Select(Function(v) Math.Round(CDbl(v), 1)).ToArray())
+    End Sub
+
 End Class
