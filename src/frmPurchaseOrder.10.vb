@@ -247,10 +247,11 @@ Partial Public Class frmPurchaseOrder
     ''' <summary>
     ''' Mono's Form.OnLayout sizes an AutoSize form to its preferred size (BoundsSpecified.None) also while it
     ''' is maximized; its MDI layout then maximizes it again, and each raises frmPurchaseOrder_Resize, whose
-    ''' new heights lay the form out again without end. A maximized window keeps its bounds, as under .NET.
+    ''' new heights lay the form out again without end. A maximized or minimized window keeps its bounds, as
+    ''' under .NET (minimized, Mono would size its icon to the form's preferred size).
     ''' </summary>
     Protected Overrides Sub SetBoundsCore(x As Integer, y As Integer, width As Integer, height As Integer, specified As BoundsSpecified)
-        If specified = BoundsSpecified.None AndAlso Me.WindowState = FormWindowState.Maximized Then Exit Sub
+        If specified = BoundsSpecified.None AndAlso Me.WindowState <> FormWindowState.Normal Then Exit Sub
         MyBase.SetBoundsCore(x, y, width, height, specified)
     End Sub
 

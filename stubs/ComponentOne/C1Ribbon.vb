@@ -109,7 +109,10 @@ Namespace C1.Win.C1Ribbon
         Private _disposeWhenChildClosed As Boolean
         Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
             MyBase.OnControlAdded(e)
-            If TypeOf e.Control Is MdiClient Then AddHandler e.Control.ControlAdded, AddressOf MdiChildAdded
+            If TypeOf e.Control Is MdiClient Then
+                AddHandler e.Control.ControlAdded, AddressOf MdiChildAdded
+                AddHandler e.Control.Layout, AddressOf FitMaximizedChildren
+            End If
         End Sub
         Private Sub MdiChildAdded(ByVal sender As Object, ByVal e As ControlEventArgs)
             Dim child As Form = TryCast(e.Control, Form)
@@ -120,7 +123,57 @@ Namespace C1.Win.C1Ribbon
                     _closingChildren = Math.Max(_closingChildren - 1, 0)
                     If _closingChildren = 0 AndAlso _disposeWhenChildClosed Then Dispose()
                 End Sub
+            ' Mono's MDI window manager (none on .NET) keeps no normal bounds for a child that arrives
+            ' maximized: restored, it shrinks to its minimum size. .NET restores it to its designed bounds.
+            Dim manager As Object = MonoWindowManager(child)
+            If manager Is Nothing Then Return
+            If child.WindowState = FormWindowState.Maximized Then manager.GetType().GetProperty("NormalBounds", MonoFlags).SetValue(manager, child.Bounds)
+            ' Mono moves a minimized child's window among the icons, but the form keeps its old bounds
+            ' (a minimized form takes none from its window), and the mismatch later reads as a user's
+            ' resize (ResizeEnd). .NET's minimized child has its icon's bounds and lays its controls out
+            ' again when restored; Mono's anchors and AutoSize would lose their places at the icon's
+            ' size, so the layout waits until the child is no longer minimized.
+            AddHandler child.SizeChanged,
+                Sub(s, se)
+                    If child.WindowState <> FormWindowState.Minimized Then
+                        EndIconic(child)
+                    Else
+                        If _iconic.Add(child) Then child.SuspendLayout()
+                        GetType(Control).GetMethod("UpdateBounds", MonoFlags, Nothing, Type.EmptyTypes, Nothing).Invoke(child, Nothing)
+                    End If
+                End Sub
+            AddHandler child.FormClosed, Sub(s, ce) _iconic.Remove(child)
+            ' Mono's X11 driver takes a size the X server reports late (the window was sized again
+            ' since) for a user's resize and raises ResizeBegin and, once no mouse button is down,
+            ' ResizeEnd; .NET raises them only around the user's drag. Begun with no button down, the
+            ' resize is none: Mono's resize mode ends here, before its ResizeEnd.
+            AddHandler child.ResizeBegin,
+                Sub(s, re)
+                    If Control.MouseButtons <> MouseButtons.None Then Return
+                    Dim hwnd As Object = GetType(Form).Assembly.GetType("System.Windows.Forms.Hwnd").GetMethod("ObjectFromHandle").Invoke(Nothing, New Object() {child.Handle})
+                    hwnd?.GetType().GetField("resizing_or_moving", MonoFlags).SetValue(hwnd, False)
+                End Sub
         End Sub
+        Private ReadOnly _iconic As New HashSet(Of Form)
+        Private Sub EndIconic(ByVal child As Form)
+            If _iconic.Remove(child) Then child.ResumeLayout()
+        End Sub
+        ' A child set maximized while another is active is brought to the front by Mono at its old size
+        ' (its state reads Maximized); .NET fits it to the MDI area. Bringing it to the front lays the
+        ' area out: then each maximized child is fitted (and one no longer minimized lays out again).
+        Private Sub FitMaximizedChildren(ByVal sender As Object, ByVal e As LayoutEventArgs)
+            For Each child As Form In MdiChildren
+                Dim manager As Object = MonoWindowManager(child)
+                If manager Is Nothing OrElse Not child.Visible OrElse child.WindowState = FormWindowState.Minimized Then Continue For
+                EndIconic(child)
+                Dim area As Rectangle = CType(manager.GetType().GetProperty("MaximizedBounds", MonoFlags).GetValue(manager), Rectangle)
+                If child.WindowState = FormWindowState.Maximized AndAlso child.Bounds <> area Then child.Bounds = area
+            Next
+        End Sub
+        Private Const MonoFlags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Private Shared Function MonoWindowManager(ByVal child As Form) As Object
+            Return GetType(Form).GetField("window_manager", MonoFlags)?.GetValue(child)
+        End Function
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             If disposing AndAlso _closingChildren > 0 Then
                 _disposeWhenChildClosed = True

@@ -32,6 +32,31 @@ Public Class WindowTests
         main.Hide()
     End Sub
 
+    ' J60: View > Maximize All maximizes each window in turn: the last fills the MDI area and those it
+    ' covers keep their own size to come back to; Minimize All then leaves each window as an icon.
+    <Fact>
+    Public Sub MaximizeAllThenMinimizeAllKeepsEveryWindowUsable()
+        Dim main As New form_MainRibbon
+        main.Show()
+        Application.DoEvents()
+        Dim dashboard As frmWorkflow = CType(GetGlobal("g_frmWorkFlow"), frmWorkflow)
+        CallMember(dashboard, "ButtonX2_Click", dashboard, EventArgs.Empty)
+        Application.DoEvents()
+        Dim explorer As Form = main.ActiveMdiChild
+        CallMember(main, "rbbViewMaximizeAll_Click", main, EventArgs.Empty)
+        Application.DoEvents()
+        Dim area As Size = main.Controls.OfType(Of MdiClient)().Single().ClientSize
+        Assert.Same(explorer, main.ActiveMdiChild)
+        Assert.Equal(area, explorer.ClientSize)
+        Assert.True(dashboard.Width > area.Width \ 2, dashboard.Bounds.ToString())
+        CallMember(main, "rbbViewMinimizeAll_Click", main, EventArgs.Empty)
+        Application.DoEvents()
+        Assert.True(explorer.Height < area.Height \ 4, explorer.Bounds.ToString())
+        AssertNoUiErrors()
+        ' Closing the dashboard ends the application, so the window is only hidden here.
+        main.Hide()
+    End Sub
+
     ' J11: OK with an empty name and a negative area keeps the dialog open with its input; OK with
     ' valid input then saves the paddock and closes the dialog with OK.
     <Fact>
