@@ -278,10 +278,11 @@ Partial Public Class form_MainRibbon
             For Each child As Form In My.Application.OpenForms
                 lstForms.Add(child)
             Next
-            ' Counts the forms left open: this form and any hidden ones.
+            ' Counts the forms left open: this form, the dashboard (its closing ends the program) and
+            ' any hidden ones.
             m_nApplicationOpenFormsCount = 0
             For Each child As Form In lstForms
-                If child Is Me Or Not child.Visible Then
+                If child Is Me Or child Is g_frmWorkFlow Or Not child.Visible Then
                     'account for modeless, no dialogs (about box)
                     m_nApplicationOpenFormsCount += 1
                 Else

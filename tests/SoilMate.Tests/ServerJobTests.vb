@@ -43,7 +43,8 @@ Public Class ServerJobTests
         Assert.Empty(batches(0).Intersect(batches(1)))
     End Sub
 
-    ' J53: Upload Database sends the chosen backup to the support site under the adviser's name.
+    ' J53: Tools > Upload Database, answered Yes, closes the open pages but keeps the dashboard, and the
+    ' upload form sends the chosen backup to the support site under the adviser's name.
     <Fact>
     Public Sub UploadDatabasePutsTheBackupOnTheSupportSite()
         Dim backup As String = Path.Combine(S.AppFolder, "upload.smb")
@@ -51,18 +52,40 @@ Public Class ServerJobTests
         File.WriteAllBytes(backup, content)
         Dim site As New form_UploadDownload.FtpHelper
         Dim before As List(Of String) = site.listBackups("Test Tester")
-        Using form As New form_UploadDownload(True)
-            form.Show()
-            FileDialogs.AnswerNext(backup)
-            CallMember(form, "button_Transfer_Click", form, EventArgs.Empty)
-            Assert.Equal(DialogResult.OK, form.DialogResult)
-        End Using
+        Dim main As New form_MainRibbon
+        main.Show()
+        Application.DoEvents()
+        Dim dashboard As frmWorkflow = CType(GetGlobal("g_frmWorkFlow"), frmWorkflow)
+        CallMember(dashboard, "ButtonX2_Click", dashboard, EventArgs.Empty)
+        Application.DoEvents()
+        Dim explorer As Form = main.ActiveMdiChild
+        ' Yes to "will close all open pages", Upload on the form, the backup in its file dialog, OK to "uploaded".
+        Dim answer As EventHandler = Sub()
+                                         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                             Dim upload As form_UploadDownload = TryCast(f, form_UploadDownload)
+                                             If upload IsNot Nothing AndAlso upload.Visible AndAlso upload.Enabled Then
+                                                 FileDialogs.AnswerNext(backup)
+                                                 CType(upload.Controls.Find("button_Transfer", True)(0), Button).PerformClick()
+                                             ElseIf f.GetType().Name.Contains("MessageBox") Then
+                                                 f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text = "OK")?.PerformClick()
+                                             End If
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        Try
+            CallMember(main, "rbbToolsUploadDatabase_Click", main, EventArgs.Empty)
+        Finally
+            RemoveHandler Application.Idle, answer
+        End Try
         AssertNoUiErrors()
+        Assert.True(explorer.IsDisposed)
+        Assert.True(dashboard.Visible AndAlso Not dashboard.IsDisposed)
         Dim uploaded As String = site.listBackups("Test Tester").Except(before).Single()
-        Assert.EndsWith(".smb", uploaded)
         Dim fetched As String = Path.Combine(S.AppFolder, "fetched.smb")
         site.downloadFile(uploaded, fetched)
         Assert.Equal(content, File.ReadAllBytes(fetched))
+        ' Closing the dashboard ends the application, so the window is only hidden here.
+        main.Hide()
     End Sub
 
     ' J30: e-mailing a report sends the report file, attached, to the address typed in the e-mail dialog.
