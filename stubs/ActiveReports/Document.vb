@@ -168,9 +168,9 @@ Namespace Global.DataDynamics.ActiveReports.Document
         Public Property Height As Single
         Friend ReadOnly Items As New List(Of PageItem)
 
-        ''' <summary>Draws the page at ppi pixels per inch with its top left at the origin.</summary>
-        Public Sub Draw(ByVal g As Graphics, ByVal ppi As Single)
-            g.PageUnit = GraphicsUnit.Pixel
+        ''' <summary>Draws the page at ppi units (pixels unless given) per inch with its top left at the origin.</summary>
+        Public Sub Draw(ByVal g As Graphics, ByVal ppi As Single, Optional ByVal unit As GraphicsUnit = GraphicsUnit.Pixel)
+            g.PageUnit = unit
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
             For Each it As PageItem In Items
@@ -229,11 +229,20 @@ Namespace Global.DataDynamics.ActiveReports.Document
                                                  End Sub
                 AddHandler pd.PrintPage, Sub(s, e)
                                              Dim g As Graphics = e.Graphics
-                                             g.TranslateTransform(-e.PageSettings.HardMarginX * g.DpiX / 100.0!, -e.PageSettings.HardMarginY * g.DpiY / 100.0!)
-                                             Pages(index).Draw(g, g.DpiX)
+                                             ' In points: Mono's printer graphics places text at its coordinates taken as points
+                                             ' whatever the page unit (in pixels it came out about twice too large or more).
+                                             g.TranslateTransform(-e.PageSettings.HardMarginX * 0.72!, -e.PageSettings.HardMarginY * 0.72!)
+                                             Pages(index).Draw(g, 72, GraphicsUnit.Point)
                                              index += 1
                                              e.HasMorePages = index < Pages.Count
                                          End Sub
+                ' Mono prints every page on the default settings' paper, whatever QueryPageSettings sets, and
+                ' hands their orientation to CUPS, which turned the pages after the first back to portrait: a
+                ' landscape report goes on that paper turned sideways.
+                If PageOrientation = PageOrientation.Landscape Then
+                    Dim paper As PaperSize = pd.DefaultPageSettings.PaperSize
+                    pd.DefaultPageSettings.PaperSize = New PaperSize(paper.PaperName, paper.Height, paper.Width)
+                End If
                 pd.Print()
             End Using
             Return True

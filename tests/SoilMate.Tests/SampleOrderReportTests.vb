@@ -35,6 +35,32 @@ Public Class SampleOrderReportTests
         Return text
     End Function
 
+    ''' <summary>
+    ''' Answers the next print dialog as a user who prints to a file: "Print to file" ticked, OK
+    ''' pressed and the file named in the file dialog that follows. Call before the code that shows it.
+    ''' </summary>
+    Private Shared Sub PrintNextToFile(ByVal fileName As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       Dim owner As Reflection.FieldInfo = f.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                       Dim dialog As PrintDialog = If(owner Is Nothing, Nothing, TryCast(owner.GetValue(f), PrintDialog))
+                                       If dialog Is Nothing OrElse Not f.Visible Then Continue For
+                                       timer.Dispose()
+                                       FileDialogs.AnswerNext(fileName)
+                                       Dim all As List(Of Control) = Descendants(f).ToList()
+                                       all.OfType(Of CheckBox)().Single(Function(c) c.Text.Replace("&", "") = "Print to file").Checked = True
+                                       all.OfType(Of Button)().Single(Function(c) c.Text = "OK").PerformClick()
+                                       Return
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function Descendants(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
     ' J16: an order's samples are saved under its number, load again as that order, and the order is deleted.
     <Fact>
     Public Sub SampleOrderSavedLoadedDeleted()
@@ -128,6 +154,27 @@ Public Class SampleOrderReportTests
         Dim width As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(pdf, "/MediaBox \[0 0 ([\d.]+) ")
         Assert.True(value.Success, "value 5.6 not drawn")
         Assert.InRange(Double.Parse(value.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), 0, Double.Parse(width.Groups(1).Value, Globalization.CultureInfo.InvariantCulture) - 1)
+    End Sub
+
+    ' J21: "Print Lab Results" prints the page as the preview shows it. Printed to a file, the title
+    ' is set in the report's 14 pt at the page's top left (it came out two to four times too large).
+    <Fact>
+    Public Sub PrintedLabResultsKeepTheirSize()
+        Dim barcode As String = "LP" & Environment.TickCount Mod 1000000
+        Dim sample As LabTestPrelogged = S.NewLoggedSample("PO" & barcode, barcode, NewSection("Printed"))
+        S.ImportLabTest(sample, "3=5.6")
+        Dim file As String = Path.Combine(S.AppFolder, "results" & Environment.TickCount & ".ps")
+        PrintNextToFile(file)
+        LabTestPreloggedUtil.PrintLabTest(sample.ID, False)
+        AssertNoUiErrors()
+
+        ' The PostScript starts each block of text with "size 0 0 -size x y Tm": the font size and
+        ' place in points from the page's top left. The first is the title's.
+        Dim title As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(IO.File.ReadAllText(file), "([\d.]+) 0 0 -[\d.]+ ([\d.]+) ([\d.]+) Tm")
+        Dim number As Func(Of Integer, Double) = Function(i) Double.Parse(title.Groups(i).Value, Globalization.CultureInfo.InvariantCulture)
+        Assert.Equal(14.0, number(1))
+        Assert.InRange(number(2), 0, 72)
+        Assert.InRange(number(3), 0, 72)
     End Sub
 
 End Class
