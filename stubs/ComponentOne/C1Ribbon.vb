@@ -510,6 +510,10 @@ Namespace C1.Win.C1Ribbon
             End If
             Dim cb As New CheckBox() With {.AutoSize = True}
             AddHandler cb.CheckedChanged, Sub(s, e) Checked = cb.Checked
+            ' Mono's host does not size its control to the item: the label was cut short.
+            Dim fit As EventHandler = Sub(s, e) cb.Size = cb.PreferredSize
+            AddHandler cb.TextChanged, fit
+            AddHandler cb.FontChanged, fit
             Return New ToolStripControlHost(cb)
         End Function
         Friend Overrides Sub Refresh()
@@ -1019,7 +1023,7 @@ Namespace C1.Win.C1Ribbon
         Public Sub New()
             _groups = New RibbonGroupCollection(Me)
             _page = New TabPage() With {.Tag = Me}
-            _flow = New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .WrapContents = False}
+            _flow = New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .WrapContents = False, .AutoScroll = True}
             _page.Controls.Add(_flow)
         End Sub
         Public ReadOnly Property Groups As RibbonGroupCollection
@@ -1087,7 +1091,8 @@ Namespace C1.Win.C1Ribbon
         Private _appMenu As RibbonApplicationMenu
         Private _config As RibbonConfigToolBar
         Private _qat As RibbonQat
-        Private Const ExpandedBodyHeight As Integer = RibbonGroup.GroupHeight + 12
+        ' The groups and, below them, the scroll bar of a tab whose groups are wider than the window.
+        Private Shared ReadOnly ExpandedBodyHeight As Integer = RibbonGroup.GroupHeight + 12 + SystemInformation.HorizontalScrollBarHeight
 
         Public Sub New()
             _tabs = New RibbonTabCollection(Me)
