@@ -10,6 +10,8 @@ Namespace DevComponents.DotNetBar
         Private ReadOnly m_subItems As New SubItemsCollection(Nothing)
         Private m_tooltip As String = ""
         Private m_imagePosition As eImagePosition
+        ' One pop-up per button: moved into a new menu each click, the items showed blank from the second.
+        Private m_menu As ContextMenuStrip
 
         Public Property ColorTable As eButtonColor
         Public Property Style As eDotNetBarStyle
@@ -53,9 +55,9 @@ Namespace DevComponents.DotNetBar
         Protected Overrides Sub OnClick(ByVal e As EventArgs)
             MyBase.OnClick(e)
             If m_subItems.Count > 0 AndAlso ShowSubItems Then
-                Dim menu As New ContextMenuStrip()
-                m_subItems.FillToolStrip(menu.Items)
-                menu.Show(Me, New Point(0, Height))
+                If m_menu Is Nothing Then m_menu = New ContextMenuStrip()
+                m_subItems.FillToolStrip(m_menu.Items)
+                m_menu.Show(Me, New Point(0, Height))
             End If
         End Sub
     End Class
