@@ -126,6 +126,11 @@ Partial Public Class rptSugar
         'rptSugar
         '
         Me.MasterReport = False
+        Me.PageSettings.DefaultPaperSize = False
+        Me.PageSettings.Orientation = DataDynamics.ActiveReports.Document.PageOrientation.Landscape
+        Me.PageSettings.PaperHeight = 11.69291!
+        Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
+        Me.PageSettings.PaperWidth = 8.268056!
         Me.PrintWidth = 7.5!
         Me.Sections.Add(Me.ReportHeader)
         Me.Sections.Add(Me.PageHeader)

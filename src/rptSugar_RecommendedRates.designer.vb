@@ -191,270 +191,345 @@ Partial Public Class rptSugar_RecommendedRates
         CType(Me.Line17, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Line18, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Label2.Name = "Label2"
-        Me.Label3.Name = "Label3"
-        Me.Label4.Name = "Label4"
-        Me.Label5.Name = "Label5"
-        Me.text_Ca.Name = "text_Ca"
-        Me.text_Ca.Left = 0.0!
-        Me.text_Ca.Top = 0.3!
-        Me.text_Ca.Width = 0.9!
-        Me.text_Ca.Height = 0.2!
-        Me.text_Ca.Style = "font-size: 8pt; "
-        Me.text_Mg.Name = "text_Mg"
-        Me.text_Mg.Left = 0.9!
-        Me.text_Mg.Top = 0.3!
-        Me.text_Mg.Width = 0.9!
-        Me.text_Mg.Height = 0.2!
-        Me.text_Mg.Style = "font-size: 8pt; "
-        Me.text_Zn.Name = "text_Zn"
-        Me.text_Zn.Left = 1.8!
-        Me.text_Zn.Top = 0.3!
-        Me.text_Zn.Width = 0.9!
-        Me.text_Zn.Height = 0.2!
-        Me.text_Zn.Style = "font-size: 8pt; "
-        Me.text_Cu.Name = "text_Cu"
-        Me.text_Cu.Left = 2.7!
-        Me.text_Cu.Top = 0.3!
-        Me.text_Cu.Width = 0.9!
-        Me.text_Cu.Height = 0.2!
-        Me.text_Cu.Style = "font-size: 8pt; "
-        Me.text_Si.Name = "text_Si"
-        Me.text_Si.Left = 3.6!
-        Me.text_Si.Top = 0.3!
-        Me.text_Si.Width = 0.9!
-        Me.text_Si.Height = 0.2!
-        Me.text_Si.Style = "font-size: 8pt; "
-        Me.text_Cycle2.Name = "text_Cycle2"
-        Me.text_Cycle2.Left = 4.5!
-        Me.text_Cycle2.Top = 0.3!
-        Me.text_Cycle2.Width = 0.9!
-        Me.text_Cycle2.Height = 0.2!
-        Me.text_Cycle2.Style = "font-size: 8pt; "
-        Me.text_N2.Name = "text_N2"
-        Me.text_N2.Left = 5.4!
-        Me.text_N2.Top = 0.3!
-        Me.text_N2.Width = 0.9!
-        Me.text_N2.Height = 0.2!
-        Me.text_N2.Style = "font-size: 8pt; "
-        Me.text_P2.Name = "text_P2"
-        Me.text_P2.Left = 6.3!
-        Me.text_P2.Top = 0.3!
-        Me.text_P2.Width = 0.9!
-        Me.text_P2.Height = 0.2!
-        Me.text_P2.Style = "font-size: 8pt; "
-        Me.text_K2.Name = "text_K2"
-        Me.text_K2.Left = 0.0!
-        Me.text_K2.Top = 0.5!
-        Me.text_K2.Width = 0.9!
-        Me.text_K2.Height = 0.2!
-        Me.text_K2.Style = "font-size: 8pt; "
-        Me.text_S2.Name = "text_S2"
-        Me.text_S2.Left = 0.9!
-        Me.text_S2.Top = 0.5!
-        Me.text_S2.Width = 0.9!
-        Me.text_S2.Height = 0.2!
-        Me.text_S2.Style = "font-size: 8pt; "
-        Me.text_Cycle3.Name = "text_Cycle3"
-        Me.text_Cycle3.Left = 1.8!
-        Me.text_Cycle3.Top = 0.5!
-        Me.text_Cycle3.Width = 0.9!
-        Me.text_Cycle3.Height = 0.2!
-        Me.text_Cycle3.Style = "font-size: 8pt; "
-        Me.text_N3.Name = "text_N3"
-        Me.text_N3.Left = 2.7!
-        Me.text_N3.Top = 0.5!
-        Me.text_N3.Width = 0.9!
-        Me.text_N3.Height = 0.2!
-        Me.text_N3.Style = "font-size: 8pt; "
-        Me.text_P3.Name = "text_P3"
-        Me.text_P3.Left = 3.6!
-        Me.text_P3.Top = 0.5!
-        Me.text_P3.Width = 0.9!
-        Me.text_P3.Height = 0.2!
-        Me.text_P3.Style = "font-size: 8pt; "
-        Me.text_K3.Name = "text_K3"
-        Me.text_K3.Left = 4.5!
-        Me.text_K3.Top = 0.5!
-        Me.text_K3.Width = 0.9!
-        Me.text_K3.Height = 0.2!
-        Me.text_K3.Style = "font-size: 8pt; "
-        Me.text_S3.Name = "text_S3"
-        Me.text_S3.Left = 5.4!
-        Me.text_S3.Top = 0.5!
-        Me.text_S3.Width = 0.9!
-        Me.text_S3.Height = 0.2!
-        Me.text_S3.Style = "font-size: 8pt; "
-        Me.txtRecommendationTitle.Name = "txtRecommendationTitle"
-        Me.label_Column1.Name = "label_Column1"
-        Me.label_Column1.Left = 6.3!
-        Me.label_Column1.Top = 0.5!
-        Me.label_Column1.Width = 0.9!
-        Me.label_Column1.Height = 0.2!
-        Me.label_Column1.Style = "font-size: 8pt; "
-        Me.text_Cycle.Name = "text_Cycle"
-        Me.text_Cycle.Left = 0.0!
-        Me.text_Cycle.Top = 0.7!
-        Me.text_Cycle.Width = 0.9!
-        Me.text_Cycle.Height = 0.2!
-        Me.text_Cycle.Style = "font-size: 8pt; "
-        Me.Label6.Name = "Label6"
-        Me.Label7.Name = "Label7"
-        Me.Label8.Name = "Label8"
-        Me.Label9.Name = "Label9"
-        Me.text_N.Name = "text_N"
-        Me.text_N.Left = 0.9!
-        Me.text_N.Top = 0.7!
-        Me.text_N.Width = 0.9!
-        Me.text_N.Height = 0.2!
-        Me.text_N.Style = "font-size: 8pt; "
-        Me.text_P.Name = "text_P"
-        Me.text_P.Left = 1.8!
-        Me.text_P.Top = 0.7!
-        Me.text_P.Width = 0.9!
-        Me.text_P.Height = 0.2!
-        Me.text_P.Style = "font-size: 8pt; "
-        Me.text_K.Name = "text_K"
-        Me.text_K.Left = 2.7!
-        Me.text_K.Top = 0.7!
-        Me.text_K.Width = 0.9!
-        Me.text_K.Height = 0.2!
-        Me.text_K.Style = "font-size: 8pt; "
-        Me.text_S.Name = "text_S"
-        Me.text_S.Left = 3.6!
-        Me.text_S.Top = 0.7!
-        Me.text_S.Width = 0.9!
-        Me.text_S.Height = 0.2!
-        Me.text_S.Style = "font-size: 8pt; "
+        '
+        'Label1
+        '
+        Me.Label1.Height = 0.25!
+        Me.Label1.Left = 0.0!
         Me.Label1.Name = "Label1"
+        Me.Label1.Text = "Recommended Rates (kg/ha)"
+        Me.Label1.Top = 0.1!
+        Me.Label1.Width = 4.8!
+        Me.Label1.Style = "font-weight: bold; font-size: 10pt; "
+        '
+        'Line1
+        '
         Me.Line1.Name = "Line1"
+        Me.Line1.X1 = 0.0!
+        Me.Line1.X2 = 4.8!
+        Me.Line1.Y1 = 0.4!
+        Me.Line1.Y2 = 0.4!
+        '
+        'label_Column1
+        '
+        Me.label_Column1.Height = 0.2!
+        Me.label_Column1.Left = 0.0!
+        Me.label_Column1.Name = "label_Column1"
+        Me.label_Column1.Text = "Crop Class"
+        Me.label_Column1.Top = 0.42!
+        Me.label_Column1.Width = 1.2!
+        Me.label_Column1.Style = "font-weight: bold; font-size: 8pt; "
+        '
+        'Label6
+        '
+        Me.Label6.Height = 0.2!
+        Me.Label6.Left = 1.2!
+        Me.Label6.Name = "Label6"
+        Me.Label6.Text = "N"
+        Me.Label6.Top = 0.42!
+        Me.Label6.Width = 0.9!
+        Me.Label6.Style = "font-weight: bold; font-size: 8pt; text-align: right; "
+        '
+        'Label7
+        '
+        Me.Label7.Height = 0.2!
+        Me.Label7.Left = 2.1!
+        Me.Label7.Name = "Label7"
+        Me.Label7.Text = "P"
+        Me.Label7.Top = 0.42!
+        Me.Label7.Width = 0.9!
+        Me.Label7.Style = "font-weight: bold; font-size: 8pt; text-align: right; "
+        '
+        'Label8
+        '
+        Me.Label8.Height = 0.2!
+        Me.Label8.Left = 3.0!
+        Me.Label8.Name = "Label8"
+        Me.Label8.Text = "K"
+        Me.Label8.Top = 0.42!
+        Me.Label8.Width = 0.9!
+        Me.Label8.Style = "font-weight: bold; font-size: 8pt; text-align: right; "
+        '
+        'Label9
+        '
+        Me.Label9.Height = 0.2!
+        Me.Label9.Left = 3.9!
+        Me.Label9.Name = "Label9"
+        Me.Label9.Text = "S"
+        Me.Label9.Top = 0.42!
+        Me.Label9.Width = 0.9!
+        Me.Label9.Style = "font-weight: bold; font-size: 8pt; text-align: right; "
+        '
+        'Line2
+        '
         Me.Line2.Name = "Line2"
         Me.Line2.X1 = 0.0!
-        Me.Line2.X2 = 7.0!
-        Me.Line2.Y1 = 0.72!
-        Me.Line2.Y2 = 0.72!
-        Me.Line3.Name = "Line3"
-        Me.Line4.Name = "Line4"
-        Me.Line5.Name = "Line5"
-        Me.Line6.Name = "Line6"
-        Me.Line7.Name = "Line7"
-        Me.Line8.Name = "Line8"
-        Me.Line9.Name = "Line9"
-        Me.Line10.Name = "Line10"
-        Me.Line11.Name = "Line11"
-        Me.Line12.Name = "Line12"
-        Me.Line13.Name = "Line13"
-        Me.Line14.Name = "Line14"
-        Me.Line15.Name = "Line15"
-        Me.Line16.Name = "Line16"
-        Me.text_Comments.Name = "text_Comments"
-        Me.text_Comments.Left = 4.5!
-        Me.text_Comments.Top = 0.7!
-        Me.text_Comments.Width = 0.9!
-        Me.text_Comments.Height = 0.2!
-        Me.text_Comments.Style = "font-size: 8pt; "
-        Me.text_Ca2.Name = "text_Ca2"
-        Me.text_Ca3.Name = "text_Ca3"
-        Me.text_Mg2.Name = "text_Mg2"
-        Me.text_Mg3.Name = "text_Mg3"
-        Me.text_Zn2.Name = "text_Zn2"
-        Me.text_Zn3.Name = "text_Zn3"
-        Me.text_Cu2.Name = "text_Cu2"
-        Me.text_Cu3.Name = "text_Cu3"
-        Me.text_Si2.Name = "text_Si2"
-        Me.text_Si3.Name = "text_Si3"
-        Me.text_Cycle4.Name = "text_Cycle4"
-        Me.text_Cycle4.Left = 5.4!
-        Me.text_Cycle4.Top = 0.7!
-        Me.text_Cycle4.Width = 0.9!
+        Me.Line2.X2 = 4.8!
+        Me.Line2.Y1 = 0.64!
+        Me.Line2.Y2 = 0.64!
+        '
+        'text_Cycle
+        '
+        Me.text_Cycle.Height = 0.2!
+        Me.text_Cycle.Left = 0.0!
+        Me.text_Cycle.Name = "text_Cycle"
+        Me.text_Cycle.Top = 0.66!
+        Me.text_Cycle.Width = 1.2!
+        Me.text_Cycle.Style = "font-size: 8pt; "
+        '
+        'text_N
+        '
+        Me.text_N.Height = 0.2!
+        Me.text_N.Left = 1.2!
+        Me.text_N.Name = "text_N"
+        Me.text_N.Top = 0.66!
+        Me.text_N.Width = 0.9!
+        Me.text_N.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_P
+        '
+        Me.text_P.Height = 0.2!
+        Me.text_P.Left = 2.1!
+        Me.text_P.Name = "text_P"
+        Me.text_P.Top = 0.66!
+        Me.text_P.Width = 0.9!
+        Me.text_P.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_K
+        '
+        Me.text_K.Height = 0.2!
+        Me.text_K.Left = 3.0!
+        Me.text_K.Name = "text_K"
+        Me.text_K.Top = 0.66!
+        Me.text_K.Width = 0.9!
+        Me.text_K.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_S
+        '
+        Me.text_S.Height = 0.2!
+        Me.text_S.Left = 3.9!
+        Me.text_S.Name = "text_S"
+        Me.text_S.Top = 0.66!
+        Me.text_S.Width = 0.9!
+        Me.text_S.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_Cycle2
+        '
+        Me.text_Cycle2.Height = 0.2!
+        Me.text_Cycle2.Left = 0.0!
+        Me.text_Cycle2.Name = "text_Cycle2"
+        Me.text_Cycle2.Top = 0.86!
+        Me.text_Cycle2.Width = 1.2!
+        Me.text_Cycle2.Style = "font-size: 8pt; "
+        '
+        'text_N2
+        '
+        Me.text_N2.Height = 0.2!
+        Me.text_N2.Left = 1.2!
+        Me.text_N2.Name = "text_N2"
+        Me.text_N2.Top = 0.86!
+        Me.text_N2.Width = 0.9!
+        Me.text_N2.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_P2
+        '
+        Me.text_P2.Height = 0.2!
+        Me.text_P2.Left = 2.1!
+        Me.text_P2.Name = "text_P2"
+        Me.text_P2.Top = 0.86!
+        Me.text_P2.Width = 0.9!
+        Me.text_P2.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_K2
+        '
+        Me.text_K2.Height = 0.2!
+        Me.text_K2.Left = 3.0!
+        Me.text_K2.Name = "text_K2"
+        Me.text_K2.Top = 0.86!
+        Me.text_K2.Width = 0.9!
+        Me.text_K2.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_S2
+        '
+        Me.text_S2.Height = 0.2!
+        Me.text_S2.Left = 3.9!
+        Me.text_S2.Name = "text_S2"
+        Me.text_S2.Top = 0.86!
+        Me.text_S2.Width = 0.9!
+        Me.text_S2.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_Cycle3
+        '
+        Me.text_Cycle3.Height = 0.2!
+        Me.text_Cycle3.Left = 0.0!
+        Me.text_Cycle3.Name = "text_Cycle3"
+        Me.text_Cycle3.Top = 1.06!
+        Me.text_Cycle3.Width = 1.2!
+        Me.text_Cycle3.Style = "font-size: 8pt; "
+        '
+        'text_N3
+        '
+        Me.text_N3.Height = 0.2!
+        Me.text_N3.Left = 1.2!
+        Me.text_N3.Name = "text_N3"
+        Me.text_N3.Top = 1.06!
+        Me.text_N3.Width = 0.9!
+        Me.text_N3.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_P3
+        '
+        Me.text_P3.Height = 0.2!
+        Me.text_P3.Left = 2.1!
+        Me.text_P3.Name = "text_P3"
+        Me.text_P3.Top = 1.06!
+        Me.text_P3.Width = 0.9!
+        Me.text_P3.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_K3
+        '
+        Me.text_K3.Height = 0.2!
+        Me.text_K3.Left = 3.0!
+        Me.text_K3.Name = "text_K3"
+        Me.text_K3.Top = 1.06!
+        Me.text_K3.Width = 0.9!
+        Me.text_K3.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_S3
+        '
+        Me.text_S3.Height = 0.2!
+        Me.text_S3.Left = 3.9!
+        Me.text_S3.Name = "text_S3"
+        Me.text_S3.Top = 1.06!
+        Me.text_S3.Width = 0.9!
+        Me.text_S3.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_Cycle4
+        '
         Me.text_Cycle4.Height = 0.2!
+        Me.text_Cycle4.Left = 0.0!
+        Me.text_Cycle4.Name = "text_Cycle4"
+        Me.text_Cycle4.Top = 1.26!
+        Me.text_Cycle4.Width = 1.2!
         Me.text_Cycle4.Style = "font-size: 8pt; "
-        Me.text_Cycle5.Name = "text_Cycle5"
-        Me.text_Cycle5.Left = 6.3!
-        Me.text_Cycle5.Top = 0.7!
-        Me.text_Cycle5.Width = 0.9!
-        Me.text_Cycle5.Height = 0.2!
-        Me.text_Cycle5.Style = "font-size: 8pt; "
-        Me.text_N4.Name = "text_N4"
-        Me.text_N4.Left = 0.0!
-        Me.text_N4.Top = 0.9!
-        Me.text_N4.Width = 0.9!
+        '
+        'text_N4
+        '
         Me.text_N4.Height = 0.2!
-        Me.text_N4.Style = "font-size: 8pt; "
-        Me.text_N5.Name = "text_N5"
-        Me.text_N5.Left = 0.9!
-        Me.text_N5.Top = 0.9!
-        Me.text_N5.Width = 0.9!
-        Me.text_N5.Height = 0.2!
-        Me.text_N5.Style = "font-size: 8pt; "
-        Me.text_P4.Name = "text_P4"
-        Me.text_P4.Left = 1.8!
-        Me.text_P4.Top = 0.9!
-        Me.text_P4.Width = 0.9!
+        Me.text_N4.Left = 1.2!
+        Me.text_N4.Name = "text_N4"
+        Me.text_N4.Top = 1.26!
+        Me.text_N4.Width = 0.9!
+        Me.text_N4.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_P4
+        '
         Me.text_P4.Height = 0.2!
-        Me.text_P4.Style = "font-size: 8pt; "
-        Me.text_P5.Name = "text_P5"
-        Me.text_P5.Left = 2.7!
-        Me.text_P5.Top = 0.9!
-        Me.text_P5.Width = 0.9!
-        Me.text_P5.Height = 0.2!
-        Me.text_P5.Style = "font-size: 8pt; "
-        Me.text_K4.Name = "text_K4"
-        Me.text_K4.Left = 3.6!
-        Me.text_K4.Top = 0.9!
-        Me.text_K4.Width = 0.9!
+        Me.text_P4.Left = 2.1!
+        Me.text_P4.Name = "text_P4"
+        Me.text_P4.Top = 1.26!
+        Me.text_P4.Width = 0.9!
+        Me.text_P4.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_K4
+        '
         Me.text_K4.Height = 0.2!
-        Me.text_K4.Style = "font-size: 8pt; "
-        Me.text_K5.Name = "text_K5"
-        Me.text_K5.Left = 4.5!
-        Me.text_K5.Top = 0.9!
-        Me.text_K5.Width = 0.9!
-        Me.text_K5.Height = 0.2!
-        Me.text_K5.Style = "font-size: 8pt; "
-        Me.text_S4.Name = "text_S4"
-        Me.text_S4.Left = 5.4!
-        Me.text_S4.Top = 0.9!
-        Me.text_S4.Width = 0.9!
+        Me.text_K4.Left = 3.0!
+        Me.text_K4.Name = "text_K4"
+        Me.text_K4.Top = 1.26!
+        Me.text_K4.Width = 0.9!
+        Me.text_K4.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_S4
+        '
         Me.text_S4.Height = 0.2!
-        Me.text_S4.Style = "font-size: 8pt; "
-        Me.text_S5.Name = "text_S5"
-        Me.text_S5.Left = 6.3!
-        Me.text_S5.Top = 0.9!
-        Me.text_S5.Width = 0.9!
+        Me.text_S4.Left = 3.9!
+        Me.text_S4.Name = "text_S4"
+        Me.text_S4.Top = 1.26!
+        Me.text_S4.Width = 0.9!
+        Me.text_S4.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_Cycle5
+        '
+        Me.text_Cycle5.Height = 0.2!
+        Me.text_Cycle5.Left = 0.0!
+        Me.text_Cycle5.Name = "text_Cycle5"
+        Me.text_Cycle5.Top = 1.46!
+        Me.text_Cycle5.Width = 1.2!
+        Me.text_Cycle5.Style = "font-size: 8pt; "
+        '
+        'text_N5
+        '
+        Me.text_N5.Height = 0.2!
+        Me.text_N5.Left = 1.2!
+        Me.text_N5.Name = "text_N5"
+        Me.text_N5.Top = 1.46!
+        Me.text_N5.Width = 0.9!
+        Me.text_N5.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_P5
+        '
+        Me.text_P5.Height = 0.2!
+        Me.text_P5.Left = 2.1!
+        Me.text_P5.Name = "text_P5"
+        Me.text_P5.Top = 1.46!
+        Me.text_P5.Width = 0.9!
+        Me.text_P5.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_K5
+        '
+        Me.text_K5.Height = 0.2!
+        Me.text_K5.Left = 3.0!
+        Me.text_K5.Name = "text_K5"
+        Me.text_K5.Top = 1.46!
+        Me.text_K5.Width = 0.9!
+        Me.text_K5.Style = "font-size: 8pt; text-align: right; "
+        '
+        'text_S5
+        '
         Me.text_S5.Height = 0.2!
-        Me.text_S5.Style = "font-size: 8pt; "
-        Me.text_Ca4.Name = "text_Ca4"
-        Me.text_Ca5.Name = "text_Ca5"
-        Me.text_Mg4.Name = "text_Mg4"
-        Me.text_Mg5.Name = "text_Mg5"
-        Me.text_Zn4.Name = "text_Zn4"
-        Me.text_Zn5.Name = "text_Zn5"
-        Me.text_Cu4.Name = "text_Cu4"
-        Me.text_Cu5.Name = "text_Cu5"
-        Me.text_Si4.Name = "text_Si4"
-        Me.text_Si5.Name = "text_Si5"
-        Me.Line17.Name = "Line17"
-        Me.Line18.Name = "Line18"
+        Me.text_S5.Left = 3.9!
+        Me.text_S5.Name = "text_S5"
+        Me.text_S5.Top = 1.46!
+        Me.text_S5.Width = 0.9!
+        Me.text_S5.Style = "font-size: 8pt; text-align: right; "
+        '
+        'Line3
+        '
+        Me.Line3.Name = "Line3"
+        Me.Line3.X1 = 0.0!
+        Me.Line3.X2 = 4.8!
+        Me.Line3.Y1 = 1.68!
+        Me.Line3.Y2 = 1.68!
+        '
+        'text_Comments
+        '
+        Me.text_Comments.Height = 0.2!
+        Me.text_Comments.Left = 0.0!
+        Me.text_Comments.Name = "text_Comments"
+        Me.text_Comments.Top = 1.8!
+        Me.text_Comments.Width = 4.8!
+        Me.text_Comments.Style = "font-size: 8pt; "
         '
         'ReportHeader
         '
+        Me.ReportHeader.Height = 0.0!
         Me.ReportHeader.Name = "ReportHeader"
-        Me.ReportHeader.Height = 1.4!
         '
         'Detail
         '
-        Me.Detail.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.text_Ca, Me.text_Mg, Me.text_Zn, Me.text_Cu, Me.text_Si, Me.text_Cycle2, Me.text_N2, Me.text_P2, Me.text_K2, Me.text_S2, Me.text_Cycle3, Me.text_N3, Me.text_P3, Me.text_K3, Me.text_S3, Me.label_Column1, Me.text_Cycle, Me.text_N, Me.text_P, Me.text_K, Me.text_S, Me.Line2, Me.text_Comments, Me.text_Cycle4, Me.text_Cycle5, Me.text_N4, Me.text_N5, Me.text_P4, Me.text_P5, Me.text_K4, Me.text_K5, Me.text_S4, Me.text_S5})
+        Me.Detail.Controls.AddRange(New DataDynamics.ActiveReports.ARControl() {Me.Label1, Me.Line1, Me.label_Column1, Me.Label6, Me.Label7, Me.Label8, Me.Label9, Me.Line2, Me.text_Cycle, Me.text_N, Me.text_P, Me.text_K, Me.text_S, Me.text_Cycle2, Me.text_N2, Me.text_P2, Me.text_K2, Me.text_S2, Me.text_Cycle3, Me.text_N3, Me.text_P3, Me.text_K3, Me.text_S3, Me.text_Cycle4, Me.text_N4, Me.text_P4, Me.text_K4, Me.text_S4, Me.text_Cycle5, Me.text_N5, Me.text_P5, Me.text_K5, Me.text_S5, Me.Line3, Me.text_Comments})
+        Me.Detail.Height = 2.05!
         Me.Detail.Name = "Detail"
-        Me.Detail.Height = 1.4!
         '
         'ReportFooter
         '
+        Me.ReportFooter.Height = 0.0!
         Me.ReportFooter.Name = "ReportFooter"
-        Me.ReportFooter.Height = 1.4!
         '
         'rptSugar_RecommendedRates
         '
         Me.MasterReport = False
+        Me.PrintWidth = 6.5!
         Me.Sections.Add(Me.ReportHeader)
         Me.Sections.Add(Me.Detail)
         Me.Sections.Add(Me.ReportFooter)
