@@ -392,6 +392,8 @@ Public Class frmDetailLocationAdd
                     Me.m_farm.FarmName = Me.text_Farm.Text
                     ' A new farm's contact surname defaults to the trading name.
                     Me.m_farm.Contact.Surname = Me.m_organisation.OrganisationName
+                    Me.m_farm.Contact.updateDetail(sqlTransaction)
+                    Me.m_farm.ContactID = Me.m_farm.Contact.ID
                     If Not Me.m_farm.updateDetail(sqlTransaction) Then
                         MessageBox.Show("Error creating Farm - " & Me.m_farm.LastError, _
                                         ApplicationTitle, _

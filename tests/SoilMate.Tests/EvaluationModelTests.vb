@@ -20,9 +20,9 @@ Public Class EvaluationModelTests
     ''' protein, matched to lab results of nitrate N 12 and ammonium N 5, with the N model run and a
     ''' bulk density of 1.3; or, for another evaluation, on the analytes given and the wizard's loam texture.
     ''' </summary>
-    Private Function WizardRecommendation(ByVal name As String, Optional ByVal evaluationID As Integer = 1, Optional ByVal analytes As String() = Nothing, Optional ByVal modelPage As Action(Of frmWizardEvaluationSoilMate) = Nothing) As Integer
+    Private Function WizardRecommendation(ByVal name As String, Optional ByVal evaluationID As Integer = 1, Optional ByVal analytes As String() = Nothing, Optional ByVal modelPage As Action(Of frmWizardEvaluationSoilMate) = Nothing, Optional ByVal paddockID As Integer = 0) As Integer
         Dim barcode As String = "EM" & Environment.TickCount Mod 1000000
-        Dim section As PaddockSection = S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID)
+        Dim section As PaddockSection = S.NewSection(If(paddockID <> 0, paddockID, S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID))
         Dim logged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
         Assert.True(logged.loadDetail(EditModes.Edit, S.NewLoggedSample("PO" & barcode, barcode, section.ID).ID), logged.LastError)
         logged.EvaluationID = evaluationID
@@ -272,6 +272,45 @@ Public Class EvaluationModelTests
         Finally
             licence.licenceAdviser.primaryEnterpriseID = primary
         End Try
+    End Sub
+
+    ' J16/J30: a farm made with its paddock in the order window's paddock picker (frmDetailLocationAdd)
+    ' gets the contact it prepares, so the Full report of a grain N recommendation on it, whose GrainN
+    ' section prints the farm's address, exports (it failed with "Object reference not set").
+    <Fact>
+    Public Sub FullReportOnFarmMadeInLocationAdd()
+        Dim name As String = "Located " & Environment.TickCount Mod 1000000
+        Dim paddockID As Integer
+        Using location As New frmDetailLocationAdd(Nothing)
+            location.Show()
+            location.Controls.Find("text_Organisation", True)(0).Text = name
+            location.Controls.Find("text_Farm", True)(0).Text = name & " farm"
+            location.Controls.Find("text_Paddock", True)(0).Text = name & " paddock"
+            CallMember(location, "button_Ok_Click", location, EventArgs.Empty)
+            paddockID = CInt(location.SelectedID)
+        End Using
+        Dim id As Integer = WizardRecommendation(name, paddockID:=paddockID)
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        Dim titled As New Timer With {.Interval = 200}
+        AddHandler titled.Tick, Sub()
+                                    Dim dialog As Form = Application.OpenForms.OfType(Of frmDetailReportTitle)().FirstOrDefault()
+                                    If dialog IsNot Nothing AndAlso dialog.Visible Then CType(dialog.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+                                End Sub
+        titled.Start()
+        Dim reportType As Object = CallMember(window, "get_combo_ReportType")
+        reportType.SelectedItem = CType(reportType.Items, IEnumerable).Cast(Of Object)().First(Function(i) CType(i, SoilMate.Recommendation.ReportTypeItem).Text = "Full")
+        CallMember(window, "combo_ReportType_Click", window, EventArgs.Empty)
+        Dim file As String = IO.Path.Combine(S.AppFolder, "Located" & id & ".pdf")
+        FileDialogs.AnswerNext(file)
+        Dim before As Integer = DialogWatchdog.Closed.Count
+        CallMember(window, "btnPDF_Click", window, EventArgs.Empty)
+        titled.Dispose()
+        window.Dispose()
+        AssertNoUiErrors()
+        Assert.DoesNotContain(DialogWatchdog.Closed.Skip(before), Function(m) m.Contains("Error"))
+        Assert.True(IO.File.Exists(file))
     End Sub
 
 End Class
