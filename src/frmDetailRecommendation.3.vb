@@ -278,7 +278,7 @@ Partial Public Class frmDetailRecommendation
                 ' Under SMEA the N-model links appear only when RunNModel is True. A null value
                 ' counts as not run.
                 If (row("EvalModelID") = EvalModels.SoilMate_NPlanNCotton Or
-                    row("EvalModelID") = EvalModels.SoilMate_NPlanNGrain) And
+                    row("EvalModelID") = EvalModels.SoilMate_NPlanNGrain) AndAlso
                     (Not m_localRecommendation.localRecommendationSoilMate.RunNModel.HasValue OrElse Not m_localRecommendation.localRecommendationSoilMate.RunNModel) Then
                     Continue For
                 End If

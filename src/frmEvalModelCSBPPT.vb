@@ -173,7 +173,7 @@ Public Class frmEvalModelCSBPPT
         Dim mbrs() As System.Reflection.MemberInfo = Nothing
 
         'If not setting row caption then must be main property - make sure it exists
-        If prop <> "" Or obj IsNot Nothing Then
+        If prop <> "" AndAlso obj IsNot Nothing Then
             oType = obj.GetType
             mbrs = oType.GetMember(prop)
             ' A member the object lacks ends the call before any row is made, so in the first

@@ -230,9 +230,10 @@ Public Class localRecommendationEvaluation
             Dim MyData As New SoilMate_LinqDataContext(g_connectionString)
 
 
-            ' The lab test ID stays 0 unless ShowSMEA is on. In that case the SoilMate lab test's
-            ' ID is used, and its stored analytes decide the preference.
-            If g_currentUserLicenceDetail.ShowSMEA Then
+            ' The lab test ID stays 0 unless ShowSMEA is on and the recommendation has a SoilMate
+            ' part (a RALTEVIA one has none). Then the SoilMate lab test's ID is used, and its
+            ' stored analytes decide the preference.
+            If g_currentUserLicenceDetail.ShowSMEA AndAlso localRecommendation.localRecommendationSoilMate IsNot Nothing Then
                 intLabTestID = CType(localRecommendation.localRecommendationSoilMate.LabTestID, Integer)
             End If
 
