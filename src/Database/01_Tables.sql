@@ -437,6 +437,7 @@ GO
 CREATE TABLE [dbo].[RALTEVIA_GrainGradeIncrement] (
     [GrainGradeID] int NOT NULL,
     [ProteinPercent] float NOT NULL,
+    [Increment] float NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_RALTEVIA_GrainGradeIncrement] PRIMARY KEY ([GrainGradeID], [ProteinPercent])
 )

@@ -42,17 +42,17 @@ INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (1, 'RALTEVIA_
 INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (2, 'PFNPTWheatWholeTops')
 INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (3, 'Lime')
 INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (4, 'Gypsum')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (5, 'RALTEVIA plant test model 5')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (6, 'RALTEVIA plant test model 6')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (7, 'RALTEVIA plant test model 7')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (8, 'RALTEVIA plant test model 8')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (9, 'RALTEVIA plant test model 9')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (10, 'RALTEVIA plant test model 10')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (11, 'RALTEVIA plant test model 11')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (12, 'RALTEVIA plant test model 12')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (13, 'RALTEVIA plant test model 13')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (14, 'RALTEVIA plant test model 14')
-INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (15, 'RALTEVIA plant test model 15')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (5, 'RALTEVIA_PTBarleyWholeTops')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (6, 'RALTEVIA_PTBarleyYEBs')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (7, 'RALTEVIA_PTCanolaWholeTops')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (8, 'RALTEVIA_PTLupinsWholeTops')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (9, 'RALTEVIA_PTMedicLeavesPetioles')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (10, 'RALTEVIA_PTOatsWholeTops')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (11, 'RALTEVIA_PTOatsYEBs')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (12, 'RALTEVIA_PTSubcloverLeavesPetioles')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (13, 'RALTEVIA_PTWheatGrain')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (14, 'RALTEVIA_PTWheatWholeTops')
+INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (15, 'RALTEVIA_PTWheatYEBs')
 INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (16, 'BNSModel_V2')
 INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (17, 'SoilMate_NPlanNGrain')
 INSERT INTO [Ref_EvalModel] ([EvalModelID], [Description]) VALUES (18, 'NPlanNCotton')
@@ -251,8 +251,8 @@ GO
 -- Analytes the code names by ID (type 1 calculated, 2 descriptive, 3 nutrient).
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (1, 'Soil colour', 'Soil colour', 2, '', NULL, 1, 1, 0)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (2, 'Soil texture', 'Soil texture', 2, '', NULL, 2, 1, 0)
-INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (3, 'pH (CaCl2)', 'pH (CaCl2)', 2, '', NULL, 3, 1, 2)
-INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (4, 'pH (H2O)', 'pH (H2O)', 2, '', NULL, 4, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (3, 'pH (CaCl2)', 'pH (CaCl2)', 3, '', 16, 3, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (4, 'pH (H2O)', 'pH (H2O)', 3, '', 16, 4, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (7, 'Nitrate N', 'Nitrate N', 3, 'mg/kg', 4, 5, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (9, 'Sulfur', 'Sulfur', 3, 'mg/kg', 5, 6, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (12, 'Phosphorus (BSES)', 'Phosphorus (BSES)', 3, 'mg/kg', 6, 7, 1, 2)
@@ -262,7 +262,7 @@ INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeI
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (27, 'Calcium', 'Calcium', 3, 'meq/100g', 8, 11, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (30, 'Magnesium', 'Magnesium', 3, 'meq/100g', 9, 12, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (35, 'Chloride', 'Chloride', 2, 'mg/kg', NULL, 13, 1, 2)
-INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (36, 'EC (1:5)', 'EC (1:5)', 2, 'dS/m', NULL, 14, 1, 2)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (36, 'EC (1:5)', 'EC (1:5)', 3, 'dS/m', 15, 14, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (46, 'Boron', 'Boron', 3, 'mg/kg', 3, 15, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (63, 'Ca/Mg ratio', 'Ca/Mg ratio', 1, '', NULL, 16, 1, 2)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) VALUES (80, 'Slaking', 'Slaking', 2, '', NULL, 17, 1, 0)
@@ -416,6 +416,89 @@ INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationI
 INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (3, 1, 13, 0.75, 0.6)
 GO
 
+-- RALTEVIA evaluations (issue 34): one per model of the RALTEVIA path, open to the RALTEVIA enterprise, for
+-- lab tests imported from a RALTEVIA file (Home > Import Lab Result). The import stores a result as a number
+-- only for a Nutrient analyte, and every Nutrient analyte needs a NutrientID (the recommendation's nutrient
+-- grid and reports convert it): the soil amendment inputs carry the amendment's nutrient (pH and organic
+-- carbon lime, the gypsum analytes gypsum), and the models write their rate on pH and ESP.
+INSERT INTO [Ref_RALTEVIAZone] ([RALTEVIAZoneID], [Description]) VALUES (1, 'Zone 1')
+INSERT INTO [Ref_RALTEVIAZone] ([RALTEVIAZoneID], [Description]) VALUES (2, 'Zone 2')
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 600, 'ECEC', 'ECEC', 3, 'meq/100g', 15, 600, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 600)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 601, 'ESP', 'ESP', 3, '%', 15, 601, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 601)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 602, 'EMP', 'EMP', 3, '%', 15, 602, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 602)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 603, 'Ca/Mg ratio (lab)', 'Ca/Mg ratio (lab)', 3, '', 15, 603, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 603)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (600, 1, 'RALTEVIA_OC~', 6)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (601, 1, 'RALTEVIA_ECEC~', 600)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (602, 1, 'RALTEVIA_ESP~', 601)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (603, 1, 'RALTEVIA_EMP~', 602)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (604, 1, 'RALTEVIA_CaMg~', 603)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (605, 1, 'RALTEVIA_NH4_N~', 423)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (606, 1, 'RALTEVIA_N~', 401)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (607, 1, 'RALTEVIA_P~', 19)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (608, 1, 'RALTEVIA_K~', 388)
+GO
+
+-- Soil - Lime (3): pH in, lime rate out on pH; organic carbon and gravel are read from the lab test itself.
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (600, 'Soil - Lime', 'SL1', 1, 1, 1, 0, 0, '2.5', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (600, 600, 1)
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (600, 600, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (600, 3, 3, 1, 7)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (601, 3, 3, 3, 31)
+-- Soil - Gypsum (4): OC, EC, ECEC, Ca/Mg, ESP and EMP in, gypsum rate out on ESP.
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (601, 'Soil - Gypsum', 'SG1', 1, 1, 1, 0, 0, '2.5', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (601, 601, 1)
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (601, 601, 4)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (610, 601, 4, 3, 30)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (611, 6, 4, 1, 5)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (612, 36, 4, 1, 8)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (613, 600, 4, 1, 23)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (614, 603, 4, 1, 24)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (615, 601, 4, 1, 25)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (616, 602, 4, 1, 26)
+-- Soil - Wheat BNS (16) and its first version (1): both read their lab inputs under 16 and write N, P, K and S
+-- rates on nitrate N, Colwell P, K and S. A model parameter (costs, grain price) and a grain grade with its
+-- protein increments, which the wizard's model page asks for a grain crop.
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (602, 'Soil - Wheat BNS', 'SB2', 1, 1, 1, 0, 0, '2.5', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (602, 602, 1)
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (602, 602, 16)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (603, 'Soil - Wheat BNS V1', 'SB1', 1, 1, 1, 0, 0, '2.5', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (603, 603, 1)
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (603, 603, 1)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (620, 7, 16, 1, 1)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (621, 423, 16, 1, 2)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (622, 13, 16, 1, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (623, 388, 16, 1, 4)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (624, 6, 16, 1, 5)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (625, 3, 16, 1, 7)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (626, 36, 16, 1, 8)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (627, 9, 16, 1, 9)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (628, 7, 16, 3, 20)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (629, 13, 16, 3, 21)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (630, 388, 16, 3, 22)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (631, 9, 16, 3, 32)
+INSERT INTO [RALTEVIA_GrainGrade] ([GrainGradeID], [Description], [BasePrice], [Active]) VALUES (600, 'APW', 300, 1)
+INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment]) VALUES (600, 10.5, 0)
+INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment]) VALUES (600, 11.5, 10)
+INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment]) VALUES (600, 13, 20)
+SET IDENTITY_INSERT [EvaluationModelParameter] ON
+INSERT INTO [EvaluationModelParameter] ([EvaluationModelParameterID], [EvaluationModelParameterName], [NkgCost], [PkgCost], [KkgCost], [Price], [InterestRate], [LoanMonths], [OverheadCosts], [SummerRain], [GrainGradeID]) VALUES (600, 'Wheat APW', 1.2, 3, 1, 300, 8, 6, 0, 0, 600)
+SET IDENTITY_INSERT [EvaluationModelParameter] OFF
+-- Plant tests: Plant - Wheat runs the PFN wheat whole tops model (2); Plant - Wheat whole tops runs the plant
+-- test model of the same tissue (14). Both rate plant N, P, K and S.
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (605, 2, 2)
+INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (604, 'Plant - Wheat whole tops', 'PT14', 1, 2, 1, 0, 0, '2.5', 0)
+INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (604, 604, 1)
+INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (604, 604, 14)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (640, 401, 2, 2, 11)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (641, 19, 2, 2, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (642, 388, 2, 2, 4)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (643, 9, 2, 2, 9)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (650, 401, 14, 2, 11)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (651, 19, 14, 2, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (652, 388, 14, 2, 4)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (653, 9, 14, 2, 9)
+GO
+
 -- Three straight fertilisers (nutrient content by ingredient) from one local supplier.
 INSERT INTO [FPD_Status] ([FPDStatusId], [StatusName]) VALUES ('A', 'Active')
 GO
@@ -460,7 +543,7 @@ GO
 -- pH (CaCl2) and organic carbon are its lab inputs (analyte 6 is organic carbon, as the RALTEVIA lime
 -- model's OC_1 names it) and its lime rate is written on the pH analyte. Target pH, lime NV and costs
 -- are the model's own defaults. It is open to the enterprises of the Soil - Wheat evaluation.
-INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 6, 'Organic carbon', 'Organic carbon', 2, '%', NULL, 62, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 6)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 6, 'Organic carbon', 'Organic carbon', 3, '%', 16, 62, 1, 2 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 6)
 INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (101, 'Soil - Amendments', 'SA1', 1, 1, 1, 0, 0, '2.5', 0)
 INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 100 + [EvaluationEnterpriseID], 101, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
 INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (101, 101, 19)
