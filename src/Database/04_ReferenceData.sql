@@ -436,6 +436,13 @@ INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [A
 INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (606, 1, 'RALTEVIA_N~', 401)
 INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (607, 1, 'RALTEVIA_P~', 19)
 INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (608, 1, 'RALTEVIA_K~', 388)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (609, 1, 'RALTEVIA_Ca~', 384)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (610, 1, 'RALTEVIA_Mg~', 386)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (611, 1, 'RALTEVIA_Cu~', 412)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (612, 1, 'RALTEVIA_Zn~', 413)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (613, 1, 'RALTEVIA_Mn~', 411)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (614, 1, 'RALTEVIA_Fe~', 410)
+INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (615, 1, 'RALTEVIA_B~', 46)
 GO
 
 -- Soil - Lime (3): pH in, lime rate out on pH; organic carbon and gravel are read from the lab test itself.
@@ -484,7 +491,7 @@ SET IDENTITY_INSERT [EvaluationModelParameter] ON
 INSERT INTO [EvaluationModelParameter] ([EvaluationModelParameterID], [EvaluationModelParameterName], [NkgCost], [PkgCost], [KkgCost], [Price], [InterestRate], [LoanMonths], [OverheadCosts], [SummerRain], [GrainGradeID]) VALUES (600, 'Wheat APW', 1.2, 3, 1, 300, 8, 6, 0, 0, 600)
 SET IDENTITY_INSERT [EvaluationModelParameter] OFF
 -- Plant tests: Plant - Wheat runs the PFN wheat whole tops model (2); Plant - Wheat whole tops runs the plant
--- test model of the same tissue (14). Both rate plant N, P, K and S.
+-- test model of the same tissue (14). Both rate the plant's N, P, K, S, Ca, Mg, trace elements and nitrate.
 INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (605, 2, 2)
 INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (604, 'Plant - Wheat whole tops', 'PT14', 1, 2, 1, 0, 0, '2.5', 0)
 INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (604, 604, 1)
@@ -493,10 +500,26 @@ INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalMode
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (641, 19, 2, 2, 3)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (642, 388, 2, 2, 4)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (643, 9, 2, 2, 9)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (650, 401, 14, 2, 11)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (651, 19, 14, 2, 3)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (652, 388, 14, 2, 4)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (653, 9, 14, 2, 9)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (644, 384, 2, 2, 12)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (645, 386, 2, 2, 13)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (646, 412, 2, 2, 16)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (647, 413, 2, 2, 17)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (648, 411, 2, 2, 18)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (649, 410, 2, 2, 6)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (650, 46, 2, 2, 19)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (651, 7, 2, 2, 1)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (660, 401, 14, 2, 11)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (661, 19, 14, 2, 3)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (662, 388, 14, 2, 4)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (663, 9, 14, 2, 9)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (664, 384, 14, 2, 12)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (665, 386, 14, 2, 13)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (666, 412, 14, 2, 16)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (667, 413, 14, 2, 17)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (668, 411, 14, 2, 18)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (669, 410, 14, 2, 6)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (670, 46, 14, 2, 19)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (671, 7, 14, 2, 1)
 GO
 
 -- Three straight fertilisers (nutrient content by ingredient) from one local supplier.
