@@ -488,7 +488,7 @@ INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [I
 INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment]) VALUES (600, 11.5, 10)
 INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment]) VALUES (600, 13, 20)
 SET IDENTITY_INSERT [EvaluationModelParameter] ON
-INSERT INTO [EvaluationModelParameter] ([EvaluationModelParameterID], [EvaluationModelParameterName], [NkgCost], [PkgCost], [KkgCost], [Price], [InterestRate], [LoanMonths], [OverheadCosts], [SummerRain], [GrainGradeID]) VALUES (600, 'Wheat APW', 1.2, 3, 1, 300, 8, 6, 0, 0, 600)
+INSERT INTO [EvaluationModelParameter] ([EvaluationModelParameterID], [EvaluationModelParameterName], [NkgCost], [PkgCost], [KkgCost], [Price], [InterestRate], [LoanMonths], [OverheadCosts], [SummerRain], [GrainGradeID], [UniqueRefLocal]) VALUES (600, 'Wheat APW', 1.2, 3, 1, 300, 8, 6, 0, 0, 600, '3a0c6f1e-5b2d-4c7a-9e41-6d2f8b7c0a60')
 SET IDENTITY_INSERT [EvaluationModelParameter] OFF
 -- Plant tests: Plant - Wheat runs the PFN wheat whole tops model (2); Plant - Wheat whole tops runs the plant
 -- test model of the same tissue (14). Both rate the plant's N, P, K, S, Ca, Mg, trace elements and nitrate.

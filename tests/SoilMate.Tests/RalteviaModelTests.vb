@@ -1,0 +1,138 @@
+Imports System.IO
+Imports SoilMate.Data
+Imports SoilMate.Recommendation
+
+''' <summary>
+''' J29: the evaluation models of lab tests imported from a RALTEVIA file (RalteviaSoil.xml, RalteviaPlant.xml):
+''' a recommendation generated as the evaluation wizard's Finish does, and each model's window opened from it.
+''' </summary>
+<Collection("Session")>
+Public Class RalteviaModelTests
+
+    Private ReadOnly S As SessionFixture
+    Private Shared s_imported As Boolean
+
+    Public Sub New(ByVal session As SessionFixture)
+        S = session
+        SetWindowGlobals()
+        If s_imported Then Return
+        ' Home > Import Lab Result with each file, as frmImportLabTestManual imports it.
+        For Each file As String In {"RalteviaSoil.xml", "RalteviaPlant.xml"}
+            Dim result As LabResult
+            Using reader As New StreamReader(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", file))
+                result = CType(New Xml.Serialization.XmlSerializer(GetType(LabResult)).Deserialize(reader), LabResult)
+            End Using
+            Using window As New frmImportLabTestManual(result, LabTest.ImportOrigins.RALTEVIA)
+                window.Show()
+                Application.DoEvents()
+                CallMember(window, "button_Import_Click", window, EventArgs.Empty)
+                AssertNoUiErrors()
+            End Using
+        Next
+        s_imported = True
+    End Sub
+
+    ''' <summary>
+    ''' The recommendation of the lab test group (first test RM101 or RM201) for one evaluation, saved by Generate;
+    ''' with the wizard's model parameter and grain grade for the BNS model.
+    ''' </summary>
+    Private Function Generated(ByVal groupRef As String, ByVal evaluationID As Integer, Optional ByVal parameter As Boolean = False) As Integer
+        Dim group As New LabTestGroup
+        Assert.True(group.loadDetail(EditModes.Edit, CInt(S.Rows("SELECT LabTestGroupID FROM LabTestGroup WHERE ReportRef = '" & groupRef & "'").Rows(0)(0))), group.LastError)
+        Dim local As New localRecommendation(RecommendationTypes.RALTEVIA)
+        For Each test As DataRow In S.Rows("SELECT LabTestID FROM LabTest WHERE LabTestGroupID = " & group.ID & " ORDER BY ReportRef").Rows
+            Dim evaluation As New localRecommendationEvaluation
+            evaluation.LabTestID = CInt(test(0))
+            local.localRecommendationEvaluationCollection.Add(evaluation)
+            evaluation.EvaluationID = evaluationID
+            evaluation(1).cropID = evaluation.LabTest.CropID
+            evaluation.Extra.pHDesired = 5.5
+            If parameter Then
+                evaluation.EvaluationModelParameter = New EvaluationModelParameter
+                Assert.True(evaluation.EvaluationModelParameter.loadDetail(EditModes.Edit, 600), evaluation.EvaluationModelParameter.LastError)
+                evaluation.GrainGrade = New RALTEVIA_GrainGrade
+                Assert.True(evaluation.GrainGrade.loadDetail(EditModes.Edit, 600), evaluation.GrainGrade.LastError)
+            End If
+        Next
+        Assert.True(New Generate(local).GenerateAndSave(False, "Models " & evaluationID, "", 1, {""}, group, False, Nothing, Nothing, Nothing, Nothing))
+        AssertNoUiErrors()
+        Return local.recommendationID(1)
+    End Function
+
+    ''' <summary>The recommendation window opens the model's link; the model's grid as "row=column 1" lines.</summary>
+    Private Function ModelWindow(ByVal recommendationID As Integer, ByVal model As EvalModels) As String
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, recommendationID)
+        window.Show()
+        Application.DoEvents()
+        Dim shown As String = Nothing
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim modelForm As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Name.StartsWith("frmEvalModel") AndAlso f.Visible)
+                                    If modelForm Is Nothing Then Return
+                                    answer.Stop()
+                                    Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(modelForm.Controls.Find("grdModel", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+                                    shown = String.Join("|", Enumerable.Range(0, grid.Rows.Count).Select(Function(r) grid(r, 0) & "=" & grid(r, 1)))
+                                    modelForm.Close()
+                                End Sub
+        Try
+            answer.Start()
+            CallMember(window, "loadEvalModel", model)
+        Finally
+            answer.Dispose()
+        End Try
+        AssertNoUiErrors()
+        window.Dispose()
+        Return shown
+    End Function
+
+    ' Lime (3) on RM101: sandy loam (texture 2), pH 4.5 to 5.5, OC 1.2 (buffer 0.48 + 0.54 x 1.2 = 1.13),
+    ' gravel 10 %, lime NV 100: (1.25 x 1.0186 - 1.6311 + 2.4725) x 1000 x 0.565 x 0.9 = 1075 -> 1100 kg/ha.
+    <Fact>
+    Public Sub LimeWindowShowsRateFromLabValues()
+        SaveSetting(CStr(CallMember(GetType(frmEvalModelRALTEVIALime).Assembly.GetType("SoilMate.modMain"), "ApplicationTitle")), "frmEvalModelRALTEVIALime", "NVofLime", "100")
+        Try
+            Dim shown As String = ModelWindow(Generated("RM101-2", 600), EvalModels.RALTEVIA_Lime)
+            Assert.Contains("Buffer capacity=1.13", shown)
+            Assert.Contains("LIME (kg/ha)=1100.0", shown)
+        Finally
+            SaveSetting(CStr(CallMember(GetType(frmEvalModelRALTEVIALime).Assembly.GetType("SoilMate.modMain"), "ApplicationTitle")), "frmEvalModelRALTEVIALime", "NVofLime", "")
+        End Try
+    End Sub
+
+    ' Gypsum (4) on RM101: ESP 10, EMP 35, ECEC 6: (343.75 x 0.04 x 6 + 68.75 x 0.05 x 6) / 0.25 / 0.7 x 1.5
+    ' = 884 -> 900 kg/ha (stability score -1.63 - 0.29 - 0.5 - 0.44 < 0), written on ESP.
+    <Fact>
+    Public Sub GypsumWindowShowsRateFromLabValues()
+        Dim id As Integer = Generated("RM101-2", 601)
+        Assert.Contains("GYPSUM (kg/ha)=900", ModelWindow(id, EvalModels.RALTEVIA_Gypsum))
+        Assert.Equal(900.0, CDbl(S.Rows("SELECT rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = 601 AND lt.ReportRef = 'RM101' AND re.RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
+    ' BNS soil (16) on RM101 in zone 2: wheat's default yield 1.558 + 0.342 x 2 = 2.24 t/ha; S status 2.4464 x
+    ' 8 mg/kg = 19.6 -> 20, written on sulfur.
+    <Fact>
+    Public Sub BnsSoilWindowShowsFiguresFromLabValues()
+        Dim id As Integer = Generated("RM101-2", 602, True)
+        Assert.Contains("Yield (t/ha)=2.24", ModelWindow(id, EvalModels.RALTEVIA_BNSModel_V2))
+        Assert.Equal(20, CInt(S.Rows("SELECT rea.ActualAnalyteStatus FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = 9 AND lt.ReportRef = 'RM101' AND re.RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
+    ' Plant test wheat whole tops (14) on RM201: 12 g over 40 plants = 0.3 g, emerged 20 May and sampled
+    ' 15 July = 56 days.
+    <Fact>
+    Public Sub PlantTestWindowShowsFiguresFromLabValues()
+        Dim shown As String = ModelWindow(Generated("RM201-2", 604), EvalModels.RALTEVIA_PTWheatWholeTops)
+        Assert.Contains("PlantWeight=0.3", shown)
+        Assert.Contains("EmergenceDaySince=56", shown)
+    End Sub
+
+    ' PFN wheat whole tops (2) on RM201: critical nitrate 3 x (56 x 6.07 / (0.3 x R)) / 5 with R = 1E-5 x
+    ' 56^2.7981 = 0.779 gives 873 mg/kg; 2000 is 229 % of it, status 0 (100 to 300 %).
+    <Fact>
+    Public Sub PfnWheatWholeTopsWindowShowsStatusFromLabValues()
+        Dim shown As String = ModelWindow(Generated("RM201-2", 2), EvalModels.RALTEVIA_PFNPTWheatWholeTops)
+        Assert.Contains("NO3=0", shown)
+        Assert.Contains("Zone=Zone 2", shown)
+    End Sub
+
+End Class
