@@ -21,8 +21,8 @@ Public Class OtherProductWindowTests
         Application.DoEvents()
         AssertNoUiErrors()
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grdOtherBlendNutrient", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
-        Dim row As Integer = grid.Rows.Fixed
-        Assert.Equal("Nitrate N", grid(row, "Nutrient"))
+        ' The list holds the Nutrient analytes (pH and the soil amendment analytes among them); nitrate N is typed.
+        Dim row As Integer = Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).First(Function(r) CStr(grid(r, "Nutrient")) = "Nitrate N")
 
         window.Controls.Find("txtOtherBlendName", True)(0).Text = name
         CType(window.Controls.Find("cboFPDApplicationType", True)(0), ComboBox).SelectedValue = 1
