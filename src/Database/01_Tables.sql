@@ -440,6 +440,7 @@ CREATE TABLE [dbo].[RALTEVIA_GrainGradeIncrement] (
     [GrainGradeID] int NOT NULL,
     [ProteinPercent] float NOT NULL,
     [Increment] float NULL,
+    [GrainGradeIncrementID] varchar(50) NOT NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_RALTEVIA_GrainGradeIncrement] PRIMARY KEY ([GrainGradeID], [ProteinPercent])
 )

@@ -490,9 +490,9 @@ INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalMode
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (630, 388, 16, 3, 22)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (631, 9, 16, 3, 32)
 INSERT INTO [RALTEVIA_GrainGrade] ([GrainGradeID], [Description], [BasePrice], [Active]) VALUES (600, 'APW', 300, 1)
-INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment]) VALUES (600, 10.5, 0)
-INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment]) VALUES (600, 11.5, 10)
-INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment]) VALUES (600, 13, 20)
+INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment], [GrainGradeIncrementID]) VALUES (600, 10.5, 0, '600')
+INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment], [GrainGradeIncrementID]) VALUES (600, 11.5, 10, '601')
+INSERT INTO [RALTEVIA_GrainGradeIncrement] ([GrainGradeID], [ProteinPercent], [Increment], [GrainGradeIncrementID]) VALUES (600, 13, 20, '602')
 SET IDENTITY_INSERT [EvaluationModelParameter] ON
 INSERT INTO [EvaluationModelParameter] ([EvaluationModelParameterID], [EvaluationModelParameterName], [NkgCost], [PkgCost], [KkgCost], [Price], [InterestRate], [LoanMonths], [OverheadCosts], [SummerRain], [GrainGradeID], [UniqueRefLocal]) VALUES (600, 'Wheat APW', 1.2, 3, 1, 300, 8, 6, 0, 0, 600, '3a0c6f1e-5b2d-4c7a-9e41-6d2f8b7c0a60')
 SET IDENTITY_INSERT [EvaluationModelParameter] OFF
