@@ -278,7 +278,58 @@ Namespace Recommendation
         End Sub
 
         Private Sub saveWAPasture(iModel As EvaluationModelWABAcrePasture)
+            Try
+                ' The model is calculated from the inputs it holds (the wizard's or the pasture
+                ' window's) before its row is saved, as the pasture window saves it.
+                iModel.calculateModel()
 
+                Dim db As New WABroadacre.linq.WABroadacre_linqDataContext(g_connectionString)
+                Dim recordValue = (From x In db.RecommendationWBAcrePastures _
+                       Where x.RecommendationSoilMateID = m_localRecommendationSoilMate.RecommendationSoilMateID).FirstOrDefault()
+                If recordValue Is Nothing Then
+                    recordValue = New WABroadacre.linq.RecommendationWBAcrePasture
+                    recordValue.RecommendationSoilMateID = CInt(m_localRecommendationSoilMate.RecommendationSoilMateID)
+                    db.RecommendationWBAcrePastures.InsertOnSubmit(recordValue)
+                End If
+                With recordValue
+                    .WA_RainfallZoneID = iModel.RainfallZone
+                    .WA_PastureCompositionID = iModel.PastureComposition
+                    .SoilTextureID = iModel.SoilTexture
+                    .StockingRateTarget = iModel.StockingRateTarget
+                    .BuildUpDevPeriod = iModel.BuildUpPeriod
+                    .TargetSoilBuildUpDepth = iModel.TargetSoilBuildupRate
+                    .ColwellCapitalRate_a = CDec(iModel.ColwellCapitalRate_a)
+                    .ColwellCapitalRate_b = CDec(iModel.ColwellCapitalRate_b)
+                    .ColwellCapitalRate_c = CDec(iModel.ColwellCapitalRate_c)
+                    .ColwellCapitalRate_d = CDec(iModel.ColwellCapitalRate_d)
+                    .ColwellCritPBI_a = CDec(iModel.CritColwellPBI_a)
+                    .ColwellCritPBI_b = CDec(iModel.CritColwellPBI_b)
+                    .ColwellCritPBI_c = CDec(iModel.CritColwellPBI_c)
+                    .KAnnualCapitalRate = iModel.KAnnualCapitalRate
+                    .KCapital = iModel.KCapital
+                    .KColwellIncrease = iModel.KIncrease
+                    .KColwellTarget = iModel.KTarget
+                    .KMaintenanceRate = iModel.KMaintenanceRate
+                    .MaintS = CDec(iModel.RainfallZone_MaintS)
+                    .PAnnualCapitalRate = iModel.PAnnualCapitalRate
+                    .PastureCritK = CDec(iModel.PastureComposition_CritK)
+                    .PastureMaintP = CDec(iModel.PastureComposition_MaintP)
+                    .PastureTargetS = CDec(iModel.PastureComposition_TargetS)
+                    .PCapital = iModel.PCapital
+                    .PColwellIncrease = iModel.PIncrease
+                    .PColwellTarget = iModel.PTarget
+                    .PMaintenanceRate = iModel.PMaintenanceRate
+                    .Rainfall_a = CDec(iModel.RainfallZone_a)
+                    .Rainfall_b = CDec(iModel.RainfallZone_b)
+                    .STarget = iModel.STarget
+                    .TextureCapitalK = CDec(iModel.Texture_CapitalK)
+                    .TextureCritK = CDec(iModel.Texture_CritK)
+                    .TextureMaintK = CDec(iModel.Texture_MaintK)
+                End With
+                db.SubmitChanges()
+            Catch ex As Exception
+                MsgBox("An error occured trying to save the model parameters : " & ex.Message, MsgBoxStyle.Critical, "Broadacre Model")
+            End Try
         End Sub
 
         Private Sub saveWAPKS(iModel As EvaluationModelWABAcreGrain)

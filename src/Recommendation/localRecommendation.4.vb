@@ -219,12 +219,12 @@ Partial Public Class localRecommendation
                 ' then stops. For a given evaluation a grain model is checked first, so its
                 ' pasture model is not looked at even when the grain branch does not save.
                 For Each lrec As localRecommendationEvaluation In m_localRecommendationEvaluationCollection
-                    If lrec.Extra.loadEvaluationModel(EvalModels.SoilMate_WABAcreGrain) IsNot Nothing Then
+                    If lrec.Evaluation.EvalModelExists(EvalModels.SoilMate_WABAcreGrain) Then
                         If CType(lrec.Extra.loadEvaluationModel(EvalModels.SoilMate_WABAcreGrain), EvaluationModel.EvaluationModelWABAcreGrain).ExpectedGrainPrice Then
                             saveWAPKS(CType(lrec.Extra.loadEvaluationModel(EvalModels.SoilMate_WABAcreGrain), EvaluationModel.EvaluationModelWABAcreGrain))
                             Exit For
                         End If
-                    ElseIf lrec.Extra.loadEvaluationModel(EvalModels.SoilMate_WABAcrePasture) IsNot Nothing Then
+                    ElseIf lrec.Evaluation.EvalModelExists(EvalModels.SoilMate_WABAcrePasture) Then
                         saveWAPasture(CType(lrec.Extra.loadEvaluationModel(EvalModels.SoilMate_WABAcrePasture), EvaluationModel.EvaluationModelWABAcrePasture))
 
                         Exit For

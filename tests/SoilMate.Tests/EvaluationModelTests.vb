@@ -307,6 +307,8 @@ Public Class EvaluationModelTests
                                                  End Sub)
         Dim p As DataRow = S.Rows("SELECT rea.AnalyteResult, rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 13 AND re.RecommendationID = " & id).Rows(0)
         Assert.Equal({20.0, 15.0}, p.ItemArray.Select(Function(v) Math.Round(CDbl(v), 1)).ToArray())
+        ' The pasture page's inputs are saved with the recommendation, where the pasture window reads them.
+        Assert.Equal({420.0, 3.0, 420.0, 10.0, 10.0, 4.0}, S.Rows("SELECT w.WA_PastureCompositionID, w.SoilTextureID, w.WA_RainfallZoneID, w.StockingRateTarget, w.TargetSoilBuildUpDepth, w.BuildUpDevPeriod FROM RecommendationWBAcrePasture w INNER JOIN RecommendationSoilMate rs ON rs.RecommendationSoilMateID = w.RecommendationSoilMateID WHERE rs.RecommendationID = " & id).Rows.Cast(Of DataRow)().Single().ItemArray.Select(Function(v) CDbl(v)).ToArray())
     End Sub
 
 End Class
