@@ -65,7 +65,7 @@ Public Class frmEvalModelWABAcrePasture
 
     Private Sub frmEvalModelWABAcrePasture_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Me.Text = "Evaluation Model: " & m_dataUtil.getRefText("Ref_EvalModel", 23)
+        Me.Text = "Evaluation Model: " & m_dataUtil.getRefText("Ref_EvalModel", 24)
         displayDetail()
 
     End Sub

@@ -615,3 +615,8 @@ INSERT INTO [Ref_WA_PastureConstant] ([WA_PastureConstantID], [Constant], [Crit_
 INSERT INTO [Ref_WA_PastureConstant] ([WA_PastureConstantID], [Constant], [Crit_ColwellPBI], [Colwell_CapitalRate]) VALUES (423, 'd', 0, 1)
 INSERT INTO [Ref_WA_PBIStatus] ([WA_PBIStatusID], [PBI], [Status]) VALUES (420, 1000, 'Moderate')
 GO
+
+-- The nutrient balance window's commodity: what a tonne of wheat grain removes, N to Mg, Na and Cl in
+-- %, the trace elements in mg/kg (the window divides by 100 and by 1,000,000).
+INSERT INTO [Link_NutrientBalance] ([Link_NutrientBalanceID], [Active], [Species], [N], [P], [K], [S], [Ca], [Mg], [Na], [Cu], [Zn], [Mn], [Fe], [B], [Cl], [Mo]) VALUES (500, 1, 'Wheat', 2, 0.3, 0.4, 0.15, 0.04, 0.12, 0.01, 4, 25, 40, 40, 1, 0.1, 0.5)
+GO
