@@ -642,11 +642,11 @@ Public Class rptPaddockSection
             GPSHelper.GetGPSCoordinateSystem(localRecommendationEvaluation.LabTest, datum, grid, gpsFormatItem)
             Dim LatitudeGPS As String = "" : Dim LongitudeGPS As String = "" : Dim ZoneGPS As String = ""
             Dim localDB As New SoilMate_LinqDataContext(g_connectionString)
-            Dim dr = (From x In localDB.LabTestPreloggeds _
+            Dim dr = If(localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate Is Nothing, Nothing, (From x In localDB.LabTestPreloggeds _
                       Where x.LabTestPreloggedID = localRecommendationEvaluation.localRecommendation.localRecommendationSoilMate.LabTestPreloggedID _
-                      Select x).FirstOrDefault()
+                      Select x).FirstOrDefault())
             'Check LabTest for GPS coords; or if blank check Labtest.Prelogged for these coordinates
-            If (localRecommendationEvaluation.LabTest.LatitudeGPS IsNot DBNull.Value And localRecommendationEvaluation.LabTest.LongitudeGPS IsNot DBNull.Value) Or (dr.LatitudeGPS.HasValue.Equals(True) Or dr.LongitudeGPS.HasValue.Equals(True)) Then
+            If (localRecommendationEvaluation.LabTest.LatitudeGPS IsNot DBNull.Value And localRecommendationEvaluation.LabTest.LongitudeGPS IsNot DBNull.Value) Or (dr IsNot Nothing AndAlso (dr.LatitudeGPS.HasValue.Equals(True) Or dr.LongitudeGPS.HasValue.Equals(True))) Then
                 Dim latitudeValue As Double? = If(localRecommendationEvaluation.LabTest.LatitudeGPS Is Nothing Or localRecommendationEvaluation.LabTest.LatitudeGPS Is DBNull.Value, dr.LatitudeGPS.Value, CDbl(localRecommendationEvaluation.LabTest.LatitudeGPS))
                 Dim longitudeValue As Double? = If(localRecommendationEvaluation.LabTest.LongitudeGPS Is Nothing Or localRecommendationEvaluation.LabTest.LongitudeGPS Is DBNull.Value, dr.LongitudeGPS.Value, CDbl(localRecommendationEvaluation.LabTest.LongitudeGPS))
                 GPSHelper.getGPSValues(latitudeValue, longitudeValue, datum.Datum, grid.Grid, gpsFormatItem.GPSFormat, LatitudeGPS, LongitudeGPS, ZoneGPS)
