@@ -350,10 +350,15 @@ Public Class frmWizardRecommendationFromRecommendation
                 ' Analytes are written only when their evaluation was saved, since each needs the
                 ' new evaluation's ID.
                 If recommendationEvaluation IsNot Nothing Then
-                    ' The products' rates follow their evaluation to its new row.
+                    ' The products' and actual applications' rates follow their evaluation to its new row.
                     For Each localRecommendationBlend As Recommendation.localRecommendationBlend In m_localRecommendation.localRecommendationBlendCollection
                         For Each localRecommendationBlendRate As Recommendation.localRecommendationBlendRate In localRecommendationBlend.localRecommendationBlendRateCollection
                             If localRecommendationBlendRate.RecommendationEvaluationID = gridRecommendation.localRecommendationEvaluation.RecommendationEvaluationID Then localRecommendationBlendRate.RecommendationEvaluationID = recommendationEvaluation.ID
+                        Next
+                    Next
+                    For Each localRecommendationBlendActual As Recommendation.localRecommendationBlendActual In m_localRecommendation.localRecommendationBlendActualCollection
+                        For Each localRecommendationBlendActualRate As Recommendation.localRecommendationBlendActualRate In localRecommendationBlendActual.localRecommendationBlendActualRateCollection
+                            If localRecommendationBlendActualRate.RecommendationEvaluationID = gridRecommendation.localRecommendationEvaluation.RecommendationEvaluationID Then localRecommendationBlendActualRate.RecommendationEvaluationID = recommendationEvaluation.ID
                         Next
                     Next
                     Dim recommendationEvaluationAnalyte As New Data.RecommendationEvaluationAnalyte

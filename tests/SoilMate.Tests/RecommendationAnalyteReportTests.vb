@@ -116,12 +116,17 @@ Public Class RecommendationAnalyteReportTests
         Assert.Equal(100.0, copied.localRecommendationBlendCollection(0).Rate(0))
     End Sub
 
-    ' J27: the copy made by "Recommendation from Recommendation..." keeps its product's rate on its own evaluation.
+    ' J27: the copy made by "Recommendation from Recommendation..." keeps its product's and actual application's rates on its own evaluation.
     <Fact>
     Public Sub RecommendationFromRecommendationKeepsProductRates()
         Dim barcode As String = "RR" & Environment.TickCount Mod 1000000
         Dim source As New Data.Recommendation
         Assert.True(source.loadDetail(EditModes.Edit, NewRecommendation(barcode, "Source " & barcode)), source.LastError)
+        ' MAP was also applied, at 90 kg/ha, as the actual fertiliser grid saves it.
+        Execute("INSERT INTO RecommendationBlendActual (RecommendationID, Sequence, FPDBlendID, FPDApplicationTypeID, ApplicationCommentID, TimingCommentID) " &
+                "SELECT RecommendationID, 1, 2, 1, ApplicationCommentID, TimingCommentID FROM RecommendationBlend WHERE RecommendationID = @p0", source.ID)
+        Execute("INSERT INTO RecommendationBlendActualRate (RecommendationBlendActualID, Rate, RecommendationEvaluationID, Selected) " &
+                "SELECT RecommendationBlendActualID, 90, (SELECT RecommendationEvaluationID FROM RecommendationEvaluation WHERE RecommendationID = @p0), 0 FROM RecommendationBlendActual WHERE RecommendationID = @p0", source.ID)
         Dim copy As New Data.Recommendation
         Using wizard As New frmWizardRecommendationFromRecommendation(source)
             wizard.Show()
@@ -133,6 +138,7 @@ Public Class RecommendationAnalyteReportTests
         Dim copied As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
         Assert.True(copied.loadRecommendation(copy), copied.LastError)
         Assert.Equal(100.0, copied.localRecommendationBlendCollection(0).Rate(0))
+        Assert.Equal(90.0, copied.localRecommendationBlendActualCollection(0).Rate(0))
     End Sub
 
     ' J29: pH 5.6 lies in the evaluation's 5-7 range, so the generated pH analyte carries that range's status and
