@@ -28,6 +28,9 @@ Public Class Generate
         Dim scenarios As Integer = Math.Max(1, Math.Min(m_localRecommendation.scenarioCount, localRecommendation.MaxScenario))
         Dim total As Integer = Math.Max(1, m_localRecommendation.localRecommendationEvaluationCollection.Count * scenarios)
         Dim done As Integer = 0
+        ' The grain and cotton N models are left out when the wizard's "Run ... N Plan Model" is
+        ' unticked: the wizard then asks none of their inputs (depths, bulk density).
+        Dim skipNModels As Boolean = m_localRecommendation.localRecommendationSoilMate IsNot Nothing AndAlso Not m_localRecommendation.localRecommendationSoilMate.RunNModel.GetValueOrDefault(True)
 
         RaiseEvent Progress(0, 1)
         For Each lrec As localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
@@ -35,6 +38,7 @@ Public Class Generate
                 ' Evaluations not tested have no lab results for the models to read.
                 If Not lrec.otherNonTested AndAlso lrec.Evaluation IsNot Nothing Then
                     For i As Integer = 1 To lrec.Evaluation.EvalModelCount
+                        If skipNModels AndAlso (lrec.Evaluation(i) = EvalModels.SoilMate_NPlanNGrain OrElse lrec.Evaluation(i) = EvalModels.SoilMate_NPlanNCotton) Then Continue For
                         Dim model As IEvaluationModel = loadModel(lrec(scenarioID), lrec.Evaluation(i))
                         If model IsNot Nothing Then
                             model.calculateModel()

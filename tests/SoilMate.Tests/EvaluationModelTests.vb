@@ -95,6 +95,16 @@ Public Class EvaluationModelTests
         Assert.True(CBool(S.Rows("SELECT RunNModel FROM RecommendationSoilMate WHERE RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
+    ' J25: with "Run GrainN Plan Model" left unticked the grain N model is not run (the wizard asks none of
+    ' its inputs): nitrate N keeps its lab value and gets no N rate.
+    <Fact>
+    Public Sub UntickedGrainNModelIsNotRun()
+        Dim id As Integer = WizardRecommendation("No N model " & Environment.TickCount Mod 1000000, 1, Nothing, Sub(wizard)
+                                                                                                          End Sub)
+        Assert.Equal(12.0, CDbl(NitrateRow(id)(1)))
+        Assert.True(IsDBNull(NitrateRow(id)(2)))
+    End Sub
+
     ' J29: the grain N model window opens from the recommendation with its figures, takes a new
     ' target yield of 3 t/ha (52.8 / 0.45 - 18.2 = 99), and the recommendation saves the adjusted rate.
     <Fact>
