@@ -420,6 +420,9 @@ GO
 INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (1, 1, 9, 0.75, 0.6)
 INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (2, 1, 11, 0.75, 0.6)
 INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (3, 1, 13, 0.75, 0.6)
+-- A top band above any target protein: the evaluation wizard takes the band at or above the target protein, the
+-- grain N model the band at or below it, so a target above the last band gave the wizard no efficiency (N rate 0).
+INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (130, 1, 20, 0.75, 0.6)
 GO
 
 -- Three straight fertilisers (nutrient content by ingredient) from one local supplier.
