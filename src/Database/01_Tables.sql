@@ -351,6 +351,20 @@ CREATE TABLE [dbo].[Link_NutrientBalance] (
     [Link_NutrientBalanceID] int NOT NULL,
     [Active] bit NOT NULL DEFAULT (0),
     [Species] varchar(255) NULL,
+    [N] float NULL,
+    [P] float NULL,
+    [K] float NULL,
+    [S] float NULL,
+    [Ca] float NULL,
+    [Mg] float NULL,
+    [Na] float NULL,
+    [Cu] float NULL,
+    [Zn] float NULL,
+    [Mn] float NULL,
+    [Fe] float NULL,
+    [B] float NULL,
+    [Cl] float NULL,
+    [Mo] float NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Link_NutrientBalance] PRIMARY KEY ([Link_NutrientBalanceID])
 )
@@ -359,6 +373,20 @@ GO
 CREATE TABLE [dbo].[Link_NutrientBalanceStraw] (
     [Link_NutrientBalanceStrawID] int NOT NULL,
     [Link_NutrientBalanceID] int NULL,
+    [N] float NULL,
+    [P] float NULL,
+    [K] float NULL,
+    [S] float NULL,
+    [Ca] float NULL,
+    [Mg] float NULL,
+    [Na] float NULL,
+    [Cu] float NULL,
+    [Zn] float NULL,
+    [Mn] float NULL,
+    [Fe] float NULL,
+    [B] float NULL,
+    [Cl] float NULL,
+    [Mo] float NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Link_NutrientBalanceStraw] PRIMARY KEY ([Link_NutrientBalanceStrawID])
 )
@@ -439,6 +467,8 @@ GO
 CREATE TABLE [dbo].[RALTEVIA_GrainGradeIncrement] (
     [GrainGradeID] int NOT NULL,
     [ProteinPercent] float NOT NULL,
+    [Increment] float NULL,
+    [GrainGradeIncrementID] varchar(50) NOT NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_RALTEVIA_GrainGradeIncrement] PRIMARY KEY ([GrainGradeID], [ProteinPercent])
 )
