@@ -5300,8 +5300,8 @@ Namespace Linq
         Private _Barcode As String
         Private _BulkDensity As System.Nullable(Of Decimal)
         Private _ClimateID As Integer
-        Private _Cotton_BuildUp_Period_K As Decimal
-        Private _Cotton_BuildUp_Period_P As Decimal
+        Private _Cotton_BuildUp_Period_K As System.Nullable(Of Decimal)
+        Private _Cotton_BuildUp_Period_P As System.Nullable(Of Decimal)
         Private _Cotton_GreenManure_FactorID As System.Nullable(Of Integer)
         Private _Cotton_PreviousCrop_FactorID As Integer
         Private _Cotton_ProductionTypeID As Integer
@@ -5337,7 +5337,7 @@ Namespace Linq
         Private _N_Concentration As System.Nullable(Of Decimal)
         Private _N_Estimate As System.Nullable(Of Decimal)
         Private _NonTestedNitricK As System.Nullable(Of Decimal)
-        Private _OverrideNTransferEfficiency As Decimal
+        Private _OverrideNTransferEfficiency As System.Nullable(Of Decimal)
         Private _PaddockSectionID As System.Nullable(Of Integer)
         Private _ParentLabTestPreloggedID As System.Nullable(Of Integer)
         Private _PlantingDate As System.Nullable(Of Date)
@@ -5372,14 +5372,14 @@ Namespace Linq
         Private _Sugar_MillByProductID As System.Nullable(Of Integer)
         Private _Sugar_PlantTypeID As System.Nullable(Of Integer)
         Private _TargetProtein As System.Nullable(Of Decimal)
-        Private _TargetProteinHigh As Decimal
-        Private _TargetProteinLow As Decimal
+        Private _TargetProteinHigh As System.Nullable(Of Decimal)
+        Private _TargetProteinLow As System.Nullable(Of Decimal)
         Private _TargetYield As System.Nullable(Of Decimal)
-        Private _TargetYieldHigh As Decimal
-        Private _TargetYieldLow As Decimal
+        Private _TargetYieldHigh As System.Nullable(Of Decimal)
+        Private _TargetYieldLow As System.Nullable(Of Decimal)
         Private _TestTypeID As System.Nullable(Of Integer)
         Private _UniqueRefLocal As System.Nullable(Of System.Guid)
-        Private _ZaddocksDays As Integer
+        Private _ZaddocksDays As System.Nullable(Of Integer)
         Private _UpdateVer As System.Data.Linq.Binary
         Private _LabTestGPs As EntitySet(Of LabTestGP)
         Private _LabTestPreloggedPaddocks As EntitySet(Of LabTestPreloggedPaddock)
@@ -5470,13 +5470,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_BuildUp_Period_K", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property Cotton_BuildUp_Period_K() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_BuildUp_Period_K", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property Cotton_BuildUp_Period_K() As System.Nullable(Of Decimal)
             Get
                 Return Me._Cotton_BuildUp_Period_K
             End Get
             Set
-                If ((Me._Cotton_BuildUp_Period_K = value) = false) Then
+                If (Me._Cotton_BuildUp_Period_K.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._Cotton_BuildUp_Period_K = value
                     Me.SendPropertyChanged("Cotton_BuildUp_Period_K")
@@ -5484,13 +5484,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_BuildUp_Period_P", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property Cotton_BuildUp_Period_P() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_BuildUp_Period_P", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property Cotton_BuildUp_Period_P() As System.Nullable(Of Decimal)
             Get
                 Return Me._Cotton_BuildUp_Period_P
             End Get
             Set
-                If ((Me._Cotton_BuildUp_Period_P = value) = false) Then
+                If (Me._Cotton_BuildUp_Period_P.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._Cotton_BuildUp_Period_P = value
                     Me.SendPropertyChanged("Cotton_BuildUp_Period_P")
@@ -5994,13 +5994,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_OverrideNTransferEfficiency", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property OverrideNTransferEfficiency() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_OverrideNTransferEfficiency", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property OverrideNTransferEfficiency() As System.Nullable(Of Decimal)
             Get
                 Return Me._OverrideNTransferEfficiency
             End Get
             Set
-                If ((Me._OverrideNTransferEfficiency = value) = false) Then
+                If (Me._OverrideNTransferEfficiency.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._OverrideNTransferEfficiency = value
                     Me.SendPropertyChanged("OverrideNTransferEfficiency")
@@ -6487,13 +6487,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TargetProteinHigh", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property TargetProteinHigh() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TargetProteinHigh", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property TargetProteinHigh() As System.Nullable(Of Decimal)
             Get
                 Return Me._TargetProteinHigh
             End Get
             Set
-                If ((Me._TargetProteinHigh = value) = false) Then
+                If (Me._TargetProteinHigh.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._TargetProteinHigh = value
                     Me.SendPropertyChanged("TargetProteinHigh")
@@ -6501,13 +6501,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TargetProteinLow", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property TargetProteinLow() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TargetProteinLow", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property TargetProteinLow() As System.Nullable(Of Decimal)
             Get
                 Return Me._TargetProteinLow
             End Get
             Set
-                If ((Me._TargetProteinLow = value) = false) Then
+                If (Me._TargetProteinLow.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._TargetProteinLow = value
                     Me.SendPropertyChanged("TargetProteinLow")
@@ -6529,13 +6529,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TargetYieldHigh", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property TargetYieldHigh() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TargetYieldHigh", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property TargetYieldHigh() As System.Nullable(Of Decimal)
             Get
                 Return Me._TargetYieldHigh
             End Get
             Set
-                If ((Me._TargetYieldHigh = value) = false) Then
+                If (Me._TargetYieldHigh.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._TargetYieldHigh = value
                     Me.SendPropertyChanged("TargetYieldHigh")
@@ -6543,13 +6543,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TargetYieldLow", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property TargetYieldLow() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TargetYieldLow", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property TargetYieldLow() As System.Nullable(Of Decimal)
             Get
                 Return Me._TargetYieldLow
             End Get
             Set
-                If ((Me._TargetYieldLow = value) = false) Then
+                If (Me._TargetYieldLow.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._TargetYieldLow = value
                     Me.SendPropertyChanged("TargetYieldLow")
@@ -6588,13 +6588,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_ZaddocksDays", DbType:="Int NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property ZaddocksDays() As Integer
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_ZaddocksDays", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property ZaddocksDays() As System.Nullable(Of Integer)
             Get
                 Return Me._ZaddocksDays
             End Get
             Set
-                If ((Me._ZaddocksDays = value) = false) Then
+                If (Me._ZaddocksDays.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._ZaddocksDays = value
                     Me.SendPropertyChanged("ZaddocksDays")
