@@ -384,7 +384,7 @@ Public Class PurchaseOrder
             With lNewLT
                 Dim lEvalModel As Nullable(Of Integer) = pPOItem.EvalModel
 
-                If lEvalModel = 17 Then 'Grain
+                If lEvalModel = 17 AndAlso pPOItem.GrainData IsNot Nothing Then 'Grain
                     .HarvestDate = pPOItem.GrainData.HarvestDate
                     .HarvestIndexAvg = pPOItem.GrainData.HarvestIndexAvg
                     .InCropN = pPOItem.GrainData.InCropN
@@ -406,7 +406,7 @@ Public Class PurchaseOrder
                     .PUm1PastPaddockCropID = pPOItem.GrainData.PUM1PastPaddockCropID
                     .PUm2PastPaddockCropID = pPOItem.GrainData.PUM2PastPaddockCropID
                     .PUm3PastPaddockCropID = pPOItem.GrainData.PUM3PastPaddockCropID
-                ElseIf lEvalModel = 18 Then 'Cotton
+                ElseIf lEvalModel = 18 AndAlso pPOItem.CottonData IsNot Nothing Then 'Cotton
                     .HarvestDate = pPOItem.CottonData.HarvestDate
                     .ClimateID = pPOItem.CottonData.ClimateID
                     .Cotton_BuildUp_Period_K = pPOItem.CottonData.BuildUpPeriodK
@@ -432,7 +432,7 @@ Public Class PurchaseOrder
                     .PUm2ManureTypeID = pPOItem.CottonData.PUM2ManureTypeID
                     .PUm3ManureTypeID = pPOItem.CottonData.PUM3ManureTypeID
                     .PUm4ManureTypeID = pPOItem.CottonData.PUM4ManureTypeID
-                ElseIf lEvalModel = 20 Then
+                ElseIf lEvalModel = 20 AndAlso pPOItem.SugarcaneData IsNot Nothing Then
                     .AdjustedYieldPotential = pPOItem.SugarcaneData.AdjustedYieldPotential
                     .AvgBlockYield = pPOItem.SugarcaneData.AvgBlockYield
                     .DistrictID = pPOItem.SugarcaneData.DistrictID
@@ -495,7 +495,7 @@ Public Class PurchaseOrder
             ' LabTestPrelogged row already submitted stays in place and only _errMsg records the
             ' failure.
             If lIsSugarcane OrElse lIsCotton Then
-                If pPOItem.EvalModel = 23 Then
+                If pPOItem.EvalModel = 23 AndAlso pPOItem.WABAcreGrain IsNot Nothing Then
                     'Add record to WA grain table
                     Dim NewR As New WABroadacre.linq.RecommendationWBAcreGrain
                     With NewR
@@ -514,7 +514,7 @@ Public Class PurchaseOrder
                     End With
                     _waDB.RecommendationWBAcreGrains.InsertOnSubmit(NewR)
                     _waDB.SubmitChanges()
-                ElseIf pPOItem.EvalModel = 24 Then
+                ElseIf pPOItem.EvalModel = 24 AndAlso pPOItem.WABAcrePasture IsNot Nothing Then
                     'Add record to WA pasture table
                     Dim NewR As New WABroadacre.linq.RecommendationWBAcrePasture
                     With NewR
