@@ -107,6 +107,7 @@ Partial Public Class frmPurchaseOrder
                 Else
                     .EvaluationID = IIf(pRow("evaluationID").ToString = "", Nothing, pRow("evaluationid"))
                 End If
+                If .EvaluationID.HasValue AndAlso Not .EvalModel.HasValue Then .EvalModel = m_PO.getEvalModel(.EvaluationID)
                 .Paddock = paddock.PaddockName.ToString
                 .SampleDate = CDate(pRow("SampleDate"))
 

@@ -190,17 +190,17 @@ Public Class PurchaseOrder
         getEvalModel = Nothing
         If lEval IsNot Nothing Then
             ' The first match wins in the order 17, 18, 20, 23, 24, tested on
-            ' EvaluationEvalModelID. Nothing is returned when the evaluation is missing or has
+            ' EvalModelID. Nothing is returned when the evaluation is missing or has
             ' none of these.
-            If lEval.EvaluationEvalModels.Any(Function(g) g.EvaluationEvalModelID.Equals(17)) Then
+            If lEval.EvaluationEvalModels.Any(Function(g) g.EvalModelID.Equals(17)) Then
                 Return New Nullable(Of Integer)(17)
-            ElseIf lEval.EvaluationEvalModels.Any(Function(g) g.EvaluationEvalModelID.Equals(18)) Then
+            ElseIf lEval.EvaluationEvalModels.Any(Function(g) g.EvalModelID.Equals(18)) Then
                 Return New Nullable(Of Integer)(18)
-            ElseIf lEval.EvaluationEvalModels.Any(Function(g) g.EvaluationEvalModelID.Equals(20)) Then
+            ElseIf lEval.EvaluationEvalModels.Any(Function(g) g.EvalModelID.Equals(20)) Then
                 Return New Nullable(Of Integer)(20)
-            ElseIf lEval.EvaluationEvalModels.Any(Function(g) g.EvaluationEvalModelID.Equals(23)) Then
+            ElseIf lEval.EvaluationEvalModels.Any(Function(g) g.EvalModelID.Equals(23)) Then
                 Return New Nullable(Of Integer)(23)
-            ElseIf lEval.EvaluationEvalModels.Any(Function(g) g.EvaluationEvalModelID.Equals(24)) Then
+            ElseIf lEval.EvaluationEvalModels.Any(Function(g) g.EvalModelID.Equals(24)) Then
                 Return New Nullable(Of Integer)(24)
             Else
                 Return Nothing
