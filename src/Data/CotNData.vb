@@ -324,7 +324,7 @@ Public Class CotNData
             _plantingDate = _dataItem.PlantingDate
             _targetYieldLow = _dataItem.TargetYieldLow
             _targetYield = _dataItem.TargetYield
-            _targetYieldHigh = _dataItem.TargetProteinHigh
+            _targetYieldHigh = _dataItem.TargetYieldHigh
             _appliedPreplant = _dataItem.CottonNAppliedPreplant
             ' Only the factor IDs are stored here. Nothing in this class resolves them to factor
             ' values, so they must be looked up before use.

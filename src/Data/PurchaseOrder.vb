@@ -224,6 +224,8 @@ Public Class PurchaseOrder
                         With lRecoGrain
                             .RALTEVIABacreCropID = pPOItem.WABAcreGrain.CropType
                             .TargetYield = pPOItem.WABAcreGrain.TargetYield
+                            .TargetYieldLow = pPOItem.WABAcreGrain.TargetYieldLow
+                            .TargetYieldHigh = pPOItem.WABAcreGrain.TargetYieldHigh
                             .ExpectedGrainPrice = pPOItem.WABAcreGrain.ExpectedGrainPrice
                             .ExpKPrice = pPOItem.WABAcreGrain.ExpectedKPrice
                             .ExpPPrice = pPOItem.WABAcreGrain.ExpectedPPrice
@@ -244,6 +246,7 @@ Public Class PurchaseOrder
                             .StockingRateTarget = pPOItem.WABAcrePasture.StockingRateTarget
                             .TargetSoilBuildUpDepth = pPOItem.WABAcrePasture.TargetSoilBuildupRate
                             .BuildUpDevPeriod = pPOItem.WABAcrePasture.BuildUpPeriod
+                            .SoilTextureID = pPOItem.WABAcrePasture.SoilTexture
                         End With
                         _waDB.SubmitChanges()
                     End If
@@ -279,6 +282,14 @@ Public Class PurchaseOrder
                             .PUm1PastPaddockCropID = pPOItem.GrainData.PUM1PastPaddockCropID
                             .PUm2PastPaddockCropID = pPOItem.GrainData.PUM2PastPaddockCropID
                             .PUm3PastPaddockCropID = pPOItem.GrainData.PUM3PastPaddockCropID
+                            .TargetYieldLow = pPOItem.GrainData.TargetYieldLow
+                            .TargetYield = pPOItem.GrainData.TargetYield
+                            .TargetYieldHigh = pPOItem.GrainData.TargetYieldHigh
+                            .TargetProteinLow = pPOItem.GrainData.TargetProteinLow
+                            .TargetProtein = pPOItem.GrainData.TargetProtein
+                            .TargetProteinHigh = pPOItem.GrainData.TargetProteinHigh
+                            .OverrideNTransferEfficiency = pPOItem.GrainData.UptakeEfficiency
+                            .ZaddocksDays = pPOItem.GrainData.ZaddockDays
                         ElseIf pPOItem.EvalModel = 18 Then 'Cotton
                             .HarvestDate = pPOItem.CottonData.HarvestDate
                             .ClimateID = pPOItem.CottonData.ClimateID
@@ -305,6 +316,9 @@ Public Class PurchaseOrder
                             .PUm2ManureTypeID = pPOItem.CottonData.PUM2ManureTypeID
                             .PUm3ManureTypeID = pPOItem.CottonData.PUM3ManureTypeID
                             .PUm4ManureTypeID = pPOItem.CottonData.PUM4ManureTypeID
+                            .TargetYieldLow = pPOItem.CottonData.TargetYieldLow
+                            .TargetYield = pPOItem.CottonData.TargetYield
+                            .TargetYieldHigh = pPOItem.CottonData.TargetYieldHigh
                         ElseIf pPOItem.EvalModel = 20 Then
                             .AdjustedYieldPotential = pPOItem.SugarcaneData.AdjustedYieldPotential
                             .AvgBlockYield = pPOItem.SugarcaneData.AvgBlockYield
@@ -318,6 +332,14 @@ Public Class PurchaseOrder
                             .N_Concentration = pPOItem.SugarcaneData.NConcentration
                             .N_Estimate = pPOItem.SugarcaneData.NEstimate
                             .NonTestedNitricK = pPOItem.SugarcaneData.NonTestedNitricK
+                            .Sugar_CropClassID = pPOItem.SugarcaneData.CropClassID
+                            .Sugar_PlantTypeID = pPOItem.SugarcaneData.PlantTypeID
+                            .Sugar_LegumeCropID = pPOItem.SugarcaneData.LegumeCropID
+                            .Sugar_DryMass_RateID = pPOItem.SugarcaneData.DryMassRateID
+                            .S_Concentration = pPOItem.SugarcaneData.SConcentration
+                            .S_Estimate = pPOItem.SugarcaneData.SEstimate
+                            .Sugar_MillByProductID = pPOItem.SugarcaneData.MillByProductID
+                            .Sugar_MillByProduct_AppRate = pPOItem.SugarcaneData.MillByProductAppRate
 
                         End If
 
@@ -406,6 +428,14 @@ Public Class PurchaseOrder
                     .PUm1PastPaddockCropID = pPOItem.GrainData.PUM1PastPaddockCropID
                     .PUm2PastPaddockCropID = pPOItem.GrainData.PUM2PastPaddockCropID
                     .PUm3PastPaddockCropID = pPOItem.GrainData.PUM3PastPaddockCropID
+                    .TargetYieldLow = pPOItem.GrainData.TargetYieldLow
+                    .TargetYield = pPOItem.GrainData.TargetYield
+                    .TargetYieldHigh = pPOItem.GrainData.TargetYieldHigh
+                    .TargetProteinLow = pPOItem.GrainData.TargetProteinLow
+                    .TargetProtein = pPOItem.GrainData.TargetProtein
+                    .TargetProteinHigh = pPOItem.GrainData.TargetProteinHigh
+                    .OverrideNTransferEfficiency = pPOItem.GrainData.UptakeEfficiency
+                    .ZaddocksDays = pPOItem.GrainData.ZaddockDays
                 ElseIf lEvalModel = 18 AndAlso pPOItem.CottonData IsNot Nothing Then 'Cotton
                     .HarvestDate = pPOItem.CottonData.HarvestDate
                     .ClimateID = pPOItem.CottonData.ClimateID
@@ -432,6 +462,9 @@ Public Class PurchaseOrder
                     .PUm2ManureTypeID = pPOItem.CottonData.PUM2ManureTypeID
                     .PUm3ManureTypeID = pPOItem.CottonData.PUM3ManureTypeID
                     .PUm4ManureTypeID = pPOItem.CottonData.PUM4ManureTypeID
+                    .TargetYieldLow = pPOItem.CottonData.TargetYieldLow
+                    .TargetYield = pPOItem.CottonData.TargetYield
+                    .TargetYieldHigh = pPOItem.CottonData.TargetYieldHigh
                 ElseIf lEvalModel = 20 AndAlso pPOItem.SugarcaneData IsNot Nothing Then
                     .AdjustedYieldPotential = pPOItem.SugarcaneData.AdjustedYieldPotential
                     .AvgBlockYield = pPOItem.SugarcaneData.AvgBlockYield
@@ -445,6 +478,14 @@ Public Class PurchaseOrder
                     .N_Concentration = pPOItem.SugarcaneData.NConcentration
                     .N_Estimate = pPOItem.SugarcaneData.NEstimate
                     .NonTestedNitricK = pPOItem.SugarcaneData.NonTestedNitricK
+                    .Sugar_CropClassID = pPOItem.SugarcaneData.CropClassID
+                    .Sugar_PlantTypeID = pPOItem.SugarcaneData.PlantTypeID
+                    .Sugar_LegumeCropID = pPOItem.SugarcaneData.LegumeCropID
+                    .Sugar_DryMass_RateID = pPOItem.SugarcaneData.DryMassRateID
+                    .S_Concentration = pPOItem.SugarcaneData.SConcentration
+                    .S_Estimate = pPOItem.SugarcaneData.SEstimate
+                    .Sugar_MillByProductID = pPOItem.SugarcaneData.MillByProductID
+                    .Sugar_MillByProduct_AppRate = pPOItem.SugarcaneData.MillByProductAppRate
 
                 End If
 
@@ -503,6 +544,8 @@ Public Class PurchaseOrder
 
                         .RALTEVIABacreCropID = pPOItem.WABAcreGrain.CropType
                         .TargetYield = pPOItem.WABAcreGrain.TargetYield
+                        .TargetYieldLow = pPOItem.WABAcreGrain.TargetYieldLow
+                        .TargetYieldHigh = pPOItem.WABAcreGrain.TargetYieldHigh
                         .ExpectedGrainPrice = CType(pPOItem.WABAcreGrain.ExpectedGrainPrice, Decimal)
                         .ExpKPrice = CType(pPOItem.WABAcreGrain.ExpectedKPrice, Decimal)
                         .ExpPPrice = CType(pPOItem.WABAcreGrain.ExpectedPPrice, Decimal)
@@ -525,6 +568,7 @@ Public Class PurchaseOrder
                         .StockingRateTarget = pPOItem.WABAcrePasture.StockingRateTarget
                         .TargetSoilBuildUpDepth = pPOItem.WABAcrePasture.TargetSoilBuildupRate
                         .BuildUpDevPeriod = pPOItem.WABAcrePasture.BuildUpPeriod
+                        .SoilTextureID = pPOItem.WABAcrePasture.SoilTexture
 
                     End With
                     _waDB.RecommendationWBAcrePastures.InsertOnSubmit(NewR)
