@@ -73,6 +73,18 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
+    ' J16: a sample ordered for an evaluation of the grain N model whose Options were never opened
+    ' is saved with its evaluation.
+    <Fact>
+    Public Sub SampleForGrainNEvaluationWithoutOptionsIsSaved()
+        Dim po As String = "GN" & Environment.TickCount Mod 1000000
+        Dim section As Integer = S.NewSection(S.NewPaddock(S.NewFarm("Grain N").ID, "Grain N paddock").ID).ID
+        Dim order As New SoilMate.Data.PurchaseOrder With {.PONo = po, .LabID = 1}
+        order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "A", .TestTypeID = 1, .PaddockSectionID = section, .SampleDate = New Date(2025, 3, 4), .EvaluationID = 1, .EvalModel = 17})
+        order.SaveOrder()
+        Assert.Equal(1, CInt(S.Rows("SELECT EvaluationID FROM LabTestPrelogged WHERE PurchaseOrderNo = '" & po & "'").Rows(0)(0)))
+    End Sub
+
     ' J20: a sample detached from its lab test and attached again stays in its paddock's Lab Tests
     ' Matched list (attaching moves its section onto the lab test).
     <Fact>
