@@ -63,8 +63,8 @@ Partial Public Class frmPurchaseOrderDetail
                         ' save.
                         m_POItem.GrainData = New Data.GrainNData
                         With m_POItem.GrainData
-                            .PlantingDate = date_GrainPlantingDate.Value
-                            .HarvestDate = date_GrainHarvestDate.Value
+                            .PlantingDate = date_GrainPlantingDate.ValueObject
+                            .HarvestDate = date_GrainHarvestDate.ValueObject
                             ' Oil targets are set only for crop IDs 6 and 252. The oil textboxes
                             ' are still written to the defaults further down for every crop.
                             If thisEvaluation.CropID = 6 Or thisEvaluation.CropID = 252 Then

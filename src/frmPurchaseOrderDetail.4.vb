@@ -21,7 +21,7 @@ Partial Public Class frmPurchaseOrderDetail
                     ' The item has no planting date, so the remembered date is used. If reading it
                     ' fails, today's date is used instead.
                     Try
-                        date_GrainPlantingDate.Value = GetSettingDate(ApplicationTitle, Me.Name, "Grain_PlaintingDate", Nothing)
+                        date_GrainPlantingDate.Value = GetSettingDate(ApplicationTitle, Me.Name, "Grain_PlantingDate", Nothing)
                     Catch ex As Exception
                         date_GrainPlantingDate.Value = Now
                     End Try
