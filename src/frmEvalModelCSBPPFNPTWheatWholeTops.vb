@@ -146,8 +146,8 @@ Public Class frmEvalModelCSBPPFNPTWheatWholeTops
         grdModel.Item(EvalModelRows.StatusP, column) = evalModel.CSBPPFNPTWheatWholeTops.P_STATUS
         grdModel.Item(EvalModelRows.StatusK, column) = evalModel.CSBPPFNPTWheatWholeTops.K_STATUS
         grdModel.Item(EvalModelRows.StatusS, column) = evalModel.CSBPPFNPTWheatWholeTops.S_STATUS
-        grdModel.Item(EvalModelRows.StatusCa, column) = evalModel.CSBPPFNPTWheatWholeTops.Zn_STATUS
-        grdModel.Item(EvalModelRows.StatusMg, column) = evalModel.CSBPPFNPTWheatWholeTops.Fe_STATUS
+        grdModel.Item(EvalModelRows.StatusCa, column) = evalModel.CSBPPFNPTWheatWholeTops.Ca_STATUS
+        grdModel.Item(EvalModelRows.StatusMg, column) = evalModel.CSBPPFNPTWheatWholeTops.Mg_STATUS
         grdModel.Item(EvalModelRows.StatusNa, column) = evalModel.CSBPPFNPTWheatWholeTops.Na_STATUS
         grdModel.Item(EvalModelRows.StatusCl, column) = evalModel.CSBPPFNPTWheatWholeTops.Cl_STATUS
         grdModel.Item(EvalModelRows.StatusCu, column) = evalModel.CSBPPFNPTWheatWholeTops.Cu_STATUS
