@@ -454,12 +454,15 @@ INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [A
 INSERT INTO [AnalyteLabImport] ([AnalyteLabImportID], [LabID], [ImportAlias], [AnalyteID]) VALUES (615, 1, 'RALTEVIA_B~', 46)
 GO
 
--- Soil - Lime (3): pH in, lime rate out on pH; organic carbon and gravel are read from the lab test itself.
+-- Soil - Lime (3): pH in with its status out (a soil health status, as the report prints it), lime rate out on
+-- a Lime analyte; organic carbon and gravel are read from the lab test itself.
 INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (600, 'Soil - Lime', 'SL1', 1, 1, 1, 0, 0, '2.5', 0)
 INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (600, 600, 1)
 INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (600, 600, 3)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (600, 4, 3, 1, 7)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (601, 4, 3, 3, 31)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (600, 4, 3, 2, 7)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (601, 604, 3, 3, 31)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 604, 'Lime', 'Lime', 3, '', 16, 604, 1, 0 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 604)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (600, 1, 4, 4, 'pH (CaCl2)', 2)
 -- Soil - Gypsum (4): OC, EC, ECEC, Ca/Mg, ESP and EMP in, gypsum rate out on ESP.
 INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (601, 'Soil - Gypsum', 'SG1', 1, 1, 1, 0, 0, '2.5', 0)
 INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (601, 601, 1)

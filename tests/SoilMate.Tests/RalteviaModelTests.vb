@@ -86,14 +86,17 @@ Public Class RalteviaModelTests
     End Function
 
     ' Lime (3) on RM101: sandy loam (texture 2), pH 4.5 to 5.5, OC 1.2 (buffer 0.48 + 0.54 x 1.2 = 1.13),
-    ' gravel 10 %, lime NV 100: (1.25 x 1.0186 - 1.6311 + 2.4725) x 1000 x 0.565 x 0.9 = 1075 -> 1100 kg/ha.
+    ' gravel 10 %, lime NV 100: (1.25 x 1.0186 - 1.6311 + 2.4725) x 1000 x 0.565 x 0.9 = 1075 -> 1100 kg/ha. The pH keeps
+    ' its status (lime up to 2000 kg/ha: 15), which the Full report prints for it, beside the rate on the Lime analyte.
     <Fact>
     Public Sub LimeWindowShowsRateFromLabValues()
         SaveSetting(CStr(CallMember(GetType(frmEvalModelRALTEVIALime).Assembly.GetType("SoilMate.modMain"), "ApplicationTitle")), "frmEvalModelRALTEVIALime", "NVofLime", "100")
         Try
-            Dim shown As String = ModelWindow(Generated("RM101-2", 600), EvalModels.RALTEVIA_Lime)
+            Dim id As Integer = Generated("RM101-2", 600)
+            Dim shown As String = ModelWindow(id, EvalModels.RALTEVIA_Lime)
             Assert.Contains("Buffer capacity=1.13", shown)
             Assert.Contains("LIME (kg/ha)=1100.0", shown)
+            Assert.Equal(15, CInt(S.Rows("SELECT rea.ActualAnalyteStatus FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = 4 AND lt.ReportRef = 'RM101' AND re.RecommendationID = " & id).Rows(0)(0)))
         Finally
             SaveSetting(CStr(CallMember(GetType(frmEvalModelRALTEVIALime).Assembly.GetType("SoilMate.modMain"), "ApplicationTitle")), "frmEvalModelRALTEVIALime", "NVofLime", "")
         End Try
