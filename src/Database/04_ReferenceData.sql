@@ -463,17 +463,21 @@ INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalMode
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (601, 604, 3, 3, 31)
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 604, 'Lime', 'Lime', 3, '', 16, 604, 1, 0 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 604)
 INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (600, 1, 4, 4, 'pH (CaCl2)', 2)
--- Soil - Gypsum (4): OC, EC, ECEC, Ca/Mg, ESP and EMP in, gypsum rate out on ESP.
+-- Soil - Gypsum (4): OC, EC, ECEC and Ca/Mg in, ESP and EMP in with their statuses out (soil health statuses, as
+-- the report prints them), gypsum rate out on a Gypsum analyte.
 INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (601, 'Soil - Gypsum', 'SG1', 1, 1, 1, 0, 0, '2.5', 0)
 INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) VALUES (601, 601, 1)
 INSERT INTO [EvaluationEvalModel] ([EvaluationEvalModelID], [EvaluationID], [evalmodelid]) VALUES (601, 601, 4)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (610, 601, 4, 3, 30)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (610, 605, 4, 3, 30)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (611, 6, 4, 1, 5)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (612, 36, 4, 1, 8)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (613, 600, 4, 1, 23)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (614, 603, 4, 1, 24)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (615, 601, 4, 1, 25)
-INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (616, 602, 4, 1, 26)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (615, 601, 4, 2, 25)
+INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (616, 602, 4, 2, 26)
+INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 605, 'Gypsum', 'Gypsum', 3, '', 15, 605, 1, 0 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 605)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (601, 1, 601, 5, 'ESP', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (602, 1, 602, 6, 'EMP', 2)
 -- Soil - Wheat BNS (16) and its first version (1): both read their lab inputs under 16 and write N, P, K and S
 -- rates on nitrate N, Colwell P, K and S. A model parameter (costs, grain price) and a grain grade with its
 -- protein increments, which the wizard's model page asks for a grain crop.

@@ -103,12 +103,14 @@ Public Class RalteviaModelTests
     End Sub
 
     ' Gypsum (4) on RM101: ESP 10, EMP 35, ECEC 6: (343.75 x 0.04 x 6 + 68.75 x 0.05 x 6) / 0.25 / 0.7 x 1.5
-    ' = 884 -> 900 kg/ha (stability score -1.63 - 0.29 - 0.5 - 0.44 < 0), written on ESP.
+    ' = 884 -> 900 kg/ha (stability score -1.63 - 0.29 - 0.5 - 0.44 < 0), written on the Gypsum analyte. ESP keeps its
+    ' status (6 to 15: 35), which the Full report prints for it.
     <Fact>
     Public Sub GypsumWindowShowsRateFromLabValues()
         Dim id As Integer = Generated("RM101-2", 601)
         Assert.Contains("GYPSUM (kg/ha)=900", ModelWindow(id, EvalModels.RALTEVIA_Gypsum))
-        Assert.Equal(900.0, CDbl(S.Rows("SELECT rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = 601 AND lt.ReportRef = 'RM101' AND re.RecommendationID = " & id).Rows(0)(0)))
+        Assert.Equal(900.0, CDbl(S.Rows("SELECT rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = 605 AND lt.ReportRef = 'RM101' AND re.RecommendationID = " & id).Rows(0)(0)))
+        Assert.Equal(35, CInt(S.Rows("SELECT rea.ActualAnalyteStatus FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = 601 AND lt.ReportRef = 'RM101' AND re.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
     ' BNS soil (16) on RM101 in zone 2: wheat's default yield 1.558 + 0.342 x 2 = 2.24 t/ha; S status 2.4464 x
