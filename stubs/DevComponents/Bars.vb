@@ -65,7 +65,7 @@ Namespace DevComponents.DotNetBar
 
         ''' <summary>Shows the items as they now are.</summary>
         Public Sub RecalcLayout()
-            m_items.FillToolStrip(MyBase.Items)
+            FillItems()
             PerformLayout()
         End Sub
 
@@ -74,7 +74,16 @@ Namespace DevComponents.DotNetBar
         End Sub
 
         Private Sub ItemsChanged() Implements IItemContainer.ItemsChanged
+            FillItems()
+        End Sub
+
+        ' Mono's ToolStripItemCollection.Clear lays the bar out while it takes each item off, which puts a
+        ' hosted control (text box, combo box) back on the bar just before the item drops it: the bar is
+        ' laid out once, after its items are in.
+        Private Sub FillItems()
+            SuspendLayout()
             m_items.FillToolStrip(MyBase.Items)
+            ResumeLayout()
         End Sub
 
         Private Sub ItemChecked(ByVal item As BaseItem) Implements IItemContainer.ItemChecked

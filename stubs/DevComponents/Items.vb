@@ -426,8 +426,20 @@ Namespace DevComponents.DotNetBar
     Public Class TextBoxItem
         Inherits BaseItem
 
-        Public Property TextBoxWidth As Integer = 64
+        Private m_textBoxWidth As Integer = 64
+
         Public Property WatermarkColor As Color
+
+        ''' <summary>The width of the box, also when set after the item is in its bar.</summary>
+        Public Property TextBoxWidth As Integer
+            Get
+                Return m_textBoxWidth
+            End Get
+            Set(ByVal value As Integer)
+                m_textBoxWidth = value
+                If HasToolStripItem Then ToolStripItem.Width = value
+            End Set
+        End Property
 
         Public Overrides Property Text As String
             Get
@@ -439,8 +451,17 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
+        ''' <summary>A ToolStripTextBox that keeps the width set on it, as .NET's does (Mono's lays it out at its text's width).</summary>
+        Private Class BarTextBox
+            Inherits ToolStripTextBox
+
+            Public Overrides Function GetPreferredSize(ByVal constrainingSize As Size) As Size
+                Return New Size(Width, MyBase.GetPreferredSize(constrainingSize).Height)
+            End Function
+        End Class
+
         Protected Overrides Function CreateToolStripItem() As ToolStripItem
-            Dim box As New ToolStripTextBox()
+            Dim box As New BarTextBox()
             ' Mono's ToolStripControlHost lays out its host again when finalized, after its font may be gone
             ' (an exception in the finalizer ends the process); the box is disposed with its bar instead.
             GC.SuppressFinalize(box)
@@ -448,7 +469,7 @@ Namespace DevComponents.DotNetBar
         End Function
 
         Protected Overrides Sub SetupToolStripItem(ByVal item As ToolStripItem)
-            DirectCast(item, ToolStripTextBox).Width = TextBoxWidth
+            item.Width = m_textBoxWidth
         End Sub
     End Class
 
