@@ -161,7 +161,7 @@ Public Class frmDetailAdviserComment
 
     Private Function validateComment() As Boolean
 
-        If Not Data.DataUtil.validateString(rtfComment.rtf, False) Then
+        If Not Data.DataUtil.validateString(rtfComment.richtext_Detail.Text, False) Then
             Me.erpDetail.SetError(rtfComment, "A Comment name must be entered" & vbCrLf & m_dataUtil.lastError)
             Return False
         End If

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports SoilMate.Data
 
-''' <summary>Issue 15 and J11: windows the dashboard opens, and a detail dialog's OK; under Xvfb.</summary>
+''' <summary>Issue 15, J11 and J49: windows the dashboard opens, and a detail dialog's OK; under Xvfb.</summary>
 <Collection("Session")>
 Public Class WindowTests
 
@@ -89,6 +89,45 @@ Public Class WindowTests
         Assert.True(openAfterError)
         Assert.Equal(DialogResult.OK, result)
         Assert.Equal(1, CInt(S.Rows("SELECT COUNT(*) FROM Paddock WHERE FarmID = " & farm.ID & " AND PaddockName = 'North' AND Area = 12").Rows(0)(0)))
+    End Sub
+
+    ' J49: OK on an adviser comment with a name and category but no comment text marks the comment and
+    ' saves nothing; with text typed it saves the comment and closes with OK.
+    <Fact>
+    Public Sub AdviserCommentNeedsCommentText()
+        Dim name As String = "Empty note " & Environment.TickCount
+        Dim dialog As Form = New AdviserComment(AdviserComment.KeyCols.AdviserID, S.AdviserID).formDetail(EditModes.Add, 0)
+        Dim errorProvider As ErrorProvider = CType(dialog.GetType().GetProperty("erpDetail", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), ErrorProvider)
+        Dim markAfterEmpty As String = ""
+        Dim savedAfterEmpty As Integer = -1
+        Dim stepNo As Integer
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   stepNo += 1
+                                   If stepNo = 1 Then
+                                       Control(dialog, "txtAdviserCommentName").Text = name
+                                       Control(dialog, "txtCategory").Text = "Soil"
+                                       ' Its "Error updating details" box is closed by the watchdog.
+                                       CType(Control(dialog, "cmdOK"), Button).PerformClick()
+                                       timer.Start()
+                                   Else
+                                       markAfterEmpty = errorProvider.GetError(Control(dialog, "rtfComment"))
+                                       savedAfterEmpty = S.Rows("SELECT * FROM AdviserComment WHERE AdviserCommentName = '" & name & "'").Rows.Count
+                                       Control(dialog, "richtext_Detail").Text = "Apply lime before sowing."
+                                       CType(Control(dialog, "cmdOK"), Button).PerformClick()
+                                   End If
+                               End Sub
+        timer.Start()
+        Dim result As DialogResult = dialog.ShowDialog()
+        timer.Dispose()
+        AssertNoUiErrors()
+        Assert.StartsWith("A Comment name must be entered", markAfterEmpty)
+        Assert.Equal(0, savedAfterEmpty)
+        Assert.Equal(DialogResult.OK, result)
+        Dim saved As DataTable = S.Rows("SELECT Comment FROM AdviserComment WHERE AdviserCommentName = '" & name & "'")
+        Assert.Equal(1, saved.Rows.Count)
+        Assert.Contains("Apply lime before sowing.", CStr(saved.Rows(0)(0)))
     End Sub
 
 End Class
