@@ -162,7 +162,9 @@ Partial Public Class frmTradingNameSearch
         Dim currentGroup As Object = Nothing
         Dim i As Integer
 
-        For i = grid_TN.Rows.Fixed To grid_TN.Rows.Count - 1
+        ' Each inserted node adds a row, so the end is read again on every pass (a For would stop short of the last rows).
+        i = grid_TN.Rows.Fixed
+        While i < grid_TN.Rows.Count
             ' Node rows from an earlier GroupBy call are skipped, so a second call for another
             ' level only groups data rows.
             If Not grid_TN.Rows(i).IsNode Then
@@ -196,7 +198,8 @@ Partial Public Class frmTradingNameSearch
                     currentGroup = dataID
                 End If
             End If
-        Next
+            i += 1
+        End While
     End Sub
 
     ''' <summary>
