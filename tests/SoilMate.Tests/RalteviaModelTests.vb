@@ -140,4 +140,41 @@ Public Class RalteviaModelTests
         Assert.Contains("Zone=Zone 2", shown)
     End Sub
 
+    ' The other plant test models (5-13, 15) on RM201 (N 4.2, P 0.35, K 3.1, Cu 6, Zn 30, Mn 50 at 0.3 g a plant,
+    ' 56 days after emergence on day 139, zone 2, July), each run by its evaluation and shown in its window. One
+    ' status each by hand (G = ln(0.3 + 0.1) = -0.916, POTYLD = (0.3 x 2 + 0.9) x 165 / 139 = 1.781):
+    ' 5 barley whole tops K: NW (3.8 + 1.4 x 0.916) / 4.2 = 1.210, critical 100 / (25 NW + 75) x (2.8 + 0.5 x 0.916)
+    '   = 3.095, 3.1 / 3.095 x (20 / 41 + 20 / (20 POTYLD + 6)) x 100 = 97.0, 44 ln(197.0) - 215.7 = 16.8 -> 17;
+    ' 6 barley YEBs N: -31.66 + 18.907 x 4.2 - 1.228 x 4.2^2 = 26.1 -> 26;
+    ' 7 canola whole tops Zn: critical 29.806 x 0.4^-0.1557 x 0.8 = 27.5 (weight at least 0.4), 30 lies below
+    '   twice it: 25 + (30 - 27.5) / 27.5 x 10 = 25.9 -> 26;
+    ' 8 lupins whole tops N: critical 2.5 + 2 x 0.3 = 3.1, 44 ln(4.2 / 3.1 x 100 + 100) - 215.7 = 24.6 -> 25;
+    ' 9 medic leaves/petioles P: critical 0.55 - 0.03 x 7 = 0.34, 27.6 ln(0.35 / 0.34 x 100 x 13.5 / 11) - 109.6
+    '   = 24.0 -> 24;
+    ' 10 oats whole tops K: NW (3 + 0.25 x 0.3 + 2 x 0.916) / 4.2 = 1.168, critical 100 / (25 NW + 75) x (2.8 + 0.5
+    '   x 0.916) = 3.126, 3.1 / 3.126 x 0.968 x 100 = 96.0, 44 ln(196.0) - 215.7 = 16.5 -> 17;
+    ' 11 oats YEBs K: 5.7 + 4.6794 x 3.1 + 0.4046 x 3.1^2 = 24.1 -> 24;
+    ' 12 subclover leaves/petioles K: critical 2.4 - 0.1 x 7 = 1.7, 44 ln(3.1 / 1.7 x 100 x 12.5 / 11 + 100) - 215.7
+    '   = 36.3 -> 36;
+    ' 13 wheat grain P index: -14.679 + 143.5 x 0.35 - 94.126 x 0.35^2 = 24.0 -> 24;
+    ' 15 wheat YEBs P: 42.041 + 15.941 ln(0.35) = 25.3 -> 25.
+    ' The window shows the status and the recommendation keeps it on the plant analyte.
+    <Fact>
+    Public Sub PlantTestModelsRateFromLabValues()
+        For Each check As Object() In {New Object() {610, EvalModels.RALTEVIA_PTBarleyWholeTops, "K", 388, 17}, _
+                                       New Object() {611, EvalModels.RALTEVIA_PTBarleyYEBs, "N", 401, 26}, _
+                                       New Object() {612, EvalModels.RALTEVIA_PTCanolaWholeTops, "Zn", 413, 26}, _
+                                       New Object() {613, EvalModels.RALTEVIA_PTLupinsWholeTops, "N", 401, 25}, _
+                                       New Object() {614, EvalModels.RALTEVIA_PTMedicLeavesPetioles, "P", 19, 24}, _
+                                       New Object() {615, EvalModels.RALTEVIA_PTOatsWholeTops, "K", 388, 17}, _
+                                       New Object() {616, EvalModels.RALTEVIA_PTOatsYEBs, "K", 388, 24}, _
+                                       New Object() {617, EvalModels.RALTEVIA_PTSubcloverLeavesPetioles, "K", 388, 36}, _
+                                       New Object() {618, EvalModels.RALTEVIA_PTWheatGrain, "P", 19, 24}, _
+                                       New Object() {619, EvalModels.RALTEVIA_PTWheatYEBs, "P", 19, 25}}
+            Dim id As Integer = Generated("RM201-2", CInt(check(0)))
+            Assert.Contains("|" & CStr(check(2)) & "=" & CStr(check(4)) & "|", ModelWindow(id, CType(check(1), EvalModels)))
+            Assert.Equal(CInt(check(4)), CInt(S.Rows("SELECT rea.ActualAnalyteStatus FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = " & CInt(check(3)) & " AND lt.ReportRef = 'RM201' AND re.RecommendationID = " & id).Rows(0)(0)))
+        Next
+    End Sub
+
 End Class
