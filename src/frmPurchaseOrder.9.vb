@@ -206,12 +206,8 @@ Partial Public Class frmPurchaseOrder
                             End If
                         End If
 
-                        'Update item in collection
-                        If m_PO.barcodeInCollection(m_POItem.BarCode, Nothing, Nothing) Then
-                            m_PO.UpdateItem(m_POItem)
-                        Else
-                            m_PO.AddItem(m_POItem)
-                        End If
+                        'Update item in collection, with the section of the row's paddock as a grid edit saves it
+                        saveRowItem(grid_Samples.Rows(e.Row))
 
                     End If
 
