@@ -77,7 +77,17 @@ Partial Public Class frmPurchaseOrderDetail
                     text_GrainTargetOil.Enabled = False
                     text_GrainTargetOilHigh.Enabled = False
                     ' Each protein box falls back to its own setting. A failed read leaves that
-                    ' box unchanged.
+                    ' box unchanged. The expected box goes first: its TextChanged copies it into low and high.
+                    If .TargetProtein.HasValue Then
+                        text_GrainTargetProtein.Text = .TargetProtein.Value
+                    Else
+                        Try
+                            text_GrainTargetProtein.Text = GetSetting(ApplicationTitle, Me.Name, "Grain_TargetProtein", "")
+                        Catch ex As Exception
+
+                        End Try
+                    End If
+
                     If .TargetProteinLow.HasValue Then
                         text_GrainTargetProteinLow.Text = .TargetProteinLow.Value
                     Else
@@ -88,16 +98,6 @@ Partial Public Class frmPurchaseOrderDetail
                         End Try
                     End If
 
-
-                    If .TargetProtein.HasValue Then
-                        text_GrainTargetProtein.Text = .TargetProtein.Value
-                    Else
-                        Try
-                            text_GrainTargetProtein.Text = GetSetting(ApplicationTitle, Me.Name, "Grain_TargetProtein", "")
-                        Catch ex As Exception
-
-                        End Try
-                    End If
 
                     If .TargetProteinHigh.HasValue Then
                         text_GrainTargetProteinHigh.Text = .TargetProteinHigh.Value
@@ -318,8 +318,8 @@ Partial Public Class frmPurchaseOrderDetail
             date_GrainHarvestDate.Value = GetSettingDate(ApplicationTitle, Me.Name, "Grain_HarvestDate", Nothing)
 
 
-            text_GrainTargetProteinLow.Text = GetSetting(ApplicationTitle, Me.Name, "Grain_TargetProteinLow", "")
             text_GrainTargetProtein.Text = GetSetting(ApplicationTitle, Me.Name, "Grain_TargetProtein", "")
+            text_GrainTargetProteinLow.Text = GetSetting(ApplicationTitle, Me.Name, "Grain_TargetProteinLow", "")
             text_GrainTargetProteinHigh.Text = GetSetting(ApplicationTitle, Me.Name, "Grain_TargetProteinHigh", "")
 
 
