@@ -85,6 +85,47 @@ Public Class SampleLoggingTests
         Assert.Equal(1, CInt(S.Rows("SELECT EvaluationID FROM LabTestPrelogged WHERE PurchaseOrderNo = '" & po & "'").Rows(0)(0)))
     End Sub
 
+    ' J16: in an order opened for a paddock, the first row (prefilled with the paddock) whose product is
+    ' picked with the grid's search button and which has no depths is saved on the paddock's section,
+    ' and the saved order loads back into the window.
+    <Fact>
+    Public Sub RowWithProductFromSearchIsSavedOnItsPaddock()
+        Dim po As String = "PS" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Search " & po).ID, "Search paddock")
+        Using window As New frmPurchaseOrder("")
+            window.PaddockID = paddock.ID
+            window.Show()
+            Application.DoEvents()
+            window.Controls.Find("txtPurchaseOrderNo", True)(0).Text = po
+            CType(window.Controls.Find("cboLaboratory", True)(0), ComboBox).SelectedValue = 1
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grid_Samples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            grid(1, "barcode") = po & "A"
+            CallMember(window, "grid_Samples_AfterEdit", grid, New C1.Win.C1FlexGrid.RowColEventArgs(1, grid.Cols("barcode").Index))
+            ' S1 (test type 1) picked in the product search.
+            Dim pick As New Timer With {.Interval = 200}
+            AddHandler pick.Tick, Sub()
+                                      Dim search As Form = Application.OpenForms.OfType(Of frmSearch)().FirstOrDefault()
+                                      If search Is Nothing OrElse Not search.Visible Then Return
+                                      pick.Stop()
+                                      CType(search.Controls.Find("cboSearch", True)(0), C1.Win.C1List.C1Combo).SelectedValue = 1
+                                      CType(search.Controls.Find("btnXSaveBarcode", True)(0), DevComponents.DotNetBar.ButtonX).PerformClick()
+                                  End Sub
+            Dim yes As EventHandler = DatabaseJobTests.AnswerYes()
+            Try
+                pick.Start()
+                CallMember(window, "grid_Samples_CellButtonClick", grid, New C1.Win.C1FlexGrid.RowColEventArgs(1, grid.Cols("product").Index))
+                CallMember(window, "saveOrder")
+            Finally
+                RemoveHandler Application.Idle, yes
+                pick.Dispose()
+            End Try
+            AssertNoUiErrors()
+            Assert.Equal(paddock.ID, CInt(S.Rows("SELECT mz.PaddockID FROM LabTestPrelogged p INNER JOIN PaddockSection ps ON ps.PaddockSectionID = p.PaddockSectionID INNER JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE p.Barcode = '" & po & "A'").Rows(0)(0)))
+            ' The reloaded order shows the sample with its record.
+            Assert.NotNull(grid(1, "labtestpreloggedid"))
+        End Using
+    End Sub
+
     ' J20: a sample detached from its lab test and attached again stays in its paddock's Lab Tests
     ' Matched list (attaching moves its section onto the lab test).
     <Fact>
