@@ -83,7 +83,7 @@ Partial Public Class frmPurchaseOrder
                     If Not barcodeExists Is Nothing Then
                         ' A barcode found in the database is allowed only when this row already
                         ' holds that same LabTestPreloggedID.
-                        If If(pRow("labtestpreloggedid") Is Nothing, Nothing, CType(pRow("labtestpreloggedid"), Integer?)) <> barcodeExists.LabTestPreloggedID Then
+                        If Not barcodeExists.LabTestPreloggedID.Equals(pRow("labtestpreloggedid")) Then
                             MsgBox("Barcode already exists in the database, please enter a different barcode.", MsgBoxStyle.Critical, "Order")
                             Exit Sub
                         End If
