@@ -576,6 +576,9 @@ Public Class frmWizardRecommendationMove
         ' zone 9 give two zone rows and three section rows.
         For Each ID In m_paddockSections
 
+            ' A section reached both from an evaluation and from its lab test is listed once.
+            If m_paddockSectionRows.Contains(CLng(ID)) Then Continue For
+
             ' The target zone is not known yet, so 0 defers the section lookup to
             ' LoadPaddockSections.
             Dim sectionRow As PaddockSectionRow = New PaddockSectionRow(ID, 0)

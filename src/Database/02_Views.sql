@@ -434,7 +434,7 @@ LEFT JOIN [FPD_ApplicationType] at ON at.[FPDApplicationTypeID] = rb.[FPDApplica
 GO
 
 CREATE VIEW [dbo].[vw_RecommendationEvaluation_List] AS
-SELECT re.[RecommendationEvaluationID], re.[LabTestID], re.[RecommendationID], ISNULL(re.[PaddockSectionID], lt.[PaddockSectionID]) AS [PaddockSectionID],
+SELECT re.[RecommendationEvaluationID], re.[LabTestID], re.[RecommendationID], re.[PaddockSectionID],
     re.[Sequence], re.[EvaluationID], e.[EvaluationName], re.[CropID], c.[Description] AS [Crop], re.[TargetYield]
 FROM [RecommendationEvaluation] re
 LEFT JOIN [LabTest] lt ON lt.[LabTestID] = re.[LabTestID]

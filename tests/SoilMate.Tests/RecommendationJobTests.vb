@@ -1,6 +1,6 @@
 Imports SoilMate.Data
 
-''' <summary>Recommendations made without a lab test: J26/J28 save, J27 copy, J33 move.</summary>
+''' <summary>Recommendations made without a lab test: J26/J28 save, J27 copy, J33 move (and the move of a lab test recommendation's copy).</summary>
 <Collection("Session")>
 Public Class RecommendationJobTests
 
@@ -100,6 +100,43 @@ Public Class RecommendationJobTests
         End Using
         Assert.Equal(target.ID, CInt(S.Rows("SELECT mz.PaddockID FROM RecommendationEvaluation re JOIN PaddockSection ps ON ps.PaddockSectionID = re.PaddockSectionID " &
                                           "JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE re.RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
+    ' J33: a copy made by "Recommendation from Recommendation" of a recommendation made from a lab
+    ' test (its evaluation holds the lab test and a section) moves to another paddock with the lab test.
+    <Fact>
+    Public Sub CopyOfLabTestRecommendationMovesWithItsLabTest()
+        Dim barcode As String = "CM" & Environment.TickCount Mod 1000000
+        Dim farm As Farm = S.NewFarm("Copy move " & barcode)
+        Dim sample As LabTestPrelogged = S.NewLoggedSample("PO" & barcode, barcode, S.NewSection(S.NewPaddock(farm.ID, "West").ID).ID)
+        Dim local As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.SoilMate)
+        Dim evaluation As New SoilMate.Recommendation.localRecommendationEvaluation
+        local.localRecommendationEvaluationCollection.Add(evaluation)
+        evaluation.LabTestID = S.ImportLabTest(sample, "3=5.6")
+        evaluation.EvaluationID = 1
+        evaluation(1).targetYield = 2.5
+        local.localRecommendationSoilMate.LabTestPreloggedID = sample.ID
+        Assert.True(New SoilMate.Recommendation.Generate(local).GenerateAndSave(False, "Source " & barcode, "", 1, Nothing, Nothing, False, Nothing, Nothing, Nothing, Nothing))
+        Dim source As New Data.Recommendation
+        Assert.True(source.loadDetail(EditModes.Edit, local.recommendationID(1)), source.LastError)
+        Dim copyID As Integer
+        Using wizard As New frmWizardRecommendationFromRecommendation(source)
+            wizard.Show()
+            Application.DoEvents()
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            copyID = CInt(wizard.newRecommendationID)
+        End Using
+        Dim target As Paddock = S.NewPaddock(farm.ID, "East")
+        Using wizard As New frmWizardRecommendationMove(New Data.Recommendation, copyID, target.ID)
+            wizard.Show()
+            Application.DoEvents()
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            Assert.Equal(DialogResult.OK, wizard.DialogResult)
+        End Using
+        Dim onPaddock As String = " JOIN PaddockSection ps ON ps.PaddockSectionID = x.PaddockSectionID JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE "
+        Assert.Equal(target.ID, CInt(S.Rows("SELECT mz.PaddockID FROM RecommendationEvaluation x" & onPaddock & "x.RecommendationID = " & copyID).Rows(0)(0)))
+        Assert.Equal(target.ID, CInt(S.Rows("SELECT mz.PaddockID FROM LabTest x" & onPaddock & "x.LabTestID = " & evaluation.LabTestID).Rows(0)(0)))
     End Sub
 
     ' J31: two recommendations made without a lab test export to one combined PDF holding both.
