@@ -1,9 +1,10 @@
 Imports DataDynamics.ActiveReports
 
 ''' <summary>
-''' The sugarcane recommendation report: title, the analysis of each evaluation, recommended rates
-''' and their nutrients, comments, then the disclaimer. The sugarcane report parameters use the
-''' shared title, analysis and recommendation parameters.
+''' The sugarcane recommendation report: title, nutrient credits, the analysis of each evaluation,
+''' recommended rates and their nutrients, comments, a blank recommendation sheet, then the
+''' disclaimer. The sugarcane report parameters use the shared title, analysis and recommendation
+''' parameters.
 ''' Unbound report: ReportStart queues the subreports, and each Detail row shows the next one in
 ''' queue order, so the order of the addSubReport calls is the printed order.
 ''' </summary>
@@ -42,6 +43,9 @@ Partial Public Class rptSugar
             Dim pageBreak As Boolean = reportParameter.PrintPageBreak
             With m_reportParameters
                 If reportParameter Is .ReportParameter_ReportTitle Then addSubReport(pageBreak, New rptSugar_Title(m_localRecommendation, m_reportParameters, Me.PrintWidth))
+                ' The credits are the sugarcane model's figures: its model is loaded as for the Recommendation section.
+                If reportParameter Is .ReportParameter_SugarcaneCredits Then m_localRecommendation.localRecommendationEvaluationCollection.Item(0).Extra.loadEvaluationModel(Recommendation.EvalModels.SoilMate_Sugarcane)
+                If reportParameter Is .ReportParameter_SugarcaneCredits Then addSubReport(pageBreak, New rptSugar_NutrientCredits(m_localRecommendation, m_reportParameters, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_AnalysisResults Then
                     For Each localRecommendationEvaluation As Recommendation.localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
                         addSubReport(pageBreak, New rptAnalysisResultsPTA(localRecommendationEvaluation, m_reportParameters, Me.PrintWidth))
@@ -52,6 +56,8 @@ Partial Public Class rptSugar
                 If reportParameter Is .ReportParameter_Recommendation Then addSubReport(pageBreak, New rptSugar_RecommendedRates(m_localRecommendation, m_reportParameters, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_Recommendation Then addSubReport(pageBreak, New rptSugar_ProductRecommendNutrients(m_localRecommendation, m_reportParameters, Me.PrintWidth))
                 If reportParameter Is .ReportParameter_RecommendationComments Then addSubReport(pageBreak, New rptRecommendComments(m_localRecommendation, Me.PrintWidth))
+                ' The blank sheet is the recommended rates table with its cycle headings and empty rate cells.
+                If reportParameter Is .ReportParameter_SugarcaneBlankRecommendation Then addSubReport(pageBreak, New rptSugar_RecommendedRates(m_localRecommendation, m_reportParameters, Me.PrintWidth, True))
             End With
         Next
 

@@ -8,19 +8,22 @@ Partial Public Class rptSugar_RecommendedRates
     Inherits ActiveReport3
 
     Private m_printWidth As Single = 0
+    Private m_blankSheet As Boolean
 
     Private m_dataUtil As New SoilMate.Data.DataUtil
 
     Public Sub New( _
     ByVal localRecommendation As SoilMate.Recommendation.localRecommendation, _
     ByVal reportParameters As SoilMate.Recommendation.ReportParameters, _
-    ByVal PrintWidth As Single)
+    ByVal PrintWidth As Single, _
+    Optional ByVal BlankSheet As Boolean = False)
 
         ' These values are stored before InitializeComponent, and ReportStart reads them when the
         ' report runs.
         m_localRecommendation = localRecommendation
         m_reportParameters = reportParameters
         m_printWidth = PrintWidth
+        m_blankSheet = BlankSheet
         m_reportRowCollection = New ReportRowCollection(2)
         InitializeComponent()
     End Sub
@@ -28,6 +31,8 @@ Partial Public Class rptSugar_RecommendedRates
     Private Sub rptSugar_RecommendedRates_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
         ' The caller's width replaces the designer's print width for this run.
         Me.PrintWidth = m_printWidth
+        ' A blank sheet keeps the layout's cycle headings and leaves every rate and the comments empty.
+        If m_blankSheet Then Exit Sub
         m_normalSize = text_Cycle.Font.Size
         m_titleSize = label_Column1.Font.Size
         Dim LineLeft As Single

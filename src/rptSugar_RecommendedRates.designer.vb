@@ -273,6 +273,7 @@ Partial Public Class rptSugar_RecommendedRates
         Me.text_Cycle.Height = 0.2!
         Me.text_Cycle.Left = 0.0!
         Me.text_Cycle.Name = "text_Cycle"
+        Me.text_Cycle.Text = "Plant"
         Me.text_Cycle.Top = 0.66!
         Me.text_Cycle.Width = 1.2!
         Me.text_Cycle.Style = "font-size: 8pt; "
@@ -318,6 +319,7 @@ Partial Public Class rptSugar_RecommendedRates
         Me.text_Cycle2.Height = 0.2!
         Me.text_Cycle2.Left = 0.0!
         Me.text_Cycle2.Name = "text_Cycle2"
+        Me.text_Cycle2.Text = "Ratoon 1"
         Me.text_Cycle2.Top = 0.86!
         Me.text_Cycle2.Width = 1.2!
         Me.text_Cycle2.Style = "font-size: 8pt; "
@@ -363,6 +365,7 @@ Partial Public Class rptSugar_RecommendedRates
         Me.text_Cycle3.Height = 0.2!
         Me.text_Cycle3.Left = 0.0!
         Me.text_Cycle3.Name = "text_Cycle3"
+        Me.text_Cycle3.Text = "Ratoon 2"
         Me.text_Cycle3.Top = 1.06!
         Me.text_Cycle3.Width = 1.2!
         Me.text_Cycle3.Style = "font-size: 8pt; "
@@ -408,6 +411,7 @@ Partial Public Class rptSugar_RecommendedRates
         Me.text_Cycle4.Height = 0.2!
         Me.text_Cycle4.Left = 0.0!
         Me.text_Cycle4.Name = "text_Cycle4"
+        Me.text_Cycle4.Text = "Ratoon 3"
         Me.text_Cycle4.Top = 1.26!
         Me.text_Cycle4.Width = 1.2!
         Me.text_Cycle4.Style = "font-size: 8pt; "
@@ -453,6 +457,7 @@ Partial Public Class rptSugar_RecommendedRates
         Me.text_Cycle5.Height = 0.2!
         Me.text_Cycle5.Left = 0.0!
         Me.text_Cycle5.Name = "text_Cycle5"
+        Me.text_Cycle5.Text = "Ratoon 4"
         Me.text_Cycle5.Top = 1.46!
         Me.text_Cycle5.Width = 1.2!
         Me.text_Cycle5.Style = "font-size: 8pt; "

@@ -34,8 +34,6 @@ Namespace Data
       Private m_uniqueRefLocal As Guid
       Private m_recommendationVersion As Integer
       Private m_updatedRecommendationID As Object
-      Private m_dateCreated As Object
-      Private m_dateModified As Object
       Private m_updateVer As Object
 
       Private WithEvents m_recommendationRALTEVIA As RecommendationRALTEVIA
