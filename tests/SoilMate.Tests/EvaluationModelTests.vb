@@ -263,6 +263,32 @@ Public Class EvaluationModelTests
         Assert.Equal({7.0, 10.0, 110.0, 110.0}, NitrateRow(id).Select(Function(v) CDbl(v)).ToArray())
     End Sub
 
+    ' J30: the Sugarcane report with "Sugarcane Nutrient Credits" ticked prints the model's credits per
+    ' cycle: for the plant crop after grass above, the plant type credit row reads 30 under Plant and 0
+    ' under the four ratoons.
+    <Fact>
+    Public Sub SugarcaneReportPrintsNutrientCredits()
+        Dim id As Integer = WizardRecommendation("Credits " & Environment.TickCount Mod 1000000, 300, {"7=10", "423=5", "6=1.0", "12=15", "440=100", "9=5"},
+                                                 Sub(wizard)
+                                                     CType(wizard.Controls.Find("combo_District", True)(0), ComboBox).SelectedValue = 300
+                                                     CType(wizard.Controls.Find("Combo_CropClass", True)(0), ComboBox).SelectedValue = 3
+                                                     CType(wizard.Controls.Find("Combo_PlantType", True)(0), ComboBox).SelectedValue = 1
+                                                 End Sub)
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        CType(CallMember(window, "get_ctlReportParameters"), ctlReportParameters).ReportParameters.ReportParameter_SugarcaneCredits.Selected = True
+        Dim file As String = IO.Path.Combine(S.AppFolder, "Credits" & id & ".pdf")
+        FileDialogs.AnswerNext(file)
+        CallMember(window, "btnPDF_Click", window, EventArgs.Empty)
+        window.Dispose()
+        AssertNoUiErrors()
+        ' The row's caption and the texts drawn after it on its line, Plant to Ratoon 4.
+        Dim texts = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(file, Text.Encoding.GetEncoding(28591)), "([\d.]+) ([\d.]+) Td \((.*?)\) Tj").Cast(Of Text.RegularExpressions.Match)().ToList()
+        Dim caption As Integer = texts.FindIndex(Function(m) m.Groups(3).Value = "Plant Type Credit N")
+        Assert.Equal({"Plant Type Credit N", "30.00", "0.00", "0.00", "0.00", "0.00"}, texts.Skip(caption).Take(6).Where(Function(m) m.Groups(2).Value = texts(caption).Groups(2).Value).Select(Function(m) m.Groups(3).Value).ToArray())
+    End Sub
+
     ' J29: the generic lookup model (21) of the Soil - Pasture (lookup) evaluation, for a licence whose
     ' primary enterprise is 16: the calcium deficit is the lab's desired less found calcium, 1800 - 1500
     ' = 300, written as the rate on calcium.
