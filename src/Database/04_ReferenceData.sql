@@ -645,7 +645,8 @@ GO
 -- give the N rate, BSES P and PBI the P rate, sulfur and organic carbon the S rate (written on those
 -- analytes), and the wizard's non-tested nitric K with its soil texture the K rate (written on
 -- potassium). One district, one N mineralisation index band, one P sorption class with its rate band,
--- one K band for a loam and one sulfate band.
+-- one K band for a loam and one sulfate band. The model window's mill by-products (SugarMillProductType)
+-- with, for filter cake at any of its application rates (up to 300), the N and K credits per crop cycle.
 INSERT INTO [Ref_Analyte] ([AnalyteID], [Description], [AbbrName], [AnalyteTypeID], [Unit], [NutrientID], [AnalyteOrder], [Active], [ReportDecimalPlaces]) SELECT 440, 'PBI', 'PBI', 2, '', NULL, 63, 1, 0 WHERE NOT EXISTS (SELECT 1 FROM [Ref_Analyte] WHERE [AnalyteID] = 440)
 INSERT INTO [Evaluation] ([EvaluationID], [EvaluationName], [EvaluationRef], [CropID], [SampleTypeID], [Active], [IsDevelopment], [IsTemplate], [TypicalYield], [IsDeleted]) VALUES (300, 'Soil - Sugarcane', 'SSC1', 8, 1, 1, 0, 0, '120', 0)
 INSERT INTO [EvaluationEnterprise] ([EvaluationEnterpriseID], [EvaluationID], [EnterpriseID]) SELECT 300 + [EvaluationEnterpriseID], 300, [EnterpriseID] FROM [EvaluationEnterprise] WHERE [EvaluationID] = 1
@@ -666,6 +667,19 @@ INSERT INTO [Ref_Sugar_Phosphorus_SorptionClass] ([P_Sorption_Class], [PBI_From]
 INSERT INTO [Ref_Sugar_Phosphorus_AppRate] ([Sugar_Phosphorus_AppRateID], [BSES_From], [BSES_To], [P_Sorption_Class], [Plant_App_Rate], [Ratoon_App_Rate]) VALUES (300, 0, 20, 'Low', 30, 20)
 INSERT INTO [Ref_Sugar_Potassium_AppRate] ([Sugar_Potassium_AppRateID], [SoilTextureID], [NitricK_From], [NitricK_To], [ExchK_From], [ExchK_To], [Plant_App_Rate], [Ratoon_App_Rate]) VALUES (300, 3, 0, 1, 0, 0.2, 100, 120)
 INSERT INTO [Ref_Sugar_Sulphur_AppRate] ([Sugar_Sulphur_AppRateID], [Sugar_NMineralisationIndexID], [Sulphate_From], [Sulphate_To], [Base_Rate]) VALUES (300, 300, 0, 10, 25)
+INSERT INTO [Ref_Sugar_MillByProduct] ([Sugar_MillByProductID], [Description]) VALUES (1, 'Filter Cake')
+INSERT INTO [Ref_Sugar_MillByProduct] ([Sugar_MillByProductID], [Description]) VALUES (2, 'Molasses')
+INSERT INTO [Ref_Sugar_MillByProduct] ([Sugar_MillByProductID], [Description]) VALUES (3, 'Waste Ash')
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (300, 0, 300, 80, 4, 1, 1)
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (301, 0, 300, 40, 4, 2, 1)
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (302, 0, 300, 20, 4, 3, 1)
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (303, 0, 300, 0, 4, 4, 1)
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (304, 0, 300, 0, 4, 5, 1)
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (305, 0, 300, 60, 7, 1, 1)
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (306, 0, 300, 30, 7, 2, 1)
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (307, 0, 300, 0, 7, 3, 1)
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (308, 0, 300, 0, 7, 4, 1)
+INSERT INTO [Ref_Sugar_MillByProduct_Credit] ([Sugar_MillByProduct_CreditID], [AppRate_From], [AppRate_To], [Credit_Rate], [NutrientID], [Sugar_CropCycleID], [Sugar_MillByProductID]) VALUES (309, 0, 300, 0, 7, 5, 1)
 GO
 
 -- A pasture soil evaluation that runs the generic lookup model (21) for a licence of enterprise 16:
