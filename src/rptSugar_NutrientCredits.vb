@@ -127,8 +127,8 @@ Partial Public Class rptSugar_NutrientCredits
     ByVal MillN As DataDynamics.ActiveReports.TextBox, ByVal MillP As DataDynamics.ActiveReports.TextBox, ByVal MillK As DataDynamics.ActiveReports.TextBox, ByVal MillS As DataDynamics.ActiveReports.TextBox)
         CycleBox.Text = Heading
         BaselineN.Text = getPropertyValue("Baseline N (" & Cycle & ")", eval)
-        NMineralisation.Text = getPropertyValue("Baseline N (" & Cycle & ")", eval) - getPropertyValue("Adjusted Baseline N (" & Cycle & ")", eval)
         AdjustedN.Text = getPropertyValue("Adjusted Baseline N (" & Cycle & ")", eval)
+        If IsNumeric(BaselineN.Text) And IsNumeric(AdjustedN.Text) Then NMineralisation.Text = (CDec(BaselineN.Text) - CDec(AdjustedN.Text)).ToString("0.00")
         NFallow.Text = getPropertyValue("Plant Type Credit N (" & Cycle & ")", eval)
         IrrigationN.Text = getPropertyValue("Irrigation Credit N (" & Cycle & ")", eval)
         IrrigationK.Text = getPropertyValue("Irrigation Credit K", eval)
@@ -140,20 +140,15 @@ Partial Public Class rptSugar_NutrientCredits
     End Sub
 
     ''' <summary>
-    ''' Returns the Decimal default of 0 when no property has this exact name, so a missing credit
-    ''' prints as 0 rather than blank.
+    ''' The property's figure as the model window shows it ("160.00"); empty when the model has no
+    ''' figure for it (e.g. no K calculation) or no property has this exact name.
     ''' </summary>
-    Private Function getPropertyValue(ByVal PropertyName As String, ByVal MyList As List(Of EvalModelProperty)) As Decimal
+    Private Function getPropertyValue(ByVal PropertyName As String, ByVal MyList As List(Of EvalModelProperty)) As String
         ' FindProperty takes no name argument and reads this field instead.
         _propertyFind = PropertyName
-        Dim myProperty As EvalModelProperty = Nothing
-        Dim myValue As Decimal
-        myProperty = MyList.Find(AddressOf FindProperty)
-        If Not myProperty Is Nothing Then
-            myValue = myProperty.Value
-        End If
-
-        Return myValue
+        Dim myProperty As EvalModelProperty = MyList.Find(AddressOf FindProperty)
+        If myProperty Is Nothing Then Return ""
+        Return CStr(myProperty.Value)
     End Function
 
     ''' <summary>
