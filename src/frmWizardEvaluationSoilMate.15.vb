@@ -138,6 +138,14 @@ Partial Public Class frmWizardEvaluationSoilMate
         End If
     End Sub
 
+    'when low target yield is chage the other textbox get reset
+    Private Sub text_GrainTargetYieldLow_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles text_GrainTargetYieldLow.TextChanged
+        ' Only numeric text is copied, so the target yield low box keeps its last valid value.
+        If IsNumeric(text_GrainTargetYieldLow.Text) Then
+            txtTargetYieldLow.Text = text_GrainTargetYieldLow.Text
+        End If
+    End Sub
+
     'when high target yield is chage the other textbox get reset
     Private Sub text_GrainTargetYieldHigh_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles text_GrainTargetYieldHigh.TextChanged
         ' Only numeric text is copied, so the target yield high box keeps its last valid value.

@@ -301,6 +301,28 @@ Public Class EvaluationModelTests
         Assert.Equal({20.0, 62.0}, p.ItemArray.Select(Function(v) Math.Round(CDbl(v), 1)).ToArray())
     End Sub
 
+    ' J25/J29: with "Run GrainN Plan Model" ticked the WA grain page's (greyed) target yields come from the
+    ' grain page, the low one too: 2.5/2.5/2.5 t/ha there and no yield variance make the recommendation,
+    ' with the P rate above (62.0 kg/ha) and the low yield kept with the WA grain inputs.
+    <Fact>
+    Public Sub WAGrainTakesLowTargetYieldFromGrainPage()
+        Dim id As Integer = WizardRecommendation("WA grain N " & Environment.TickCount Mod 1000000, 400, {"13=20", "388=100", "9=6", "440=100", "441=25", "7=12", "423=5"},
+                                                 Sub(wizard)
+                                                     Dim runModel As CheckBox = CType(CallMember(wizard, "get_chkRunModel"), CheckBox)
+                                                     runModel.Checked = True
+                                                     CallMember(wizard, "chkRunModel_Click", runModel, EventArgs.Empty)
+                                                     Dim surface As C1.Win.C1FlexGrid.C1FlexGrid = CType(CallMember(wizard, "get_grid_grainSurface"), C1.Win.C1FlexGrid.C1FlexGrid)
+                                                     surface(surface.Rows.Fixed, "BulkDensity") = 1.3D
+                                                     CType(wizard.Controls.Find("cboCropType", True)(0), ComboBox).SelectedValue = 2
+                                                     For Each box In {"text_GrainTargetYieldLow=2.5", "text_GrainTargetYield=2.5", "text_GrainTargetYieldHigh=2.5", "txtInterestRate=8", "txtInterestPeriod=12", "txtExpectedPPrice=3", "txtExpectedKPrice=1.5", "txtFutureP=50", "txtFutureK=50"}
+                                                         wizard.Controls.Find(box.Split("="c)(0), True)(0).Text = box.Split("="c)(1)
+                                                     Next
+                                                 End Sub)
+        Dim p As DataRow = S.Rows("SELECT rea.AnalyteResult, rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 13 AND re.RecommendationID = " & id).Rows(0)
+        Assert.Equal({20.0, 62.0}, p.ItemArray.Select(Function(v) Math.Round(CDbl(v), 1)).ToArray())
+        Assert.Equal(2.5, CDbl(S.Rows("SELECT w.TargetYieldLow FROM RecommendationWBAcreGrain w INNER JOIN RecommendationSoilMate rs ON rs.RecommendationSoilMateID = w.RecommendationSoilMateID WHERE rs.RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
     ' J29: the WA pasture model (24) of the Soil - WA Pasture evaluation on Colwell P 20 and PBI 100:
     ' target P 10 + 2 x 100^0.5 = 30, capital (30 - 20) x (2 x 100 + 6 x 100) / (100 + 100) = 40 kg/ha over
     ' 4 years = 10 a year, maintenance 10 DSE x 0.5 = 5: P rate 15 kg/ha.
