@@ -403,6 +403,28 @@ INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [Analyte
 INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (132, 1, 13, 3, 'Phosphorus (Colwell)', 1)
 GO
 
+-- The graph lines for the primary enterprise of a licence of enterprise 16: the analytes that the soil
+-- evaluation (pH, nitrate N, Colwell P) and the generic lookup model (21) rate, nutrients and soil health.
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1601, 16, 3, 1, 'pH', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1602, 16, 7, 2, 'Nitrate N', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1603, 16, 13, 3, 'Phosphorus (Colwell)', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1604, 16, 406, 4, 'Phosphorus (Bray 2)', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1605, 16, 402, 5, 'Phosphorus recovery', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1606, 16, 9, 6, 'Sulfur', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1607, 16, 384, 7, 'Calcium', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1608, 16, 386, 8, 'Magnesium', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1609, 16, 388, 9, 'Potassium', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1610, 16, 403, 10, 'Sodium', 1)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1611, 16, 380, 11, 'Total exchange capacity', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1612, 16, 400, 12, 'Organic matter', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1613, 16, 395, 13, 'Exchangeable hydrogen', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1614, 16, 63, 14, 'Ca/Mg ratio', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1615, 16, 302, 15, 'Calcium base saturation', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1616, 16, 303, 16, 'Magnesium base saturation', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1617, 16, 304, 17, 'Potassium base saturation', 2)
+INSERT INTO [EnterpriseAnalyte] ([EnterpriseAnalyteID], [EnterpriseID], [AnalyteID], [Sequence], [Description], [GraphTypeID]) VALUES (1618, 16, 305, 18, 'Sodium base saturation', 2)
+GO
+
 -- The soil evaluation runs the grain N model (17): nitrate and ammonium N are its lab inputs, and its
 -- N rate is written on the nitrate analyte. The crop's protein-to-N factor and N transfer rows are
 -- those of the model's own comments (6.25; rows at 9, 11 and 13 % protein, NHI 0.75 x NFUE 0.6).
