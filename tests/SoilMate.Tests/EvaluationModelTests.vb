@@ -265,7 +265,7 @@ Public Class EvaluationModelTests
 
     ' J29: the generic lookup model (21) of the Soil - Pasture (lookup) evaluation, for a licence whose
     ' primary enterprise is 16: the calcium deficit is the lab's desired less found calcium, 1800 - 1500
-    ' = 300, written as the rate on calcium.
+    ' = 300, written as the rate on calcium; the statuses it rates have graph lines under enterprise 16.
     <Fact>
     Public Sub GenericLookupRatesCalciumDeficit()
         Dim licence As SoilMateWeb.LicenceDetail = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail)
@@ -279,6 +279,15 @@ Public Class EvaluationModelTests
                                                          wizard.Controls.Find("text_ExchangeableHydrogen", True)(0).Text = "10"
                                                      End Sub)
             Assert.Equal(300.0, CDbl(S.Rows("SELECT rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 384 AND re.RecommendationID = " & id).Rows(0)(0)))
+            ' J30: the Status preview draws the rated analytes under enterprise 16's graph lines, calcium among the nutrients.
+            Dim reco As New Data.Recommendation
+            Assert.True(reco.loadDetail(EditModes.Edit, id), reco.LastError)
+            Dim local As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
+            Assert.True(local.loadRecommendation(reco), local.LastError)
+            Dim nutrient As ArrayList = Nothing, soilHealth As ArrayList = Nothing
+            local.initGraphicalCollections(nutrient, soilHealth, False)
+            Assert.Contains(384L, nutrient.Cast(Of GraphicalReportLine)().Select(Function(l) l.enterpriseAnalyte.AnalyteID))
+            Assert.NotEmpty(soilHealth)
         Finally
             licence.licenceAdviser.primaryEnterpriseID = primary
         End Try
