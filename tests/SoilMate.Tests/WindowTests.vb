@@ -121,6 +121,8 @@ Public Class WindowTests
         timer.Start()
         Dim result As DialogResult = dialog.ShowDialog()
         timer.Dispose()
+        ' Disposed here: left to the finalizer, it lays its owner out after the owner's fonts are gone.
+        dialog.Dispose()
         AssertNoUiErrors()
         Assert.StartsWith("A Comment name must be entered", markAfterEmpty)
         Assert.Equal(0, savedAfterEmpty)
