@@ -266,10 +266,12 @@ Namespace C1.Win.C1FlexGrid
 
         Public Function SetData(ByVal row As Integer, ByVal col As Integer, ByVal value As Object) As Boolean
             Dim d As CellData = Cell(row, col, True)
-            ' As the grid keeps it: an empty string (like DBNull) leaves the cell empty, and reads back as Nothing.
-            If TypeOf value Is DBNull OrElse (TypeOf value Is String AndAlso CStr(value).Length = 0) Then value = Nothing
             ' A value is converted to its column's DataType; one that does not convert leaves the cell as it was.
             Dim t As Type = If(row >= _rows.Fixed, GetStyleDisplay(row, col).DataType, Nothing)
+            ' DBNull leaves the cell empty (reads back as Nothing), as does an empty string in a typed column; a column
+            ' with no DataType (or Object, String) keeps the empty string.
+            Dim typed As Boolean = t IsNot Nothing AndAlso t IsNot GetType(Object) AndAlso t IsNot GetType(String)
+            If TypeOf value Is DBNull OrElse (typed AndAlso TypeOf value Is String AndAlso CStr(value).Length = 0) Then value = Nothing
             If value IsNot Nothing AndAlso t IsNot Nothing AndAlso t IsNot GetType(Object) AndAlso Not t.IsInstanceOfType(value) Then
                 Try
                     value = Convert.ChangeType(value, t)
@@ -1114,7 +1116,8 @@ Namespace C1.Win.C1FlexGrid
             If ve.Cancel Then Return False
             If _editor Is Nothing Then Return True
             Dim txt As String = ed.Text
-            Dim value As Object = txt
+            ' Text emptied in the editor leaves the cell empty.
+            Dim value As Object = If(txt.Length = 0, Nothing, txt)
             If _editMap IsNot Nothing Then
                 For Each k As Object In _editMap.Keys
                     If String.Equals(If(_editMap(k), "").ToString(), txt) Then value = k : Exit For
