@@ -11,6 +11,24 @@ Public Class SampleLoggingTests
         SetWindowGlobals()
     End Sub
 
+    ''' <summary>S1 (test type 1) picked in the product search of a row's search button.</summary>
+    Private Shared Sub PickS1(ByVal window As frmPurchaseOrder, ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal row As Integer)
+        Dim pick As New Timer With {.Interval = 200}
+        AddHandler pick.Tick, Sub()
+                                  Dim search As Form = Application.OpenForms.OfType(Of frmSearch)().FirstOrDefault()
+                                  If search Is Nothing OrElse Not search.Visible Then Return
+                                  pick.Stop()
+                                  CType(search.Controls.Find("cboSearch", True)(0), C1.Win.C1List.C1Combo).SelectedValue = 1
+                                  CType(search.Controls.Find("btnXSaveBarcode", True)(0), DevComponents.DotNetBar.ButtonX).PerformClick()
+                              End Sub
+        Try
+            pick.Start()
+            CallMember(window, "grid_Samples_CellButtonClick", grid, New C1.Win.C1FlexGrid.RowColEventArgs(row, grid.Cols("product").Index))
+        Finally
+            pick.Dispose()
+        End Try
+    End Sub
+
     ' J16: Add opens a new order, Edit opens the logged sample's own order with its sample, Delete removes the sample with its GPS point.
     <Fact>
     Public Sub SampleLoggingAddEditDelete()
@@ -101,28 +119,53 @@ Public Class SampleLoggingTests
             Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grid_Samples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
             grid(1, "barcode") = po & "A"
             CallMember(window, "grid_Samples_AfterEdit", grid, New C1.Win.C1FlexGrid.RowColEventArgs(1, grid.Cols("barcode").Index))
-            ' S1 (test type 1) picked in the product search.
-            Dim pick As New Timer With {.Interval = 200}
-            AddHandler pick.Tick, Sub()
-                                      Dim search As Form = Application.OpenForms.OfType(Of frmSearch)().FirstOrDefault()
-                                      If search Is Nothing OrElse Not search.Visible Then Return
-                                      pick.Stop()
-                                      CType(search.Controls.Find("cboSearch", True)(0), C1.Win.C1List.C1Combo).SelectedValue = 1
-                                      CType(search.Controls.Find("btnXSaveBarcode", True)(0), DevComponents.DotNetBar.ButtonX).PerformClick()
-                                  End Sub
             Dim yes As EventHandler = DatabaseJobTests.AnswerYes()
             Try
-                pick.Start()
-                CallMember(window, "grid_Samples_CellButtonClick", grid, New C1.Win.C1FlexGrid.RowColEventArgs(1, grid.Cols("product").Index))
+                PickS1(window, grid, 1)
                 CallMember(window, "saveOrder")
             Finally
                 RemoveHandler Application.Idle, yes
-                pick.Dispose()
             End Try
             AssertNoUiErrors()
             Assert.Equal(paddock.ID, CInt(S.Rows("SELECT mz.PaddockID FROM LabTestPrelogged p INNER JOIN PaddockSection ps ON ps.PaddockSectionID = p.PaddockSectionID INNER JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE p.Barcode = '" & po & "A'").Rows(0)(0)))
             ' The reloaded order shows the sample with its record.
             Assert.NotNull(grid(1, "labtestpreloggedid"))
+        End Using
+    End Sub
+
+    ' J16: a soil row typed under a soil row (its barcode typed into the grid's new row, which copies the
+    ' product and starts at the row above's Depth To) is saved with the row above, both on the paddock's section.
+    <Fact>
+    Public Sub SoilRowTypedUnderSoilRowIsSaved()
+        Dim po As String = "SR" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Rows " & po).ID, "Rows paddock")
+        Using window As New frmPurchaseOrder("")
+            window.PaddockID = paddock.ID
+            window.Show()
+            Application.DoEvents()
+            window.Controls.Find("txtPurchaseOrderNo", True)(0).Text = po
+            CType(window.Controls.Find("cboLaboratory", True)(0), ComboBox).SelectedValue = 1
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grid_Samples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            Dim typeCell As Action(Of Integer, String, String) = Sub(row, col, text)
+                                                                     grid.StartEditing(row, grid.Cols(col).Index)
+                                                                     grid.Editor.Text = text
+                                                                     grid.FinishEditing()
+                                                                 End Sub
+            typeCell(1, "barcode", po & "A")
+            Dim yes As EventHandler = DatabaseJobTests.AnswerYes()
+            Try
+                PickS1(window, grid, 1)
+                typeCell(1, "depthFrom", "0")
+                typeCell(1, "depthTo", "10")
+                typeCell(2, "barcode", po & "B")
+                typeCell(2, "depthTo", "30")
+                CallMember(window, "saveOrder")
+            Finally
+                RemoveHandler Application.Idle, yes
+            End Try
+            AssertNoUiErrors()
+            Dim db As New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString")))
+            Assert.Equal({po & "A", po & "B"}, db.LabTestPreloggeds.Where(Function(p) p.PurchaseOrderNo = po AndAlso p.PaddockSection.ManagementZone.PaddockID = paddock.ID).Select(Function(p) p.Barcode).OrderBy(Function(b) b).ToArray())
         End Using
     End Sub
 
