@@ -280,7 +280,7 @@ Public Class clsLupinsWholeTops
         Dim C As Double
         ' Unlike the other nutrients, A here is not multiplied by M.
         A = (0.25 - (0.025 * G()))
-        B = (M() * 0.00065 * (0.75 + (0.31 * Xfact())))
+        B = (100 * M() * 0.00065 * (0.75 + (0.31 * Xfact())))
         If Xfact() < 0.8 Then C = B Else C = A
         Dim D As Double = ((dS_LAB / C) * 100) + 100
         ' At exactly critical S, D is 200 and E is about 19.5, giving 20.

@@ -140,7 +140,7 @@ Public Class RalteviaModelTests
         Assert.Contains("Zone=Zone 2", shown)
     End Sub
 
-    ' The other plant test models (5-13, 15) on RM201 (N 4.2, P 0.35, K 3.1, Cu 6, Zn 30, Mn 50 at 0.3 g a plant,
+    ' The other plant test models (5-13, 15) on RM201 (N 4.2, P 0.35, K 3.1, S 0.3, Cu 6, Zn 30, Mn 50 at 0.3 g a plant,
     ' 56 days after emergence on day 139, zone 2, July), each run by its evaluation and shown in its window. One
     ' status each by hand (G = ln(0.3 + 0.1) = -0.916, POTYLD = (0.3 x 2 + 0.9) x 165 / 139 = 1.781):
     ' 5 barley whole tops K: NW (3.8 + 1.4 x 0.916) / 4.2 = 1.210, critical 100 / (25 NW + 75) x (2.8 + 0.5 x 0.916)
@@ -149,6 +149,8 @@ Public Class RalteviaModelTests
     ' 7 canola whole tops Zn: critical 29.806 x 0.4^-0.1557 x 0.8 = 27.5 (weight at least 0.4), 30 lies below
     '   twice it: 25 + (30 - 27.5) / 27.5 x 10 = 25.9 -> 26;
     ' 8 lupins whole tops N: critical 2.5 + 2 x 0.3 = 3.1, 44 ln(4.2 / 3.1 x 100 + 100) - 215.7 = 24.6 -> 25;
+    '   S: critical (under 0.8 g, N taken as at most 4) 100 x 4 x 0.00065 x (0.75 + 0.31 x 0.3) = 0.219,
+    '   32 ln(0.3 / 0.219 x 100 + 100) - 150 = 25.0 -> 25;
     ' 9 medic leaves/petioles P: critical 0.55 - 0.03 x 7 = 0.34, 27.6 ln(0.35 / 0.34 x 100 x 13.5 / 11) - 109.6
     '   = 24.0 -> 24;
     ' 10 oats whole tops K: NW (3 + 0.25 x 0.3 + 2 x 0.916) / 4.2 = 1.168, critical 100 / (25 NW + 75) x (2.8 + 0.5
@@ -165,6 +167,7 @@ Public Class RalteviaModelTests
                                        New Object() {611, EvalModels.RALTEVIA_PTBarleyYEBs, "N", 401, 26}, _
                                        New Object() {612, EvalModels.RALTEVIA_PTCanolaWholeTops, "Zn", 413, 26}, _
                                        New Object() {613, EvalModels.RALTEVIA_PTLupinsWholeTops, "N", 401, 25}, _
+                                       New Object() {613, EvalModels.RALTEVIA_PTLupinsWholeTops, "S", 9, 25}, _
                                        New Object() {614, EvalModels.RALTEVIA_PTMedicLeavesPetioles, "P", 19, 24}, _
                                        New Object() {615, EvalModels.RALTEVIA_PTOatsWholeTops, "K", 388, 17}, _
                                        New Object() {616, EvalModels.RALTEVIA_PTOatsYEBs, "K", 388, 24}, _
