@@ -46,7 +46,8 @@ Partial Public Class frmPurchaseOrder
             row("Farm") = q1.Farm
             row("Paddock") = q1.Paddock.ToString & " [" & q1.TradingName.ToString & "-" & q1.Farm.ToString & "]"
             row("labtestpreloggedid") = q1.LabTestPreloggedID
-            row("parentBarcode") = q1.ParentBarcode
+            ' A row loaded without a parent gets "", as a row typed without one, so a deep row stays editable.
+            row("parentBarcode") = If(q1.ParentBarcode, "")
             row("paddockID") = q1.PaddockID
             row("evaluationID") = q1.EvaluationID
 

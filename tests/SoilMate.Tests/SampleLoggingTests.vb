@@ -134,7 +134,8 @@ Public Class SampleLoggingTests
     End Sub
 
     ' J16: a soil row typed under a soil row (its barcode typed into the grid's new row, which copies the
-    ' product and starts at the row above's Depth To) is saved with the row above, both on the paddock's section.
+    ' product and starts at the row above's Depth To) is saved with the row above, both on the paddock's section,
+    ' and stays editable once the order is loaded back.
     <Fact>
     Public Sub SoilRowTypedUnderSoilRowIsSaved()
         Dim po As String = "SR" & Environment.TickCount Mod 1000000
@@ -160,12 +161,15 @@ Public Class SampleLoggingTests
                 typeCell(2, "barcode", po & "B")
                 typeCell(2, "depthTo", "30")
                 CallMember(window, "saveOrder")
+                ' The save loads the order back; the lower row edited and saved again changes its own record.
+                typeCell(2, "depthTo", "40")
+                CallMember(window, "saveOrder")
             Finally
                 RemoveHandler Application.Idle, yes
             End Try
             AssertNoUiErrors()
             Dim db As New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString")))
-            Assert.Equal({po & "A", po & "B"}, db.LabTestPreloggeds.Where(Function(p) p.PurchaseOrderNo = po AndAlso p.PaddockSection.ManagementZone.PaddockID = paddock.ID).Select(Function(p) p.Barcode).OrderBy(Function(b) b).ToArray())
+            Assert.Equal({po & "A 0-10", po & "B 10-40"}, db.LabTestPreloggeds.Where(Function(p) p.PurchaseOrderNo = po AndAlso p.PaddockSection.ManagementZone.PaddockID = paddock.ID).AsEnumerable().Select(Function(p) p.Barcode & " " & CInt(p.SampleDepthFrom) & "-" & CInt(p.SampleDepthTo)).OrderBy(Function(b) b).ToArray())
         End Using
     End Sub
 
