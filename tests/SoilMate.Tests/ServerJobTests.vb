@@ -59,11 +59,14 @@ Public Class ServerJobTests
         CallMember(dashboard, "ButtonX2_Click", dashboard, EventArgs.Empty)
         Application.DoEvents()
         Dim explorer As Form = main.ActiveMdiChild
-        ' Yes to "will close all open pages", Upload on the form, the backup in its file dialog, OK to "uploaded".
+        ' Yes to "will close all open pages", Upload on the form once (the form stays enabled under the "uploaded"
+        ' box), the backup in its file dialog, OK to "uploaded".
+        Dim transferred As Boolean = False
         Dim answer As EventHandler = Sub()
                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                              Dim upload As form_UploadDownload = TryCast(f, form_UploadDownload)
-                                             If upload IsNot Nothing AndAlso upload.Visible AndAlso upload.Enabled Then
+                                             If upload IsNot Nothing AndAlso Not transferred AndAlso upload.Visible AndAlso upload.Enabled Then
+                                                 transferred = True
                                                  FileDialogs.AnswerNext(backup)
                                                  CType(upload.Controls.Find("button_Transfer", True)(0), Button).PerformClick()
                                              ElseIf f.GetType().Name.Contains("MessageBox") Then
