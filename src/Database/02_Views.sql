@@ -179,9 +179,8 @@ GO
 
 CREATE VIEW [dbo].[vw_Paddock_List] AS
 SELECT DISTINCT p.[FarmID], p.[PaddockID], p.[PaddockName] AS [Name], p.[PaddockName], p.[Area], p.[DateCreated], p.[DateModified],
-    mz.[SeasonYearID], p.[OrderID]
+    p.[OrderID]
 FROM [Paddock] p
-LEFT JOIN [ManagementZone] mz ON mz.[PaddockID] = p.[PaddockID]
 GO
 
 CREATE VIEW [dbo].[vw_Paddock_Farm] AS

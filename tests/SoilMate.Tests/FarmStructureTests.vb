@@ -81,6 +81,27 @@ Public Class FarmStructureTests
         Assert.Contains(DeletionFiles(), Function(f) File.ReadAllText(f).Contains("<TableName>Paddock</TableName><RecordID>" & pad.ID & "</RecordID>"))
     End Sub
 
+    ' J11 (issue 52): a paddock with zones in three seasons is listed once in its farm's list, and under each season.
+    <Fact>
+    Public Sub PaddockWithZonesInSeveralSeasonsListedOnce()
+        Dim farm As Farm = S.NewFarm("Seasoned")
+        Dim pad As Paddock = S.NewPaddock(farm.ID, "Flat")
+        Dim seasons As Integer() = {S.SeasonYearID(2024, 1), S.SeasonYearID(2025, 1), S.SeasonYearID(2026, 2)}
+        For Each season As Integer In seasons
+            Dim zone As New ManagementZone(ManagementZone.KeyCols.SeasonYearID_PaddockID, season, pad.ID)
+            zone.loadDetail(EditModes.Add, 0)
+            zone.ManagementZoneName = "Zone " & season
+            Assert.True(zone.updateDetail(), zone.LastError)
+        Next
+
+        Dim list As DataTable = New Paddock(Paddock.KeyCols.FarmID, farm.ID).getListRows()
+        Assert.Single(list.Rows.Cast(Of DataRow)(), Function(r) CInt(r("PaddockID")) = pad.ID)
+        For Each season As Integer In seasons
+            Dim seasonList As DataTable = New Paddock(Paddock.KeyCols.SeasonYearID_FarmID, season, farm.ID).getListRows()
+            Assert.Single(seasonList.Rows.Cast(Of DataRow)(), Function(r) CInt(r("PaddockID")) = pad.ID)
+        Next
+    End Sub
+
     Private Function DeletionFiles() As String()
         Return Directory.GetFiles(S.AppFolder, "*.xml", SearchOption.AllDirectories)
     End Function
