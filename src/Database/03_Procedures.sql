@@ -1647,8 +1647,6 @@ BEGIN
     END
     UPDATE [OtherBlendNutrient] SET
         [NutrientPercent] = ISNULL(@NutrientPercent, 0),
-        [OtherBlendID] = @OtherBlendID,
-        [NutrientID] = @NutrientID,
         [DateModified] = getdate()
     WHERE [OtherBlendNutrientID] = @OtherBlendNutrientID
     RETURN 0

@@ -42,4 +42,33 @@ Public Class OtherProductWindowTests
         Assert.Equal({"1 1 4 12.5"}, saved.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & r(1) & " " & r(2) & " " & CDbl(r(3))).ToArray())
     End Sub
 
+    ' Issue 52: an existing product edited in its window keeps its nutrient rows on their product and nutrient.
+    <Fact>
+    Public Sub OtherProductEditKeepsNutrientRows()
+        Dim name As String = "Kelp " & Environment.TickCount Mod 1000000
+        SaveInWindow(New OtherBlend().formDetail(EditModes.Add, 0), name, "0.5")
+        Dim id As Integer = CInt(S.Rows("SELECT OtherBlendID FROM OtherBlend WHERE OtherBlendName = '" & name & "'").Rows(0)(0))
+        SaveInWindow(New OtherBlend().formDetail(EditModes.Edit, id), name, "0.6")
+
+        ' Boron (NutrientID 3) has one analyte row, so the edit updates its record.
+        Dim boron As DataTable = S.Rows("SELECT NutrientPercent FROM OtherBlendNutrient WHERE OtherBlendID = " & id & " AND NutrientID = 3")
+        Assert.Equal({0.6}, boron.Rows.Cast(Of DataRow)().Select(Function(r) CDbl(r(0))).ToArray())
+    End Sub
+
+    Private Sub SaveInWindow(ByVal window As Form, ByVal name As String, ByVal boron As String)
+        window.Show()
+        Application.DoEvents()
+        Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grdOtherBlendNutrient", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+        window.Controls.Find("txtOtherBlendName", True)(0).Text = name
+        CType(window.Controls.Find("cboFPDApplicationType", True)(0), ComboBox).SelectedValue = 1
+        CType(window.Controls.Find("combo_Supplier", True)(0), ComboBox).SelectedValue = 1
+        grid.StartEditing(Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).First(Function(r) CStr(grid(r, "Nutrient")) = "Boron"), grid.Cols("Percent").Index)
+        grid.Editor.Text = boron
+        Assert.True(grid.FinishEditing())
+        CType(window.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+        Application.DoEvents()
+        AssertNoUiErrors()
+        Assert.True(window.DialogResult = DialogResult.OK, String.Join(" | ", DialogWatchdog.Closed))
+    End Sub
+
 End Class
