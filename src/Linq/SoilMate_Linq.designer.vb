@@ -5299,14 +5299,14 @@ Namespace Linq
         Private _AvgBlockYield As System.Nullable(Of Decimal)
         Private _Barcode As String
         Private _BulkDensity As System.Nullable(Of Decimal)
-        Private _ClimateID As Integer
+        Private _ClimateID As System.Nullable(Of Integer)
         Private _Cotton_BuildUp_Period_K As System.Nullable(Of Decimal)
         Private _Cotton_BuildUp_Period_P As System.Nullable(Of Decimal)
         Private _Cotton_GreenManure_FactorID As System.Nullable(Of Integer)
-        Private _Cotton_PreviousCrop_FactorID As Integer
-        Private _Cotton_ProductionTypeID As Integer
-        Private _Cotton_SoilStructure_FactorID As Integer
-        Private _Cotton_SoilType_FactorID As Integer
+        Private _Cotton_PreviousCrop_FactorID As System.Nullable(Of Integer)
+        Private _Cotton_ProductionTypeID As System.Nullable(Of Integer)
+        Private _Cotton_SoilStructure_FactorID As System.Nullable(Of Integer)
+        Private _Cotton_SoilType_FactorID As System.Nullable(Of Integer)
         Private _CottonCompactionFactorID As System.Nullable(Of Integer)
         Private _CottonCropTypeID As System.Nullable(Of Integer)
         Private _CottonNAppliedPreplant As System.Nullable(Of Integer)
@@ -5317,10 +5317,10 @@ Namespace Linq
         Private _DistrictID As System.Nullable(Of Integer)
         Private _DistrictYieldPotential As System.Nullable(Of Decimal)
         Private _EvaluationID As System.Nullable(Of Integer)
-        Private _ExchHPct As Decimal
+        Private _ExchHPct As System.Nullable(Of Decimal)
         Private _HarvestDate As System.Nullable(Of Date)
         Private _HarvestIndexAvg As System.Nullable(Of Decimal)
-        Private _InCropN As Boolean
+        Private _InCropN As System.Nullable(Of Boolean)
         Private _Irrigation As System.Nullable(Of Boolean)
         Private _IrrigationVolume As System.Nullable(Of Decimal)
         Private _K_Concentration As System.Nullable(Of Decimal)
@@ -5364,7 +5364,7 @@ Namespace Linq
         Private _SampleDepthFrom As System.Nullable(Of Decimal)
         Private _SampleDepthTo As System.Nullable(Of Decimal)
         Private _Sequence As Integer
-        Private _SodiumBaseSatPct As Decimal
+        Private _SodiumBaseSatPct As System.Nullable(Of Decimal)
         Private _Sugar_CropClassID As System.Nullable(Of Integer)
         Private _Sugar_DryMass_RateID As System.Nullable(Of Integer)
         Private _Sugar_LegumeCropID As System.Nullable(Of Integer)
@@ -5456,13 +5456,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_ClimateID", DbType:="Int NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property ClimateID() As Integer
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_ClimateID", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property ClimateID() As System.Nullable(Of Integer)
             Get
                 Return Me._ClimateID
             End Get
             Set
-                If ((Me._ClimateID = value) = false) Then
+                If (Me._ClimateID.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._ClimateID = value
                     Me.SendPropertyChanged("ClimateID")
@@ -5512,13 +5512,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_PreviousCrop_FactorID", DbType:="Int NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property Cotton_PreviousCrop_FactorID() As Integer
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_PreviousCrop_FactorID", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property Cotton_PreviousCrop_FactorID() As System.Nullable(Of Integer)
             Get
                 Return Me._Cotton_PreviousCrop_FactorID
             End Get
             Set
-                If ((Me._Cotton_PreviousCrop_FactorID = value) = false) Then
+                If (Me._Cotton_PreviousCrop_FactorID.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._Cotton_PreviousCrop_FactorID = value
                     Me.SendPropertyChanged("Cotton_PreviousCrop_FactorID")
@@ -5526,13 +5526,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_ProductionTypeID", DbType:="Int NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property Cotton_ProductionTypeID() As Integer
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_ProductionTypeID", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property Cotton_ProductionTypeID() As System.Nullable(Of Integer)
             Get
                 Return Me._Cotton_ProductionTypeID
             End Get
             Set
-                If ((Me._Cotton_ProductionTypeID = value) = false) Then
+                If (Me._Cotton_ProductionTypeID.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._Cotton_ProductionTypeID = value
                     Me.SendPropertyChanged("Cotton_ProductionTypeID")
@@ -5540,13 +5540,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_SoilStructure_FactorID", DbType:="Int NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property Cotton_SoilStructure_FactorID() As Integer
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_SoilStructure_FactorID", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property Cotton_SoilStructure_FactorID() As System.Nullable(Of Integer)
             Get
                 Return Me._Cotton_SoilStructure_FactorID
             End Get
             Set
-                If ((Me._Cotton_SoilStructure_FactorID = value) = false) Then
+                If (Me._Cotton_SoilStructure_FactorID.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._Cotton_SoilStructure_FactorID = value
                     Me.SendPropertyChanged("Cotton_SoilStructure_FactorID")
@@ -5554,13 +5554,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_SoilType_FactorID", DbType:="Int NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property Cotton_SoilType_FactorID() As Integer
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Cotton_SoilType_FactorID", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property Cotton_SoilType_FactorID() As System.Nullable(Of Integer)
             Get
                 Return Me._Cotton_SoilType_FactorID
             End Get
             Set
-                If ((Me._Cotton_SoilType_FactorID = value) = false) Then
+                If (Me._Cotton_SoilType_FactorID.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._Cotton_SoilType_FactorID = value
                     Me.SendPropertyChanged("Cotton_SoilType_FactorID")
@@ -5711,13 +5711,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_ExchHPct", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property ExchHPct() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_ExchHPct", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property ExchHPct() As System.Nullable(Of Decimal)
             Get
                 Return Me._ExchHPct
             End Get
             Set
-                If ((Me._ExchHPct = value) = false) Then
+                If (Me._ExchHPct.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._ExchHPct = value
                     Me.SendPropertyChanged("ExchHPct")
@@ -5753,13 +5753,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_InCropN", DbType:="Bit NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property InCropN() As Boolean
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_InCropN", DbType:="Bit", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property InCropN() As System.Nullable(Of Boolean)
             Get
                 Return Me._InCropN
             End Get
             Set
-                If ((Me._InCropN = value) = false) Then
+                If (Me._InCropN.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._InCropN = value
                     Me.SendPropertyChanged("InCropN")
@@ -6375,13 +6375,13 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_SodiumBaseSatPct", DbType:="Decimal(18,2) NOT NULL", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property SodiumBaseSatPct() As Decimal
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_SodiumBaseSatPct", DbType:="Decimal(18,2)", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property SodiumBaseSatPct() As System.Nullable(Of Decimal)
             Get
                 Return Me._SodiumBaseSatPct
             End Get
             Set
-                If ((Me._SodiumBaseSatPct = value) = false) Then
+                If (Me._SodiumBaseSatPct.Equals(value) = false) Then
                     Me.SendPropertyChanging
                     Me._SodiumBaseSatPct = value
                     Me.SendPropertyChanged("SodiumBaseSatPct")

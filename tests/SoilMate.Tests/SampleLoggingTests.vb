@@ -205,4 +205,58 @@ Public Class SampleLoggingTests
         Assert.Equal(barcode, CStr(matched.Rows.Cast(Of DataRow)().Single()("Barcode")))
     End Sub
 
+    ' J16: in the Sample Logging window of a batch over several farms (type 3), a sample added with Add Sample
+    ' on a paddock of another farm is saved into the batch on that paddock's section.
+    <Fact>
+    Public Sub SampleAddedToMultiFarmBatchIsSaved()
+        Dim po As String = "MF" & Environment.TickCount Mod 1000000
+        Dim sectionA As Integer = S.NewSection(S.NewPaddock(S.NewFarm("Farm A " & po).ID, "Paddock A").ID).ID
+        Dim paddockB As Paddock = S.NewPaddock(S.NewFarm("Farm B " & po).ID, "Paddock B")
+        Dim sectionB As Integer = S.NewSection(paddockB.ID).ID
+        Dim order As New SoilMate.Data.PurchaseOrder With {.PONo = po, .LabID = 1}
+        order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "A", .TestTypeID = 1, .PaddockSectionID = sectionA, .SampleDate = New Date(2025, 3, 4), .DepthFrom = 0, .DepthTo = 10})
+        order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "B", .TestTypeID = 1, .PaddockSectionID = sectionB, .SampleDate = New Date(2025, 3, 4), .DepthFrom = 0, .DepthTo = 10})
+        order.SaveOrder()
+        ' The order's rows made one batch of the multi-farm window, as rows synchronised from elsewhere are.
+        Dim db As New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString")))
+        Dim rows As List(Of Linq.LabTestPrelogged) = db.LabTestPreloggeds.Where(Function(p) p.PurchaseOrderNo = po).ToList()
+        Dim batch As Integer = rows.Min(Function(p) p.LabTestPreloggedID)
+        rows.ForEach(Sub(p)
+                         p.PreLogTypeID = 3
+                         p.LabTestPreloggedIDBatch = batch
+                     End Sub)
+        db.SubmitChanges()
+
+        ' Sample Detail: the paddock picked with Select, barcode, S1, Summer 2025, depths 0-20; Save Changes.
+        Dim fill As New Timer With {.Interval = 200}
+        AddHandler fill.Tick, Sub()
+                                  Dim dialog As frmDetailSample = Application.OpenForms.OfType(Of frmDetailSample)().FirstOrDefault()
+                                  If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                                  fill.Stop()
+                                  CallMember(dialog, "populateFarmPaddock", paddockB, CLng(paddockB.ID))
+                                  dialog.Controls.Find("text_Barcode", True)(0).Text = po & "C"
+                                  CType(dialog.Controls.Find("combo_Product", True)(0), ComboBox).SelectedValue = 1
+                                  CType(dialog.Controls.Find("combo_growingYear", True)(0), ComboBox).SelectedItem = 2025
+                                  CType(dialog.Controls.Find("combo_growingSeason", True)(0), ComboBox).SelectedValue = 1
+                                  dialog.Controls.Find("text_DepthFrom", True)(0).Text = "0"
+                                  dialog.Controls.Find("text_DepthTo", True)(0).Text = "20"
+                                  CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty)
+                              End Sub
+        Dim list As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddockB.ID)
+        Using window As frmDetailLabTestPrelogged3 = CType(list.formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
+            window.Show()
+            Application.DoEvents()
+            Try
+                fill.Start()
+                CallMember(window, "ButtonItem2_Click", Nothing, EventArgs.Empty)
+            Finally
+                fill.Dispose()
+            End Try
+            CallMember(window, "ebgButtonSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Dim added As DataRow = S.Rows("SELECT PreLogTypeID, LabTestPreloggedIDBatch, PaddockSectionID, SampleDepthFrom, SampleDepthTo FROM LabTestPrelogged WHERE Barcode = '" & po & "C'").Rows(0)
+        Assert.Equal({3, batch, sectionB, 0, 20}, added.ItemArray.Select(Function(v) CInt(v)).ToArray())
+    End Sub
+
 End Class
