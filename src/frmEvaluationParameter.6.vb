@@ -13,7 +13,7 @@ Partial Public Class frmEvaluationParameter
     ''' <summary>
     ''' Fills the three past paddock crops and four manure rows. A new sample gets saved user
     ''' settings, but only when its evaluation matches the one last saved. An existing sample gets
-    ''' its stored values. Any value left Nothing is passed to the combo or text box as is.
+    ''' its stored values. Any value left Nothing leaves its combo unselected or its text box empty.
     ''' </summary>
     Private Sub displayPastPaddockDetails()
         ' Paddock Num 1
@@ -108,16 +108,16 @@ Partial Public Class frmEvaluationParameter
 
         LoadCombo(combo_PUm1ManureTypeID, "Ref_ManureType", pPUm1ManureTypeID)
         LoadCombo(combo_PUm1ManureApplicationID, "Ref_ManureApplication", pPUm1ManureApplicationID)
-        text_PUm1ManureRate.Text = pPUm1ManureRate
+        text_PUm1ManureRate.Text = If(pPUm1ManureRate, "")
         LoadCombo(combo_PUm2ManureTypeID, "Ref_ManureType", pPUm2ManureTypeID)
         LoadCombo(combo_PUm2ManureApplicationID, "Ref_ManureApplication", pPUm2ManureApplicationID)
-        text_PUm2ManureRate.Text = pPUm2ManureRate
+        text_PUm2ManureRate.Text = If(pPUm2ManureRate, "")
         LoadCombo(combo_PUm3ManureTypeID, "Ref_ManureType", pPUm3ManureTypeID)
         LoadCombo(combo_PUm3ManureApplicationID, "Ref_ManureApplication", pPUm3ManureApplicationID)
-        text_PUm3ManureRate.Text = pPUm3ManureRate
+        text_PUm3ManureRate.Text = If(pPUm3ManureRate, "")
         LoadCombo(combo_PUm4ManureTypeID, "Ref_ManureType", pPUm4ManureTypeID)
         LoadCombo(combo_PUm4ManureApplicationID, "Ref_ManureApplication", pPUm4ManureApplicationID)
-        text_PUm4ManureRate.Text = pPUm4ManureRate
+        text_PUm4ManureRate.Text = If(pPUm4ManureRate, "")
 
     End Sub
 

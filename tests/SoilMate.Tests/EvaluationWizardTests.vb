@@ -88,4 +88,35 @@ Public Class EvaluationWizardTests
         Assert.Equal({recommendationID & " 3"}, S.Rows("SELECT RecommendationID, SoilTextureID FROM RecommendationSoilMate WHERE LabTestPreloggedID = " & sample.ID).Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & r(1)).ToArray())
     End Sub
 
+    ' Sample Detail's Evaluation > Select of "Soil - Wheat" opens the evaluation parameters on a
+    ' logged sample saved without a manure rate: the window opens with the rate box empty (issue 50).
+    <Fact>
+    Public Sub ParameterWindowOpensOnSampleWithoutManureRate()
+        Dim name As String = "Manure " & Environment.TickCount Mod 1000000
+        Dim farm As Farm = S.NewFarm(name)
+        Dim sample As LabTestPrelogged = S.NewLoggedSample("PO" & name, "EP" & Environment.TickCount Mod 1000000, S.NewSection(S.NewPaddock(farm.ID, name).ID).ID)
+        ' As the sample logging window's "..." button hands the sample to Sample Detail.
+        Dim util As New LabTest.LabTestPreloggedUtil
+        Assert.True(util.LoadLabTestPrelogged(EditModes.Edit, sample.ID, Nothing, True, True), util.LastError)
+        Dim detail As New frmDetailSample(util, False, True, farm)
+        Dim rate As String = Nothing
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim parameters As Form = Application.OpenForms.OfType(Of frmEvaluationParameter)().FirstOrDefault()
+                                    If parameters Is Nothing OrElse Not parameters.Visible Then Return
+                                    answer.Stop()
+                                    rate = parameters.Controls.Find("text_PUm1ManureRate", True)(0).Text
+                                    parameters.Close()
+                                End Sub
+        Try
+            answer.Start()
+            CallMember(detail, "showParameterForm", CType(1, Integer?))
+        Finally
+            answer.Dispose()
+            detail.Dispose()
+        End Try
+        AssertNoUiErrors()
+        Assert.Equal("", rate)
+    End Sub
+
 End Class
