@@ -143,7 +143,7 @@ Public Class frmDetailOrganisation
                 If strReference = "" Then
                     If referenceID Is Nothing = False Then
                         ' Delete reference
-                        organisationReference.deleteDetail(referenceID, Nothing)
+                        organisationReference.deleteDetail(New List(Of Integer)({CInt(referenceID)}), Nothing)
                     End If
                 Else
                     ' No key means the row was typed in this session, so it is added as a new
@@ -163,7 +163,7 @@ Public Class frmDetailOrganisation
             Next
             ' Delete deleted Trading Name Reference
             For Each referenceID In m_orgnisationReferenceColleciton
-                organisationReference.deleteDetail(referenceID, Nothing)
+                organisationReference.deleteDetail(New List(Of Integer)({CInt(referenceID)}), Nothing)
             Next
         End If
         Return ok

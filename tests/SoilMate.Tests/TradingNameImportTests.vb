@@ -65,4 +65,32 @@ Public Class TradingNameImportTests
         End Using
     End Sub
 
+    ' J9: a grower account emptied in the trading name window (Edit Trading Name) is deleted by OK; the other stays.
+    <Fact>
+    Public Sub ClearedGrowerAccountIsDeletedOnOK()
+        Dim org As New SoilMate.Data.Organisation
+        org.loadDetail(SoilMate.Data.EditModes.Add, 0)
+        org.OrganisationName = "Accounts " & Environment.TickCount Mod 100000
+        Assert.True(org.updateDetail(), org.LastError)
+        For Each account As String In {"G100", "G200"}
+            Dim reference As New SoilMate.Data.OrganisationReference(SoilMate.Data.OrganisationReference.KeyCols.OrganisationID, org.ID)
+            reference.loadDetail(SoilMate.Data.EditModes.Add, 0)
+            reference.Reference = account
+            Assert.True(reference.updateDetail(), reference.LastError)
+        Next
+        Dim cleared As String
+        Using window As Form = New SoilMate.Data.Organisation().formDetail(SoilMate.Data.EditModes.Edit, org.ID)
+            window.Show()
+            Application.DoEvents()
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grdOrganisationReference", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            cleared = CStr(grid(1, 1))
+            grid.StartEditing(1, 1)
+            grid.Editor.Text = ""
+            grid.FinishEditing()
+            CallMember(window, "cmdOK_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
+        Assert.Equal({"G100", "G200"}.Where(Function(a) a <> cleared).ToArray(), S.Rows("SELECT Reference FROM OrganisationReference WHERE OrganisationID = " & org.ID).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
 End Class
