@@ -25,8 +25,8 @@ Partial Public Class frmPurchaseOrder
                         PaddockID = y.ManagementZone.PaddockID,
                         Status = IIf(x.LabTestID.HasValue, "Attached", IIf(y1 IsNot Nothing, "Matched", ""))).ToList
         Dim qList = q.OrderBy(Function(x) x.Sequence).ThenBy(Function(x) x.DepthFrom).ThenBy(Function(x) x.DepthTo).Select(Function(x) x).ToList
-        ' Setting the row count trims rows left from an earlier fill.
-        grid_Samples.Rows.Count = qList.Count + 2
+        ' Setting the row count trims rows left from an earlier fill; the grid adds the new-row template after the data rows.
+        grid_Samples.Rows.Count = qList.Count + 1
         ' Data rows start below the fixed header rows.
         Dim index = grid_Samples.Rows.Fixed
 

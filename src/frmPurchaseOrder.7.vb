@@ -267,8 +267,8 @@ Partial Public Class frmPurchaseOrder
         txtPurchaseOrderNo.Enabled = True
         txtPurchaseOrderNo.Text = ""
 
-        ' Two rows leave the fixed header row plus one blank entry row.
-        grid_Samples.Rows.Count = 2
+        ' The fixed header row only: the grid's new-row template below it is the blank entry row.
+        grid_Samples.Rows.Count = 1
         ' The header row is twice the default height so the wrapped column captions fit.
         grid_Samples.Rows(0).Height = 2 * grid_Samples.Rows.DefaultSize
         grid_Samples.Styles("Fixed").WordWrap = True

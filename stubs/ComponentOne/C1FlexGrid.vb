@@ -74,7 +74,22 @@ Namespace C1.Win.C1FlexGrid
         Public Property AllowSorting As AllowSortingEnum = AllowSortingEnum.SingleColumn
         Public Property AllowEditing As Boolean = True
         Public Property AllowResizing As AllowResizingEnum = AllowResizingEnum.Columns
+        Private _allowAddNew As Boolean
+        ''' The new-row template follows the last row while AllowAddNew is set (Rows.Count counts it); an edit begun in it adds a row.
         Public Property AllowAddNew As Boolean
+            Get
+                Return _allowAddNew
+            End Get
+            Set(ByVal value As Boolean)
+                If value = _allowAddNew Then Return
+                _allowAddNew = value
+                If value AndAlso _rows.Count >= _rows.Fixed Then
+                    _rows.Add()
+                ElseIf Not value AndAlso _rows.Count > _rows.Fixed Then
+                    _rows.Remove(_rows.Count - 1)
+                End If
+            End Set
+        End Property
         Public Property AllowDelete As Boolean
         Public Property AllowFiltering As Boolean
         Public Property AllowFreezing As AllowFreezingEnum

@@ -831,6 +831,8 @@ Namespace C1.Win.C1FlexGrid
                     _list.Add(New Row(_grid))
                 End While
                 If _list.Count > value Then _list.RemoveRange(value, _list.Count - value)
+                ' With AllowAddNew the value is the number of rows before the new-row template, which follows them empty (Count counts it).
+                If _grid.AllowAddNew AndAlso value >= _fixed Then _list.Add(New Row(_grid))
                 _grid.LayoutChanged()
             End Set
         End Property
