@@ -416,6 +416,11 @@ GO
 
 CREATE TABLE [dbo].[LocationPastPaddockCrop] (
     [LocationPastPaddockCropID] int NOT NULL,
+    [LocationID] int NOT NULL,
+    [PastPaddockCropID] int NOT NULL,
+    [M1RotationCreditN] float NULL,
+    [M2RotationCreditN] float NULL,
+    [M3RotationCreditN] float NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_LocationPastPaddockCrop] PRIMARY KEY ([LocationPastPaddockCropID])
 )
@@ -761,6 +766,10 @@ CREATE TABLE [dbo].[Ref_ManureType] (
     [ManureTypeID] int NOT NULL,
     [Description] varchar(255) NULL,
     [DMAnalysisPercentN] float NULL,
+    [M1Decay] float NULL,
+    [M2Decay] float NULL,
+    [M3Decay] float NULL,
+    [M4Decay] float NULL,
     [UpdateVer] rowversion NOT NULL,
     CONSTRAINT [PK_Ref_ManureType] PRIMARY KEY ([ManureTypeID])
 )

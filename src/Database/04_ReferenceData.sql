@@ -447,6 +447,25 @@ INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationI
 INSERT INTO [CropLocationNEfficency] ([CropLocationNEfficencyID], [CropLocationID], [GrainProtein], [NHarvestIndex], [NFertUseEfficency]) VALUES (130, 1, 20, 0.75, 0.6)
 GO
 
+-- The paddock history of the grain and cotton N models (evaluation parameters, the SoilMate wizard): past
+-- paddock crops with their N credit (kg/ha) at location 1 one, two and three years on; manure types with
+-- their N % of dry matter and the share of it released in years 1 to 4; manure applications with the share
+-- of the N they keep (credit = N % / 100 x rate t/ha x share x 1000 x release).
+INSERT INTO [Ref_PastPaddockCrop] ([PastPaddockCropID], [Description]) VALUES (1, 'Cereal')
+INSERT INTO [Ref_PastPaddockCrop] ([PastPaddockCropID], [Description]) VALUES (2, 'Canola')
+INSERT INTO [Ref_PastPaddockCrop] ([PastPaddockCropID], [Description]) VALUES (3, 'Pulse')
+INSERT INTO [Ref_PastPaddockCrop] ([PastPaddockCropID], [Description]) VALUES (4, 'Legume pasture')
+INSERT INTO [LocationPastPaddockCrop] ([LocationPastPaddockCropID], [LocationID], [PastPaddockCropID], [M1RotationCreditN], [M2RotationCreditN], [M3RotationCreditN]) VALUES (1, 1, 1, 0, 0, 0)
+INSERT INTO [LocationPastPaddockCrop] ([LocationPastPaddockCropID], [LocationID], [PastPaddockCropID], [M1RotationCreditN], [M2RotationCreditN], [M3RotationCreditN]) VALUES (2, 1, 2, 10, 0, 0)
+INSERT INTO [LocationPastPaddockCrop] ([LocationPastPaddockCropID], [LocationID], [PastPaddockCropID], [M1RotationCreditN], [M2RotationCreditN], [M3RotationCreditN]) VALUES (3, 1, 3, 20, 10, 0)
+INSERT INTO [LocationPastPaddockCrop] ([LocationPastPaddockCropID], [LocationID], [PastPaddockCropID], [M1RotationCreditN], [M2RotationCreditN], [M3RotationCreditN]) VALUES (4, 1, 4, 40, 20, 10)
+INSERT INTO [Ref_ManureType] ([ManureTypeID], [Description], [DMAnalysisPercentN], [M1Decay], [M2Decay], [M3Decay], [M4Decay]) VALUES (1, 'Feedlot manure', 2, 0.3, 0.15, 0.1, 0.05)
+INSERT INTO [Ref_ManureType] ([ManureTypeID], [Description], [DMAnalysisPercentN], [M1Decay], [M2Decay], [M3Decay], [M4Decay]) VALUES (2, 'Poultry litter', 3.5, 0.5, 0.15, 0.05, 0)
+INSERT INTO [Ref_ManureType] ([ManureTypeID], [Description], [DMAnalysisPercentN], [M1Decay], [M2Decay], [M3Decay], [M4Decay]) VALUES (3, 'Pig manure', 2.5, 0.4, 0.15, 0.05, 0)
+INSERT INTO [Ref_ManureApplication] ([ManureApplicationID], [Description], [ApplicationIndexN]) VALUES (1, 'Incorporated', 1)
+INSERT INTO [Ref_ManureApplication] ([ManureApplicationID], [Description], [ApplicationIndexN]) VALUES (2, 'Surface spread', 0.8)
+GO
+
 -- RALTEVIA evaluations (issue 34): one per model of the RALTEVIA path, open to the RALTEVIA enterprise, for
 -- lab tests imported from a RALTEVIA file (Home > Import Lab Result). The import stores a result as a number
 -- only for a Nutrient analyte, and every Nutrient analyte needs a NutrientID (the recommendation's nutrient

@@ -119,4 +119,72 @@ Public Class EvaluationWizardTests
         Assert.Equal("", rate)
     End Sub
 
+    ' The wizard's grain N model on a sample of location 1 whose paddock grew a pulse last year and had
+    ' 2.5 t/ha of feedlot manure spread on the surface (issue 50): 2.5 t/ha x 11 % x 10 / 6.25 / 0.45 =
+    ' 97.8 less soil mineral N 1 x 1.3 x (12 + (5 - 3)) = 18.2, the pulse's rotation credit 20 and the
+    ' manure credit 2 / 100 x 2.5 x 0.8 x 1000 x 0.3 = 12: 47.6, written on the nitrate analyte as 48.
+    <Fact>
+    Public Sub GrainNModelTakesRotationAndManureCredits()
+        Dim name As String = "Credits " & Environment.TickCount Mod 1000000
+        Dim barcode As String = "EC" & Environment.TickCount Mod 1000000
+        Dim logged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
+        Assert.True(logged.loadDetail(EditModes.Edit, S.NewLoggedSample("PO" & barcode, barcode, S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name).ID).ID).ID), logged.LastError)
+        logged.EvaluationID = 1
+        logged.SampleDepthFrom = 0
+        logged.SampleDepthTo = 10
+        logged.TargetYield = 2.5D
+        logged.TargetProtein = 11
+        ' As the evaluation parameters window keeps them: location 1 (Vertosol), a pulse a year ago,
+        ' feedlot manure spread on the surface a year ago.
+        logged.LocationID = 1
+        logged.LocationSoilID = 210
+        logged.PUm1PastPaddockCropID = 3
+        logged.PUm1ManureTypeID = 1
+        logged.PUm1ManureApplicationID = 2
+        logged.PUm1ManureRate = 2.5D
+        Assert.True(logged.updateDetail(), logged.LastError)
+        Dim sample As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
+        Assert.True(sample.loadDetail(EditModes.Edit, logged.ID), sample.LastError)
+        S.ImportLabTest(sample, "7=12", "423=5")
+
+        Dim util As New LabTest.LabTestPreloggedUtil
+        Assert.True(util.LoadLabTestPrelogged(EditModes.Edit, sample.ID, Nothing, True, True), util.LastError)
+        Dim recommendationID As Integer
+        Using wizard As New frmWizardEvaluationSoilMate(util)
+            wizard.Show()
+            Application.DoEvents()
+            Dim answer As New Timer With {.Interval = 200}
+            AddHandler answer.Tick, Sub()
+                                        Dim list As Form = Application.OpenForms.OfType(Of frmListSelection)().FirstOrDefault()
+                                        If list Is Nothing OrElse Not list.Visible Then Return
+                                        answer.Stop()
+                                        CType(list.Controls.Find("button_OK", True)(0), Button).PerformClick()
+                                    End Sub
+            Dim licence As SoilMateWeb.LicenceDetail = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail)
+            Dim enterprises As String = licence.LicencedEnterprises
+            licence.LicencedEnterprises = "1"
+            Try
+                answer.Start()
+                CallMember(wizard, "button_EvaluationSelect_Click", wizard, EventArgs.Empty)
+            Finally
+                answer.Dispose()
+                licence.LicencedEnterprises = enterprises
+            End Try
+            ' The wizard's paddock history shows the sample's past crop and manure.
+            Assert.Equal({"Pulse", "Feedlot manure", "Surface spread", "2.5"}, {"combo_PUm1PastPaddockCropID", "combo_PUm1ManureTypeID", "combo_PUm1ManureApplicationID", "text_PUm1ManureRate"}.Select(Function(c) CType(CallMember(wizard, "get_" & c), Control).Text).ToArray())
+            Dim runModel As CheckBox = CType(CallMember(wizard, "get_chkRunModel"), CheckBox)
+            runModel.Checked = True
+            CallMember(wizard, "chkRunModel_Click", runModel, EventArgs.Empty)
+            Dim surface As C1.Win.C1FlexGrid.C1FlexGrid = CType(CallMember(wizard, "get_grid_grainSurface"), C1.Win.C1FlexGrid.C1FlexGrid)
+            surface(surface.Rows.Fixed, "BulkDensity") = 1.3D
+            wizard.Controls.Find("text_RecommendationName", True)(0).Text = name
+            CType(CallMember(wizard, "get_combo_SoilTexture"), ComboBox).SelectedValue = 3
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            Assert.True(wizard.DialogResult = DialogResult.OK, String.Join(" | ", DialogWatchdog.Closed))
+            recommendationID = wizard.localRecommendation.recommendationID(1)
+        End Using
+        Assert.Equal(48.0, CDbl(S.Rows("SELECT rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 7 AND re.RecommendationID = " & recommendationID).Rows(0)(0)))
+    End Sub
+
 End Class
