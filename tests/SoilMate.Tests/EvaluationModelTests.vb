@@ -19,8 +19,9 @@ Public Class EvaluationModelTests
     ''' A recommendation made by the SoilMate wizard from a sample logged 0-10 cm for 2.5 t/ha at 11 %
     ''' protein, matched to lab results of nitrate N 12 and ammonium N 5, with the N model run and a
     ''' bulk density of 1.3; or, for another evaluation, on the analytes given and the wizard's loam texture.
+    ''' The sample's paddock history, if given, is set as the evaluation parameters window keeps it.
     ''' </summary>
-    Private Function WizardRecommendation(ByVal name As String, Optional ByVal evaluationID As Integer = 1, Optional ByVal analytes As String() = Nothing, Optional ByVal modelPage As Action(Of frmWizardEvaluationSoilMate) = Nothing, Optional ByVal paddockID As Integer = 0) As Integer
+    Private Function WizardRecommendation(ByVal name As String, Optional ByVal evaluationID As Integer = 1, Optional ByVal analytes As String() = Nothing, Optional ByVal modelPage As Action(Of frmWizardEvaluationSoilMate) = Nothing, Optional ByVal paddockID As Integer = 0, Optional ByVal history As Action(Of LabTestPrelogged) = Nothing) As Integer
         Dim barcode As String = "EM" & Environment.TickCount Mod 1000000
         Dim section As PaddockSection = S.NewSection(If(paddockID <> 0, paddockID, S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID))
         Dim logged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
@@ -30,6 +31,7 @@ Public Class EvaluationModelTests
         logged.SampleDepthTo = 10
         logged.TargetYield = 2.5D
         logged.TargetProtein = 11
+        If history IsNot Nothing Then history(logged)
         Assert.True(logged.updateDetail(), logged.LastError)
         Dim sample As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
         Assert.True(sample.loadDetail(EditModes.Edit, logged.ID), sample.LastError)
@@ -93,6 +95,23 @@ Public Class EvaluationModelTests
         Assert.Equal({7.0, 12.0, 80.0, 80.0}, NitrateRow(id).Select(Function(v) CDbl(v)).ToArray())
         ' The wizard's "Run GrainN Plan Model" is kept with the recommendation (it shows the model's link).
         Assert.True(CBool(S.Rows("SELECT RunNModel FROM RecommendationSoilMate WHERE RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
+    ' J25 (issue 50): at location 1 (Vertosol), with a pulse a year ago and 2.5 t/ha of feedlot manure spread
+    ' on the surface a year ago, the N rate also takes off the pulse's rotation credit 20 and the manure credit
+    ' 2 / 100 x 2.5 x 0.8 x 1000 x 0.3 = 12: 97.8 - 18.2 - 20 - 12 = 47.6 rounds to 48.
+    <Fact>
+    Public Sub EvaluationTakesRotationAndManureCredits()
+        Dim history As Action(Of LabTestPrelogged) = Sub(logged)
+                                                          logged.LocationID = 1
+                                                          logged.LocationSoilID = 210
+                                                          logged.PUm1PastPaddockCropID = 3
+                                                          logged.PUm1ManureTypeID = 1
+                                                          logged.PUm1ManureApplicationID = 2
+                                                          logged.PUm1ManureRate = 2.5D
+                                                      End Sub
+        Dim id As Integer = WizardRecommendation("Credits " & Environment.TickCount Mod 1000000, history:=history)
+        Assert.Equal(48.0, CDbl(NitrateRow(id)(2)))
     End Sub
 
     ' J25: with "Run GrainN Plan Model" left unticked the grain N model is not run (the wizard asks none of
