@@ -205,6 +205,58 @@ Public Class SampleLoggingTests
         Assert.Equal(barcode, CStr(matched.Rows.Cast(Of DataRow)().Single()("Barcode")))
     End Sub
 
+    ''' <summary>
+    ''' An order saved through the order window with one row per section (barcodes po + A, B, ...), its rows made one
+    ''' batch of the given Sample Logging window type, as rows synchronised from elsewhere are. Returns the batch ID.
+    ''' </summary>
+    Private Function LoggedBatch(ByVal po As String, ByVal preLogTypeID As Integer, ParamArray sections() As Integer) As Integer
+        Dim order As New SoilMate.Data.PurchaseOrder With {.PONo = po, .LabID = 1}
+        For i As Integer = 0 To sections.Length - 1
+            order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & ChrW(65 + i), .TestTypeID = 1, .PaddockSectionID = sections(i), .SampleDate = New Date(2025, 3, 4), .DepthFrom = 0, .DepthTo = 10})
+        Next
+        order.SaveOrder()
+        Dim db As New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString")))
+        Dim rows As List(Of Linq.LabTestPrelogged) = db.LabTestPreloggeds.Where(Function(p) p.PurchaseOrderNo = po).ToList()
+        Dim batch As Integer = rows.Min(Function(p) p.LabTestPreloggedID)
+        rows.ForEach(Sub(p)
+                         p.PreLogTypeID = preLogTypeID
+                         p.LabTestPreloggedIDBatch = batch
+                     End Sub)
+        db.SubmitChanges()
+        Return batch
+    End Function
+
+    ''' <summary>Runs a window's handler that opens Sample Detail modally, and fills the dialog with fill once it shows.</summary>
+    Private Shared Sub WithSampleDetail(ByVal window As Form, ByVal handler As String, ByVal fill As Action(Of frmDetailSample), ParamArray args() As Object)
+        Dim wait As New Timer With {.Interval = 200}
+        AddHandler wait.Tick, Sub()
+                                  Dim dialog As frmDetailSample = Application.OpenForms.OfType(Of frmDetailSample)().FirstOrDefault()
+                                  If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                                  wait.Stop()
+                                  fill(dialog)
+                              End Sub
+        Try
+            wait.Start()
+            CallMember(window, handler, args)
+        Finally
+            wait.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Sample Detail of Add Sample: the paddock picked with Select, barcode, S1, Summer 2025, depths 0-20; Save Changes.</summary>
+    Private Shared Function NewSample(ByVal paddock As Paddock, ByVal barcode As String) As Action(Of frmDetailSample)
+        Return Sub(dialog)
+                   CallMember(dialog, "populateFarmPaddock", paddock, CLng(paddock.ID))
+                   dialog.Controls.Find("text_Barcode", True)(0).Text = barcode
+                   CType(dialog.Controls.Find("combo_Product", True)(0), ComboBox).SelectedValue = 1
+                   CType(dialog.Controls.Find("combo_growingYear", True)(0), ComboBox).SelectedItem = 2025
+                   CType(dialog.Controls.Find("combo_growingSeason", True)(0), ComboBox).SelectedValue = 1
+                   dialog.Controls.Find("text_DepthFrom", True)(0).Text = "0"
+                   dialog.Controls.Find("text_DepthTo", True)(0).Text = "20"
+                   CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty)
+               End Sub
+    End Function
+
     ' J16: in the Sample Logging window of a batch over several farms (type 3), a sample added with Add Sample
     ' on a paddock of another farm is saved into the batch on that paddock's section.
     <Fact>
@@ -213,45 +265,13 @@ Public Class SampleLoggingTests
         Dim sectionA As Integer = S.NewSection(S.NewPaddock(S.NewFarm("Farm A " & po).ID, "Paddock A").ID).ID
         Dim paddockB As Paddock = S.NewPaddock(S.NewFarm("Farm B " & po).ID, "Paddock B")
         Dim sectionB As Integer = S.NewSection(paddockB.ID).ID
-        Dim order As New SoilMate.Data.PurchaseOrder With {.PONo = po, .LabID = 1}
-        order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "A", .TestTypeID = 1, .PaddockSectionID = sectionA, .SampleDate = New Date(2025, 3, 4), .DepthFrom = 0, .DepthTo = 10})
-        order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "B", .TestTypeID = 1, .PaddockSectionID = sectionB, .SampleDate = New Date(2025, 3, 4), .DepthFrom = 0, .DepthTo = 10})
-        order.SaveOrder()
-        ' The order's rows made one batch of the multi-farm window, as rows synchronised from elsewhere are.
-        Dim db As New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString")))
-        Dim rows As List(Of Linq.LabTestPrelogged) = db.LabTestPreloggeds.Where(Function(p) p.PurchaseOrderNo = po).ToList()
-        Dim batch As Integer = rows.Min(Function(p) p.LabTestPreloggedID)
-        rows.ForEach(Sub(p)
-                         p.PreLogTypeID = 3
-                         p.LabTestPreloggedIDBatch = batch
-                     End Sub)
-        db.SubmitChanges()
+        Dim batch As Integer = LoggedBatch(po, 3, sectionA, sectionB)
 
-        ' Sample Detail: the paddock picked with Select, barcode, S1, Summer 2025, depths 0-20; Save Changes.
-        Dim fill As New Timer With {.Interval = 200}
-        AddHandler fill.Tick, Sub()
-                                  Dim dialog As frmDetailSample = Application.OpenForms.OfType(Of frmDetailSample)().FirstOrDefault()
-                                  If dialog Is Nothing OrElse Not dialog.Visible Then Return
-                                  fill.Stop()
-                                  CallMember(dialog, "populateFarmPaddock", paddockB, CLng(paddockB.ID))
-                                  dialog.Controls.Find("text_Barcode", True)(0).Text = po & "C"
-                                  CType(dialog.Controls.Find("combo_Product", True)(0), ComboBox).SelectedValue = 1
-                                  CType(dialog.Controls.Find("combo_growingYear", True)(0), ComboBox).SelectedItem = 2025
-                                  CType(dialog.Controls.Find("combo_growingSeason", True)(0), ComboBox).SelectedValue = 1
-                                  dialog.Controls.Find("text_DepthFrom", True)(0).Text = "0"
-                                  dialog.Controls.Find("text_DepthTo", True)(0).Text = "20"
-                                  CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty)
-                              End Sub
         Dim list As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddockB.ID)
         Using window As frmDetailLabTestPrelogged3 = CType(list.formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
             window.Show()
             Application.DoEvents()
-            Try
-                fill.Start()
-                CallMember(window, "ButtonItem2_Click", Nothing, EventArgs.Empty)
-            Finally
-                fill.Dispose()
-            End Try
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddockB, po & "C"), Nothing, EventArgs.Empty)
             CallMember(window, "ebgButtonSaveDraft_Click", Nothing, EventArgs.Empty)
         End Using
         AssertNoUiErrors()
