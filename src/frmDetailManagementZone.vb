@@ -75,7 +75,7 @@ Public Class frmDetailManagementZone
             ' paddock, the user picks a growing season. saveDetail writes the choice to the
             ' matching ID.
             Select Case m_managementZone.KeyCol
-                Case ManagementZone.KeyCols.SeasonYearID
+                Case ManagementZone.KeyCols.SeasonYearID, ManagementZone.KeyCols.SeasonYearID_FarmID
                     Me.lblParent.Text = "Paddock"
                     If Not m_dataUtil.populateCombo(cboParent, "vw_Paddock_List", "FarmID", m_managementZone.FarmID, "PaddockID", "Name", "", SortSequences.Ascending, Nothing, False) Then
                         MsgBox("Error loading Paddock parent list" & vbCrLf & "Error: " & m_dataUtil.lastError)
@@ -105,7 +105,7 @@ Public Class frmDetailManagementZone
 
         If m_managementZone.EditMode = EditModes.Add Then
             Select Case m_managementZone.KeyCol
-                Case ManagementZone.KeyCols.SeasonYearID, ManagementZone.KeyCols.PaddockID
+                Case ManagementZone.KeyCols.SeasonYearID, ManagementZone.KeyCols.SeasonYearID_FarmID, ManagementZone.KeyCols.PaddockID
                     l_blnInvalid = l_blnInvalid Or Not validateParent()
             End Select
         End If
@@ -126,7 +126,7 @@ Public Class frmDetailManagementZone
 
             If m_managementZone.EditMode = EditModes.Add Then
                 Select Case m_managementZone.KeyCol
-                    Case ManagementZone.KeyCols.SeasonYearID
+                    Case ManagementZone.KeyCols.SeasonYearID, ManagementZone.KeyCols.SeasonYearID_FarmID
                         m_managementZone.PaddockID = cboParent.SelectedValue
                     Case ManagementZone.KeyCols.PaddockID
                         m_managementZone.SeasonYearID = cboParent.SelectedValue

@@ -109,9 +109,9 @@ Namespace Data
                 Return m_paddockID
             End Get
             Set(ByVal value As Object)
-                ' The paddock can change only when zones are keyed by season year. Under any other
-                ' key the setter does nothing.
-                If m_keyCol = KeyCols.SeasonYearID Then
+                ' The paddock can change only when zones are keyed by season year (alone or with the
+                ' farm). Under any other key the setter does nothing.
+                If m_keyCol = KeyCols.SeasonYearID Or m_keyCol = KeyCols.SeasonYearID_FarmID Then
                     m_paddockID = value
                     m_modified = True
 

@@ -160,6 +160,27 @@ Public Class FarmStructureTests
         Assert.Equal(zone.ID, CInt(S.Rows("SELECT ManagementZoneID FROM PaddockSection WHERE PaddockSectionID = " & section.ID).Rows(0)(0)))
     End Sub
 
+    ' J14 (issue 57): Add Management Zone from a farm's season offers the farm's paddocks and saves the one chosen.
+    <Fact>
+    Public Sub ZoneAddedFromFarmSeasonTakesItsPaddock()
+        Dim farm As Farm = S.NewFarm("Seasonal")
+        Dim pad As Paddock = S.NewPaddock(farm.ID, "Gully")
+        Dim seasonYear As Integer = S.SeasonYearID(2026, 1)
+        Dim zone As New ManagementZone(ManagementZone.KeyCols.SeasonYearID_FarmID, seasonYear, farm.ID)
+        Using window As Form = zone.formDetail(EditModes.Add, 0)
+            window.Show()
+            Application.DoEvents()
+            CType(window.Controls.Find("cboParent", True)(0), ComboBox).SelectedValue = pad.ID
+            window.Controls.Find("txtManagementZoneName", True)(0).Text = "Gully zone"
+            CallMember(window, "cmdOK_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
+        Dim zoneRow As DataRow = S.Rows("SELECT * FROM ManagementZone WHERE ManagementZoneID = " & zone.ID).Rows(0)
+        Assert.Equal(pad.ID, CInt(zoneRow("PaddockID")))
+        Assert.Equal(seasonYear, CInt(zoneRow("SeasonYearID")))
+        Assert.Single(New ManagementZone(ManagementZone.KeyCols.SeasonYearID_FarmID, seasonYear, farm.ID).getListRows().Rows.Cast(Of DataRow)(), Function(r) CInt(r("ManagementZoneID")) = zone.ID)
+    End Sub
+
     ' J15: a paddock plan is saved for a paddock and season, listed under the paddock, and deleted.
     <Fact>
     Public Sub PaddockPlanSavedListedDeleted()
