@@ -162,7 +162,9 @@ Partial Public Class frmDetailLabTestPrelogged1
                         .DistrictID = detailClass.LabTestPrelogged.DistrictID
                         .DistrictYieldPotential = detailClass.LabTestPrelogged.DistrictYieldPotential
                         .DryMassRateID = detailClass.LabTestPrelogged.DryMassRateID
-                        .EvaluationID = detailClass.LabTestPrelogged.EvaluationID
+                        If detailClass.LabTestPrelogged.EvaluationID.HasValue Then
+                            If detailClass.LabTestPrelogged.EvaluationID Then .EvaluationID = detailClass.LabTestPrelogged.EvaluationID
+                        End If
                         .ExchHPct = detailClass.LabTestPrelogged.ExchHPct
                         .HarvestDate = detailClass.LabTestPrelogged.HarvestDate
                         .HarvestIndexAvg = detailClass.LabTestPrelogged.HarvestIndexAvg

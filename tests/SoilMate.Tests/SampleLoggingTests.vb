@@ -279,4 +279,34 @@ Public Class SampleLoggingTests
         Assert.Equal({3, batch, sectionB, 0, 20}, added.ItemArray.Select(Function(v) CInt(v)).ToArray())
     End Sub
 
+    ' J16: in the Sample Logging window of a single-depth batch (type 1), a sample added with Add Sample without an
+    ' evaluation (Sample Detail's 0, as for a user who never picked one) is saved without one, and the order opens again.
+    <Fact>
+    Public Sub SampleAddedWithoutEvaluationKeepsOrderOpenable()
+        Dim po As String = "NE" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("No eval " & po).ID, "No eval paddock")
+        Dim batch As Integer = LoggedBatch(po, 1, S.NewSection(paddock.ID).ID)
+
+        Dim list As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID)
+        Using window As frmDetailLabTestPrelogged1 = CType(list.formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged1)
+            window.Show()
+            Application.DoEvents()
+            WithSampleDetail(window, "ButtonItem2_Click", Sub(dialog)
+                                                              dialog.EvaluationID = 0
+                                                              NewSample(paddock, po & "B")(dialog)
+                                                          End Sub, Nothing, EventArgs.Empty)
+            CallMember(window, "btnSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Assert.Equal(DBNull.Value, S.Rows("SELECT EvaluationID FROM LabTestPrelogged WHERE Barcode = '" & po & "B'").Rows(0)(0))
+        Dim added As Integer = CInt(S.Rows("SELECT LabTestPreloggedID FROM LabTestPrelogged WHERE Barcode = '" & po & "B'").Rows(0)(0))
+        Using reopened As frmDetailLabTestPrelogged1 = CType(list.formDetail(EditModes.Edit, added), frmDetailLabTestPrelogged1)
+            Assert.True(reopened IsNot Nothing, list.LastError)
+            reopened.Show()
+            Application.DoEvents()
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(reopened.Controls.Find("grdSamples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal({po & "A", po & "B"}, Enumerable.Range(1, grid.Rows.Count - 1).Select(Function(r) CStr(grid(r, "barcode"))).ToArray())
+        End Using
+    End Sub
+
 End Class
