@@ -235,9 +235,9 @@ Partial Public Class frmDetailLabTestPrelogged1
                     If Not _labTestPreloggedLinq Is Nothing Then
 
                         Dim newIdString As String = "0"
-                        ' When oldID prints as "0", this record's own ID becomes the batch ID and
-                        ' is stored in oldID, so later rows join the same batch.
-                        If oldID.ToString = "0" Then
+                        ' When oldID is empty (Nothing) or 0, this record's own ID becomes the batch
+                        ' ID and is stored in oldID, so later rows join the same batch.
+                        If oldID Is Nothing OrElse oldID.ToString = "0" Then
                             newIdString = _labTestPreloggedLinq.LabTestPreloggedID.ToString
                             oldID = CInt(newIdString.ToString)
                         Else

@@ -279,4 +279,26 @@ Public Class SampleLoggingTests
         Assert.Equal({3, batch, sectionB, 0, 20}, added.ItemArray.Select(Function(v) CInt(v)).ToArray())
     End Sub
 
+    ' J16: in the single-depth Sample Logging window (type 1), a sample added with Add Sample and opened again with
+    ' its "..." before the save is saved with type 1 and a batch (its own ID, the window's util being the new row's).
+    <Fact>
+    Public Sub SampleOpenedBeforeSaveInSingleDepthBatchIsSaved()
+        Dim po As String = "SD" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Single " & po).ID, "Single paddock")
+        Dim batch As Integer = LoggedBatch(po, 1, S.NewSection(paddock.ID).ID)
+
+        Dim list As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID)
+        Using window As frmDetailLabTestPrelogged1 = CType(list.formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged1)
+            window.Show()
+            Application.DoEvents()
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddock, po & "B"), Nothing, EventArgs.Empty)
+            WithSampleDetail(window, "grdSamples_CellButtonClick", Sub(dialog) CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty),
+                             window.Controls.Find("grdSamples", True)(0), New C1.Win.C1FlexGrid.RowColEventArgs(2, 1))
+            CallMember(window, "btnSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Dim added As Linq.LabTestPrelogged = New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString"))).LabTestPreloggeds.Single(Function(p) p.Barcode = po & "B")
+        Assert.Equal(New Integer?() {1, added.LabTestPreloggedID}, {added.PreLogTypeID, added.LabTestPreloggedIDBatch})
+    End Sub
+
 End Class
