@@ -133,7 +133,12 @@ Partial Public Class frmDetailLabTestPrelogged1
                     sqlt = DataUtil.OpenTransaction(m_lastError)
                 Else
                     ' The parent util object is reset to a blank Add record and reused as the
-                    ' buffer for each inserted row.
+                    ' buffer for each inserted row. After a new row's "..." the window's util is
+                    ' that row's own, so a fresh one is the buffer and the row's values are kept.
+                    If m_labTestPreloggedUtil Is detailClass Then
+                        m_labTestPreloggedUtil = New LabTest.LabTestPreloggedUtil
+                        m_labTestPreloggedUtil.LoadLabTestPrelogged(EditModes.Add, 0, Nothing, True, False)
+                    End If
                     m_labTestPreloggedUtil.LabTestPrelogged.loadDetail(EditModes.Add, 0L)
                     'copy over all fields except for current barcode
                     With m_labTestPreloggedUtil.LabTestPrelogged

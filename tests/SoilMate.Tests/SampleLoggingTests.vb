@@ -280,7 +280,8 @@ Public Class SampleLoggingTests
     End Sub
 
     ' J16: in the single-depth Sample Logging window (type 1), a sample added with Add Sample and opened again with
-    ' its "..." before the save is saved with type 1 and a batch (its own ID, the window's util being the new row's).
+    ' its "..." before the save is saved with type 1, a batch (its own ID, the window's util being the new row's) and
+    ' the depth set in that "...".
     <Fact>
     Public Sub SampleOpenedBeforeSaveInSingleDepthBatchIsSaved()
         Dim po As String = "SD" & Environment.TickCount Mod 1000000
@@ -292,13 +293,15 @@ Public Class SampleLoggingTests
             window.Show()
             Application.DoEvents()
             WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddock, po & "B"), Nothing, EventArgs.Empty)
-            WithSampleDetail(window, "grdSamples_CellButtonClick", Sub(dialog) CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty),
-                             window.Controls.Find("grdSamples", True)(0), New C1.Win.C1FlexGrid.RowColEventArgs(2, 1))
+            WithSampleDetail(window, "grdSamples_CellButtonClick", Sub(dialog)
+                                                                       dialog.Controls.Find("text_DepthTo", True)(0).Text = "40"
+                                                                       CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty)
+                                                                   End Sub, window.Controls.Find("grdSamples", True)(0), New C1.Win.C1FlexGrid.RowColEventArgs(2, 1))
             CallMember(window, "btnSaveDraft_Click", Nothing, EventArgs.Empty)
         End Using
         AssertNoUiErrors()
         Dim added As Linq.LabTestPrelogged = New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString"))).LabTestPreloggeds.Single(Function(p) p.Barcode = po & "B")
-        Assert.Equal(New Integer?() {1, added.LabTestPreloggedID}, {added.PreLogTypeID, added.LabTestPreloggedIDBatch})
+        Assert.Equal(New Integer?() {1, added.LabTestPreloggedID, 40}, {added.PreLogTypeID, added.LabTestPreloggedIDBatch, CType(added.SampleDepthTo, Integer?)})
     End Sub
 
 End Class
