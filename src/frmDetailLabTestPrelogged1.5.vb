@@ -133,7 +133,12 @@ Partial Public Class frmDetailLabTestPrelogged1
                     sqlt = DataUtil.OpenTransaction(m_lastError)
                 Else
                     ' The parent util object is reset to a blank Add record and reused as the
-                    ' buffer for each inserted row.
+                    ' buffer for each inserted row. After a new row's "..." the window's util is
+                    ' that row's own, so a fresh one is the buffer and the row's values are kept.
+                    If m_labTestPreloggedUtil Is detailClass Then
+                        m_labTestPreloggedUtil = New LabTest.LabTestPreloggedUtil
+                        m_labTestPreloggedUtil.LoadLabTestPrelogged(EditModes.Add, 0, Nothing, True, False)
+                    End If
                     m_labTestPreloggedUtil.LabTestPrelogged.loadDetail(EditModes.Add, 0L)
                     'copy over all fields except for current barcode
                     With m_labTestPreloggedUtil.LabTestPrelogged
@@ -237,9 +242,9 @@ Partial Public Class frmDetailLabTestPrelogged1
                     If Not _labTestPreloggedLinq Is Nothing Then
 
                         Dim newIdString As String = "0"
-                        ' When oldID prints as "0", this record's own ID becomes the batch ID and
-                        ' is stored in oldID, so later rows join the same batch.
-                        If oldID.ToString = "0" Then
+                        ' When oldID is empty (Nothing) or 0, this record's own ID becomes the batch
+                        ' ID and is stored in oldID, so later rows join the same batch.
+                        If oldID Is Nothing OrElse oldID.ToString = "0" Then
                             newIdString = _labTestPreloggedLinq.LabTestPreloggedID.ToString
                             oldID = CInt(newIdString.ToString)
                         Else
