@@ -244,9 +244,9 @@ Partial Public Class frmDetailLabTestPrelogged3
 
         If Not dr2 Is Nothing Then
           Dim bt As String = "0"
-          ' When batchID is 0, the first inserted row's own ID becomes the batch ID for the rest.
-          ' For example, a new ID of 105 makes this row and later rows batch 105.
-          If batchID.ToString() = "0" Then
+          ' When batchID is Nothing or 0, the first inserted row's own ID becomes the batch ID for
+          ' the rest. For example, a new ID of 105 makes this row and later rows batch 105.
+          If Not batchID.HasValue OrElse batchID = 0 Then
             bt = dr2.LabTestPreloggedID.ToString()
             batchID = CInt(bt.ToString())
           Else

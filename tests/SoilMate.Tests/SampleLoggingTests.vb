@@ -279,4 +279,29 @@ Public Class SampleLoggingTests
         Assert.Equal({3, batch, sectionB, 0, 20}, added.ItemArray.Select(Function(v) CInt(v)).ToArray())
     End Sub
 
+    ' J16: in the same window, a sample added and then opened with its row's "..." before the first save (its
+    ' Depth To changed in Sample Detail) is still saved as a row of the window's type with a batch.
+    <Fact>
+    Public Sub SampleOpenedBeforeSaveInMultiFarmBatchIsSaved()
+        Dim po As String = "MO" & Environment.TickCount Mod 1000000
+        Dim paddockB As Paddock = S.NewPaddock(S.NewFarm("Farm B " & po).ID, "Paddock B")
+        Dim batch As Integer = LoggedBatch(po, 3, S.NewSection(S.NewPaddock(S.NewFarm("Farm A " & po).ID, "Paddock A").ID).ID, S.NewSection(paddockB.ID).ID)
+
+        Using window As frmDetailLabTestPrelogged3 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddockB.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
+            window.Show()
+            Application.DoEvents()
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddockB, po & "C"), Nothing, EventArgs.Empty)
+            WithSampleDetail(window, "grdSamples_CellButtonClick", Sub(dialog)
+                                                                        dialog.Controls.Find("text_DepthTo", True)(0).Text = "30"
+                                                                        CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty)
+                                                                    End Sub, Nothing, New C1.Win.C1FlexGrid.RowColEventArgs(3, 1))
+            CallMember(window, "ebgButtonSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Dim added As DataRow = S.Rows("SELECT PreLogTypeID, LabTestPreloggedIDBatch, SampleDepthTo FROM LabTestPrelogged WHERE Barcode = '" & po & "C'").Rows(0)
+        Assert.Equal("3", added("PreLogTypeID").ToString())
+        Assert.False(IsDBNull(added("LabTestPreloggedIDBatch")))
+        Assert.Equal(30, CInt(added("SampleDepthTo")))
+    End Sub
+
 End Class
