@@ -257,6 +257,14 @@ Public Class SampleLoggingTests
                End Sub
     End Function
 
+    ''' <summary>Sample Detail of a row's "...": Depth To changed; Save Changes.</summary>
+    Private Shared Function ChangedDepthTo(ByVal depthTo As String) As Action(Of frmDetailSample)
+        Return Sub(dialog)
+                   dialog.Controls.Find("text_DepthTo", True)(0).Text = depthTo
+                   CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty)
+               End Sub
+    End Function
+
     ' J16: in the Sample Logging window of a batch over several farms (type 3), a sample added with Add Sample
     ' on a paddock of another farm is saved into the batch on that paddock's section.
     <Fact>
@@ -291,10 +299,7 @@ Public Class SampleLoggingTests
             window.Show()
             Application.DoEvents()
             WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddockB, po & "C"), Nothing, EventArgs.Empty)
-            WithSampleDetail(window, "grdSamples_CellButtonClick", Sub(dialog)
-                                                                        dialog.Controls.Find("text_DepthTo", True)(0).Text = "30"
-                                                                        CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty)
-                                                                    End Sub, Nothing, New C1.Win.C1FlexGrid.RowColEventArgs(3, 1))
+            WithSampleDetail(window, "grdSamples_CellButtonClick", ChangedDepthTo("30"), Nothing, New C1.Win.C1FlexGrid.RowColEventArgs(3, 1))
             CallMember(window, "ebgButtonSaveDraft_Click", Nothing, EventArgs.Empty)
         End Using
         AssertNoUiErrors()
@@ -348,10 +353,7 @@ Public Class SampleLoggingTests
             window.Show()
             Application.DoEvents()
             WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddock, po & "B"), Nothing, EventArgs.Empty)
-            WithSampleDetail(window, "grdSamples_CellButtonClick", Sub(dialog)
-                                                                       dialog.Controls.Find("text_DepthTo", True)(0).Text = "40"
-                                                                       CallMember(dialog, "btnItemSave_Click", Nothing, EventArgs.Empty)
-                                                                   End Sub, window.Controls.Find("grdSamples", True)(0), New C1.Win.C1FlexGrid.RowColEventArgs(2, 1))
+            WithSampleDetail(window, "grdSamples_CellButtonClick", ChangedDepthTo("40"), Nothing, New C1.Win.C1FlexGrid.RowColEventArgs(2, 1))
             CallMember(window, "btnSaveDraft_Click", Nothing, EventArgs.Empty)
         End Using
         AssertNoUiErrors()
