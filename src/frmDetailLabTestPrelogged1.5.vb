@@ -244,7 +244,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                         Dim newIdString As String = "0"
                         ' When oldID is empty (Nothing) or 0, this record's own ID becomes the batch
                         ' ID and is stored in oldID, so later rows join the same batch.
-                        If oldID Is Nothing OrElse oldID.ToString = "0" Then
+                        If Not oldID.HasValue OrElse oldID = 0 Then
                             newIdString = _labTestPreloggedLinq.LabTestPreloggedID.ToString
                             oldID = CInt(newIdString.ToString)
                         Else
