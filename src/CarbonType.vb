@@ -66,11 +66,13 @@ Public Class CarbonType
             ' Closing the reader also closes the connection.
             reader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
-            Do While reader.Read()
-                OffsetFromRecord(reader)
-            Loop
-
-            reader.Close()
+            Try
+                Do While reader.Read()
+                    OffsetFromRecord(reader)
+                Loop
+            Finally
+                reader.Close()
+            End Try
 
         Catch ex As Exception
             Throw ex
