@@ -25,13 +25,12 @@ Public Class DSELink
         End Get
         Set(ByVal Value As DSELinkItems())
             For m = 0 To 11
-                If m < Value.Count - 1 AndAlso Not Value(m) Is Nothing Then
+                If m < Value.Count AndAlso Not Value(m) Is Nothing Then
                     m_DSELinkItems(m) = Value(m)
                 Else
                     m_DSELinkItems(m) = New DSELinkItems
                 End If
             Next
-            m_DSELinkItems = Value
         End Set
     End Property
     ''' <summary>
