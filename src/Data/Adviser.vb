@@ -228,7 +228,10 @@ Public Class Adviser
             ' ContactID must be read before the contact is loaded. The contact is loaded in the
             ' same edit mode as the adviser.
             m_loginName = dr("LoginName") : m_password = dr("Password") : m_contactID = dr("ContactID")
-            m_contact.loadDetail(m_editMode, m_contactID)
+            If Not m_contact.loadDetail(m_editMode, m_contactID) Then
+                m_lastError = m_contact.LastError
+                Return False
+            End If
 
             m_uniqueRefLocal = dr("UniqueRefLocal") : m_uniqueRefGlobal = dr("UniqueRefGlobal") : m_licence = dr("Licence")
             m_dateCreated = dr("DateCreated") : m_dateModified = dr("DateModified") : m_updateVer = dr("UpdateVer")
@@ -260,7 +263,7 @@ Public Class Adviser
         If Not validateDetail() Then Return False
 
         ' Save contact data.
-        If Not m_contact.updateDetail(Nothing) Then
+        If Not m_contact.updateDetail(transaction) Then
             m_lastError = m_contact.LastError
             Return False
         End If
@@ -420,8 +423,6 @@ Public Class Adviser
             m_lastError = "Failed to send delete transaction to CornerPost."
         End If
 
-        DataUtil.sendDeletionToCornerPost("Adviser", IDCollection)
-
         Return True
     End Function
 
@@ -534,6 +535,7 @@ Public Class Adviser
                 m_contactID = ContactID
                 ' Try and make the login name unique by adding _1, _2 etc
                 m_loginName = mergeUniqueLoginName(Adviser.LoginName)
+                If m_loginName Is Nothing Then Return False
 
                 m_password = Adviser.Password
 
@@ -568,6 +570,10 @@ Public Class Adviser
             End If
             ' The name is quoted with formatSQLString because it is joined into the filter text.
             Dim dt As DataTable = m_dataUtil.getData("Adviser", "LoginName = " & DataUtil.formatSQLString(newLoginName))
+            If dt Is Nothing Then
+                m_lastError = m_dataUtil.lastError
+                Return Nothing
+            End If
             If dt.Rows.Count = 0 Then Return newLoginName
             i += 1
         Loop
