@@ -77,7 +77,7 @@ Public Class AdviserComment
             For Each adviserComment As Linq.AdviserComment In adviserComments
                 ' The RichTextBox is used only to rewrite the RTF. After SelectAll, the chosen
                 ' font applies to the whole comment before the RTF is read back.
-                Dim rtf As New Windows.Forms.RichTextBox
+                Using rtf As New Windows.Forms.RichTextBox
                 ' A NULL comment is left as NULL rather than turned into empty RTF.
                 If adviserComment.Comment IsNot Nothing Then
                     rtf.Rtf = adviserComment.Comment
@@ -85,6 +85,7 @@ Public Class AdviserComment
                     rtf.Font = fontChosen
                     adviserComment.Comment = rtf.Rtf
                 End If
+                End Using
             Next
             Try
                 ' SubmitChanges saves every changed comment in one transaction, so on failure none
