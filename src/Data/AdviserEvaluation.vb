@@ -279,6 +279,8 @@ Namespace Data
             Return iDT
         End Function
         Public Overrides Sub updateSortColumn(ByVal sortColumn As String, ByVal sortSequence As SortSequences)
+            m_sortColumn = sortColumn
+            m_sortSequence = sortSequence
             m_evaluation.updateSortColumn(sortColumn, sortSequence)
         End Sub
 
@@ -322,7 +324,7 @@ Namespace Data
             ' applies: active, linked to a licensed enterprise, and not development or template
             ' unless developer view is on.
             Dim sqlDel As String = "DELETE FROM AdviserEvaluation"
-            sqlDel &= " WHERE NOT EXISTS "
+            sqlDel &= " WHERE AdviserEvaluation.AdviserID = " & m_keyID & " AND NOT EXISTS "
             sqlDel &= "  (SELECT AdviserEvaluation.EvaluationID"
             sqlDel &= "  FROM Evaluation "
             sqlDel &= "  INNER JOIN EvaluationEnterprise ON Evaluation.EvaluationID = EvaluationEnterprise.EvaluationID"
