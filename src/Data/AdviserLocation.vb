@@ -36,7 +36,7 @@ Namespace Data
         ''' <summary>Constructor - put key, ID pair here</summary>
         Public Sub New(ByVal KeyCol As KeyCols, ByVal KeyID As Long)
             ' KeyColumn must run before InitialisePopupMenuItems because Privilged reads m_keyID
-            ' to decide whether the Favourites item is added. Setting the key later never adds it.
+            ' to decide whether the Favourites item is added. Setting the key later adds it through KeyColumn.
             KeyColumn(KeyCol, KeyID)
 
             '   Add the popup menu items for the data
@@ -65,6 +65,7 @@ Namespace Data
                 ' on AdviserID.
                 m_keyColumn = m_keyCol.ToString   ' reset base class key column
                 m_keyID = KeyID
+                AddFavouritesMenuItem()
             End If
         End Sub
 #End Region    '   END  Initialisation 
@@ -80,7 +81,12 @@ Namespace Data
 
             ' The Favourites item is only added when the keyed adviser is the current user, so
             ' other advisers' lists get no Favourites item.
-            If Privilged Then
+            AddFavouritesMenuItem()
+        End Sub
+
+        ''' <summary>Add the Favourites menu item once, when the keyed adviser is the current user</summary>
+        Private Sub AddFavouritesMenuItem()
+            If Privilged AndAlso m_favouritesMenu Is Nothing Then
                 m_favouritesMenu = New PopupMenuItem("Favourites", AddressOf Favourites_Click,
                                                  False, False, False, True, g_iconFavourite, True, False, False, True)
                 m_popupMenuItemCollection.Add(m_favouritesMenu)
@@ -267,6 +273,8 @@ Namespace Data
             Catch ex As Exception
                 m_lastError = ex.Message
                 updateDetail = False
+            Finally
+                linq_db.Dispose()
             End Try
         End Function
 
@@ -383,6 +391,8 @@ Namespace Data
 
         ''' <summary>Update sort column and order used in com=-bo box list</summary>
         Public Overrides Sub updateSortColumn(ByVal sortColumn As String, ByVal sortSequence As SortSequences)
+            m_sortColumn = sortColumn
+            m_sortSequence = sortSequence
             m_Location.updateSortColumn(sortColumn, sortSequence)
         End Sub
 
