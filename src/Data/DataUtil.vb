@@ -429,7 +429,7 @@ Public Class DataUtil
         If dt Is Nothing Then
             Return False
         Else
-            Return populateCombo(Combo, dt, FromSource, ColumnID, ColumnDisplay, OrderColumn, SelectedID, False, DefaultFirst)
+            Return populateCombo(Combo, dt, FromSource, ColumnID, ColumnDisplay, OrderColumn, SelectedID, OptionalValue, DefaultFirst)
         End If
     End Function
 
@@ -1388,7 +1388,7 @@ Public Class DataUtil
     Public Shared Function SelectTopFrom(ByVal dt As DataTable, ByVal rowCount As Integer) As DataTable
         Dim NewDT As DataTable = dt.Clone
 
-        For index = 0 To rowCount - 1
+        For index = 0 To Math.Min(rowCount, dt.Rows.Count) - 1
             NewDT.ImportRow(dt.Rows(index))
         Next
 
@@ -1519,13 +1519,14 @@ Public Class DataUtil
                 Directory.CreateDirectory(filepath)
             End If
             Try
-                Dim fs As New IO.FileStream(filepath & "\" & Format(Now(), "yyyymmddhhmmss") & ".xml", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.None)
+                Dim fs As New IO.FileStream(filepath & "\" & Format(Now(), "yyyyMMddHHmmss") & ".xml", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.None)
                 Dim wsr As New IO.StreamWriter(fs)
                 wsr.WriteLine(writeStr)  'Write Line
                 wsr.Close()
                 fs.Close()
             Catch ex As Exception
                 MsgBox("Could not connect to CornerPost, please try again later. : " & ex.Message, MsgBoxStyle.Critical, "CornerPost")
+                isSuccess = False
             End Try
 
         Catch ex As Exception
@@ -1596,6 +1597,7 @@ Public Class DataUtil
             rtf2 = ""
         End If
 
+        rBox.Dispose()
         currentRTF = headerText & rtf1 & rtf2 & "}"
 
         If currentRTF = "}" Then currentRTF = ""
