@@ -55,6 +55,7 @@ Public Class EvaluationModelParameter
             Try
                 If m_editItem.ShowModalForm Then
                     frm.ShowDialog()
+                    frm.Dispose()
                 Else
                     ShowForm(frm)
                 End If
