@@ -259,6 +259,7 @@ Public MustInherit Class Explorer
 
                     If m_addItem.ShowModalForm Then
                         form.ShowDialog()
+                        form.Dispose()
                     Else
                         Select Case form.Name.ToLower
 
@@ -267,6 +268,7 @@ Public MustInherit Class Explorer
                                 ' These forms are always modal on the non-modal path. The match is
                                 ' made on the lower-cased form.Name.
                                 form.ShowDialog()
+                                form.Dispose()
 
                             Case Else
                                 ' Every other form becomes an MDI child. Show returns at once, so
@@ -316,6 +318,7 @@ Public MustInherit Class Explorer
         Else
             Try
                 Dim dr As DialogResult = form.ShowDialog()
+                form.Dispose()
             Catch ex As Exception
                 MsgBox("Error in launch form for object '" & Me.NodeName & "' " + vbCrLf & "Error: " & vbCrLf & ex.Message & vbCrLf & "Stack:" & vbCrLf & ex.StackTrace + vbCrLf + "Source:" & vbCrLf & ex.Source)
                 form.Close()
@@ -458,7 +461,6 @@ Public Class PopupMenuItemCollection
             ' Every other item loses its flag, so at most one item stays marked; DefaultItem need
             ' not already be in the list.
             If Not pmi Is DefaultItem Then pmi.DefaultItem = False
-            pmi.Parent = Nothing
         Next
 
         m_defaultItem = DefaultItem
