@@ -23,6 +23,7 @@ Public Class ExplorerFilter
         dtFarm = Nothing
         dtPaddock = Nothing
         dtGrowingSeason = Nothing
+        dtSeasonYear = Nothing
         dtSampleType = Nothing
     End Sub
 
