@@ -319,6 +319,8 @@ Public Class FPD_Blend
 
         ' Get the blend analysis
         m_applicationType = ApplicationType
+        m_keyColumn = "FPDApplicationTypeID"
+        m_keyID = ApplicationType
         getBlendAnalysisData = getBlendAnalysis()
         Return getBlendAnalysisData
 
@@ -497,13 +499,17 @@ Public Class FPD_Blend
         Sql &= " WHERE  RecommendationBlendRate.Rate > 0 AND " & IIf(isOtherBlend, "RecommendationBlend.OtherBlendID", "RecommendationBlend.FPDBlendID") & " = " & BlendID
 
         Try
-            Sql &= " AND  RecommendationBlend.TimingCommentID = " & TimingCommentID
+            If TimingCommentID IsNot Nothing AndAlso Not IsDBNull(TimingCommentID) Then
+                Sql &= " AND  RecommendationBlend.TimingCommentID = " & TimingCommentID
+            End If
         Catch ex As Exception
 
         End Try
 
         Try
-            Sql &= " AND  RecommendationBlend.ApplicationCommentID = " & ApplicationCommentID
+            If ApplicationCommentID IsNot Nothing AndAlso Not IsDBNull(ApplicationCommentID) Then
+                Sql &= " AND  RecommendationBlend.ApplicationCommentID = " & ApplicationCommentID
+            End If
         Catch ex As Exception
 
         End Try
