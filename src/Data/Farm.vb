@@ -657,9 +657,7 @@ Public Class Farm
                 End If
                 m_contactID = ContactID
             Case EditModes.Edit
-                If Not getDetail() Then
-                    Return False
-                End If
+                ' The row was already read above, before the organisation was replaced.
         End Select
 
         m_farmName = Farm.FarmName
@@ -708,7 +706,9 @@ Public Class Farm
                     ExplorerFilter.dtFarm = m_dataUtil.getData(sql)
                     ' Rows.Find at the row check below needs this primary key. Without it, Find
                     ' throws instead of matching on FarmID.
-                    ExplorerFilter.dtFarm.PrimaryKey = New DataColumn() {ExplorerFilter.dtFarm.Columns("FarmID")}
+                    If Not ExplorerFilter.dtFarm Is Nothing Then
+                        ExplorerFilter.dtFarm.PrimaryKey = New DataColumn() {ExplorerFilter.dtFarm.Columns("FarmID")}
+                    End If
                 End If
                 If Not ExplorerFilter.dtFarm Is Nothing Then
                     ' Walk the rows backwards so RemoveAt does not shift rows that have not yet
