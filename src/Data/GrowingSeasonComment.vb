@@ -372,10 +372,14 @@ Public Class GrowingSeasonComment
                     '
                     'Create a primary key so the data table can locate a row by ID
                     '
-                    ExplorerFilter.dtSeasonYear.PrimaryKey = New DataColumn() {ExplorerFilter.dtSeasonYear.Columns("SeasonYearID")}
+                    If ExplorerFilter.dtSeasonYear Is Nothing Then
+                        m_lastError = m_dataUtil.lastError
+                    Else
+                        ExplorerFilter.dtSeasonYear.PrimaryKey = New DataColumn() {ExplorerFilter.dtSeasonYear.Columns("SeasonYearID")}
+                    End If
                 End If
                 '
-                If Not ExplorerFilter.dtSeasonYear Is Nothing Then
+                If Not ExplorerFilter.dtSeasonYear Is Nothing AndAlso Not myDT Is Nothing Then
                     ' Walks backwards so RemoveAt does not shift rows that have not been visited
                     ' yet.
                     For myIdx As Integer = myDT.Rows.Count - 1 To 0 Step -1
