@@ -54,8 +54,8 @@ Namespace Data
         Public Sub New(ByVal ResultSource As ResultSources, ByVal KeyCol As KeyCols, ByVal KeyID As Long)
             MyBase.New()
             Call KeyColumn(KeyCol, KeyID)
-            InitialisePopupMenuItems()
             m_resultSource = ResultSource
+            InitialisePopupMenuItems()
         End Sub
         Public Overloads Sub KeyColumn(ByVal KeyCol As KeyCols, ByVal KeyID As Long)
             ' Rejects any value outside the enum, such as 0.
@@ -230,12 +230,11 @@ Namespace Data
             'something that is unique and it would be great if i could get primary farm contact info.
             'Logically it is the company do not normally share account information, but primary contact. 
             If m_barcode = "" Then
-                ' With no barcode, a time stamp stands in: ten digits made of two-digit year,
-                ' month, day, hour and minute. "hh" is the 12-hour clock, so the same clock time
-                ' in the morning and afternoon gives the same digits. Two exports in the same
-                ' minute also share a value. The "" test is also true when m_barcode is Nothing,
+                ' With no barcode, a time stamp stands in: twelve digits made of two-digit year,
+                ' month, day, hour, minute and second. "HH" is the 24-hour clock, so morning and
+                ' afternoon give different digits. The "" test is also true when m_barcode is Nothing,
                 ' because VB string comparison treats Nothing as "".
-                ldfLabTest.SampleBarCode = Now.ToString("yyMMddhhmm")
+                ldfLabTest.SampleBarCode = Now.ToString("yyMMddHHmmss")
             Else
                 ldfLabTest.SampleBarCode = m_barcode
             End If
@@ -1112,6 +1111,7 @@ Namespace Data
             Next
             ' The other tests in the same LabTestGroupID are walked too. This constructor sets the
             ' RALTEVIA source, so the rows come from vw_LabTest_List.
+            If m_labTestGroupID = 0 Then Return paddockSections
             Dim groupLabTest As LabTest = New LabTest(KeyCols.LabTestGroupID, m_labTestGroupID)
             For Each dr In groupLabTest.getListRows().Rows
                 If LabTests.BinarySearch(dr("LabTestID"), New LongComparer()) < 0 Then
