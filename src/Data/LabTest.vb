@@ -95,8 +95,8 @@ Partial Public Class LabTest
     Public Sub New(ResultSource As ResultSources, KeyCol As KeyCols, KeyID As Long)
         'Support for legacy code
         KeyColumn(KeyCol, KeyID)
-        InitialisePopupMenuItems()
         m_resultSource = ResultSource
+        InitialisePopupMenuItems()
     End Sub
     Public Sub KeyColumn(KeyCol As KeyCols, KeyID As Long)
         ' IsDefined rejects 0 and any other undefined value. This keeps an uninitialised KeyCols
@@ -228,6 +228,10 @@ Partial Public Class LabTest
         labResultSoilMate.LabID = "1"
         ReDim labResultSoilMate.LabTest(0)
         labResultSoilMate.LabTest(0) = getSoilMateLDF(NodeID)
+        If labResultSoilMate.LabTest(0) Is Nothing Then
+            MessageBox.Show("Error loading Lab Test details - " & LastError, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
 
         Dim saveFileDialog1 As New System.Windows.Forms.SaveFileDialog
         Dim dResult As DialogResult
@@ -313,9 +317,9 @@ Partial Public Class LabTest
         End If
 
         If m_barcode = "" Then
-            ' The fallback barcode uses 12-hour hours (hh). For example, 14:05 and 02:05 on the
-            ' same day both end in 0205, so two exports in the same minute get the same code.
-            labTest.SampleBarCode = Now.ToString("yyMMddhhmm")
+            ' The fallback barcode uses 24-hour hours (HH). For example, 14:05 ends in 1405 and
+            ' 02:05 ends in 0205, so morning and afternoon exports get different codes.
+            labTest.SampleBarCode = Now.ToString("yyMMddHHmm")
         Else
             labTest.SampleBarCode = m_barcode
         End If
@@ -1295,6 +1299,7 @@ Partial Public Class LabTest
         ' Lists every lab test in this test's group and walks the ones not yet visited. This
         ' constructor fixes the source to RALTEVIA, so the group is listed through vw_LabTest_List
         ' whatever this node's source is.
+        If m_labTestGroupID = 0 Then Return PaddockSections
         LabTest = New LabTest(KeyCols.LabTestGroupID, m_labTestGroupID)
         For Each dr In LabTest.getListRows.Rows
             If LabTests.BinarySearch(dr("LabTestID"), New LongComparer) < 0 Then
