@@ -158,6 +158,7 @@ Namespace Data
                 Dim labTestEntry As New frmWizardRecommendationMove( _
                         New LabTest(LabTest.ResultSources.RALTEVIA), CLng(labTestRow("LabTestID")), 0)
                 labTestEntry.ShowDialog()
+                labTestEntry.Dispose()
                 ' Only the first lab test's ID is passed to the move wizard. If the group is
                 ' empty, no dialog is shown.
                 Exit For
@@ -478,12 +479,17 @@ Namespace Data
             End If
 
             With detailTable.Rows(0)
-                ' A DBNull in ReportRef, SampleMonth or UniqueRefLocal makes the cast throw. The
-                ' error is reported as an invalid column rather than passed on.
+                ' A DBNull in ReportRef or SampleMonth makes the cast throw. The error is reported
+                ' as an invalid column rather than passed on. A DBNull UniqueRefLocal loads as
+                ' Guid.Empty.
                 Try
                     m_reportRef = CStr(.Item("ReportRef"))
                     m_sampleMonth = CInt(.Item("SampleMonth"))
-                    m_uniqueRefLocal = CType(.Item("UniqueRefLocal"), Guid)
+                    If IsDBNull(.Item("UniqueRefLocal")) Then
+                        m_uniqueRefLocal = Guid.Empty
+                    Else
+                        m_uniqueRefLocal = CType(.Item("UniqueRefLocal"), Guid)
+                    End If
 
                     m_dateCreated = .Item("DateCreated")
                     m_dateModified = .Item("DateModified")
