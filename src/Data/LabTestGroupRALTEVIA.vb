@@ -561,7 +561,7 @@ Namespace Data
             m_addFertVRT = LabTestGroupRALTEVIA.AddFertVRT
             m_foliar = LabTestGroupRALTEVIA.Foliar
             m_foliarPatchOut = LabTestGroupRALTEVIA.FoliarPatchOut
-            m_fertAmendThisSeason = CStr(LabTestGroupRALTEVIA.FoliarPatchOut)
+            m_fertAmendThisSeason = LabTestGroupRALTEVIA.FertAmendThisSeason
             m_fertHerbInLastMonth = LabTestGroupRALTEVIA.FertHerbInLastMonth
 
             ' The Guid constructor throws if the imported text is Nothing or not a valid GUID.
