@@ -1566,6 +1566,7 @@ Namespace Data
                         End If
                         m_DistrictID = convToNullableInteger(myRow("DistrictID"))
                         m_DistrictYieldPotential = convToNullableDecimal(myRow("DistrictYieldPotential"))
+                        m_AvgBlockYield = convToNullableDecimal(myRow("AvgBlockYield"))
                         m_AdjustedYieldPotential = convToNullableDecimal(myRow("AdjustedYieldPotential"))
 
                         'sugar
@@ -1776,6 +1777,11 @@ Namespace Data
                     myParams(80) = AddNewSQLParameter("@SodiumBaseSatPct", NullableDecimalToNull(m_sodiumBaseSatPct), SqlDbType.Decimal, 18, 2)
                     myParams(81) = AddNewSQLParameter("@ExchHPct", NullableDecimalToNull(m_exchHPct), SqlDbType.Decimal, 18, 2)
 
+
+                    'add 7.1.14.b7
+                    myParams(82) = AddNewSQLParameter("@TargetOilLow", NullableDecimalToNull(m_targetOilLow), SqlDbType.Decimal, 18, 2)
+                    myParams(83) = AddNewSQLParameter("@TargetOil", NullableDecimalToNull(m_targetOil), SqlDbType.Decimal, 18, 2)
+                    myParams(84) = AddNewSQLParameter("@TargetOilHigh", NullableDecimalToNull(m_targetOilHigh), SqlDbType.Decimal, 18, 2)
 
                 Case EditModes.Edit
 
@@ -2400,7 +2406,7 @@ Namespace Data
         ''' <summary>
         ''' Sends the purchase order for this row to the web service in three steps: header, test
         ''' counts, then pre-recommendation data. A header ID of 0 stops after the first step.
-        ''' Errors in the first step end the method with m_lastError unchanged; errors in the later
+        ''' Errors in the first step end the method with m_lastError set; errors in the later
         ''' steps set m_lastError and the method carries on. Service return values are not checked.
         ''' </summary>
         Public Sub CreateSoilMateWebPO(LabTestPreloggedID As Long)
@@ -2485,7 +2491,7 @@ Namespace Data
                 End If
 
             Catch ex As Exception
-                Dim x As String = ex.Message
+                m_lastError = " Could not create online PO for lab test matching (" + ex.Message + ")"
                 Exit Sub
 
             Finally
