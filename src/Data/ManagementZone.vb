@@ -233,7 +233,10 @@ Namespace Data
 
                     ' and query database to find the FarmID
                     Dim paddock As New Data.Paddock
-                    paddock.loadDetail(EditModes.Edit, m_keyID)
+                    If Not paddock.loadDetail(EditModes.Edit, m_keyID) Then
+                        m_lastError = "Unable to load paddock " & m_keyID
+                        Return False
+                    End If
                     m_farmID = paddock.FarmID
 
                 Case KeyCols.SeasonYearID
