@@ -381,6 +381,7 @@ Public Class Organisation
         getData = m_dataUtil.getData(fromSource, "*", filterCriteria, orderColumn, sortSequence, False)
         If getData Is Nothing Then
             m_lastError = m_dataUtil.lastError
+            Exit Function
         End If
 
         Dim filterType As ExplorerFilterTypes = Me.ExplorerFilterType(ExplorerFilter)
@@ -394,7 +395,11 @@ Public Class Organisation
                     Dim sqlStatement As String = "SELECT DISTINCT OrganisationID FROM vw_LabTestRecommendation"
                     ExplorerFilter.dtOrganisation = m_dataUtil.getData(sqlStatement)
                     ' A primary key is required for Rows.Find below.
-                    ExplorerFilter.dtOrganisation.PrimaryKey = New DataColumn() {ExplorerFilter.dtOrganisation.Columns("OrganisationID")}
+                    If Not (ExplorerFilter.dtOrganisation Is Nothing) Then
+                        ExplorerFilter.dtOrganisation.PrimaryKey = New DataColumn() {ExplorerFilter.dtOrganisation.Columns("OrganisationID")}
+                    Else
+                        m_lastError = m_dataUtil.lastError
+                    End If
                 End If
 
                 If Not (ExplorerFilter.dtOrganisation Is Nothing) Then
@@ -493,9 +498,8 @@ Public Class Organisation
                                 Where x.OrganisationID = Me.m_organisationID
                                 Select x
 
-        updateDb.Organisations.DeleteOnSubmit(deleteOrganisation.FirstOrDefault)
-
         Try
+            updateDb.Organisations.DeleteOnSubmit(deleteOrganisation.FirstOrDefault)
             updateDb.SubmitChanges()
             updateOK = True
         Catch ex As Exception
