@@ -66,6 +66,8 @@ Public Class OtherBlendNutrient
     Public Overrides Function loadDetail(ByVal editMode As EditModes, ByVal nodeID As Long) As Boolean
         ' A nonzero own key loads by that key. If the blend and nutrient IDs are both zero,
         ' nothing is loaded. Otherwise the record is looked up by blend and nutrient.
+        m_editMode = editMode
+        If nodeID <> 0 Then m_otherBlendNutrientID = nodeID
         If m_otherBlendNutrientID = 0 Then
 
             If m_otherBlendID = 0 And m_nutrientID = 0 Then
