@@ -112,8 +112,8 @@ Public Class LabTestAnalyte
         Set(ByVal Value As Long)
             If m_analyteID <> Value Then
                 m_analyteID = Value
+                m_modified = True
             End If
-            m_modified = True
         End Set
     End Property
 
