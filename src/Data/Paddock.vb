@@ -159,6 +159,7 @@ Public Class Paddock
 
         Dim frm As New frmWizardSplitPaddock(frmWizardSplitPaddock.Source.Paddock, NodeID)
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -166,6 +167,7 @@ Public Class Paddock
 
         Dim frm As New frmWizardCombinePaddocks(NodeID)
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -559,6 +561,7 @@ Public Class Paddock
 
         ' One ForceDelete value applies to the whole batch. The first failure returns False at
         ' once, and IDs already processed in this loop are not revisited.
+        Dim deletedIDs As New System.Collections.Generic.List(Of Integer)
         For Each paddockID As Integer In IDCollection
 
             Dim params(1) As SqlParameter
@@ -566,8 +569,12 @@ Public Class Paddock
             params(1) = New SqlParameter("@ForceDelete", ForceDelete)
             If m_dataUtil.executeSP("sp_Paddock_Delete", params, transaction) = False Then
                 m_lastError = m_dataUtil.lastError
+                If transaction Is Nothing AndAlso deletedIDs.Count > 0 Then
+                    DataUtil.sendDeletionToCornerPost("Paddock", deletedIDs)
+                End If
                 Return False
             End If
+            deletedIDs.Add(paddockID)
 
         Next
 
