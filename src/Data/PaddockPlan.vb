@@ -39,6 +39,7 @@ Public Class PaddockPlan
             Case KeyCols.SeasonYearID_FarmID
                 m_keySeasonYearID = KeyID
                 m_keyFarmID = KeyID2
+                m_sortColumn = "PaddockName"
             Case Else
                 Throw New InvalidKeyColumnException(KeyCol)
         End Select
@@ -147,7 +148,7 @@ Public Class PaddockPlan
             If loadDetail(editMode, nodeID) = True Then
                 Return New frmDetailPaddockPlan(Me)
             Else
-                m_lastError = "Undefined edit mode: " & m_editMode.ToString
+                'm_lastError returned by loadDetail
                 Return Nothing
             End If
         End If
