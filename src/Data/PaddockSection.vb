@@ -734,6 +734,7 @@ Public Class PaddockSection
             End If
         End If
 
+        m_managementZoneID = CInt(ManagementZoneID)
         m_paddockSectionName = PaddockSection.PaddockSectionName
         m_cropID = CInt(PaddockSection.CropID)
         m_cropOther = PaddockSection.CropOther
