@@ -169,6 +169,7 @@ Namespace Data
             ' are not changed.
             Dim frmMove As New frmWizardRecommendationMove(New Recommendation, NodeID, 0)
             frmMove.ShowDialog()
+            frmMove.Dispose()
         End Sub
 
         Public Sub ChangeOwner_Click(ByVal ExplorerNode As Explorer, ByVal NodeID As Integer)
@@ -568,6 +569,9 @@ Namespace Data
                     m_evaluationComments = convNullToNothing(.Item("EvaluationComments"))
                     m_recommendationComments = convNullToNothing(.Item("RecommendationComments"))
                     m_implementationComments = convNullToNothing(.Item("ImplementationComments"))
+                    m_implementationComments2 = convNullToNothing(.Item("ImplementationComments2"))
+                    m_implementationComments3 = convNullToNothing(.Item("ImplementationComments3"))
+                    m_implementationComments4 = convNullToNothing(.Item("ImplementationComments4"))
                     m_recommendationComments2 = convNullToNothing(.Item("RecommendationComments2"))
                     m_recommendationComments3 = convNullToNothing(.Item("RecommendationComments3"))
                     m_recommendationComments4 = convNullToNothing(.Item("RecommendationComments4"))
@@ -891,7 +895,9 @@ Namespace Data
             ' detail form receives.
             Dim frmUpgrade As New frmDetailRecommendationUpgradeV1(Me)
 
-            If frmUpgrade.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim result As DialogResult = frmUpgrade.ShowDialog()
+            frmUpgrade.Dispose()
+            If result = Windows.Forms.DialogResult.OK Then
                 Return True
             Else
                 m_lastError = "Cancel by user"
