@@ -171,6 +171,7 @@ Namespace Data
       Sub moveRecommendation_Click(ByVal ExplorerNode As Explorer, ByVal NodeID As Integer)
          With New frmWizardRecommendationMove(New Recommendation, NodeID, 0L)
             .ShowDialog()
+            .Dispose()
          End With
       End Sub
 
@@ -610,6 +611,9 @@ Namespace Data
                      m_evaluationComments2 = DataUtil.convNullToNothing(.Item(Recommendation_COL_EVALUATIONCOMMENTS2))
                      m_evaluationComments3 = DataUtil.convNullToNothing(.Item(Recommendation_COL_EVALUATIONCOMMENTS3))
                      m_evaluationComments4 = DataUtil.convNullToNothing(.Item(Recommendation_COL_EVALUATIONCOMMENTS4))
+                     m_implementationComments2 = DataUtil.convNullToNothing(.Item(Recommendation_COL_IMPLEMENTATIONCOMMENTS2))
+                     m_implementationComments3 = DataUtil.convNullToNothing(.Item(Recommendation_COL_IMPLEMENTATIONCOMMENTS3))
+                     m_implementationComments4 = DataUtil.convNullToNothing(.Item(Recommendation_COL_IMPLEMENTATIONCOMMENTS4))
                      m_uniqueRefLocal = .Item(Recommendation_COL_UNIQUEREFLOCAL)
                      m_dateCreated = .Item(Recommendation_COL_DATECREATED)
                      m_dateModified = .Item(Recommendation_COL_DATEMODIFIED)
@@ -965,7 +969,9 @@ Namespace Data
 
       Private Function loadVersion1() As Boolean
          Dim f As New frmDetailRecommendationUpgradeV1(Me)
-         If f.ShowDialog() = DialogResult.OK Then Return True
+         Dim ans As DialogResult = f.ShowDialog()
+         f.Dispose()
+         If ans = DialogResult.OK Then Return True
 
          m_lastError = "Cancel by user"
          Return False
