@@ -2159,6 +2159,27 @@ Public Class RecommendationSoilMate
                     m_NonTestedECEC = DataUtil.convToNullableDecimal(row.Item("NonTestedECEC"))
                     m_ClayType = DataUtil.convToNullableInteger(row.Item("ClayType"))
 
+                    m_Sugar_DistrictID = DataUtil.convToNullableInteger(row.Item("DistrictID"))
+                    m_Sugar_DefaultYieldPotential = DataUtil.convToNullableDecimal(row.Item("DistrictYieldPotential"))
+                    m_Sugar_AverageBlockYield = DataUtil.convToNullableDecimal(row.Item("AvgBlockYield"))
+                    m_Sugar_AdjustedYieldPotential = DataUtil.convToNullableDecimal(row.Item("AdjustedYieldPotential"))
+                    m_Sugar_CropClassID = DataUtil.convToNullableInteger(row.Item("Sugar_CropClassID"))
+                    m_Sugar_PlantTypeID = DataUtil.convToNullableInteger(row.Item("Sugar_PlantTypeID"))
+                    m_Sugar_LegumeCropID = DataUtil.convToNullableInteger(row.Item("Sugar_LegumeCropID"))
+                    m_Sugar_Harvested = DataUtil.convToNullableBoolean(row.Item("LegumeCropHarvested"))
+                    m_Sugar_DryMass_RateID = DataUtil.convToNullableInteger(row.Item("Sugar_DryMass_RateID"))
+                    m_Sugar_Irrigation = DataUtil.convToNullableBoolean(row.Item("Irrigation"))
+                    m_Sugar_IrrigationVolume = DataUtil.convToNullableDecimal(row.Item("IrrigationVolume"))
+                    m_Sugar_NConcentration = DataUtil.convToNullableDecimal(row.Item("N_Concentration"))
+                    m_Sugar_SConcentration = DataUtil.convToNullableDecimal(row.Item("S_Concentration"))
+                    m_Sugar_KConcentration = DataUtil.convToNullableDecimal(row.Item("K_Concentration"))
+                    m_Sugar_NEstimate = DataUtil.convToNullableDecimal(row.Item("N_Estimate"))
+                    m_Sugar_SEstimate = DataUtil.convToNullableDecimal(row.Item("S_Estimate"))
+                    m_Sugar_KEstimate = DataUtil.convToNullableDecimal(row.Item("K_Estimate"))
+                    m_Sugar_MillByProductID = DataUtil.convToNullableInteger(row.Item("Sugar_MillByProductID"))
+                    m_Sugar_MillByProductRate = DataUtil.convToNullableDecimal(row.Item("Sugar_MillByProduct_AppRate"))
+                    m_NonTestedNitricK = DataUtil.convToNullableDecimal(row.Item("NonTestedNitricK"))
+
                     ' The load clears the dirty flag, so only property changes made after loading
                     ' count as edits.
                     m_modified = False
