@@ -172,6 +172,7 @@ Public Class DatabaseHelper
 
     ' check if DB Exists
     Private Shared Function smDBExists(ByVal myDBName As String) As Boolean
+        Dim srv As Microsoft.SqlServer.Management.Smo.Server = Nothing
         Try
             Dim conn As New Microsoft.SqlServer.Management.Common.ServerConnection
             conn.LoginSecure = False
@@ -179,7 +180,7 @@ Public Class DatabaseHelper
             conn.Password = Password
             conn.ServerInstance = Instance08
 
-            Dim srv As New Microsoft.SqlServer.Management.Smo.Server(conn)
+            srv = New Microsoft.SqlServer.Management.Smo.Server(conn)
             srv.ConnectionContext.Connect()
             srv.Databases.Refresh()
 
@@ -190,10 +191,16 @@ Public Class DatabaseHelper
                     If srv.Databases(myDBName).Status.ToString.ToLower.Contains("normal") Then
                         Return True
                     End If
+                    System.Threading.Thread.Sleep(1000)
+                    srv.Databases(myDBName).Refresh()
                 Next
             End If
         Catch ex As Exception
             Return False
+        Finally
+            If Not srv Is Nothing AndAlso srv.ConnectionContext.IsOpen Then
+                srv.ConnectionContext.Disconnect()
+            End If
         End Try
 
         Return False
@@ -243,7 +250,7 @@ Public Class DatabaseHelper
                 Loop
             End If
 
-            If iTries >= 10 Then
+            If iTries >= 10 AndAlso smDBExists(NewUserName) = False Then
                 Return False
             Else
                 ' The SQL login that smDBExists uses: Mono's SqlClient cannot sign in with Integrated Security.
@@ -336,6 +343,7 @@ Public Class DatabaseHelper
                     C1ZipFile.Entries.Extract(SoilMateSQLBackupFile, filename)
                     C1ZipFile.Close()
                 Catch ex As Exception
+                    C1ZipFile.Close()
                     MessageBox.Show(owner, "Unable to extract SoilMate backup file from backup." & vbNewLine & "Error: " + ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Function
                 End Try
@@ -406,6 +414,7 @@ Public Class DatabaseHelper
 
 
                 Catch ex As Exception
+                    C1ZipFile.Close()
                     MessageBox.Show(owner, "Unable to extract SoilMate backup file from backup." & vbNewLine & "Error: " + ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Return False
                 End Try
@@ -418,8 +427,8 @@ Public Class DatabaseHelper
 
     Public Shared Function AttachOtherUserDB(ByVal DBName As String, ByVal DBAlias As String) As Boolean
         Dim BackupSuccessful As Boolean = True
+        Dim _server As Microsoft.SqlServer.Management.Smo.Server = Nothing
         Try
-            Dim _server As Microsoft.SqlServer.Management.Smo.Server = Nothing
             Dim ServerConn As New Microsoft.SqlServer.Management.Common.ServerConnection
             ServerConn.LoginSecure = True
             ServerConn.ServerInstance = Instance08
@@ -447,6 +456,10 @@ Public Class DatabaseHelper
         Catch ex As Exception
             Return False
 
+        Finally
+            If Not _server Is Nothing AndAlso _server.ConnectionContext.IsOpen Then
+                _server.ConnectionContext.Disconnect()
+            End If
         End Try
         Return BackupSuccessful
 
@@ -474,6 +487,10 @@ Public Class DatabaseHelper
             End If
 
         Catch ex As Exception
+        Finally
+            If Not _server Is Nothing AndAlso _server.ConnectionContext.IsOpen Then
+                _server.ConnectionContext.Disconnect()
+            End If
         End Try
         Return False
     End Function
@@ -532,12 +549,10 @@ Public Class DatabaseHelper
                 _server.ConnectionContext.Disconnect()
             End If
             _server = Nothing
-            ' The extracted backup is deleted whether or not the restore succeeded.
-            DataUtil.DeleteFile(_restoreFile)
-            ' Result is set to True here whatever happened above, so the caller's
-            ' second-credential attempt runs only if connecting threw before RestoreOld was
-            ' reached.
-            Result = True
+            ' Result keeps the outcome set above, so the caller's second-credential attempt
+            ' runs when this attempt fails. The extracted backup is kept for that attempt and
+            ' deleted once restored; RestoreDatabase deletes a leftover before its next extract.
+            If Result Then DataUtil.DeleteFile(_restoreFile)
         End Try
 
         Return Result
@@ -575,7 +590,9 @@ Public Class DatabaseHelper
             Dim detail As BackupDetail
             Try
                 Dim XmlSerialize As New XmlSerializer(GetType(BackupDetail))
-                detail = XmlSerialize.Deserialize(entry.OpenReader())
+                Using reader As IO.Stream = entry.OpenReader()
+                    detail = XmlSerialize.Deserialize(reader)
+                End Using
             Catch ex As Exception
                 ' zip file from old version
                 Return Nothing
@@ -846,8 +863,11 @@ Public Class DatabaseHelper
                                     ' so the Catalog database is taken offline for the copy and
                                     ' brought back online afterwards.
                                     cDBSoilMate.SetOffline()
-                                    System.IO.File.Copy(cDBSoilMate.FileGroups(0).Files(0).FileName, DatabaseFile)
-                                    cDBSoilMate.SetOnline()
+                                    Try
+                                        System.IO.File.Copy(cDBSoilMate.FileGroups(0).Files(0).FileName, DatabaseFile)
+                                    Finally
+                                        cDBSoilMate.SetOnline()
+                                    End Try
 
                                     Return True
                                 End If
@@ -955,7 +975,7 @@ Public Class DatabaseHelper
                     username, _
                     System.Security.AccessControl.FileSystemRights.FullControl, _
                     System.Security.AccessControl.InheritanceFlags.None, _
-                    System.Security.AccessControl.PropagationFlags.InheritOnly, _
+                    System.Security.AccessControl.PropagationFlags.None, _
                     System.Security.AccessControl.AccessControlType.Allow))
 
                 dSecurity.AddAccessRule( _
@@ -986,7 +1006,7 @@ Public Class DatabaseHelper
                     username, _
                     System.Security.AccessControl.FileSystemRights.Write, _
                     System.Security.AccessControl.InheritanceFlags.None, _
-                    System.Security.AccessControl.PropagationFlags.InheritOnly, _
+                    System.Security.AccessControl.PropagationFlags.None, _
                     System.Security.AccessControl.AccessControlType.Allow))
 
                 dSecurity.AddAccessRule( _
@@ -1122,8 +1142,8 @@ Public Class DatabaseHelper
     Public Shared Sub RestoreDB(pDBName As String, pFileName As String)
         Dim detail As BackupDetail = GetBackupDetail(pFileName)
         'Begin restore
+        Dim z As New C1.C1Zip.C1ZipFile
         Try
-            Dim z As New C1.C1Zip.C1ZipFile
             Dim filename As String = "C:\SoilMate\Database\SoilMateDB.bak"
             If IO.File.Exists(filename) Then
                 IO.File.Delete(filename)
@@ -1137,6 +1157,7 @@ Public Class DatabaseHelper
             Dim SQL As String = "restore database " & QuoteName(pDBName) & " from disk='" & filename & "' WITH REPLACE"
             SqlHelper.ExecuteNonQuery(CS, CommandType.Text, SQL)
         Catch ex As Exception
+            z.Close()
             MessageBox.Show("Unable to extract SoilMate backup file from backup." & vbNewLine & "Error: " + ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
@@ -1165,6 +1186,7 @@ Public Class DatabaseHelper
             Catch ex As Exception
 
             End Try
+            cDBUser.ConnectionContext.Disconnect()
             cDBUser = Nothing
         Catch ex As Exception
 

@@ -186,7 +186,7 @@ Namespace Microsoft.SqlServer.Management.Smo
             m_list = found
         End Sub
 
-        Private Shared Function ToStatus(ByVal state As String) As DatabaseStatus
+        Friend Shared Function ToStatus(ByVal state As String) As DatabaseStatus
             Select Case state.ToUpperInvariant()
                 Case "ONLINE" : Return DatabaseStatus.Normal
                 Case "RESTORING" : Return DatabaseStatus.Restoring
@@ -253,6 +253,16 @@ Namespace Microsoft.SqlServer.Management.Smo
             Using command As SqlCommand = m_server.ConnectionContext.CreateCommand("master", sql)
                 command.ExecuteNonQuery()
             End Using
+        End Sub
+
+        ' Reads the database's state again from sys.databases.
+        Public Sub Refresh()
+            Using command As SqlCommand = m_server.ConnectionContext.CreateCommand("master", "SELECT state_desc FROM sys.databases WHERE name = @name")
+                command.Parameters.AddWithValue("@name", m_name)
+                Dim state As Object = command.ExecuteScalar()
+                m_status = DatabaseCollection.ToStatus(If(state Is Nothing OrElse IsDBNull(state), "", CStr(state)))
+            End Using
+            m_fileGroups = Nothing
         End Sub
 
         Public Sub SetOffline()
