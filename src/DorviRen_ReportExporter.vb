@@ -99,6 +99,15 @@ Partial Public Class DorviRen_ReportExporter
                 End If
             Catch ex As Exception
                 MsgBox("Could not load the MS EXCEL application, please ensure you have MS Office and MS Excel 2003 or later installed : " & ex.Message, MsgBoxStyle.Critical, "DorviRen Export")
+                If objBook IsNot Nothing Then
+                    objBook.Close(SaveChanges:=TriState.False)
+                End If
+                If objApp IsNot Nothing Then
+                    objApp.Quit()
+                End If
+                objBook = Nothing
+                objApp = Nothing
+                Return False
             End Try
 
             '' Paste the Lab Test Report against Sheet Name : "One Page Report"
@@ -129,7 +138,7 @@ Partial Public Class DorviRen_ReportExporter
                 ' Cell coordinates are read from the first template row whose Filename matches.
                 dr = m_dsTemplates.Tables("Template").Select(String.Concat("Filename = '", m_TemplateFileName, "'"))
                 '' load the Coordinates based on the Template
-                If Not dr Is Nothing Then
+                If dr IsNot Nothing AndAlso dr.Length > 0 Then
 
                     ' The header cells are written only when the lab test query returned a row.
                     If _DataSet.Tables(0).Rows.Count > 0 Then
