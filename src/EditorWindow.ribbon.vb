@@ -7,6 +7,8 @@ Partial Public Class form_MainRibbon
 
 #Region "Declarations"
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
 #End Region
 
 #Region "File Menu"
@@ -197,6 +199,7 @@ Partial Public Class form_MainRibbon
             Dim bmpTemp As New Bitmap(25, 15)
             Dim g As Graphics = Graphics.FromImage(bmpTemp)
             g.DrawImage(m_bmpSplash, 0, 0, 25, 15)
+            g.Dispose()
 
             With ramMain
                 .LargeImage = bmpTemp
@@ -221,6 +224,7 @@ Partial Public Class form_MainRibbon
                 bmpTemp = New Bitmap(16, 16)
                 g = Graphics.FromImage(bmpTemp)
                 g.DrawImage(m_bmpSplash, 0, 0, 16, 16)
+                g.Dispose()
                 .SmallImage = bmpTemp
                 .Text = "About " & ProductName
                 .ToolTip = "About " & ProductName
@@ -234,7 +238,12 @@ Partial Public Class form_MainRibbon
             bmpTemp = New Bitmap(32, 32)
             g = Graphics.FromImage(bmpTemp)
             g.DrawImage(m_bmpSplash, 0, 0, 32, 32)
-            Icon = Icon.FromHandle(bmpTemp.GetHicon)
+            g.Dispose()
+            Dim hIcon As IntPtr = bmpTemp.GetHicon
+            Using tempIcon As Drawing.Icon = Drawing.Icon.FromHandle(hIcon)
+                Icon = CType(tempIcon.Clone(), Drawing.Icon)
+            End Using
+            DestroyIcon(hIcon)
         End If
     End Sub
 
@@ -371,6 +380,7 @@ Partial Public Class form_MainRibbon
             Dim util As New WebUpdate.WebUpdateUtil
             Dim currentData As Byte()
             Dim tableList As New List(Of String)
+            Dim importErrors As String = ""
 
             'Populate Table List
             populateRefTableList(tableList)
@@ -389,8 +399,11 @@ Partial Public Class form_MainRibbon
                 End If
 
                 Dim fs As System.IO.FileStream = System.IO.File.Create(FilePath)
-                fs.Write(currentData, 0, currentData.Length)
-                fs.Close()
+                Try
+                    fs.Write(currentData, 0, currentData.Length)
+                Finally
+                    fs.Close()
+                End Try
 
                 Dim SchemaName As String = ""
                 Dim DataName As String = ""
@@ -431,12 +444,12 @@ Partial Public Class form_MainRibbon
                     currentDs.ReadXml(g_appPath & DataName)
 
                     ' A failing table import is caught so the rest of the list still runs. Any
-                    ' other exception in this method ends it with no message.
+                    ' other exception in this method ends it with an error message.
                     Try
                         util.importTableData(currentDs, True, False, Nothing)
 
                     Catch ex As Exception
-
+                        importErrors &= vbNewLine & s & ": " & ex.Message
                     End Try
 
                     System.IO.File.Delete(g_appPath & SchemaName)
@@ -463,9 +476,10 @@ Partial Public Class form_MainRibbon
 
             Dim resultMsg As String = ""
 
-            ' The completion message reports whatever util.LastError holds at the end.
-            If util.LastError <> "" Then
-                resultMsg = "Live update completed with errors" & vbNewLine & util.LastError
+            ' The completion message reports whatever util.LastError holds at the end, and any
+            ' table import errors.
+            If util.LastError <> "" OrElse importErrors <> "" Then
+                resultMsg = "Live update completed with errors" & vbNewLine & util.LastError & importErrors
             Else
                 resultMsg = "Live update completed successfully."
             End If
@@ -473,7 +487,7 @@ Partial Public Class form_MainRibbon
             MsgBox(resultMsg, MsgBoxStyle.OkOnly)
 
         Catch ex As Exception
-
+            MsgBox("Live update failed." & vbNewLine & "Error: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -625,7 +639,7 @@ Partial Public Class form_MainRibbon
             Else
 
                 'Check Drop Event Here
-                If m_treeDragNode Is Nothing OrElse m_treeDragNode.Parent Is Nothing Then Exit Sub
+                If m_treeDragNode Is Nothing OrElse m_treeDragNode.Parent Is Nothing OrElse m_treeDropNode.Parent Is Nothing Then Exit Sub
 
                 Dim DropToolsTree As SoilMate.Data.Explorer
                 DropToolsTree = DirectCast(m_treeDropNode.Parent.Tag, ExplorerNode).NodeObject
@@ -809,6 +823,7 @@ Partial Public Class form_MainRibbon
                 For Each dr As DataRow In LabTestData.getListRows(Nothing).Rows
                     Dim form As New frmWizardRecommendationMove(New Data.LabTest(Data.LabTest.ResultSources.RALTEVIA), CLng(dr.Item("LabTestID")), DropNodeID)
                     form.ShowDialog()
+                    form.Dispose()
                     Exit For
                 Next
             End If
