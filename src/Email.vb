@@ -84,6 +84,10 @@ Public Class Email
         Try
             client.Send(message)
         Catch ex As Exception
+            MessageBox.Show("Error sending email: " & ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            message.Dispose()
+            client.Dispose()
         End Try
     End Sub
 End Class
