@@ -321,9 +321,10 @@ Public Class EvaluationModelCSBPBNSSoil
             .PUM1PP_LAB = advPUm1PastureProduction
             .PUM1PP_ADV = 0
       
-            ' PUM1PP_LAB has already been given the zero. The default only replaces the public
-            ' field, so the model sees it on the next call, not this one. Format to "0.00" and
-            ' back rounds it to two decimals, e.g. 1.234 becomes 1.23, using the current culture.
+            ' PUM1PP_LAB keeps the zero, for which clsBSN's PAST_PROD_LY takes the same default
+            ' itself, so this call already uses it. Here the default replaces the public field.
+            ' Format to "0.00" and back rounds it to two decimals, e.g. 1.234 becomes 1.23, using
+            ' the current culture.
             If advPUm1PastureProduction = 0 Then
                 advPUm1PastureProduction = Format(.default_past_prod_ly, "0.00")
             End If
@@ -427,15 +428,15 @@ L2:
             ' repeats, the last one in the collection wins.
             Select Case ela.analyteID
                 Case 8
-                    N_Rec = ela.adjustedApplyAmount
+                    If ela.adjustedApplyAmount IsNot DBNull.Value Then N_Rec = ela.adjustedApplyAmount
 
                 Case 19
-                    P_Rec = ela.adjustedApplyAmount
+                    If ela.adjustedApplyAmount IsNot DBNull.Value Then P_Rec = ela.adjustedApplyAmount
 
                 Case 24
-                    K_Rec = ela.adjustedApplyAmount
+                    If ela.adjustedApplyAmount IsNot DBNull.Value Then K_Rec = ela.adjustedApplyAmount
                 Case 11
-                    ' A DBNull amount leaves S_Rec empty rather than assigning it.
+                    ' A DBNull amount leaves S_Rec empty rather than assigning it, as for N, P and K.
                     If ela.adjustedApplyAmount IsNot DBNull.Value Then S_Rec = ela.adjustedApplyAmount
             End Select
         Next
