@@ -204,7 +204,7 @@ MsgBox("Unacceptable Data - PTWheatWholeTops")
             .updateAnalyteEvalModel(analyteUpdateMode, Recommendation.EvalModels.RALTEVIA_PTWheatWholeTops, Recommendation.EvalModelParameters.NS_Ratio, Math.Round(m_CSBPPTWheatWholeTops.NS_Ratio_STATUS, 2), Nothing)
             ' The previous line records the ratio's status, while this one records the ratio value
             ' itself, also rounded to two places.
-            .calcAnalyteResult(Recommendation.EvalModels.RALTEVIA_PTCanolaWholeTops, Recommendation.EvalModelParameters.NS_Ratio, Math.Round(m_CSBPPTWheatWholeTops.NS_Ratio, 2))
+            .calcAnalyteResult(Recommendation.EvalModels.RALTEVIA_PTWheatWholeTops, Recommendation.EvalModelParameters.NS_Ratio, Math.Round(m_CSBPPTWheatWholeTops.NS_Ratio, 2))
             
         End With
     End Sub
