@@ -47,7 +47,7 @@ Public Class EvaluationModelRALTEVIALime
         If Not m_localRecommendationEvaluationScenario.localRecommendationEvaluation.getLabTestAnalyte(OC_1) Is Nothing Then
             If m_localRecommendationEvaluationScenario.localRecommendationEvaluation.getLabTestAnalyte(OC_1).ResultValue.HasValue Then
                 m_OC = m_localRecommendationEvaluationScenario.localRecommendationEvaluation.getLabTestAnalyte(OC_1).ResultValue.Value
-            Else
+            ElseIf Not m_localRecommendationEvaluationScenario.localRecommendationEvaluation.getLabTestAnalyte(OC_2) Is Nothing AndAlso m_localRecommendationEvaluationScenario.localRecommendationEvaluation.getLabTestAnalyte(OC_2).ResultValue.HasValue Then
                 m_OC = m_localRecommendationEvaluationScenario.localRecommendationEvaluation.getLabTestAnalyte(OC_2).ResultValue.Value
             End If
 
