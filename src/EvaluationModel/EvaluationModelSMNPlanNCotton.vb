@@ -258,6 +258,11 @@ Namespace EvaluationModel
             ' Associated lab tests stop after the surface N values. P, K, S and the extra layers
             ' are never read, their slots stay 0, and doCalculate later skips every rate step.
             If bIsAssociated Then
+                If DataUtil.getNullableDecimal(m_localRecommendationSoilMate.DepthWeighting, 0) = 0 Then
+                    m_depthWeighting(0) = 1
+                Else
+                    m_depthWeighting(0) = DataUtil.getNullableDecimal(m_localRecommendationSoilMate.DepthWeighting, 0)
+                End If
                 Return True
             End If
 
@@ -643,6 +648,7 @@ Namespace EvaluationModel
         Private Sub doCalculate_rateReqd()
 
             getRegionClimateFactor()
+            getSoilTypeFactor()
 
             'Rate (req'd)
             m_rateReq = m_climateFactor * m_rateS * m_soilTypeFactor
@@ -1069,8 +1075,8 @@ Namespace EvaluationModel
         End Sub
 
         ''' <summary>
-        ''' m_soilTypeFactor is loaded only near the end of this sub. Any early Exit Sub leaves it
-        ''' at its last value (0 on a fresh instance), which makes m_rateReq and every N rate 0.
+        ''' m_soilTypeFactor is loaded near the end of this sub, and doCalculate_rateReqd loads it
+        ''' again before use, so an early Exit Sub here does not leave m_rateReq at 0.
         ''' </summary>
         Private Sub doCalculate_SoilMineralisationCredit()
 
@@ -1788,6 +1794,7 @@ Namespace EvaluationModel
                 Return myTarget1
 
             Catch ex As Exception
+                MessageBox.Show("Error calculating model - " & ex.Message, ApplicationTitle(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             End Try
 
