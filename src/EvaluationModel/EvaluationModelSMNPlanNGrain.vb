@@ -489,10 +489,12 @@ Public Class EvaluationModelSMNPlanNGrain
                         useSMTables = True
                     End If
                     If useSMTables Then
-                        ' When m_HI is zero this branch assigns nothing, so
-                        ' m_EstimatedAboveGroundDM keeps whatever the field held before.
+                        ' When m_HI is zero there is no estimate, so
+                        ' m_EstimatedAboveGroundDM is left empty.
                         If m_HI <> 0 Then
                             m_EstimatedAboveGroundDM = TargetYield / m_HI * m_TotalDM
+                        Else
+                            m_EstimatedAboveGroundDM = Nothing
                         End If
                     Else
                         m_EstimatedAboveGroundDM = myAboveGroundDM
@@ -754,7 +756,7 @@ Public Class EvaluationModelSMNPlanNGrain
                 m_sumMineralisationIndex += locationClimateMonth.MineralisationIndex
             End If
             monthFrom += 1
-            If monthFrom > monthCutoff And yearTo = yearFrom Then
+            If (monthFrom > monthCutoff And yearTo = yearFrom) Or yearTo < yearFrom Then
                 Exit Do
             End If
             If monthFrom > 12 Then
@@ -822,6 +824,7 @@ Public Class EvaluationModelSMNPlanNGrain
                     Exit For
                 End If
             Next
+            If Not r2 Is Nothing AndAlso Not m_tp < r2("GrainProtein") Then r1 = r2
 
             If Not r1 Is Nothing Then
                 m_NHI = r1("NHarvestIndex")
@@ -839,6 +842,7 @@ Public Class EvaluationModelSMNPlanNGrain
                     Exit For
                 End If
             Next
+            If Not r2 Is Nothing AndAlso Not m_tpLow < r2("GrainProtein") Then r1 = r2
 
             ' m_NHILow, m_NFUELow, m_NHIHigh and m_NFUEHigh are never reset in this sub. They keep
             ' values from an earlier call when no row is selected.
@@ -858,6 +862,7 @@ Public Class EvaluationModelSMNPlanNGrain
                     Exit For
                 End If
             Next
+            If Not r2 Is Nothing AndAlso Not m_tpHigh < r2("GrainProtein") Then r1 = r2
 
             If Not r1 Is Nothing Then
                 m_NHIHigh = r1("NHarvestIndex")
@@ -1038,7 +1043,7 @@ Public Class EvaluationModelSMNPlanNGrain
 
         evalModelProperties.Add(New EvalModelPropertyPlus(New EvalModelProperty("Target Yield", Format(m_ty, "0.0"), "t/ha"), m_tyLow, m_tyHigh))
         evalModelProperties.Add(New EvalModelPropertyPlus(New EvalModelProperty("Target Protein", Format(m_tp, "0.0"), "%"), m_tpLow, m_tpHigh))
-        evalModelProperties.Add(New EvalModelPropertyPlus(New EvalModelProperty("Crop N Recommendation", m_CNR, "kg/ha"), m_CNRLow, m_CNRHigh))
+        evalModelProperties.Add(New EvalModelPropertyPlus(New EvalModelProperty("Crop N Recommendation", CNR, "kg/ha"), CNRLow, CNRHigh))
         evalModelProperties.Add(New EvalModelPropertyPlus(New EvalModelProperty("Estimated N% in Whole Tops", InCropN_Expected.PctEstimatedNWholeTops, "%"), InCropN_Low.PctEstimatedNWholeTops, InCropN_High.PctEstimatedNWholeTops))
         ' PctTotalDM is stored as a fraction and shown as a percent.
         evalModelProperties.Add(New EvalModelPropertyPlus(New EvalModelProperty("Estimated % of Total DM", InCropN_Expected.PctTotalDM * 100, "%"), InCropN_Low.PctTotalDM * 100, InCropN_High.PctTotalDM * 100))
