@@ -234,6 +234,9 @@ Public Class EvaluationModelSMSoilAmendments
             Dim part1 As Double? = deltaOC * offSetOC
 
             ' Needs m_soilTexture to be loaded, as the constructor does from SoilTextureID.
+            If m_soilTexture Is Nothing Then
+                Return Nothing
+            End If
             Dim percentClay As Double = CType(m_soilTexture.ClayPercent / 100, Double)
             Dim deltaClay As Double? = m_Intercept + m_slope * m_analyteResultpH_CaCl2
             Dim offSetClay As Double? = percentClay * deltaClay
@@ -324,10 +327,10 @@ Public Class EvaluationModelSMSoilAmendments
                 m_localRecommendationEvaluationScenario.updateAnalyteEvalModel(analyteUpdateMode, SoilMate.Recommendation.EvalModels.SoilMate_SoilAmendments, SoilMate.Recommendation.EvalModelParameters.Gypsum_RESULT, _
                                                                                     Nothing, Nothing)
             Case SoilAmendmentsModels.SodiCalc
-                ' When no product is set, Gypsum is stored on the recommendation itself, not just
-                ' used here.
+                ' When no product is set, the default product for the pH band is stored on the
+                ' recommendation itself, not just used here.
                 If m_localRecommendationSoilMate.SodiCalcProduct Is Nothing Then
-                    m_localRecommendationSoilMate.SodiCalcProduct = SoilMate.Recommendation.localRecommendationSoilMate.SodiCalcProducts.Gypsum
+                    m_localRecommendationSoilMate.SodiCalcProduct = DefaultSodiCalcProduct()
                 End If
                 Select Case m_localRecommendationSoilMate.SodiCalcProduct
                     Case SoilMate.Recommendation.localRecommendationSoilMate.SodiCalcProducts.Lime
@@ -609,7 +612,9 @@ Public Class EvaluationModelSMSoilAmendments
         m_limeTotalCost_SodiCalc = CType(m_localRecommendationSoilMate.getLimeTotalCost, Double)
 
         '-- 2008-9-15 Added for LimeMate only
-        m_rateLime_LimeMate = Math.Round(Math.Max(0, m_limeRequirementTreatment * (100 / m_localRecommendationSoilMate.getLimeEffectiveNeutralisingValue) * 1000), 1)
+        If m_calcLimeMateOk Then
+            m_rateLime_LimeMate = Math.Round(Math.Max(0, m_limeRequirementTreatment * (100 / m_localRecommendationSoilMate.getLimeEffectiveNeutralisingValue) * 1000), 1)
+        End If
         m_rateLime_SodiCalc_Calc = CType(((m_totalLimeRate / m_localRecommendationSoilMate.getLimeEffectiveNeutralisingValue) / (m_estimatedLimeEfficency / 100)) * 1000 * (m_localRecommendationSoilMate.SampleDepthTo / 10), Double)
         ' Example: 1.5 pure gypsum at 80 % purity and 10 cm depth gives 1.5 / 0.8 × 1000 = 1875
         ' kg/ha.
@@ -647,11 +652,13 @@ Public Class EvaluationModelSMSoilAmendments
                     m_costArea_SodiCalc = m_costLime_SodiCalc
                 Case SoilMate.Recommendation.localRecommendationSoilMate.SodiCalcProducts.LimeGypsum
                     ' The gypsum share rises with pH. Example: pH 5.5 gives (363 − 332) / 100 =
-                    ' 0.31 gypsum and 0.69 lime. Here it is capped at 1 only, which it reaches
-                    ' near pH 6.55.
+                    ' 0.31 gypsum and 0.69 lime. Here it is kept between 0 and 1, and it reaches
+                    ' 1 near pH 6.55.
                     m_gypsumPcntMix = (66 * m_workingpH_CaCl2 - 332) / 100
                     If m_gypsumPcntMix > 1 Then
                         m_gypsumPcntMix = 1
+                    ElseIf m_gypsumPcntMix < 0 Then
+                        m_gypsumPcntMix = 0
                     End If
                     m_limePcntMix = 1 - m_gypsumPcntMix
                     m_rateLime_SodiCalc = m_rateLime_SodiCalc_Calc * m_limePcntMix
@@ -674,8 +681,10 @@ Public Class EvaluationModelSMSoilAmendments
                 m_combinedRate = CType(m_rateLime_SodiCalc_Calc, Double)
                 m_costArea_SodiCalc = m_costLime_SodiCalc
             ElseIf m_workingpH_CaCl2 < pH_Range2 Then
-                ' Within this band the share stays below 1, since pH 6.49 gives 0.96.
+                ' Within this band the share stays below 1, since pH 6.49 gives 0.96. It is kept at 0
+                ' or more, as pH 5.0 gives -0.02.
                 m_gypsumPcntMix = (66 * m_workingpH_CaCl2 - 332) / 100
+                If m_gypsumPcntMix < 0 Then m_gypsumPcntMix = 0
                 m_limePcntMix = 1 - m_gypsumPcntMix
                 m_rateLime_SodiCalc = m_rateLime_SodiCalc_Calc * m_limePcntMix
                 m_rateGypsum_SodiCalc = m_rateGypsum_SodiCalc_Calc * m_gypsumPcntMix
