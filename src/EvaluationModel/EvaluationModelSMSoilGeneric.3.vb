@@ -586,10 +586,10 @@ Namespace EvaluationModel
                 End If
             End If
 
-            ' MAP is applied only when pH is 7.51 or above, and DAP below only when pH is 7.51 or
-            ' below, so at exactly 7.51 both go into the total. A missing pH fails both
-            ' comparisons and also applies both.
-            If m_ph < 7.51 Then
+            ' MAP is applied only when pH is above 7.51, and DAP below only when pH is 7.51 or
+            ' below, so only one of them goes into the total. A missing pH is treated as 7.51 or
+            ' below and applies DAP only.
+            If m_ph Is Nothing OrElse m_ph <= 7.51 Then
                 fertAppRate_MAPSulphur = 0
             Else
                 If map_Required < map_Cap Then
