@@ -93,8 +93,7 @@ Partial Public Class EvaluationModelSMSoilGeneric
             If m_localRecommendationEvaluation.getAnalyteValue(MANGANESE, Nothing) < 25 Then
                 _strComments += "Manganese: Lime/Dolomite/Gypsum will suppress plant Mn, so spray new growth with 1kg/ha of Manganese Sulphate." + vbNewLine
             End If
-        End If
-        If m_gypsumRate <> Nothing Then
+        ElseIf m_gypsumRate <> Nothing Then
             If m_localRecommendationEvaluation.getAnalyteValue(MANGANESE, Nothing) < 25 Then
                 _strComments += "Manganese: Lime/Dolomite/Gypsum will suppress plant Mn, so spray new growth with 1kg/ha of Manganese Sulphate." + vbNewLine
             End If
@@ -141,7 +140,7 @@ Partial Public Class EvaluationModelSMSoilGeneric
         ' magnesium is 17 or below.
         If m_localRecommendationEvaluation.getAnalyteValue(MG_1020, Nothing) > 17 Then
             _strComments += "Magnesium is in excess and will suppress plant potassium, reducing yield and seed size. This occurs even when potassium is, not only deficient but can also apply when potassium is slightly high to high. Foliar applications of potassium are recommended. See the following recommended foliar program." & vbNewLine
-            _strComments += "Potassium Nitrate @ 4kg"
+            _strComments += "Potassium Nitrate @ 4kg" + vbNewLine
         ElseIf m_localRecommendationEvaluation.getAnalyteValue(K_25, Nothing) > 8 Then
             _strComments += "Potassium is in excess and will suppress plant magnesium, adversly effecting plant strength and yield. This is even when magnesium is not only deficient but can also apply when magnesium is slightly high. Foliar applications of magnesium are recommended." + vbNewLine
             _strComments += "Magnesium Sulphate @ 3kg" + vbNewLine
