@@ -317,10 +317,12 @@ Namespace EvaluationModel
         Private Function doCalcSugar() As Boolean
 
             '-------- padics
-            m_N_Calculator = New NitrogenCalculator(m_District, m_analyteResultOC.Value, m_analyteResultNO3, m_analyteResultNH4, CInt(m_CropClass), m_AverageBlockYield, m_PlantType, m_LegumeCrop, m_DryMassRating, m_CropHarvested, m_NEstimatedInput, m_NConcentration, m_IrrigationVolume, CInt(m_MillByProduct), m_MillAppRate)
-            If m_analyteResultBSES IsNot Nothing Then
-                ' Only a BSES result gates this branch, yet PBI is read with .Value, so a BSES
-                ' result without a PBI result throws InvalidOperationException. Colwell P and pH
+            m_P_Calculator = Nothing
+            m_K_Calculator = Nothing
+            m_S_Calculator = Nothing
+            m_N_Calculator = New NitrogenCalculator(m_District, CDbl(getOCPcnt().Value), m_analyteResultNO3, m_analyteResultNH4, CInt(m_CropClass), m_AverageBlockYield, m_PlantType, m_LegumeCrop, m_DryMassRating, m_CropHarvested, m_NEstimatedInput, m_NConcentration, m_IrrigationVolume, CInt(m_MillByProduct), m_MillAppRate)
+            If m_analyteResultBSES IsNot Nothing AndAlso m_analyteResultPBI IsNot Nothing Then
+                ' Both a BSES result and a PBI result gate this branch. Colwell P and pH
                 ' are optional and are set afterwards as nullables.
                 m_P_Calculator = New PhosphorusCalculator(m_analyteResultBSES.Value, m_analyteResultPBI.Value, m_MillAppRate)
                 m_P_Calculator.PColwell = m_analyteResultPColwell
@@ -355,9 +357,8 @@ Namespace EvaluationModel
             End If
 
             If m_analyteResultSulphate IsNot Nothing Then
-                ' This has the same requirement on lab organic carbon as the nitrogen calculator:
-                ' a sulphate result without a lab OC result throws here.
-                m_S_Calculator = New SulfurCalculator(m_analyteResultSulphate.Value, m_analyteResultOC.Value, m_District, m_IrrigationVolume, m_SConcentration, m_SEstimatedInput, m_MillByProduct, m_MillAppRate)
+                ' As for nitrogen, OC falls back to the non-tested organic carbon value.
+                m_S_Calculator = New SulfurCalculator(m_analyteResultSulphate.Value, CDbl(getOCPcnt().Value), m_District, m_IrrigationVolume, m_SConcentration, m_SEstimatedInput, m_MillByProduct, m_MillAppRate)
             End If
 
             Return False
@@ -380,8 +381,7 @@ Namespace EvaluationModel
             Dim properties As New System.Collections.Generic.List(Of EvalModelProperty)
 
             ' OC is shown through getOCPcnt, which falls back to the non-tested organic carbon
-            ' value. The calculators take only the lab result, so the OC shown can come from a
-            ' value the calculation never used. These first three rows are read before the
+            ' value, as the calculators do. These first three rows are read before the
             ' recalculation check below, so they show the values from the last load.
             properties.Add(New EvalModelProperty("OC", PropertyValue(CType(getOCPcnt(), Double?), "0.00"), Nothing))
             properties.Add(New EvalModelProperty("NO3", PropertyValue(m_analyteResultNO3, "0.00"), Nothing))
@@ -610,9 +610,9 @@ Namespace EvaluationModel
         End Function
 
         ''' <summary>
-        ''' Returns organic carbon for display: the lab result first, then the non-tested value from
-        ''' the SoilMate record, otherwise Nothing. The lab Double is converted to Decimal here, and
-        ''' the caller converts it back to Double?.
+        ''' Returns organic carbon for display and the calculators: the lab result first, then the
+        ''' non-tested value from the SoilMate record, otherwise Nothing. The lab Double is converted
+        ''' to Decimal here, and the caller converts it back to Double?.
         ''' </summary>
         Public Function getOCPcnt() As Decimal?
             If m_analyteResultOC.HasValue Then
