@@ -502,11 +502,11 @@ Namespace EvaluationModel
 
             Try
 
-                ' Optimum rate = ln(Y × Py × (1 − b) × c / (Px × (1 + r/100/(period/12) − V/100)))
+                ' Optimum rate = ln(Y × Py × (1 − b) × c / (Px × (1 + r/100 × period/12 − V/100)))
                 ' / c. The ×1000 on yield and the /1000 on Py cancel. The rate is positive only
                 ' when the log argument exceeds 1. An argument of 2 with c 0.029 gives 0.693 /
                 ' 0.029 ≈ 23.9.
-                a = Math.Log((YMaxLow() * 1000 * (1 - Me.B) * (Py() / 1000) * c / (CDbl(Me.Px()) * (CDbl(1 + Me.m_InterestRate / 100 / (m_InterestPeriod / 12)) - (V() / 100))))) / (c)
+                a = Math.Log((YMaxLow() * 1000 * (1 - Me.B) * (Py() / 1000) * c / (CDbl(Me.Px()) * (CDbl(1 + Me.m_InterestRate / 100 * (m_InterestPeriod / 12)) - (V() / 100))))) / (c)
 
             Catch ex As Exception
 
@@ -523,33 +523,33 @@ Namespace EvaluationModel
             ' Only the yield differs between the three P rates. Before clamping, the high and mid
             ' rates therefore differ by ln(YHigh / YMid) / c. Yields 3 and 2 with c 0.029 give
             ' about 14.0 more.
-            a = Math.Log((YMax() * 1000 * (1 - Me.B) * (Py() / 1000) * c / (CDbl(Me.Px()) * (CDbl(1 + Me.m_InterestRate / 100 / (m_InterestPeriod / 12)) - (V() / 100))))) / (c)
+            a = Math.Log((YMax() * 1000 * (1 - Me.B) * (Py() / 1000) * c / (CDbl(Me.Px()) * (CDbl(1 + Me.m_InterestRate / 100 * (m_InterestPeriod / 12)) - (V() / 100))))) / (c)
 
             m_PRate_Model = IIf(a <= 0, 0, a)
 
             m_PRate_CropRemoval = Math.Round(CDbl(m_TargetYield) * m_BAcreLookup.P_Maint)
 
-            a = Math.Log((YMaxHigh() * 1000 * (1 - Me.B) * (Py() / 1000) * c / (CDbl(Me.Px()) * (CDbl(1 + Me.m_InterestRate / 100 / (m_InterestPeriod / 12)) - (V() / 100))))) / (c)
+            a = Math.Log((YMaxHigh() * 1000 * (1 - Me.B) * (Py() / 1000) * c / (CDbl(Me.Px()) * (CDbl(1 + Me.m_InterestRate / 100 * (m_InterestPeriod / 12)) - (V() / 100))))) / (c)
 
             m_PRate_ModelHigh = IIf(a <= 0, 0, a)
 
             m_PRate_CropRemovalHigh = Math.Round(CDbl(m_TargetYieldHigh) * m_BAcreLookup.P_Maint)
 
 
-            m_KRate_ModelLow = (Math.Log((YMaxLow() * 1000 * (1 - Math.Round(m_bK, 5)) * (Py() / 1000) * m_BAcreLookup.Cfert_K / (m_ExpectedKPrice * CDbl(1 + Me.m_InterestRate / 100 / (m_InterestPeriod / 12) - m_ResidualValueK / 100)))) / (m_BAcreLookup.Cfert_K))
+            m_KRate_ModelLow = (Math.Log((YMaxLow() * 1000 * (1 - Math.Round(m_bK, 5)) * (Py() / 1000) * m_BAcreLookup.Cfert_K / (m_ExpectedKPrice * CDbl(1 + Me.m_InterestRate / 100 * (m_InterestPeriod / 12) - m_ResidualValueK / 100)))) / (m_BAcreLookup.Cfert_K))
 
             m_KRate_ModelLow = IIf(m_KRate_ModelLow <= 0, 0, m_KRate_ModelLow)
 
             m_KRate_CropRemovalLow = Math.Round(CDbl(m_TargetYieldLow) * m_BAcreLookup.K_Maint)
 
-            m_KRate_Model = (Math.Log((YMax() * 1000 * (1 - Math.Round(m_bK, 5)) * (Py() / 1000) * m_BAcreLookup.Cfert_K / (m_ExpectedKPrice * CDbl(1 + Me.m_InterestRate / 100 / (m_InterestPeriod / 12) - m_ResidualValueK / 100)))) / (m_BAcreLookup.Cfert_K))
+            m_KRate_Model = (Math.Log((YMax() * 1000 * (1 - Math.Round(m_bK, 5)) * (Py() / 1000) * m_BAcreLookup.Cfert_K / (m_ExpectedKPrice * CDbl(1 + Me.m_InterestRate / 100 * (m_InterestPeriod / 12) - m_ResidualValueK / 100)))) / (m_BAcreLookup.Cfert_K))
 
             m_KRate_Model = IIf(m_KRate_Model <= 0, 0, m_KRate_Model)
 
             m_KRate_CropRemoval = Math.Round(CDbl(m_TargetYield) * m_BAcreLookup.K_Maint)
 
 
-            m_KRate_ModelHigh = (Math.Log((YMaxHigh() * 1000 * (1 - Math.Round(m_bK, 5)) * (Py() / 1000) * m_BAcreLookup.Cfert_K / (m_ExpectedKPrice * CDbl(1 + Me.m_InterestRate / 100 / (m_InterestPeriod / 12) - m_ResidualValueK / 100)))) / (m_BAcreLookup.Cfert_K))
+            m_KRate_ModelHigh = (Math.Log((YMaxHigh() * 1000 * (1 - Math.Round(m_bK, 5)) * (Py() / 1000) * m_BAcreLookup.Cfert_K / (m_ExpectedKPrice * CDbl(1 + Me.m_InterestRate / 100 * (m_InterestPeriod / 12) - m_ResidualValueK / 100)))) / (m_BAcreLookup.Cfert_K))
 
             m_KRate_ModelHigh = IIf(m_KRate_ModelHigh <= 0, 0, m_KRate_ModelHigh)
 
@@ -610,6 +610,7 @@ Namespace EvaluationModel
                 m_AnalyteResultS(0) = Data.DataUtil.getNullableDouble(m_localRecommendationEvaluation.getAnalyteValue(Recommendation.EvalModels.SoilMate_WABAcreGrain, Recommendation.EvalModelParameters.S_LAB, Nothing), 0)
                 Dim s As Integer = 1
                 For Each rsma As Recommendation.localRecommendationSoilMateAssociated In m_localRecommendationSoilMate.localRecommendationSoilMateAssociatedCollection
+                    If s > m_labResultCount Then Exit For
                     m_AnalyteResultS(s) = Data.DataUtil.getNullableDouble(rsma.getAnalyteValue(Recommendation.EvalModels.SoilMate_WABAcreGrain, Recommendation.EvalModelParameters.S_LAB), 0)
                     s += 1
                 Next
@@ -731,13 +732,16 @@ Namespace EvaluationModel
             Dim wabdc As New WABroadacre_linqDataContext(g_connectionString)
             Dim rwa As RecommendationWBAcreGrain
 
+            Dim resultsLoaded As Boolean = False
             Try
-                ' Must run before getRefData, which reads m_AnalyteResultS to build STFact. Its
-                ' False result is ignored.
-                loadResults()
+                ' Must run before getRefData, which reads m_AnalyteResultS to build STFact.
+                resultsLoaded = loadResults()
             Catch ex As Exception
 
             End Try
+            If Not resultsLoaded Then
+                Throw New InvalidOperationException("Lab results could not be loaded for this scenario.")
+            End If
 
             m_CropType = pParams.CropTypeID
             getRefData(m_CropType)
@@ -787,10 +791,9 @@ Namespace EvaluationModel
                 rwa = wabdc.RecommendationWBAcreGrains.Where(Function(x) x.RecommendationSoilMateID = m_localRecommendationSoilMate.RecommendationSoilMateID).FirstOrDefault
                 If Not rwa Is Nothing Then
                     m_TargetYield = rwa.TargetYield
-                    ' These .Value reads are outside any Try and throw if the stored value is
-                    ' null.
-                    m_TargetYieldLow = rwa.TargetYieldLow.Value
-                    m_TargetYieldHigh = rwa.TargetYieldHigh.Value
+                    ' These reads are outside any Try; a null stored value gives 0.
+                    m_TargetYieldLow = rwa.TargetYieldLow.GetValueOrDefault()
+                    m_TargetYieldHigh = rwa.TargetYieldHigh.GetValueOrDefault()
                     m_InterestRate = rwa.InterestRate
                     m_InterestPeriod = rwa.InterestPeriod
                     m_ExpectedGrainPrice = CDbl(rwa.ExpectedGrainPrice)
@@ -799,8 +802,8 @@ Namespace EvaluationModel
                     End If
                     m_ExpectedPPrice = CDbl(rwa.ExpPPrice)
                     m_ExpectedKPrice = CDbl(rwa.ExpKPrice)
-                    m_ResidualValueP = rwa.FutureValueP.Value
-                    m_ResidualValueK = rwa.FutureValueK.Value
+                    m_ResidualValueP = rwa.FutureValueP.GetValueOrDefault()
+                    m_ResidualValueK = rwa.FutureValueK.GetValueOrDefault()
 
                     ' Runs after the stored values are read, so the grain price fallback fires
                     ' only for a stored price of 0. m_CropPrice is replaced by the reference price
