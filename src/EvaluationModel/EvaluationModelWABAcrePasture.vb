@@ -738,12 +738,16 @@ Namespace EvaluationModel
             m_localRecommendationSoilMate = m_localRecommendation.localRecommendationSoilMate
 
             ' Load lab test results
+            Dim resultsLoaded As Boolean = False
             Try
                 ' This runs before the inputs below are set, so pParam.SoilTextureID always
                 ' replaces any texture loaded from the SoilMate record, even when it is 0.
-                loadResults()
+                resultsLoaded = loadResults()
             Catch ex As Exception
             End Try
+            If Not resultsLoaded Then
+                Throw New InvalidOperationException("Lab results could not be loaded for this scenario.")
+            End If
 
 
             ' Load inputs
@@ -834,7 +838,7 @@ Namespace EvaluationModel
 #Region "Private methods"
 
         Private Sub getPastureConstants()
-            Dim db As New WABroadacre.linq.WABroadacre_linqDataContext(g_connectionString)
+            Using db As New WABroadacre.linq.WABroadacre_linqDataContext(g_connectionString)
             Dim rec = (From x In db.Ref_WA_PastureConstants
                       Select x).ToList
 
@@ -859,7 +863,7 @@ Namespace EvaluationModel
                 Next
             End If
 
-            db = Nothing
+            End Using
 
         End Sub
 
