@@ -43,11 +43,12 @@ Public Class ModelParameter
         Dim obj = Me._smwDB.Ref_Sugar_NMineralisationIndexes.Where(Function(x) Me._OC >= x.OC_From AndAlso Me._OC <= x.OC_To) _
                                                             .Select(Function(x) New With {x.IndexCode, x.Sugar_NMineralisationIndexID}) _
                                                             .FirstOrDefault
-        ' With no match, the index code is empty and the ID keeps its earlier value, which is 0 on
-        ' a new instance.
+        ' With no match, the index code is empty and the ID is 0.
         If obj IsNot Nothing Then
             sValue = obj.IndexCode
             Me._NMineralisationIndexID = obj.Sugar_NMineralisationIndexID
+        Else
+            Me._NMineralisationIndexID = 0
         End If
 
         Return sValue
