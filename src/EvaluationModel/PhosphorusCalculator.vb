@@ -133,7 +133,7 @@ Public Class PhosphorusCalculator
 
             ' Colwell P replaces BSES P only in districts 6 and 7 at or above the configured pH.
             ' If PH is Nothing, the condition is not true and BSES is used.
-            If (Me._ph >= _m_P_Ph) And (_district = 6 Or _district = 7) Then
+            If (Me._ph >= _m_P_Ph) And (_district = 6 Or _district = 7) And Me._PColwell.HasValue Then
                 phosphorusRange = Me._PColwell
             Else
                 phosphorusRange = Me._BSES
@@ -163,7 +163,7 @@ Public Class PhosphorusCalculator
             Dim phosphorusRange As Double = 0.0
 
 
-            If (Me._ph >= _m_P_Ph) And (_district = 6 Or _district = 7) Then
+            If (Me._ph >= _m_P_Ph) And (_district = 6 Or _district = 7) And Me._PColwell.HasValue Then
                 phosphorusRange = Me._PColwell
             Else
                 phosphorusRange = Me._BSES
