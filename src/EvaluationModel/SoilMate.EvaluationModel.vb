@@ -405,7 +405,7 @@ Partial Public Class EvaluationModelSMSoilGeneric
                 Case Is < 0.2
                     Me.m_Comment_Na = "Very low "
                 Case Is < 0.7
-                    Me.m_Comment_Na = "Very low"
+                    Me.m_Comment_Na = "Low"
                 Case Is < 3.9
                     Me.m_Comment_Na = "Acceptable"
                 Case Is < 5
