@@ -525,8 +525,8 @@ Public Class GPSHelper
                     OriginalPosition.Longitude = LongitudeGPS
                 Case GPSFormats.EastingNorthing
                     If Zone <> "" Then OriginalPosition.Zone = Zone
-                    OriginalPosition.Northing = LatitudeGPS
-                    OriginalPosition.Easting = LongitudeGPS
+                    OriginalPosition.Latitude = LatitudeGPS
+                    OriginalPosition.Longitude = LongitudeGPS
                 Case Else
                     OriginalPosition.Latitude = LatitudeGPS
                     OriginalPosition.Longitude = LongitudeGPS
@@ -554,6 +554,7 @@ Public Class GPSHelper
                     LongitudeString = NEString(OriginalPosition.Easting)
                     Zone = OriginalPosition.Zone
             End Select
+            m_validCoordinates = True
 
         Catch ex As Exception
             'Usually this call was being made when user deleted valid co-ordinates values
