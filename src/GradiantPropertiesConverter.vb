@@ -21,7 +21,7 @@ Friend Class GradiantPropertiesConverter
     End Function
     ''' <summary>
     ''' The text needs at least three comma-separated parts. The colors go through
-    ''' ColorTranslator.FromHtml and the third part through CType to LinearGradientMode. Failures
+    ''' ColorTranslator.FromHtml and the third part through [Enum].Parse to LinearGradientMode. Failures
     ''' are not wrapped and reach the caller as thrown.
     ''' </summary>
     Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
@@ -31,7 +31,7 @@ Friend Class GradiantPropertiesConverter
             Return New GradiantProperties( _
                ColorTranslator.FromHtml(parts(0)), _
                ColorTranslator.FromHtml(parts(1)), _
-               CType(parts(2), Drawing2D.LinearGradientMode))
+               CType([Enum].Parse(GetType(Drawing2D.LinearGradientMode), parts(2)), Drawing2D.LinearGradientMode))
         End If
         Return MyBase.ConvertFrom(context, culture, value)
     End Function
