@@ -153,7 +153,7 @@ Public Class LabTestImportSoilMateUtil
         mLabResult = Nothing
         mLabResultSoilMate = Nothing
 
-        mImportFileTypes = LabTestImport.ImportFileTypes.SoilMateXML
+        mImportFileTypes = LabTestImport.ImportFileTypes.Invalid
 
         Dim labTestImporter As New LabTestImport
 
@@ -272,7 +272,7 @@ Public Class LabTestImportSoilMateUtil
                                     ' Drops the first character so a prefixed result such as
                                     ' "<0.5" or ">200" parses as 0.5 or 200; if the rest still
                                     ' fails to parse, the 9999999.0 marker is stored.
-                                    If Double.TryParse(lab_analyte.Value.Remove(0, 1), Globalization.NumberStyles.Number, Nothing, digits) Then
+                                    If lab_analyte.Value.Length > 0 AndAlso Double.TryParse(lab_analyte.Value.Remove(0, 1), Globalization.NumberStyles.Number, Nothing, digits) Then
 
                                         ' when looking for the value remove anything that is not a number or a number divider
                                         ta.ResultValue = digits
@@ -498,11 +498,11 @@ Public Class LabTestImportSoilMateUtil
                         If oLabAnalyte.analyteID = 1 Or oLabAnalyte.analyteID = 169 Or oLabAnalyte.analyteID = 289 Then
                             ' soil colour
                             oLabAnalyte.resultValue = getSoilColourOrTextureValue(IIf(lab_analyte.ResultValue = Nothing, lab_analyte.ResultText, lab_analyte.ResultValue), ih.LabTest.TestTypeID, "colour")
-                            oLabAnalyte.resultText = lab_analyte.ResultValue
+                            oLabAnalyte.resultText = lab_analyte.ResultText
                         ElseIf oLabAnalyte.analyteID = 2 Or oLabAnalyte.analyteID = 168 Or oLabAnalyte.analyteID = 290 Then
                             ' soil texture
                             oLabAnalyte.resultValue = getSoilColourOrTextureValue(IIf(lab_analyte.ResultValue = Nothing, lab_analyte.ResultText, lab_analyte.ResultValue), ih.LabTest.TestTypeID, "texture")
-                            oLabAnalyte.resultText = lab_analyte.ResultValue
+                            oLabAnalyte.resultText = lab_analyte.ResultText
                         ElseIf oLabAnalyte.analyteID = 80 Then
                             ' soil slaking
                             oLabAnalyte.resultValue = getSoilColourOrTextureValue(lab_analyte.ResultValue, ih.LabTest.TestTypeID, "slaking")
