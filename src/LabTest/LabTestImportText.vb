@@ -126,6 +126,7 @@ Namespace LabTest
                     New XmlSerializer(GetType(LabResult))
 
             Dim objStreamWriter As New StreamWriter(exportFilename)
+            Try
 
             _labResult = New LabResult
 
@@ -236,7 +237,9 @@ Namespace LabTest
 
 
             labResultSerializer.Serialize(objStreamWriter, _labResult)
+            Finally
             objStreamWriter.Close()
+            End Try
 
         End Sub
 
@@ -352,7 +355,7 @@ Namespace LabTest
                     .SampleDepthTo = 10
                     .SampleDepthToSpecified = True
 
-                    Select Case CInt(oldMapping.SampleDepthCode)
+                    Select Case CInt(Val(importLine.GetValue(oldMapping.SampleDepthCode)))
                         Case oldMapping.Origin
                             .SampleDepthFrom = 0
                             .SampleDepthTo = 10
