@@ -304,8 +304,8 @@ Public Class LabTestImportUtil
     End Function
 
     ''' <summary>
-    ''' The lookup uses CLng(CropYear) directly, while the add path uses getGrowingSeasonYear, which
-    ''' falls back to the current year.
+    ''' Both the lookup and the add path use getGrowingSeasonYear, which falls back to the current
+    ''' year.
     ''' </summary>
     Function getSeasonYear(ByVal labTestGroup As LabResultLabTestGroup, ByVal farm As Data.Farm) As Data.SeasonYear
         Dim dt As DataTable = findSeasonYear(labTestGroup)
@@ -357,7 +357,7 @@ Public Class LabTestImportUtil
     End Function
 
     Function findSeasonYear(ByVal labTestGroup As LabResultLabTestGroup) As DataTable
-        Return findSeasonYear(CLng(labTestGroup.CropYear), getSeason(labTestGroup))
+        Return findSeasonYear(getGrowingSeasonYear(labTestGroup), getSeason(labTestGroup))
     End Function
 
     Function findSeasonYear(ByVal GrowingYear As Long, ByVal SeasonID As Long) As DataTable
@@ -1069,7 +1069,7 @@ nex:
         '/ Return the Other crop specification (intended to hold free text which allows capture of a crop not in the base database table)
         Select Case m_importOrigin
             Case ImportOrigins.RALTEVIA
-                Select Case labTest.LabTestRALTEVIA.BacreHortiType.ToLower
+                Select Case (labTest.LabTestRALTEVIA.BacreHortiType & "").ToLower
                     Case "b"
                         '/ Bacre crop name
                         Return (labTest.LabTestRALTEVIA.PU0BacreCropOther)
