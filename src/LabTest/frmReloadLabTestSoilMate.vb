@@ -428,6 +428,7 @@ Public Class frmReloadLabTestSoilMate
         Dim lastError As String = Nothing
         Dim Trans As SqlClient.SqlTransaction = OpenTransaction(lastError)
         If Trans Is Nothing Then
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Error creating transaction - " & lastError, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End If
