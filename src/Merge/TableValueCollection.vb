@@ -39,7 +39,10 @@ Public Class TableValueCollection
             Return CType(Me.List.Item(index), Merge.TableValue)
         End Get
         Set(ByVal Value As TableValue)
+            Dim oldValue As TableValue = CType(List.Item(index), TableValue)
+            If m_idCollection.Item(oldValue.TableID) Is oldValue Then m_idCollection.Remove(oldValue.TableID)
             List.Item(index) = Value
+            If Not m_idCollection.ContainsKey(Value.TableID) Then m_idCollection.Add(Value.TableID, Value)
         End Set
     End Property
 
