@@ -232,7 +232,7 @@ Namespace My
                                 url = updater.Element("version").Element("url").Value
                 Dim ver = newVersion(0)
 
-                If ver.corever > currentVersion Then 'Update
+                If New Version(ver.corever.Trim()).CompareTo(New Version(currentVersion.Trim())) > 0 Then 'Update
                     _newVersion = ver.corever
                     _myUpdateURL = ver.url
                     Return True
