@@ -31,7 +31,9 @@ Namespace NASImport
         ''' Resizes the icon to 16x16 for the tree node image.
         ''' </summary>
         Protected Function ConvertIcon16(ByVal Value As System.Drawing.Icon) As System.Drawing.Bitmap
-            Return New Icon(Value, 16, 16).ToBitmap
+            Using tmpIcon As New Icon(Value, 16, 16)
+                Return tmpIcon.ToBitmap
+            End Using
         End Function
 
         ''' <summary>
