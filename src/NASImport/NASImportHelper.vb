@@ -57,9 +57,9 @@ Namespace NASImport
                                 MessageBox.Show("Invalid NAS Export File version", ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Continue Do
                             End If
-                            Dim form As New form_NASImport()
-                            form.ShowDialog()
-                            form.Dispose()
+                            Using form As New form_NASImport()
+                                form.ShowDialog()
+                            End Using
                             Return True
                         Catch ex As Exception
                             MessageBox.Show("Invalid NAS Export File" & vbCrLf & "Error: " & ex.ToString, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
