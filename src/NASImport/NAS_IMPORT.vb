@@ -446,7 +446,7 @@ Namespace NASImport
                 ID = Organisation.OrganisationID
             End If
 
-            Dim selectorForm As New frmListSelection(New Data.Organisation, ID, Nothing, False)
+            Using selectorForm As New frmListSelection(New Data.Organisation, ID, Nothing, False)
             If selectorForm.ShowDialog() = DialogResult.OK Then
                 Dim OrganisationID As Integer = selectorForm.ID
                 ' Reselecting the current organisation changes nothing, which keeps paddock links
@@ -468,6 +468,7 @@ Namespace NASImport
                     End If
                 End If
             End If
+            End Using
 
         End Sub
 
