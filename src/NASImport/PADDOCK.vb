@@ -425,9 +425,11 @@ Namespace NASImport
                         Case Else
                             FarmSelection = New frmListSelection(New SoilMate.Data.Farm(SoilMate.Data.Farm.KeyCols.OrganisationID, Me.Parent.Organisation.OrganisationID), Nothing, Nothing, False)
                             If FarmSelection.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                                FarmSelection.Dispose()
                                 Exit Sub
                             End If
                             FarmID = CInt(FarmSelection.ID)
+                            FarmSelection.Dispose()
                     End Select
                 Else
                     FarmID = Me.Parent.Farm.FarmID
@@ -451,6 +453,7 @@ Namespace NASImport
                     End If
                 End If
             End If
+            FarmSelection.Dispose()
         End Sub
 
         ''' <summary>
