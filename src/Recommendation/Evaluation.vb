@@ -32,7 +32,7 @@ Namespace Recommendation
 					' Appending "" turns a DBNull name into an empty string.
 					m_evaluationName = row("EvaluationName") & ""
 					m_cropID = CInt(row("CropID"))
-					m_typicalYield = CStr(row("TypicalYield"))
+					m_typicalYield = row("TypicalYield") & ""
 				End If
 			End If
 
