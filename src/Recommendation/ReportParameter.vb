@@ -149,11 +149,12 @@ Public Class ReportParameter
         Else
             name = Me.m_name
         End If
-        ' The in-memory user defaults take the current values on every save, even when
-        ' isUserDefault is False.
-        Me.m_userDefaultSelected = Me.m_selected
-        Me.m_userDefaultPageBreak = Me.m_printPageBreak
-        Me.m_userDefaultOrder = Me.m_order
+        ' The in-memory user defaults take the current values only when saving as user default.
+        If isUserDefault Then
+            Me.m_userDefaultSelected = Me.m_selected
+            Me.m_userDefaultPageBreak = Me.m_printPageBreak
+            Me.m_userDefaultOrder = Me.m_order
+        End If
 
         SaveSetting(ApplicationTitle, "Recommendation", name, Me.m_selected)
         SaveSetting(ApplicationTitle, "Recommendation", name & "_PrintPageBreak", Me.m_printPageBreak)
