@@ -258,8 +258,8 @@ Partial Public Class localRecommendation
             blnAssocFound = False ' re-use this to track whether NB processing is needed
             intEvalID = Nothing
 
-            ' Any exception in the model lookup is swallowed. blnAssocFound then stays False, and
-            ' the row is classified by PaddockSectionID alone.
+            ' Any exception in the model lookup sets m_lastError and returns False for the whole
+            ' load, so the row is never classified without knowing its models.
             Try
                 If rowDE("EvaluationID") IsNot DBNull.Value Then
                     intEvalID = rowDE("EvaluationID")
@@ -276,6 +276,9 @@ Partial Public Class localRecommendation
                     End If
                 End If
             Catch ex As Exception
+                Me.m_lastError = "Error loading EvaluationEvalModel details - " & ex.ToString
+                blnOK = False
+                GoTo lbl_return
             End Try
             ' assume that either paddocksectionid will be null or we can live with no value for dummyid
             If IsDBNull(rowDE("PaddockSectionID")) Or blnAssocFound Then
