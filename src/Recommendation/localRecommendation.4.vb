@@ -416,9 +416,13 @@ Partial Public Class localRecommendation
                     lastError = ""
                     sqlTrans = DataUtil.OpenTransaction(lastError)
                 Catch ex As Exception
-                    sqlTrans.Rollback()
+                    MessageBox.Show("Error committing transaction - " & ex.Message, modMain.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
                 End Try
+                If sqlTrans Is Nothing Then
+                    MessageBox.Show("Error creating transaction - " & lastError, modMain.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Return False
+                End If
 
                 'Save evaluation analytes.
                 For Each lrecAnalyte As localRecommendationEvaluationAnalyte In lrec.Extra.localRecommendationEvaluationAnalyteCollection
@@ -493,9 +497,13 @@ Partial Public Class localRecommendation
                     lastError = ""
                     sqlTrans = DataUtil.OpenTransaction(lastError)
                 Catch ex As Exception
-                    sqlTrans.Rollback()
+                    MessageBox.Show("Error committing transaction - " & ex.Message, modMain.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
                 End Try
+                If sqlTrans Is Nothing Then
+                    MessageBox.Show("Error creating transaction - " & lastError, modMain.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Return False
+                End If
 
                 'Save Ryegrass N (BNS pasture).
                 For Each lrecRyegrassNSLink As localRecommendationEvaluationRyegrassNSLink In lrec.Extra.localRecommendationEvaluationRyegrassNSLinkCollection
@@ -790,7 +798,12 @@ Partial Public Class localRecommendation
 
                 End If
             Else
-                sqlTrans.Rollback()
+                If sqlTrans IsNot Nothing Then
+                    Try
+                        sqlTrans.Rollback()
+                    Catch
+                    End Try
+                End If
             End If
 
             ' Called whether the save succeeded or failed.
