@@ -67,7 +67,7 @@ Namespace Recommendation
                         b.FPDBlendID = FPDBlendID
                     Next
                     .SubmitChanges()
-                    For Each FirstRatoonBlend In (From x In .RecommendationBlends Where x.RecommendationID = m_recommendation.ID And x.Sugar_CropCycleID = 3 Select x)
+                    For Each FirstRatoonBlend In (From x In .RecommendationBlends Where x.RecommendationID = m_recommendation.ID And x.Sugar_CropCycleID = 3 Select x).ToList
                         ' The rates are deleted and submitted before their blend, so no rate row
                         ' still points at the blend when it is removed.
                         .RecommendationBlendRates.DeleteAllOnSubmit(From x In .RecommendationBlendRates Where x.RecommendationBlendID = FirstRatoonBlend.RecommendationBlendID Select x)
