@@ -194,13 +194,13 @@ Partial Public Class localRecommendation
     ReadOnly Property dtEvalModels() As DataTable
         Get
             ' Builds a comma list of distinct EvaluationIDs, skipping otherNonTested entries. For
-            ' example, evaluations 5, 7 and 5 give "5,7". The trailing comma added before InStr
-            ' lets the last ID in the list be matched as well.
+            ' example, evaluations 5, 7 and 5 give "5,7". The commas added around the list and the
+            ' ID before InStr match whole IDs only, the first and last included.
             Dim EvaluationIds As String = ""
             Dim delimiter As String = ""
             For Each localRecommendationEvaluation As localRecommendationEvaluation In m_localRecommendationEvaluationCollection
                 If Not localRecommendationEvaluation.otherNonTested Then
-                    If InStr(EvaluationIds & ",", localRecommendationEvaluation.EvaluationID & ",") = 0 Then
+                    If InStr("," & EvaluationIds & ",", "," & localRecommendationEvaluation.EvaluationID & ",") = 0 Then
                         EvaluationIds = EvaluationIds & delimiter & localRecommendationEvaluation.EvaluationID
                         delimiter = ","
                     End If
@@ -208,6 +208,7 @@ Partial Public Class localRecommendation
             Next
             ' This is not cached, so every read queries the view again and reflects the current
             ' evaluations.
+            If EvaluationIds = "" Then EvaluationIds = "NULL"
             Dim dt As DataTable = m_dataUtil.getData("vw_EvaluationEvalModel", "EvalModelID,Description", "EvaluationID in (" & EvaluationIds & ")", "Description", Data.SortSequences.Ascending, True)
             Return dt
         End Get
