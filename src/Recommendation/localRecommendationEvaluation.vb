@@ -219,8 +219,8 @@ Public Class localRecommendationEvaluation
         Try
 
             Dim intLabTestID As Integer = 0
-            ' Stays 0 when no preferred analyte is found, and the lookup below then searches for
-            ' EvalModelAnalyteID 0.
+            ' When several match and no preferred analyte is found, this holds the first match's
+            ' EvalModelAnalyteID.
             Dim intLabTestAnalyteID As New Nullable(Of Integer)(0)
 
             'If a proven recommendation get the analee being used
@@ -247,6 +247,7 @@ Public Class localRecommendationEvaluation
             If tempEvalModelAnalyteA.Count > 1 Then
                 'Find the first preferred analyte
                 Dim tempAnalyte As Ref_EvalModelAnalyte
+                intLabTestAnalyteID = tempEvalModelAnalyteA(0).EvalModelAnalyteID
                 For Each tempAnalyte In tempEvalModelAnalyteA
                     If AnalyteIDArray.Contains(tempAnalyte.AnalyteID) Then
                         intLabTestAnalyteID = tempAnalyte.EvalModelAnalyteID
