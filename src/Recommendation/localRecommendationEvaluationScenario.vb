@@ -587,7 +587,7 @@ Public Class localRecommendationEvaluationScenario
             ' NaN compares false against every bound, so the range cases below would send it to
             ' Math.Ceiling. Converting NaN to Integer throws, so NaN is turned into no status
             ' here.
-            If ModelStatus.Value.ToString.ToLower = "nan" Then ' Not a number
+            If Double.IsNaN(ModelStatus.Value) Then ' Not a number
                 iAnalyteStatus = Nothing
             Else
                 ' Statuses at or below 0 become no status. Those at or above 50 are capped at 50,
@@ -636,6 +636,7 @@ Public Class localRecommendationEvaluationScenario
                 Dim rea As SoilMate.Linq.RecommendationEvaluationAnalyte = (From x In smlinq.RecommendationEvaluationAnalytes Where x.RecommendationEvaluationAnalyteID = .recommendationEvaluationAnalyteID Select x).FirstOrDefault
                 If rea Is Nothing = False Then
                     rea.AnalyteResult = AnalyteResult
+                    smlinq.SubmitChanges()
                 End If
                 smlinq = Nothing
             End With
