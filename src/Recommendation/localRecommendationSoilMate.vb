@@ -556,7 +556,7 @@ Public Class localRecommendationSoilMate
             ' than the default 0.5.
             If Not pHCaCl2.HasValue Then pHCaCl2 = 0
             If Not pHH2O.HasValue Then pHH2O = 0
-            pH_CaCl2_H2O_Diff = pHCaCl2 - pHH2O
+            pH_CaCl2_H2O_Diff = pHH2O - pHCaCl2
             UsepHCaCl2 = lastRecommendationSoilMate.UsepHCaCl2
             ' These two settings are not copied. Leaving them null makes the getters return False
             ' and Gypsum.
