@@ -42,6 +42,7 @@ Public Class localRecommendationSoilMateAssociated
                     If collection.Count > 0 Then
                         MessageBox.Show("Error Analyte Results contains duplicate Analytes", ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         ' Callers get Nothing for duplicates, the same as for a failed load.
+                        Me.m_labTestAnalyteCollection = Nothing
                         Return Nothing
                     End If
                 Catch ex As Exception
