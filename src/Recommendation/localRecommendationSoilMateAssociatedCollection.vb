@@ -24,6 +24,7 @@ Public Class localRecommendationSoilMateAssociatedCollection
             Return CType(MyBase.List(index), localRecommendationSoilMateAssociated)
         End Get
         Set(ByVal value As localRecommendationSoilMateAssociated)
+            updateLinks(value)
             MyBase.List(index) = value
         End Set
     End Property
