@@ -70,12 +70,11 @@ Public Class SSTExporter
     Private validationErrors As String = ""
 
     ''' <summary>
-    ''' ASCII encoding writes each character outside ASCII as '?', although the header declares
-    ''' utf-8.
+    ''' The text is written as UTF-8, the encoding the header declares.
     ''' </summary>
     Private Function textToStream(ByVal myText As String) As IO.MemoryStream
         Dim myMS As New IO.MemoryStream
-        Dim myByteArray() As Byte = Text.Encoding.ASCII.GetBytes(myText)
+        Dim myByteArray() As Byte = Text.Encoding.UTF8.GetBytes(myText)
         myMS = New IO.MemoryStream(myByteArray)
         Return myMS
     End Function
@@ -127,7 +126,10 @@ Public Class SSTExporter
         Dim iSampleCtr As Integer = 1
         Try
 
-            loadAnalyteMapping()
+            If loadAnalyteMapping() = False Then
+                IO.File.Delete(myZip.FileName)
+                Return False
+            End If
             Dim myEventStr As String = ""
             Dim mySampleBarcode As String = ""
             For Each labtest As Linq.LabTest In m_labTestList
@@ -141,6 +143,11 @@ Public Class SSTExporter
                     ' m_labTestList.
                     If labtest.PaddockSection.ManagementZone.PaddockID <> iEventID Then
                         myEventStr &= "</s:Event>"
+                        If ValidateXML(myEventStr) = False Then
+                            MsgBox("XML is not in the correct format. Barcode : " & mySampleBarcode)
+                            IO.File.Delete(myZip.FileName)
+                            Return False
+                        End If
                         Dim myMS = textToStream(myEventStr)
                         ' mySampleBarcode still holds the last barcode of the finished paddock
                         ' here, because it is updated only further down, so each entry is named
@@ -156,11 +163,11 @@ Public Class SSTExporter
                     iEventID = labtest.PaddockSection.ManagementZone.PaddockID
                 End If
 
-                ' A Sample element is opened only when the barcode differs from the previous
-                ' test's.
+                ' A Sample element is opened for every test, because makeEventString closes one
+                ' for every test.
+                myEventStr &= "<s:Sample>"
+                myEventStr &= "<s:SampleID>" & getSampleID(labtest.LabTestID, iSampleCtr) & "</s:SampleID>"
                 If mySampleBarcode <> labtest.Barcode Then
-                    myEventStr &= "<s:Sample>"
-                    myEventStr &= "<s:SampleID>" & getSampleID(labtest.LabTestID, iSampleCtr) & "</s:SampleID>"
                     Dim prelogged = (From x In labtest.LabTestPreloggeds Select x).FirstOrDefault
                     If prelogged IsNot Nothing Then
                     End If
@@ -335,11 +342,11 @@ Public Class SSTExporter
                                         ' not numeric, so they get no SamplingUnit element below.
                                         Select Case mySSTAnalyte.SamplingUnitID.ToLower
                                             Case "val"
-                                                myReturnString &= "<s:Value>" & mySSTAnalyte.Result & "</s:Value>"
+                                                myReturnString &= "<s:Value>" & System.Security.SecurityElement.Escape(mySSTAnalyte.Result) & "</s:Value>"
                                             Case "pct"
-                                                myReturnString &= "<s:Percent>" & mySSTAnalyte.Result & "</s:Percent>"
+                                                myReturnString &= "<s:Percent>" & System.Security.SecurityElement.Escape(mySSTAnalyte.Result) & "</s:Percent>"
                                             Case Else
-                                                myReturnString &= "<s:Value>" & mySSTAnalyte.Result & "</s:Value>"
+                                                myReturnString &= "<s:Value>" & System.Security.SecurityElement.Escape(mySSTAnalyte.Result) & "</s:Value>"
                                         End Select
 
                                         ' The ToString of a Nullable(Of Integer) without a value
@@ -370,7 +377,7 @@ Public Class SSTExporter
                                     Else
                                         ' Without a unit neither ExtractionMethod nor SamplingUnit
                                         ' is written, even when the mapping row has a MethodID.
-                                        myReturnString &= "<s:Value>" & mySSTAnalyte.Result & "</s:Value>"
+                                        myReturnString &= "<s:Value>" & System.Security.SecurityElement.Escape(mySSTAnalyte.Result) & "</s:Value>"
                                     End If
 
 
@@ -547,12 +554,13 @@ Public Class SSTExporter
 
     Public Function ValidateXML(ByVal strXML As String) As Boolean
         Dim XMLSchemaLocation As String = ApplicationPath() & "SSTSoilSample_1_3.xsd"
-        Dim mySource As XmlReader = XmlReader.Create(XMLSchemaLocation)
         Dim myDoc As New System.Xml.XmlDocument()
-        myDoc.LoadXml(strXML)
+        Using mySource As XmlReader = XmlReader.Create(XMLSchemaLocation)
+            myDoc.LoadXml(strXML)
         ' The namespace must match the xmlns:s set in makeEventHeaderString, or the schema does
         ' not apply to the document.
-        myDoc.Schemas.Add("http://www.sstsoftware.com/SoilSampling.xsd", mySource)
+            myDoc.Schemas.Add("http://www.sstsoftware.com/SoilSampling.xsd", mySource)
+        End Using
         myDoc.Validate(AddressOf ValidationEventHandler)
         ' validationErrors is never reset, so it holds the messages of every call on this
         ' instance.
@@ -646,6 +654,7 @@ Public Class SSTExporter
 
             Return True
         Catch ex As Exception
+            MsgBox("Error loading analyte mapping: " & ex.Message)
             Return False
         End Try
     End Function
