@@ -22,7 +22,7 @@ Public Class ShadowProperties
     ''' DefaultValue only marks the value in the grid. Nothing here assigns it.
     ''' </summary>
     <Browsable(True), _
-     System.ComponentModel.DefaultValue(5), _
+     System.ComponentModel.DefaultValue(CShort(5)), _
      Description("Set the border width for shadow"), _
      NotifyParentProperty(True)> _
     Public Property ShadowWidth() As Short
