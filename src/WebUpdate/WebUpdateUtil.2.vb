@@ -90,7 +90,7 @@ Partial Public Class WebUpdateUtil
                                     issue.ServerData = row
                                     issue.TableName = "Contact"
                                     issue.TableDescription = "Contact"
-                                    issue.ColValue = CStr(row("surname"))
+                                    issue.ColValue = row("surname").ToString
                                     issue.DBValue = record.Surname
                                     issue.ColName = "ContactName"
                                     m_syncIssuesCollection.Add(issue)
@@ -223,7 +223,7 @@ Partial Public Class WebUpdateUtil
                                         issue.ServerData = row
                                         issue.TableName = "LabTestPrelogged"
                                         issue.TableDescription = "SamplePrelogging"
-                                        issue.ColValue = CStr(row("barcode"))
+                                        issue.ColValue = row("barcode").ToString
                                         issue.DBValue = record.Barcode
                                         issue.ColName = "Barcode"
                                         m_syncIssuesCollection.Add(issue)
