@@ -465,6 +465,8 @@ Partial Public Class WebUpdateUtil : Implements IDisposable
                 MessageBox.Show("This version of the Reference Data that you are trying to update is in the old format.  " & _
                     "Please download the latest version of the Reference Data from the NutrientMS web site.", _
                     ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
+                z.Close()
+                z = Nothing
                 m_lastError = "Reference Data Not Updated"
                 Return Nothing
 
@@ -608,8 +610,11 @@ Partial Public Class WebUpdateUtil : Implements IDisposable
 
                     ' With no data returned, the file is closed empty and left on disk.
                     If byteValue IsNot Nothing Then
-                        fs.Write(byteValue, 0, byteValue.Length)
-                        fs.Close()
+                        Try
+                            fs.Write(byteValue, 0, byteValue.Length)
+                        Finally
+                            fs.Close()
+                        End Try
                         Try
                             restoreData(pdata, documentsFolder, frmCaller, documentName)
                         Catch ex As Exception
