@@ -137,7 +137,7 @@ Partial Public Class WebUpdateUtil
                             cmd += " LongitudeGPS,Altitude,GridReference,Area,AreaPercent,UniqueRefLocal,DateCreated,DateModified,SoilTextureID) Values (" & formatSQLString(drImport(mykeyName))
                             cmd += "," & formatSQLString(drImport("ManagementZoneID"))
                             cmd += "," & formatSQLString(drImport("PaddockSectionName"))
-                            If drImport("CropID") <> "0" Then
+                            If Not IsDBNull(drImport("CropID")) AndAlso drImport("CropID").ToString <> "0" Then
                                 cmd += "," & formatSQLString(drImport("CropID"))
                             Else
                                 cmd += ",1"
@@ -476,13 +476,14 @@ Partial Public Class WebUpdateUtil
                     End Try
                 End If
             Catch ex As Exception
-                Synchroniser.writeToLog(logFile, Format(Now(), "yyyy-MM-dd hh:mm:ss tt") + " " + "WARNING Table " + myTableName + "." + mykeyName + "  " & drImport(mykeyName) & " could not be added, parent record could have been deleted." & vbCrLf)
+                Synchroniser.writeToLog(logFile, Format(Now(), "yyyy-MM-dd hh:mm:ss tt") + " " + "WARNING Table " + myTableName + "." + mykeyName + "  " & drImport(mykeyName).ToString & " could not be added: " & ex.Message & vbCrLf)
             End Try
         Next
 
     End Sub
 
     Private Shared Function sqlDateValue(ByVal value As Object) As String
+        If value Is Nothing OrElse value Is DBNull.Value Then Return "NULL"
         Dim text As String = "" & value
         Return "convert(datetime,'" & text.Replace("'", "''") & "',103)"
     End Function
