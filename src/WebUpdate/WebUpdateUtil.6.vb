@@ -90,16 +90,16 @@ Partial Public Class WebUpdateUtil
         ' Both sides are lowered, so the table name matches regardless of case.
         Select Case TableName.ToLower
             Case "Ref_EvalModelAnalyte".ToLower
-                ' If this lookup throws, the exception is swallowed and the function returns True,
-                ' so the row is still added.
+                ' If this lookup throws, the exception is passed on to the caller, so the row is not
+                ' added.
                 Try
                     ' All four key columns must match for the row to count as present.
-                    Dim tmpanalrow = (From x In _ctx.Ref_EvalModelAnalytes Where x.EvalModelID = _dr("EvalModelID") And x.AnalyteID = _dr("AnalyteID") _
-                     And x.EvalModelParameterID = _dr("EvalModelParameterID") And x.EvalModelIOModeID = _dr("EvalModelIOModeID")).FirstOrDefault
+                    Dim tmpanalrow = (From x In _ctx.Ref_EvalModelAnalytes Where x.EvalModelID = CInt(_dr("EvalModelID")) And x.AnalyteID = CInt(_dr("AnalyteID")) _
+                     And x.EvalModelParameterID = CInt(_dr("EvalModelParameterID")) And x.EvalModelIOModeID = CInt(_dr("EvalModelIOModeID"))).FirstOrDefault
 
                     If tmpanalrow IsNot Nothing Then Return False
                 Catch ex As Exception
-
+                    Throw
                 End Try
             Case "RALTEVIA_GrainGradeIncrement".ToLower
                 Dim sSQLstmt As String = "Select * from RALTEVIA_GrainGradeIncrement WHERE GrainGradeID=@GrainGradeID AND ProteinPercent = @ProteinPercent"
@@ -237,7 +237,7 @@ Partial Public Class WebUpdateUtil
         Try
 
             ' On a failure the adapter stops at the failing row, rows already sent stay written,
-            ' and AcceptChanges is skipped; only the exception message is logged.
+            ' and AcceptChanges is skipped; the exception message is logged and passed on.
             cSQLAdapter.Update(dtUpdate)
             dtUpdate.AcceptChanges()
 
@@ -245,7 +245,7 @@ Partial Public Class WebUpdateUtil
             'log errors to file
             Data.DataUtil.writeToLog(_errorlogpath, Format(Now, "yyyy-MM-dd hh:mm:ss") _
                & " - Update to table " & sTable & ", primary id " & ex.Message & vbNewLine)
-
+            Throw
         End Try
 
     End Sub
