@@ -1757,7 +1757,7 @@ Public Class clsBSN
                 PKReturn = dPRICE * (((PY() - (PY() * Math.Exp(-pmax * (ps_ + PValue)))) * (PY() - (PY() * Math.Exp(-pbo * (kinter + KValue))))) / PY())
             Case CropTypes.Lupins
 
-                pbo = 0.0263 + 0.00003 * PY()
+                pbo = 0.0263 - 0.00003 * PY()
                 Qmult = 0.9
                 If K_ADJ() > 520.0 Then
                     kinter = 376.0
@@ -2363,6 +2363,7 @@ Public Class clsBSN
         ss = Ps()
         Dim SOIL_N As Double
         SOIL_N = NAVAIL()
+        m_NSoil = SOIL_N
 
 
         If isGrainGradeCalc() Then
@@ -2688,7 +2689,7 @@ Public Class clsBSN
                 Else
                     ' Cereals use Nc1 and Pc_1 here, which work from the entered target rather
                     ' than the ×1.1 target.
-                    m_NPKIntxnYield = PY() * (1.0 - Math.Exp(-dWwwc_1 / (1.0 - Math.Exp(-dBrun1 * (m_NSoil + NValue)) * (-ck * (KValue + irat))) * (PValue + ss))) * (1.0 - Math.Exp(-dBrun1 / (1.0 - Math.Exp(-ck * (KValue + irat))) * (m_NSoil + NValue))) * (1.0 - Math.Exp(-ck * (KValue + irat)))
+                    m_NPKIntxnYield = PY() * (1.0 - Math.Exp(-dWwwc_1 / ((1.0 - Math.Exp(-dBrun1 * (m_NSoil + NValue))) * (1.0 - Math.Exp(-ck * (KValue + irat)))) * (PValue + ss))) * (1.0 - Math.Exp(-dBrun1 / (1.0 - Math.Exp(-ck * (KValue + irat))) * (m_NSoil + NValue))) * (1.0 - Math.Exp(-ck * (KValue + irat)))
                 End If
             Case CropTypes.Canola, CropTypes.Hay
                 m_NSoil = NAVAIL()
