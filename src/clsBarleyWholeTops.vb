@@ -688,7 +688,7 @@ Public Class clsBarleyWholeTops
         ZnBRX = 20.0 * System.Math.Log(ZnMOD) - 72.5
         ZN57 = ZnBRX
 
-        If ZN57 < 1.0 Then
+        If Double.IsNaN(ZN57) OrElse ZN57 < 1.0 Then
             Return 1
         Else
             If ZN57 > 40.0 Then
