@@ -131,10 +131,10 @@ Public Class clsBarleyYEBs
         Dim dStatus As Double
         Dim dNRatio As Double
 
-        ' An S reading of zero divides by zero here.
+        ' An S reading of zero divides by zero here; the ratio is then not used.
         dNRatio = dN_LAB / dS_LAB
         ' Both branches give 6.05 at a ratio of 16.
-        If dNRatio < 16 Then
+        If dNRatio < 16 OrElse dS_LAB = 0 Then
             dOptF = 6.05
         Else
             dOptF = 10.05 - (0.25 * dNRatio)
