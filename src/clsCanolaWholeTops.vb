@@ -378,7 +378,7 @@ Public Class clsCanolaWholeTops
         ElseIf dTmp1 = dMin2K And K_LAB < d2K And N_LAB < dP2N Then
             dTmp2 = 10 + (((K_LAB - dK1C) / (d2K - dK1C)) * 30)
 
-        ElseIf dTmp1 > dMin2K Or K_LAB < d2K Or N_LAB > dP2N Then
+        ElseIf (dTmp1 > dMin2K Or N_LAB > dP2N) And K_LAB < d2K Then
             '--Determine K2Crit Status
             dTmp2 = 10 + (((K_LAB - dK1C) / (d2K - dK1C)) * 30) '--SAS - DK2C_STAT would normally go with top
         Else 'N and P are High and K is High
@@ -416,8 +416,8 @@ Public Class clsCanolaWholeTops
         End If
 
         '--Develop SC1 and SC2 Critical Values Using PW as Input
-        dSC1 = 0.3333 * (dPlantWeight ^ (-0.165))
-        dSC2 = 0.5948 * (dPlantWeight ^ (-0.1736))
+        dSC1 = 0.3333 * (dTmp1 ^ (-0.165))
+        dSC2 = 0.5948 * (dTmp1 ^ (-0.1736))
 
         '--Use PW to calculate a SC3 Value
         If dTmp1 < 0.5 Then
