@@ -177,7 +177,9 @@ Public Class clsGypsum
         Dim EC_SE = ECSE()
         ' Between 0.5 and the SOILBD limit of 1.5 the score runs linearly from -2 to 2, meeting
         ' the clamped ends; ECSE 1.0 scores 0.
-        If EC_SE < 0.5 Then
+        If EC_LAB Is Nothing Then
+            Return Nothing
+        ElseIf EC_SE < 0.5 Then
             ECSS = -2
         ElseIf EC_SE > SOILBD Then
             ECSS = 2
@@ -189,7 +191,9 @@ Public Class clsGypsum
     Public Function OCSS()
         Dim myOC = OC_LAB
         ' The linear part meets the clamps: 0.8 gives about -0.99 and 2.5 gives 2.0.
-        If myOC < 0.8 Then
+        If myOC Is Nothing Then
+            Return Nothing
+        ElseIf myOC < 0.8 Then
             OCSS = -1
         ElseIf myOC > 2.5 Then
             OCSS = 2
@@ -221,7 +225,9 @@ Public Class clsGypsum
         If ECEC_LAB < 3 Then
             [SSCLASS] = 25
         Else
-            If SS() < -4 Then
+            If SS() Is Nothing Then
+                Return Nothing
+            ElseIf SS() < -4 Then
                 [SSCLASS] = 5
             ElseIf SS() < 0 Then
                 [SSCLASS] = 15
