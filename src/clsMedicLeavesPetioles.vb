@@ -281,6 +281,8 @@ Public Class clsMedicLeavesPetioles
         dMnInt = (dMn_LAB / dMnCr2) * 100
 
         dMn_Status = 94 * Math.Log(118 - (100 / dMnInt ^ 0.125)) - 367
+        ' A very low index makes the log argument negative; score it as the lowest status.
+        If Double.IsNaN(dMn_Status) Then dMn_Status = 0
 
         Select Case dMn_Status
             Case Is < 1
