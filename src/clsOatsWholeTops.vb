@@ -579,9 +579,9 @@ Public Class clsOatsWholeTops
             dTempDMW = dPlantWeight
         End If
 
-        dMgCRI2 = 0.3124 * Math.Exp(-0.1111 * dTempDMW)
+        dMgCRI2 = 0.5287 * Math.Exp(-0.142 * dTempDMW)
         dMgCRT = -0.0009 * dTempDMW + 0.0718
-        dMgCRDEF = 0.5287 * Math.Exp(-0.142 * dTempDMW)
+        dMgCRDEF = 0.3124 * Math.Exp(-0.1111 * dTempDMW)
 
 
         If dMg_LAB < dMgCRT Then
