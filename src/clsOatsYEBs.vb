@@ -148,7 +148,11 @@ Public Class clsOatsYEBs
 
         Dim dNSratio As Double
         Dim dbeta As Double
-        dNSratio = dN_LAB / dS_LAB
+        If dS_LAB = 0 Then
+            dNSratio = 0
+        Else
+            dNSratio = dN_LAB / dS_LAB
+        End If
         ' At a ratio of 16 the sloped form also gives 6.05, so the switch has no step. Higher
         ' ratios lower dbeta and with it the S score.
         If dNSratio < 16 Then
