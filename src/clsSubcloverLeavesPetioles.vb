@@ -315,7 +315,7 @@ Public Class clsSubcloverLeavesPetioles
         ' 0.27.
         dMLPC = 94 * Math.Log(118 - 100 / (dMNP ^ 0.125)) - 367
 
-        If dMLPC < 1 Then
+        If dMLPC < 1 Or Double.IsNaN(dMLPC) Then
             Return 1
         Else
             If dMLPC > 40 Then
