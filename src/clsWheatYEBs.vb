@@ -134,6 +134,8 @@ Public Class clsWheatYEBs
             A = 10.05 - (0.25 * TEMPA)
         End If
         TEMPSTATUS = 40 * (1 - (1.54 * (Math.Exp(-1 * A * dS_LAB))))
+        ' S of 0 gives 1, the same as the limit as S falls toward 0.
+        If Double.IsNaN(TEMPSTATUS) Then TEMPSTATUS = 1
         Select Case TEMPSTATUS
             Case Is < 1
                 S_STATUS = 1
