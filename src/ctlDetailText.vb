@@ -361,7 +361,7 @@ Public Class ctlDetailText
         Dim startIndex As Integer = Me.richtext_Detail.Text.IndexOf(s)
         ' Only the first occurrence of the plain text is matched, so an identical earlier passage
         ' gets the font instead of the newly inserted comment.
-        Me.richtext_Detail.Select(startIndex, Len(s) - 1)
+        Me.richtext_Detail.Select(startIndex, Len(s))
         Me.richtext_Detail.SelectionFont = New System.Drawing.Font(_fontName, _fontSize, _fontStyle)
     End Sub
 
