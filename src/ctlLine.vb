@@ -143,6 +143,8 @@ Public Class ctlLine
         pth.Widen(p)
         Me.Region = New Region(pth)
         p.Dispose()
+        pth.Dispose()
+        ac.Dispose()
     End Sub
 #End Region
 
