@@ -107,25 +107,31 @@ Public Class ctlListFilter
             ' Supplier names are picked from cboFilterVal rather than typed, so the value comes
             ' from the selected supplier item, not from txtFilter.
             If cboFilter.SelectedItem.ToString.ToLower = "suppliername" Then
+                If cboFilterVal.SelectedItem Is Nothing Then Return ""
                 ' Quotes are doubled for the row filter expression, e.g. Farmer's Co-op becomes
                 ' LIKE '%Farmer''s Co-op%'.
-                Return objExplorerListColumn.Column & " LIKE '%" & cboFilterVal.SelectedItem.SupplierName.ToString.Replace("'", "''") & "%'"
+                Return objExplorerListColumn.Column & " LIKE '%" & escapeLikeValue(cboFilterVal.SelectedItem.SupplierName.ToString) & "%'"
             Else
-                Return objExplorerListColumn.Column & " LIKE '%" & txtFilter.Text.Replace("'", "''") & "%'"
+                Return objExplorerListColumn.Column & " LIKE '%" & escapeLikeValue(txtFilter.Text) & "%'"
             End If
 
         End Get
     End Property
 
+    Private Shared Function escapeLikeValue(ByVal value As String) As String
+        ' Brackets make *, %, [ and ] literal in a LIKE pattern; quotes are doubled.
+        Return System.Text.RegularExpressions.Regex.Replace(value, "[\[\]*%]", "[$0]").Replace("'", "''")
+    End Function
+
     Private Sub cmdFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdFilter.Click
-        ' The button caption holds the state. Clear needs at least one column in the list, since
-        ' it selects index 0.
+        ' The button caption holds the state. Clear selects index 0 when the list has any
+        ' columns.
         If cmdFilter.Text = cTextClear Then
             cmdFilter.Text = cTextFilter
+            If cboFilter.Items.Count > 0 Then cboFilter.SelectedIndex = 0
             txtFilter.Text = ""
-            cboFilter.SelectedIndex = 0
-            cboFilterVal.Visible = False
-            txtFilter.Visible = True
+            cboFilterVal.Visible = (cboFilter.SelectedIndex <> -1 AndAlso cboFilter.SelectedItem.ToString.ToLower = "suppliername")
+            txtFilter.Visible = Not cboFilterVal.Visible
         Else
             cmdFilter.Text = cTextClear
         End If
