@@ -167,6 +167,7 @@ Public Class ctlReportParameters
     Private Sub grdReport_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdReport.MouseUp
 
         If Me.DesignMode Then Exit Sub
+        Me.Cursor = Cursors.Default
         If m_draging Then
             Dim RowHit As C1.Win.C1FlexGrid.HitTestInfo = Me.grdReport.HitTest(e.X, e.Y)
             If RowHit.Row > 0 Then
