@@ -344,6 +344,7 @@ Public Class ctlSoilAnalysis
             Dim s As SizeF
 
             .Clear(Color.White)
+            m_hasHighlight = False
             .DrawString(m_title, fontTitle, Brush, 0, 0)
 
             Value = m_xAxisLabel & " (kg/ha)"
@@ -396,6 +397,11 @@ Public Class ctlSoilAnalysis
                 Next
             Next
 
+            Font.Dispose()
+            boldFont.Dispose()
+            fontTitle.Dispose()
+            Brush.Dispose()
+            HighlightBrush.Dispose()
         End With
     End Sub
 
