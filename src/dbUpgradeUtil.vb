@@ -31,7 +31,7 @@ Public Class dbUpgradeUtil
         ' get scripts to update the database
         _runPreviousScripts = runPreviousScripts
         If Not runPreviousScripts Then
-            _versionNo = _dbVersion.Version
+            If _dbVersion IsNot Nothing Then _versionNo = _dbVersion.Version
         Else
             ' not called from the database update so set the dbversion to the requred
             ' dB version for SoilMate to run
@@ -267,13 +267,13 @@ Public Class dbUpgradeUtil
                                     ' remove file it was already run - was not moved (error upgrading)
                                     File.Delete(theFileInVersionLoop)
                                 End If
+                                updateDb = True
                             Catch pro As Exception
                                 ' A failing file is reported and the loop goes on. updateDb is
-                                ' still set, so the version is still raised.
+                                ' not set by it, so it does not raise the version.
                                 MsgBox("Error running '" + theFileInVersionLoop + "' : " + pro.Message, MsgBoxStyle.Critical, "Update Database")
                             End Try
 
-                            updateDb = True
                         End If
                     End If
                 Next
@@ -281,6 +281,10 @@ Public Class dbUpgradeUtil
                 ' check the DBversion file is updated
                 If updateDb Then
                     ' Example: version 7032 with only loose scripts run is stored as 7033.
+                    If myDBVersin Is Nothing Then
+                        myDBVersin = New SoilMate.Linq.DBVersion
+                        smDB.DBVersions.InsertOnSubmit(myDBVersin)
+                    End If
                     myDBVersin.Version = _soilMateDBVersion + 1
                     smDB.SubmitChanges()
 
@@ -303,9 +307,8 @@ Public Class dbUpgradeUtil
                 Dim myVersionDirectory As New DirectoryInfo(myFileInfo.FullName)
                 Dim myVersionFileInfo As FileSystemInfo
                 For Each myVersionFileInfo In myVersionDirectory.GetFileSystemInfos
-                    ' Matches case-insensitively on any file name that contains pFile, not only on
-                    ' an exact name.
-                    If myVersionFileInfo.Name.ToLower.Contains(pFile.ToLower) Then
+                    ' Matches case-insensitively on an exact file name only.
+                    If String.Equals(myVersionFileInfo.Name, pFile, StringComparison.OrdinalIgnoreCase) Then
                         scriptWasRun = True
                         Exit For
                     End If
@@ -334,6 +337,7 @@ Public Class dbUpgradeUtil
         Using updateSP As New System.Diagnostics.Process
             Dim objDBName As String = ""
             Dim strPassword As String = DatabaseHelper.Password
+            Dim exitCode As Integer = -1
 
             Try
                 objDBName = DatabaseHelper.getDBNameFromConnectionString
@@ -343,7 +347,7 @@ Public Class dbUpgradeUtil
                 End If
 
                 updateSP.StartInfo.FileName = """SqlCmd.exe"""
-                updateSP.StartInfo.Arguments = " -S " + DatabaseHelper.Instance08 + " -U " + DatabaseHelper.User + " -P " + strPassword + " -d " + objDBName + " -i """ + myFile + """ """ + """"
+                updateSP.StartInfo.Arguments = " -S " + DatabaseHelper.Instance08 + " -U " + DatabaseHelper.User + " -P " + strPassword + " -d " + objDBName + " -b -i """ + myFile + """ """ + """"
                 updateSP.StartInfo.UseShellExecute = False
                 updateSP.StartInfo.RedirectStandardOutput = True
                 updateSP.StartInfo.RedirectStandardError = True
@@ -353,6 +357,7 @@ Public Class dbUpgradeUtil
                 ' cannot block sqlcmd while this process waits.
                 Dim output As String = updateSP.StandardOutput.ReadToEnd
                 updateSP.WaitForExit()
+                exitCode = updateSP.ExitCode
 
                 ' append the output to the daily log file
                 Dim strPath As String = String.Format("C:\SoilMate\DBUpdate_{0}.txt", Date.Today.ToString("dd-MMM-yyyy"))
@@ -361,6 +366,9 @@ Public Class dbUpgradeUtil
             Catch ec As Exception
                 MsgBox("An error occured processing Update scripts for database '" + objDBName + "' : " + ec.Message)
             End Try
+            If exitCode <> 0 Then
+                Throw New Exception("sqlcmd exited with code " + CStr(exitCode) + " for '" + myFile + "'")
+            End If
         End Using
     End Sub
 
