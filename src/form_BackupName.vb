@@ -31,7 +31,7 @@ Public Class form_BackupName
         Me.txtBackupName.Text = "SoilMate backup on " & Format(Now, "d MMMM yyyy HH mm ss")
         m_invalidChars = Path.AltDirectorySeparatorChar & Path.DirectorySeparatorChar & Path.PathSeparator & Path.VolumeSeparatorChar
 
-        Dim invalidChars() As Char = System.IO.Path.GetInvalidPathChars()
+        Dim invalidChars() As Char = System.IO.Path.GetInvalidFileNameChars()
 
         For Each ch As Char In invalidChars
             m_invalidChars = m_invalidChars & ch
@@ -47,9 +47,8 @@ Public Class form_BackupName
             Exit Sub
         End If
 
-        ' GetFileName drops any directory or drive part, so a changed result means the name held a
-        ' separator.
-        If (enteredName <> Path.GetFileName(enteredName)) Then
+        ' Any separator or other character not allowed in a file name is rejected here.
+        If (enteredName.IndexOfAny(Path.GetInvalidFileNameChars()) >= 0) Then
             MsgBox("Invalid backup name - Name cannot contain any of the following characters " & m_invalidChars, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
