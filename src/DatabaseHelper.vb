@@ -1158,7 +1158,7 @@ Public Class DatabaseHelper
             SqlHelper.ExecuteNonQuery(CS, CommandType.Text, SQL)
         Catch ex As Exception
             z.Close()
-            MessageBox.Show("Unable to extract SoilMate backup file from backup." & vbNewLine & "Error: " + ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Throw
         End Try
 
     End Sub

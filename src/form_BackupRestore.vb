@@ -138,6 +138,7 @@ Public Class form_BackupRestore
     End Sub
 
     Private Function doBackup(ByVal BackupName As String, ByVal BackupFileName As String) As DialogResult
+        Dim archiveCreated As Boolean = False
         Try
             SqlConnection.ClearAllPools()
 
@@ -156,6 +157,7 @@ Public Class form_BackupRestore
             memoryStream.Seek(0, SeekOrigin.Begin)
 
             m_c1ZipFile.Create(BackupFileName)
+            archiveCreated = True
 
             Dim dbPath As String = DatabaseHelper.getMDFLocationFromConnectionString
             Dim sDbName As String = DatabaseHelper.getDBNameFromConnectionString
@@ -171,12 +173,17 @@ Public Class form_BackupRestore
             pbrBackupRestore.Value = 100
 
             m_c1ZipFile.Close()
+            archiveCreated = False
             pbrBackupRestore.Value = 0
 
             loadBackupDetail()
             MessageBox.Show("SoilMate database backup succeeded.", ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return DialogResult.OK
         Catch ex As Exception
+            If archiveCreated Then
+                m_c1ZipFile.Close()
+                System.IO.File.Delete(BackupFileName)
+            End If
             MessageBox.Show("Unhandled Backup Error - " + ex.ToString, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return DialogResult.None
         End Try
@@ -244,6 +251,7 @@ Public Class form_BackupRestore
                 End If
                 Return DialogResult.OK
             Catch ex As Exception
+                MessageBox.Show("SoilMate database restore failed - " + ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return DialogResult.Cancel
             End Try
         End If
