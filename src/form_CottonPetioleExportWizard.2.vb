@@ -289,7 +289,7 @@ Partial Public Class form_CottonPetioleExportWizard
         Else
             'node is farm or paddock
             'need to uncheck all other farms or paddocks for this header
-            For Each item As DevComponents.AdvTree.Node In nodes.ParentNode.Nodes
+            For Each item As DevComponents.AdvTree.Node In nodes.ParentNode.Parent.Nodes
                 'if checked = true, do to current nodeid not equal to me
                 '    uncheck it
                 If item.Tag.NodeID <> NodeID And _
