@@ -67,7 +67,7 @@ Partial Public Class form_CottonPetioleExportWizard
                 If grdInCropN.Rows(i).Item("incropn") IsNot Nothing Then
 
                     If grdInCropN.Rows(i).Item("incropn").ToString <> "" And
-                       grdInCropN.Rows(i).Item("daydegree").ToString <> "" Then
+                       Convert.ToString(grdInCropN.Rows(i).Item("daydegree")) <> "" Then
                         ' Create a new DayDegree record for the picked InCropN value
 
                         Dim aNewRecord As New Linq.Cot_DayDegree
@@ -80,8 +80,8 @@ Partial Public Class form_CottonPetioleExportWizard
                         db.Cot_DayDegrees.InsertOnSubmit(aNewRecord)
                     End If
                     i += 1
-                    ' The last grid row is never read. With 1 fixed row and 5 rows in all, rows 1
-                    ' to 3 are read.
+                    ' The last grid row, the new-row template of AllowAddNew, is never read. With 1
+                    ' fixed row and 5 rows in all, rows 1 to 3 are read.
                     If Not (i < grdInCropN.Rows.Count - 1) Then
                         Exit For
                     End If
@@ -150,7 +150,7 @@ Partial Public Class form_CottonPetioleExportWizard
         Next
 
         ' Then, the InCropN must be saved against the PaddockID
-        saveDayDegree(nPaddockID)
+        If nPaddockID <> 0 Then saveDayDegree(nPaddockID)
 
         db = Nothing
         If bErrorDD Then
