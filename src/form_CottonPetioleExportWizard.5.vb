@@ -191,7 +191,7 @@ Partial Public Class form_CottonPetioleExportWizard
             End If
 
             Dim colIndex As Integer = 0
-            If evaluationID <> -1 Then
+            If (m_evaluationID <> -1) Or (m_htEvaluationPlant.Count > 0) Then
                 ' With an evaluation, an analyte at index 2 lands 6 columns right of the first
                 ' analyte's Result column. Without one, it lands 2 columns right.
                 colIndex = m_analyteIDCollection.IndexOf(EvalAnalytes.AnalyteID) * 3 + 9 - OutputMode
@@ -246,7 +246,7 @@ Partial Public Class form_CottonPetioleExportWizard
 
         Dim xRowBase As Integer = 0
         Dim evalRowCount As Integer = 1
-        If m_evaluationID <> -1 Then
+        If (m_evaluationID <> -1) Or (m_htEvaluationPlant.Count > 0) Then
             xRowBase = 2
             evalRowCount = 3
         End If
@@ -260,7 +260,7 @@ Partial Public Class form_CottonPetioleExportWizard
         xlsColumnStyleHeading.BackColor = Color.SkyBlue
 
         ' Column Heading
-        If m_evaluationID <> -1 Then
+        If (m_evaluationID <> -1) Or (m_htEvaluationPlant.Count > 0) Then
             ' Step 6 shades one analyte's three columns, then skips the next three, so shading
             ' alternates by analyte.
             For rX As Integer = rect.Top To rect.Bottom - 1
@@ -283,7 +283,7 @@ Partial Public Class form_CottonPetioleExportWizard
         xlsColumnStyleHeading.AlignHorz = XLAlignHorzEnum.Center
 
         ' Merge Column Headings
-        If m_evaluationID <> -1 Then
+        If (m_evaluationID <> -1) Or (m_htEvaluationPlant.Count > 0) Then
             ' Each analyte heading in row 2 is merged across its Result, Lower and Upper columns.
             For cX As Integer = rect.Left To rect.Right - 1 Step 3
                 Dim xCellRange As New C1.C1Excel.XLCellRange(rect.Top, rect.Top, cX, cX + 2)
