@@ -132,7 +132,7 @@ Partial Public Class form_CottonPetioleExportWizard
                 myExcelWorksheet.Cells(1, 11) = "Date Generated : " & Format(Now, "dd-MM-yyyy hh:mm tt")
                 myExcelWorksheet.Cells(2, 11) = "Page 1 of 2"
                 myExcelWorksheet.Range(myExcelWorksheet.Cells(1, 9), myExcelWorksheet.Cells(2, 9)).Font.Size = 9
-                myExcelWorksheet.Range(myExcelWorksheet.Cells(1, 9), myExcelWorksheet.Cells(2, 9)).HorizontalAlignment = System.Windows.Forms.HorizontalAlignment.Right
+                myExcelWorksheet.Range(myExcelWorksheet.Cells(1, 9), myExcelWorksheet.Cells(2, 9)).HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
 
                 myExcelWorksheet.Cells(2, 1) = "Trading Name : "
                 myExcelWorksheet.Cells(2, 3) = m_TradingName
@@ -766,11 +766,11 @@ Partial Public Class form_CottonPetioleExportWizard
                                 K_Lower_Value = getKLower(nrow.DayDegrees)
                                 .Cells(k, 3) = K_Upper_Value
                                 .Cells(k, 4) = K_Lower_Value
-                                ' Below Lower is LOW; above Lower and up to and including Upper is
+                                ' Below Lower is LOW; from Lower up to and including Upper is
                                 ' SATISFACTORY; above Upper is EXCESSIVE.
                                 If K_Data < K_Lower_Value Then
                                     .Cells(k, 5) = "LOW"
-                                ElseIf K_Data <= K_Upper_Value And K_Data > K_Lower_Value Then
+                                ElseIf K_Data <= K_Upper_Value And K_Data >= K_Lower_Value Then
                                     .Cells(k, 5) = "SATISFACTORY"
                                 Else
                                     .Cells(k, 5) = "EXCESSIVE"
@@ -1131,8 +1131,8 @@ Partial Public Class form_CottonPetioleExportWizard
                 '----------------------------------------------------------------------
 
                 Try
-                    ' One Try covers both the logos and the comments box, so a failure in any
-                    ' drawGraphic call also skips the comments.
+                    ' A failure in any drawGraphic call is ignored, and the comments box is
+                    ' still written.
                     Dim bitmapFilename As String = getAdviserBitmapFilename(1)
                     drawGraphic(myExcelWorksheet, bitmapFilename, 555, 5, 100, 77)
                     drawGraphic(myExcelWorksheet, bitmapFilename, 555, 580, 100, 77)
@@ -1140,7 +1140,11 @@ Partial Public Class form_CottonPetioleExportWizard
                     bitmapFilename = ApplicationPath() & "CalriVan_LogoOnly.jpg"
                     drawGraphic(myExcelWorksheet, bitmapFilename, 600, 500, 55, 40)
                     drawGraphic(myExcelWorksheet, bitmapFilename, 600, 1075, 55, 40)
+                Catch ex As Exception
 
+                End Try
+
+                Try
                     k = 59
                     myExcelWorksheet.Cells(k, 1) = "COMMENTS :"
                     myExcelWorksheet.Range(myExcelWorksheet.Cells(k, 1), myExcelWorksheet.Cells(k, 1)).Font.Size = 9
