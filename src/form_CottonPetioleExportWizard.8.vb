@@ -170,8 +170,8 @@ Partial Public Class form_CottonPetioleExportWizard
                 End If
             End If
         Else
-            If lt.LabTestRALTEVIASoil IsNot Nothing Then
-                If lt.LabTestRALTEVIASoil.SampleDepthFrom IsNot Nothing AndAlso (lt.LabTestRALTEVIASoil.SampleDepthFrom IsNot Nothing Or lt.LabTestRALTEVIASoil.SampleDepthTo IsNot Nothing) Then
+            If lt.LabTestRALTEVIASoil IsNot Nothing AndAlso (lt.LabTestRALTEVIASoil.SampleDepthFrom IsNot Nothing Or lt.LabTestRALTEVIASoil.SampleDepthTo IsNot Nothing) Then
+                If lt.LabTestRALTEVIASoil.SampleDepthFrom IsNot Nothing Then
                     myDepth = myDepth & lt.LabTestRALTEVIASoil.SampleDepthFrom.Value
                 End If
                 myDepth = myDepth & " - "
@@ -236,7 +236,7 @@ Partial Public Class form_CottonPetioleExportWizard
         ' of 10000 is SATISFACTORY.
         If myAnalyteResult < myDeficient Then
             myReturnString = "DEFICIENT"
-        ElseIf (myAnalyteResult <= myLowerOpt) And (myAnalyteResult > myDeficient) Then
+        ElseIf (myAnalyteResult <= myLowerOpt) And (myAnalyteResult >= myDeficient) Then
             myReturnString = "WARNING"
         ElseIf (myAnalyteResult <= myUpperOpt) And (myAnalyteResult > myLowerOpt) Then
             myReturnString = "SATISFACTORY"
@@ -334,7 +334,7 @@ Partial Public Class form_CottonPetioleExportWizard
         ' A result above the upper limit, or matching none of the bands, is EXCESSIVE.
         If myAnalyteResult < myLower Then
             myReturnString = "LOW"
-        ElseIf (myAnalyteResult <= myUpper) And (myAnalyteResult > myLower) Then
+        ElseIf (myAnalyteResult <= myUpper) And (myAnalyteResult >= myLower) Then
             myReturnString = "SATISFACTORY"
         Else
             myReturnString = "EXCESSIVE"
