@@ -17,7 +17,9 @@ Public Class form_DorvirenExportWizard
         ' Templates must load before the grid is filled, because populateViews binds every
         ' template cell to m_dsTemplates.Tables(0).
         loadTemplateCombo()
-        populateViews()
+        If m_dsTemplates.Tables.Count > 0 Then
+            populateViews()
+        End If
     End Sub
     Private Sub loadTemplateCombo()
         'Load the DorviRen templates from file.
@@ -75,7 +77,7 @@ Public Class form_DorvirenExportWizard
         Me.Cursor = Cursors.WaitCursor
         For Each l_gvRow As DataGridViewRow In Me.dgvLabTests.Rows
             Dim l_Cell As DataGridViewCheckBoxCell = DirectCast(l_gvRow.Cells("colChecked"), DataGridViewCheckBoxCell)
-            l_Cell.Selected = True
+            l_Cell.Value = True
         Next
         Me.Cursor = Cursors.Default
     End Sub
@@ -83,7 +85,7 @@ Public Class form_DorvirenExportWizard
         Me.Cursor = Cursors.WaitCursor
         For Each l_gvRow As DataGridViewRow In Me.dgvLabTests.Rows
             Dim l_Cell As DataGridViewCheckBoxCell = DirectCast(l_gvRow.Cells("colChecked"), DataGridViewCheckBoxCell)
-            l_Cell.Selected = False
+            l_Cell.Value = False
         Next
         Me.Cursor = Cursors.Default
     End Sub
@@ -140,6 +142,7 @@ Public Class form_DorvirenExportWizard
             'Populate the review list
             populateReviewGrid()
         Catch ex As Exception
+            MsgBox("An error occured checking the selected samples - " & ex.Message, MsgBoxStyle.Critical, "DorviRen Export")
             e.Cancel = True
         Finally
             Me.Cursor = Cursors.Default
@@ -219,7 +222,11 @@ Public Class form_DorvirenExportWizard
             'Do not allow the wizard to close.
             e.Cancel = True
         Finally
-            Me.DialogResult = DialogResult.OK
+            If e.Cancel Then
+                Me.DialogResult = DialogResult.None
+            Else
+                Me.DialogResult = DialogResult.OK
+            End If
             Me.Cursor = Cursors.Default
         End Try
     End Sub
