@@ -173,11 +173,11 @@ Public Class form_EvalModelCSBPBNSDSELink
 #Region "Button events"
     Private Sub button_New_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_New.Click
         m_DSELink = New DSELink
-        ' The new plan's month items are bound to the rows and the inputs refreshed before the
-        ' ticks are cleared.
+        ' The new plan's month items are bound to the rows and the ticks are cleared before the
+        ' inputs are refreshed.
         UpdateSelectedMonths()
-        UpdateDSEInput()
         ClearSelectedMonths()
+        UpdateDSEInput()
     End Sub
 
     Private Sub button_ClearMonths_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_ClearMonths.Click
@@ -257,7 +257,7 @@ Public Class form_EvalModelCSBPBNSDSELink
         m_selectedDSELinkItems.Clear()
         ' Stops before the last row, the Total row, whose column 1 is typed as String and holds no
         ' tick.
-        For row As Integer = 0 To grid_MonthSelect.Rows.Count - 2
+        For row As Integer = 1 To grid_MonthSelect.Rows.Count - 2
             grid_MonthSelect(row, 1) = False
         Next
     End Sub
