@@ -682,6 +682,7 @@ Partial Public Class form_Main
                        Where o.Active = True _
                        Order By o.LabName _
                        Select o.LabID, o.LabName).ToList()
+        menu_LabLabel.SubItems.Clear()
         For Each item In lstLabs
             Dim button As New DevComponents.DotNetBar.ButtonItem
             button.Text = item.LabName
@@ -744,6 +745,7 @@ Partial Public Class form_Main
             ' Sorting by full path orders the menu entries alphabetically by file name, because
             ' all files share the same folder.
             Array.Sort(sampleFiles)
+            Menu.SubItems.Clear()
             For Each file As String In sampleFiles
                 ' A three-letter extension in a GetFiles pattern also matches longer extensions,
                 ' so this check keeps the four-character ".pdf" that the Substring below assumes.
@@ -778,10 +780,10 @@ Partial Public Class form_Main
 
     Private Sub ChangeChildWindowState(ByVal state As System.Windows.Forms.FormWindowState)
 
-        ' OpenForms includes this main form and any modeless windows, so they change state along
-        ' with the MDI children.
+        ' OpenForms includes this main form, which is skipped, and any modeless windows, which
+        ' change state along with the MDI children.
         For Each form As System.Windows.Forms.Form In My.Application.OpenForms
-            form.WindowState = state
+            If form IsNot Me Then form.WindowState = state
         Next
 
     End Sub
