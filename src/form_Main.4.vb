@@ -99,7 +99,9 @@ Partial Public Class form_Main
             driveInfo = New System.Management.SelectQuery("SELECT DeviceID, DriveType FROM win32_logicaldisk")
             searcher = New System.Management.ManagementObjectSearcher(driveInfo)
 
-            For Each drive In searcher.Get()
+            Using searcher
+            Using drives As System.Management.ManagementObjectCollection = searcher.Get()
+            For Each drive In drives
 
                 driveType = Convert.ToInt32(drive.Properties("DriveType").Value)
 
@@ -118,6 +120,8 @@ Partial Public Class form_Main
                 End If
 
             Next
+            End Using
+            End Using
 
         Catch
         End Try
@@ -376,7 +380,7 @@ Partial Public Class form_Main
 
                 'Only allow drag if source and target has same parent folder and are the same time of object
 
-                If m_treeDragNode Is Nothing OrElse m_treeDragNode.Parent Is Nothing Then
+                If m_treeDragNode Is Nothing OrElse m_treeDragNode.Parent Is Nothing OrElse m_treeDropNode.Parent Is Nothing Then
                     Exit Sub
                 End If
 
@@ -698,7 +702,7 @@ Partial Public Class form_Main
         Dim CurrentNode As Node
 
         'Set expanded node
-        CurrentIndex = tree_explorer.SelectedNode.Index
+        If tree_explorer.SelectedNode IsNot Nothing Then CurrentIndex = tree_explorer.SelectedNode.Index
         CurrentNode = tree_explorer.SelectedNode
 
         'Apply filter
