@@ -72,6 +72,7 @@ Partial Public Class form_Main
             Dim bmOriginal As New Bitmap(16, 16)
             Dim grOriginal As Graphics = Graphics.FromImage(bmOriginal)
             grOriginal.DrawImage(oImage, 0, 0, 16, 16)
+            grOriginal.Dispose()
             .Image = bmOriginal
             .Name = "ButtonItem_" & Name
             .OptionGroup = "navBar"
@@ -221,7 +222,7 @@ Partial Public Class form_Main
                 explorerNode.TreeInit = True
             End If
         Else
-            If tree_explorer.SelectedNode Is Nothing Then tree_explorer.SelectedNode = tree_explorer.Nodes(0)
+            If tree_explorer.SelectedNode Is Nothing AndAlso tree_explorer.Nodes.Count > 0 Then tree_explorer.SelectedNode = tree_explorer.Nodes(0)
         End If
 
         Application.DoEvents()
@@ -643,6 +644,7 @@ Partial Public Class form_Main
                 If oListItemData.NodeObject.NodeName = "Matched Lab Test" Then oDataView.RowFilter = "RecommendationCount IS NULL"
             End If
             Me.list_Explorer.BeginUpdate()
+            Try
 
             '  Set the paging
             Dim itmCount As Integer = oDataView.Count - 1
@@ -673,7 +675,9 @@ Partial Public Class form_Main
                 dr = oDataView(row).Row
                 updateListItem(oListItemData, row, dr, oExplorerListColumnCollection)
             Next
-            list_Explorer.EndUpdate()
+            Finally
+                list_Explorer.EndUpdate()
+            End Try
 
             Dim Status As String = oListItemData.NodeObject.NodeName & "s - " & oDataView.Count & " item"
             ' The plural "s" is added only for more than one row, so a single row reads "... - 1
