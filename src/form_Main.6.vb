@@ -291,6 +291,7 @@ Partial Public Class form_Main
             End Select
 
         Catch ex As Exception
+            WriteLog("populateContextMenu Unhandled - " & ex.ToString)
         End Try
 
     End Sub
