@@ -189,6 +189,7 @@ Public Class form_MainMenu
             Next
         Else
             getSelectedID = -2
+            dlg.Dispose()
             Exit Function
         End If
 
@@ -206,6 +207,7 @@ Public Class form_MainMenu
             Next
         Else
             getSelectedID = -2
+            dlg.Dispose()
             Exit Function
         End If
         ' The first row is preselected so OK works without a click. An empty list leaves nothing
@@ -220,6 +222,7 @@ Public Class form_MainMenu
         Else
             getSelectedID = -1
         End If
+        dlg.Dispose()
 
     End Function
 
@@ -235,6 +238,7 @@ Public Class form_MainMenu
                 End If
                 If explorer.ShowModalForm Then
                     frmDetail.ShowDialog()
+                    frmDetail.Dispose()
                 Else
                     ShowForm(frmDetail)
                 End If
