@@ -30,6 +30,7 @@ Partial Public Class form_MainRibbon
     Private m_bInit As Boolean = False
     Private m_enterpriseAnalyteCollection As SoilMate.Recommendation.EnterpriseAnalyteCollection = New SoilMate.Recommendation.EnterpriseAnalyteCollection()
     Private m_nApplicationOpenFormsCount As Integer = 0
+    Private m_bClosing As Boolean = False
 
     Private m_rbtLastSelected As C1.Win.C1Ribbon.RibbonTab = rbtHome
     Private m_rbbReportsDealerBitmapNone As C1.Win.C1Ribbon.RibbonButton = New C1.Win.C1Ribbon.RibbonButton()
@@ -39,6 +40,7 @@ Partial Public Class form_MainRibbon
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        m_rbtLastSelected = rbtHome
 
         ' Set after InitializeComponent so it replaces any icon assigned by the designer code.
         Me.Icon = My.Resources.SoilMate
@@ -71,6 +73,9 @@ Partial Public Class form_MainRibbon
     ''' </summary>
     Private Sub form_MainRibbon_FormClosing(sender As Object, e As Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
+        If m_bClosing Then Return
+        m_bClosing = True
+
         ' Ribbon settings are saved before the pending orders are uploaded, so they are already
         ' written if the upload fails or takes a long time.
         Call Me.saveRibbonParameters()
@@ -78,6 +83,8 @@ Partial Public Class form_MainRibbon
 
         ' Ends the whole application, closing any other open forms, not just this window.
         System.Windows.Forms.Application.Exit()
+        ' Exit returns here when a window refused to close, so a later close runs this again.
+        m_bClosing = False
 
     End Sub
 End Class
