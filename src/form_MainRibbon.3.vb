@@ -72,6 +72,7 @@ Partial Public Class form_MainRibbon
         Catch ex As Exception
             ' An exception ends the loop, so the remaining POs are not tried on this run.
             label_Status.Text = "An error occured uploading PO : " & ex.Message
+            Exit Sub
         End Try
         label_Status.Text = "Done."
     End Sub
