@@ -91,7 +91,8 @@ Partial Public Class form_MainRibbon
         Next
         initTree()
         If Not currentTreeNode Is Nothing Then
-            tree_explorer.SelectedNode = currentTreeNode
+            Dim rebuiltNode As DevComponents.AdvTree.Node = findRebuiltNode(currentTreeNode)
+            If Not rebuiltNode Is Nothing Then tree_explorer.SelectedNode = rebuiltNode
         End If
         refreshCurrentViews()
     End Sub
@@ -285,6 +286,7 @@ Partial Public Class form_MainRibbon
             Dim iconBitmap As New Bitmap(16, 16)
             Dim g As Graphics = Graphics.FromImage(iconBitmap)
             g.DrawImage(iconImage, 0, 0, 16, 16)
+            g.Dispose()
             .Image = iconBitmap
             .Name = "ButtonItem_" & Name
             .OptionGroup = "navBar"
@@ -426,6 +428,36 @@ Partial Public Class form_MainRibbon
         End If
         Application.DoEvents()
     End Sub
+
+    Private Function findRebuiltNode(ByVal oldNode As DevComponents.AdvTree.Node) As DevComponents.AdvTree.Node
+        Dim nodePath As New List(Of DevComponents.AdvTree.Node)
+        Dim pathNode As DevComponents.AdvTree.Node = oldNode
+        While Not pathNode Is Nothing
+            nodePath.Insert(0, pathNode)
+            pathNode = pathNode.Parent
+        End While
+        Dim found As DevComponents.AdvTree.Node = Nothing
+        Dim searchNodes As DevComponents.AdvTree.NodeCollection = tree_explorer.Nodes
+        For Each oldStep As DevComponents.AdvTree.Node In nodePath
+            Dim match As DevComponents.AdvTree.Node = Nothing
+            If TypeOf oldStep.Tag Is ExplorerNode Then
+                For Each candidate As DevComponents.AdvTree.Node In searchNodes
+                    If TypeOf candidate.Tag Is ExplorerNode AndAlso CType(candidate.Tag, ExplorerNode).NodeID = CType(oldStep.Tag, ExplorerNode).NodeID Then
+                        match = candidate
+                        Exit For
+                    End If
+                Next
+            End If
+            If match Is Nothing Then Exit For
+            found = match
+            If Not oldStep Is oldNode Then
+                populateTreeNode(found)
+                found.Expand()
+            End If
+            searchNodes = found.Nodes
+        Next
+        Return found
+    End Function
 
     Private Sub refreshTreeExpandedNodes()
         If tree_explorer Is Nothing Then Exit Sub
