@@ -510,6 +510,7 @@ Partial Public Class form_MainRibbon
             End Select
 
         Catch ex As Exception
+            WriteLog("populateContextMenu Unhandled - " & ex.ToString)
         End Try
     End Sub
 
