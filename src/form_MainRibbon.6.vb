@@ -155,6 +155,7 @@ Partial Public Class form_MainRibbon
         formListView.lstExplorer.Columns.Add(column.Caption, column.Width, column.Alignment)
       Next
     Else
+      formListView.Dispose()
       Return ExplorerStatus.stRowOrColumnIsUndefinedOrEmpty
     End If
 
@@ -171,6 +172,7 @@ Partial Public Class form_MainRibbon
         Next
       Next
     Else
+      formListView.Dispose()
       Return ExplorerStatus.stRowOrColumnIsUndefinedOrEmpty
     End If
 
@@ -182,8 +184,11 @@ Partial Public Class form_MainRibbon
 
     ' get result
     If result = Windows.Forms.DialogResult.OK And formListView.lstExplorer.SelectedItems.Count = 1 Then
-      Return CInt(formListView.lstExplorer.SelectedItems(0).Tag)
+      Dim selectedTag As Integer = CInt(formListView.lstExplorer.SelectedItems(0).Tag)
+      formListView.Dispose()
+      Return selectedTag
     Else
+      formListView.Dispose()
       Return ExplorerStatus.stNoResult
     End If
 
