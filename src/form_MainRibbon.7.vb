@@ -157,10 +157,10 @@ Partial Public Class form_MainRibbon
 
                 Next
 
+                MsgBox("Uploading order details completed.", MsgBoxStyle.Information, "Order")
             Catch ex As Exception
                 MsgBox("An error occured uploading order details, please try again later." & vbCrLf & "Error: " & ex.Message, MsgBoxStyle.Critical, "Order")
             End Try
-            MsgBox("Uploading order details completed.", MsgBoxStyle.Information, "Order")
         End If
     End Sub
 
