@@ -263,7 +263,7 @@ Partial Public Class form_MainRibbon_old
             End Select
 
         Catch ex As Exception
-
+            WriteLog("populateContextMenu Unhandled - " & ex.ToString)
         End Try
     End Sub
 
@@ -499,7 +499,7 @@ Partial Public Class form_MainRibbon_old
     End Sub
 
     Private Sub loadLabLabel()
-        Dim db As New SoilMate_LinqDataContext(g_connectionString)
+        Using db As New SoilMate_LinqDataContext(g_connectionString)
 
         ' Only active labs are listed, ordered by name. With none, the menu is left empty.
         Dim items = (From r In db.Ref_Labs Where r.Active = True Order By r.LabName Select New With {.LabID = r.LabID, .LabName = r.LabName}).ToList
@@ -515,6 +515,7 @@ Partial Public Class form_MainRibbon_old
             End With
             Me.rbmReportsLabLabel.Items.Add(rbb)
         Next
+        End Using
 
     End Sub
 
