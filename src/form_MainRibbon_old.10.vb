@@ -370,7 +370,7 @@ Partial Public Class form_MainRibbon_old
                 SaveSetting(ApplicationTitle, "System", "CornerPost_LastDownload", CStr(CDate("01-Jan-1970")))
 
             Catch ex As Exception
-
+                MessageBox.Show("The CornerPost synchronisation clock could not be reset." & vbCrLf & vbCrLf & ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
 
         End If
