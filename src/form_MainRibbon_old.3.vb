@@ -335,6 +335,8 @@ Partial Public Class form_MainRibbon_old
         MainMenuForm.Dispose()
     End Sub
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
     Private Sub loadSplash()
         Dim splashImage As String = Application.StartupPath + "\splash.bmp"
 
@@ -351,6 +353,7 @@ Partial Public Class form_MainRibbon_old
             Dim bmp As New Bitmap(25, 15)
             Dim gr As Graphics = Graphics.FromImage(bmp)
             gr.DrawImage(m_bmpSplash, 0, 0, 25, 15)
+            gr.Dispose()
 
             With ramMain
                 .LargeImage = bmp
@@ -375,6 +378,7 @@ Partial Public Class form_MainRibbon_old
                 bmp = New Bitmap(16, 16)
                 gr = Graphics.FromImage(bmp)
                 gr.DrawImage(m_bmpSplash, 0, 0, 16, 16)
+                gr.Dispose()
                 .SmallImage = bmp
                 .Text = "About " & strAppName
                 .ToolTip = "About " & strAppName
@@ -385,7 +389,12 @@ Partial Public Class form_MainRibbon_old
             bmp = New Bitmap(32, 32)
             gr = Graphics.FromImage(bmp)
             gr.DrawImage(m_bmpSplash, 0, 0, 32, 32)
-            Me.Icon = Icon.FromHandle(bmp.GetHicon)
+            gr.Dispose()
+            Dim hIcon As IntPtr = bmp.GetHicon
+            Dim tmpIcon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIcon)
+            Me.Icon = DirectCast(tmpIcon.Clone(), System.Drawing.Icon)
+            tmpIcon.Dispose()
+            DestroyIcon(hIcon)
 
         End If
     End Sub
