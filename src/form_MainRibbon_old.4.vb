@@ -27,6 +27,7 @@ Partial Public Class form_MainRibbon_old
     Private Sub doLiveUpdate()
         Dim webUpdateUtil As New WebUpdate.WebUpdateUtil
         Dim tableData() As Byte
+        Dim importErrors As String = ""
 
         '
         ' List of Reference tables to update
@@ -83,12 +84,13 @@ Partial Public Class form_MainRibbon_old
                 ' open the document from a file
                 ds.ReadXmlSchema(g_appPath & fileName1)
                 ds.ReadXml(g_appPath & fileName2)
-                ' An exception from one table's import is swallowed, so the remaining tables still
+                ' An exception from one table's import is recorded, so the remaining tables still
                 ' run. Extract and read failures above are outside this Try and end the whole
                 ' update.
                 Try
                     webUpdateUtil.importTableData(ds, True, False, Nothing)
                 Catch ex As Exception
+                    importErrors &= tableName & ": " & ex.Message & vbNewLine
                 End Try
 
                 System.IO.File.Delete(g_appPath & fileName1)
@@ -115,10 +117,10 @@ Partial Public Class form_MainRibbon_old
 
         'Let the user know
         Dim msg As String = ""
-        ' The summary reflects only the web update's LastError. A failure to save the date is
-        ' reported by its own message above.
-        If webUpdateUtil.LastError <> "" Then
-            msg = "Live update completed with errors" & vbNewLine & webUpdateUtil.LastError
+        ' The summary reflects the web update's LastError and any table import errors. A failure
+        ' to save the date is reported by its own message above.
+        If webUpdateUtil.LastError <> "" OrElse importErrors <> "" Then
+            msg = "Live update completed with errors" & vbNewLine & webUpdateUtil.LastError & vbNewLine & importErrors
         Else
             msg = "Live update completed successfully."
         End If
@@ -275,6 +277,7 @@ Partial Public Class form_MainRibbon_old
                 'build special drag and drop available in this proc
                 If m_treeDragNode Is Nothing Then Exit Sub
                 If m_treeDragNode.Parent Is Nothing Then Exit Sub
+                If m_treeDropNode.Parent Is Nothing Then Exit Sub
 
                 Dim dragToNodeObject As SoilMate.Data.Explorer = CType(m_treeDropNode.Parent.Tag, ExplorerNode).NodeObject
                 Dim dragNodeObject As SoilMate.Data.Explorer = CType(m_treeDragNode.Parent.Tag, ExplorerNode).NodeObject
@@ -526,7 +529,7 @@ Partial Public Class form_MainRibbon_old
 
     Private Sub cboTreeFilter_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim treeSelIdx As Integer = tree_explorer.SelectedNode.Index
+        Dim treeSelIdx As Integer = If(tree_explorer.SelectedNode Is Nothing, -1, tree_explorer.SelectedNode.Index)
         Dim treeSelNode As DevComponents.AdvTree.Node = tree_explorer.SelectedNode
 
         ' Set filter and clear cache
