@@ -188,7 +188,7 @@ Partial Public Class form_MainRibbon_old
             selectedNode.TreeInit = True
         Else
             ' Later calls only restore a selection, taking the first top-level node.
-            If tree_explorer.SelectedNode Is Nothing Then tree_explorer.SelectedNode = tree_explorer.Nodes.Item(0)
+            If tree_explorer.SelectedNode Is Nothing AndAlso tree_explorer.Nodes.Count > 0 Then tree_explorer.SelectedNode = tree_explorer.Nodes.Item(0)
         End If
         Application.DoEvents()
     End Sub
@@ -516,6 +516,7 @@ Partial Public Class form_MainRibbon_old
         End Try
     End Sub
     Private Sub updateListViewPage(ByVal bUpdatePage As Boolean)
+        Dim bUpdating As Boolean = False
         Try
             Cursor.Current = Cursors.WaitCursor
             Application.DoEvents()
@@ -549,6 +550,7 @@ Partial Public Class form_MainRibbon_old
                 End Select
             End If
             list_Explorer.BeginUpdate()
+            bUpdating = True
 
             Dim toIndex As Integer = dv.Count - 1
             ' A page change (bUpdatePage True) keeps the existing paging. Every other refresh
@@ -586,6 +588,7 @@ Partial Public Class form_MainRibbon_old
                 dr = dv.Item(rowIndex).Row
                 Me.updateListItem(explorerNode, rowIndex, dr, explorerListColumnCollection)
             Next
+            bUpdating = False
             list_Explorer.EndUpdate()
             'set status text
             Dim text As String = explorerNode.NodeObject.NodeName & "s - " & dv.Count & " item"
@@ -599,6 +602,7 @@ Partial Public Class form_MainRibbon_old
             End If
             label_Status.Text = text
         Finally
+            If bUpdating Then list_Explorer.EndUpdate()
             Application.DoEvents()
             Application.DoEvents()
             Application.DoEvents()
