@@ -13,6 +13,7 @@ Partial Public Class form_MainRibbon_old
             frmLst = New frmListViewSelection(CType(explorer, Data.LabTestPrelogged).NodeName, True)
         End If
 
+        Try
         frmLst.Icon = Me.Icon
 
         Dim lvColumn As New SoilMate.Data.ExplorerListColumnCollection
@@ -48,6 +49,9 @@ Partial Public Class form_MainRibbon_old
         End If
 
         Return -1
+        Finally
+            frmLst.Dispose()
+        End Try
     End Function
 
     Private Sub createDetailRecommendation()
@@ -108,6 +112,7 @@ Partial Public Class form_MainRibbon_old
                 If explorer.ShowModalForm Then
                     ' ShowModalForm
                     dtlfrm.ShowDialog()
+                    dtlfrm.Dispose()
                 Else
                     modMain.ShowForm(dtlfrm)
                 End If
