@@ -29,7 +29,8 @@ Public Class form_MultiDBUpdate
             ' Any open failure, not only bad credentials, closes the form.
             MsgBox("Access to database is denied.", MsgBoxStyle.Information, "Database access")
             Me.Close()
-
+        Finally
+            valconn.Dispose()
         End Try
 
     End Sub
