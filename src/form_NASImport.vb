@@ -127,7 +127,7 @@ Public Class form_NASImport
         m_testReport = CType(grid_AssociateGrowingSeason.Rows(e.Row).UserData, TEST_REPORT)
 
         If Not m_testReport.SeasonYear Is Nothing Then
-            SeasonYearID = m_testReport.SeasonYear.SeasonID
+            SeasonYearID = m_testReport.SeasonYear.SeasonYearID
         End If
         Dim m_listSelection As New frmListSelection(New SoilMate.Data.SeasonYear, SeasonYearID, Nothing, False)
         If m_listSelection.ShowDialog() = DialogResult.OK Then
@@ -343,6 +343,7 @@ Public Class form_NASImport
                     m_organisation = m_grower.Organisation
                     If m_organisation.Farms.Count = 0 Then
                         m_farm = getFarm(m_grower)
+                        m_farm.OrganisationID = m_organisation.OrganisationID
                         m_linq.Farms.InsertOnSubmit(m_farm)
                     Else
                         m_farm = m_organisation.Farms.Item(0)
@@ -382,7 +383,7 @@ Public Class form_NASImport
                         Dim m_dictPaddockSections As New Dictionary(Of String, Linq.PaddockSection)
 
                         For Each m_testReport As TEST_REPORT In m_paddock.Test_ReportCollection
-                            If m_testReport.LabTest Is Nothing Then
+                            If m_testReport.LabTest Is Nothing AndAlso isInGrid(m_testReport) Then
                                 'Only process lab tests not already imported
                                 Dim m_date As Date = Now()
 
@@ -522,12 +523,12 @@ Public Class form_NASImport
             m_firstname = ""
             m_surname = Grower.TradingName & " default"
         Else
-            ' Splits at the first space, and the surname keeps that space: "A B" gives "A" and "
-            ' B". With no space, or a leading one, both parts stay empty.
+            ' Splits at the first space, which is dropped: "A B" gives "A" and "B". With no
+            ' space, or a leading one, both parts stay empty.
             Dim m_pos As Integer = m_contactName.IndexOf(" ")
             If m_pos > 0 Then
                 m_firstname = m_contactName.Remove(m_pos)
-                m_surname = m_contactName.Remove(0, m_pos)
+                m_surname = m_contactName.Remove(0, m_pos + 1)
             End If
         End If
 
@@ -611,6 +612,14 @@ Public Class form_NASImport
         _paddockSection.DateModified = _paddockSection.DateCreated
 
         Return _paddockSection
+    End Function
+    Private Function isInGrid(ByVal TestReport As TEST_REPORT) As Boolean
+        For i As Integer = grid_AssociateGrowingSeason.Rows.Fixed To grid_AssociateGrowingSeason.Rows.Count - 1
+            If grid_AssociateGrowingSeason.Rows(i).UserData Is TestReport Then
+                Return True
+            End If
+        Next
+        Return False
     End Function
     Private Function getSeasonYear(ByVal GrowingYear As Integer, ByVal SeasonID As Integer) As Linq.SeasonYear
         Dim _linq As New SoilMate_LinqDataContext(g_connectionString)
