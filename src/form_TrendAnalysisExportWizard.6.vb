@@ -114,6 +114,11 @@ Partial Public Class form_TrendAnalysisExportWizard
                 sheet(3, N - outputModes).Value = "Upper"
                 N += 1
             Next
+        Else
+            For Each analyte As Linq.Ref_Analyte In m_analyteCollection
+                sheet(3, N - outputModes).Value = analyte.Description
+                N += 1
+            Next
         End If
 
 
@@ -211,11 +216,11 @@ Partial Public Class form_TrendAnalysisExportWizard
                                   And ear.Ref_AnalyteStatus.Rating = 0 _
                                         Order By ear.UpdateVer Descending Select New With {.LowerLevel = ear.LowerLevel, .UpperLevel = ear.UpperLevel}
                     )
-                ' Rows are ordered by UpdateVer descending. Lower is taken from the lowest
-                ' UpdateVer row and Upper from the highest. Only ranges whose status Rating is 0
+                ' Rows are ordered by UpdateVer descending. Lower and Upper are both taken from
+                ' the highest UpdateVer row. Only ranges whose status Rating is 0
                 ' are used.
                 If r2.Count > 0 Then
-                    sheet(R, C2 + 1).Value = r2.AsEnumerable.Last.LowerLevel
+                    sheet(R, C2 + 1).Value = r2.First.LowerLevel
                     sheet(R, C2 + 2).Value = r2.First.UpperLevel
                 Else
                     ' find a range for an equivalent analyte
@@ -232,7 +237,7 @@ Partial Public Class form_TrendAnalysisExportWizard
                                                                 Order By ear.UpdateVer Descending Select New With {.LowerLevel = ear.LowerLevel, .UpperLevel = ear.UpperLevel}
                             )
                         If r3.Count > 0 Then
-                            sheet(R, C2 + 1).Value = r3.AsEnumerable.Last.LowerLevel
+                            sheet(R, C2 + 1).Value = r3.First.LowerLevel
                             sheet(R, C2 + 2).Value = r3.First.UpperLevel
                         End If
                     End If
