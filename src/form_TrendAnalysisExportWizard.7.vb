@@ -90,7 +90,7 @@ Partial Public Class form_TrendAnalysisExportWizard
                     End If
                 Next
 
-                For n = 1 To nColumnSize
+                For n = n + 1 To nColumnSize
                     If iSkipSeries(n) = False Then
                         .SeriesCollection().Add(_oWorksheet.Range(_oWorksheet.Cells(_startRow + 1, (nStart + n)), _oWorksheet.Cells(_row, (nStart + n))))
                     End If
@@ -205,8 +205,7 @@ Partial Public Class form_TrendAnalysisExportWizard
             End If
         Else
             If Not _labTest.LabTestRALTEVIASoil Is Nothing Then
-                If _labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue AndAlso
-                _labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Or _labTest.LabTestRALTEVIASoil.SampleDepthTo.HasValue Then
+                If _labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Then
                     sDepth &= _labTest.LabTestRALTEVIASoil.SampleDepthFrom.Value
                 End If
                 sDepth += " - "
