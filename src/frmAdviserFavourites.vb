@@ -114,8 +114,12 @@ Public Class frmAdviserFavourites
                                 End Try
                                 ' RTF text goes through the hidden RichTextBox to show plain text.
                                 If expCol.FilterColumnType = SoilMate.Data.FilterColumnTypes.RTF Then
-                                    m_rtbConvert.Rtf = strValue
-                                    strValue = m_rtbConvert.Text
+                                    Try
+                                        m_rtbConvert.Rtf = strValue
+                                        strValue = m_rtbConvert.Text
+                                    Catch
+                                        strValue = "#Error"
+                                    End Try
                                 End If
                                 lvwItem.SubItems.Add(strValue)
                             End If
