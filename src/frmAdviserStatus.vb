@@ -73,6 +73,7 @@ Public Class frmAdviserStatus
         Dim newItem As ListViewItem = Nothing
 
         m_refresh = True
+        Try
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -123,8 +124,10 @@ Public Class frmAdviserStatus
             Next
         End With
 
-        Cursor.Current = Cursors.Default
-        m_refresh = False
+        Finally
+            Cursor.Current = Cursors.Default
+            m_refresh = False
+        End Try
     End Sub
 
     Private Sub lvwExplorer_ColumnClick(sender As System.Object, e As System.Windows.Forms.ColumnClickEventArgs) Handles lvwExplorer.ColumnClick
@@ -155,6 +158,7 @@ Public Class frmAdviserStatus
         ' throws for keys beyond the Integer range.
         If Not m_adviser.SetActiveFlag(CInt(nodeKey), e.NewValue) Then
             MsgBox("Error changing " & m_adviser.NodeName & " Active Status." & vbCrLf & "Error: " & m_adviser.LastError, MsgBoxStyle.Exclamation)
+            e.NewValue = e.CurrentValue
         End If
 
     End Sub
