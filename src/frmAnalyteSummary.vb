@@ -321,6 +321,7 @@ Public Class frmAnalyteSummary
         xlsSheet = xlsBook.Sheets(0)
         For Each miscType As AnalyteSummaryMisc.MiscTypes In System.Enum.GetValues(GetType(AnalyteSummaryMisc.MiscTypes))
             If Me.m_analyteSummary.HasMisc(miscType) Then
+                xlsSheet = xlsBook.Sheets(0)
                 ' A block is as tall as the longest result list among the sections, and at least
                 ' one row. For example, sections with 2, 3 and 1 results make the block 3 rows
                 ' high.
@@ -377,10 +378,10 @@ Public Class frmAnalyteSummary
                         For Each labTestAnalyte As Linq.LabTestAnalyte In summaryAnalyte.ResultCollection
                             ' Rows are shared across sheets. The same row index on a later sheet
                             ' carries the rest of this line for sections past column 255.
-                            If col > 255 Then
+                            Do While col > 255
                                 xlsSheet = xlsBook.Sheets(xlsBook.Sheets.IndexOf(xlsSheet) + 1)
-                                col = 1
-                            End If
+                                col = col - 255
+                            Loop
                             ' A numeric result is written as a number so Excel can calculate with
                             ' it; otherwise the lab's text result is written as it stands.
                             If labTestAnalyte.ResultValue.HasValue Then
@@ -406,16 +407,16 @@ Public Class frmAnalyteSummary
                 row = row + 1
                 For Each Ref_Analyte As Linq.Ref_Analyte In Me.m_analyteSummary.Nutrients
                     If Me.m_analyteSummary.HasNutrient(Ref_Analyte.AnalyteID) Then
+                        xlsSheet = xlsBook.Sheets(0)
                         xlsSheet(row, 0).Value = Ref_Analyte.Description
                         col = 1
-                        xlsSheet = xlsBook.Sheets(0)
                         For Each paddockSection As AnalyteSummaryPaddockSection In sampleList
                             Dim summaryNutrient As AnalyteSummaryNutrient = paddockSection.GetNutrient(Ref_Analyte.AnalyteID)
                             If Not summaryNutrient Is Nothing Then
-                                If col > 255 Then
+                                Do While col > 255
                                     xlsSheet = xlsBook.Sheets(xlsBook.Sheets.IndexOf(xlsSheet) + 1)
-                                    col = 1
-                                End If
+                                    col = col - 255
+                                Loop
                                 ' Requirements show ApplyTotal, while the rates block below shows
                                 ' ActualTotal for the same nutrients and sections.
                                 xlsSheet(row, col).Value = summaryNutrient.ApplyTotal
@@ -433,16 +434,16 @@ Public Class frmAnalyteSummary
                 row = row + 1
                 For Each Ref_Analyte As Linq.Ref_Analyte In Me.m_analyteSummary.Nutrients
                     If Me.m_analyteSummary.HasNutrient(Ref_Analyte.AnalyteID) Then
+                        xlsSheet = xlsBook.Sheets(0)
                         xlsSheet(row, 0).Value = Ref_Analyte.Description
                         col = 1
-                        xlsSheet = xlsBook.Sheets(0)
                         For Each paddockSection As AnalyteSummaryPaddockSection In sampleList
                             Dim summaryNutrient As AnalyteSummaryNutrient = paddockSection.GetNutrient(Ref_Analyte.AnalyteID)
                             If Not summaryNutrient Is Nothing Then
-                                If col > 255 Then
+                                Do While col > 255
                                     xlsSheet = xlsBook.Sheets(xlsBook.Sheets.IndexOf(xlsSheet) + 1)
-                                    col = 1
-                                End If
+                                    col = col - 255
+                                Loop
                                 xlsSheet(row, col).Value = summaryNutrient.ActualTotal
                             End If
                             col = col + 1
