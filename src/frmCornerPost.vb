@@ -16,9 +16,10 @@ Public Class frmCornerPost
     Try
       ' The Date is saved as text in the current culture's format, so reading it back needs that
       ' culture.
-      SaveSetting(modMain.ApplicationTitle, "System", retrieveSetting, CDate("01-Jan-1970"))
-      SaveSetting(modMain.ApplicationTitle, "System", "CornerPost_LastDownload", CDate("01-Jan-1970"))
+      SaveSetting(modMain.ApplicationTitle, "System", retrieveSetting, DateSerial(1970, 1, 1))
+      SaveSetting(modMain.ApplicationTitle, "System", "CornerPost_LastDownload", DateSerial(1970, 1, 1))
     Catch ex As Exception
+      MsgBox("CornerPost synchronisation clock could not be reset: " + ex.Message, MsgBoxStyle.Exclamation, "CornerPost")
     End Try
 
   End Sub
