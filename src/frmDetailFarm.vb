@@ -233,9 +233,10 @@ Public Class frmDetailFarm
                 If gsc IsNot Nothing Then
                     ' In case this is an add record not yet saved
                     gsc.FarmID = m_farm.ID
-                    ' Only the farm save decides the return value; the result of each comment save
-                    ' is not checked.
-                    gsc.updateDetail(Nothing)
+                    ' A comment that fails to save is reported; the farm itself is already saved.
+                    If gsc.updateDetail(Nothing) = False Then
+                        MsgBox("Error saving growing season comment" & vbNewLine & "Error: " & gsc.LastError, MsgBoxStyle.Exclamation)
+                    End If
                 End If
             Next
         End If
@@ -561,10 +562,10 @@ Public Class frmDetailFarm
             ' *** Edit a contact ***
             Dim myForm As Form = workingContact.formDetail(EditModes.Edit, workingContactID)
             If myForm IsNot Nothing Then
-                If myForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    ' Form has already been displayed so get rid of it
-                    myForm.Dispose()
-
+                Dim editResult As Windows.Forms.DialogResult = myForm.ShowDialog()
+                ' Form has already been displayed so get rid of it
+                myForm.Dispose()
+                If editResult = Windows.Forms.DialogResult.OK Then
                     ' Reload the edited contact and refresh the labels
                     Dim workingNewContact As Contact = New Contact
                     workingNewContact.loadDetail(EditModes.Edit, workingContactID)
