@@ -204,6 +204,7 @@ Public Class frmDetailGrowingSeasonComment
                     End If
 
                     rtfGrowingSeasonComment.rtf = m_growingSeasonComment(curRow).Comments
+                    rtfGrowingSeasonComment.Enabled = True
 
                     lblPaddockPlanText.Text = "Paddock Plan Text for " & m_dtSeasonYear.Rows(curRow).Item(m_seasonYear.getColumnName)
 
