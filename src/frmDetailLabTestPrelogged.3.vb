@@ -108,7 +108,7 @@ Partial Public Class frmDetailLabTestPrelogged
             cboLaboratory.Enabled = True
         Else
             Try
-                Dim db As New Linq.SoilMate_LinqDataContext(g_connectionString)
+                Using db As New Linq.SoilMate_LinqDataContext(g_connectionString)
                 Dim lp As Linq.LabTestPrelogged = (From LabTestPrelogged In db.LabTestPreloggeds
                                                    Where _
                                                        LabTestPrelogged.PurchaseOrderNo = txtPurchaseOrderNo.Text _
@@ -121,6 +121,7 @@ Partial Public Class frmDetailLabTestPrelogged
                     cboLaboratory.SelectedValue = lp.LabID.Value
                     cboLaboratory.Enabled = False
                 End If
+                End Using
             Catch ex As Exception
 
             End Try
