@@ -457,7 +457,7 @@ Partial Public Class frmDetailLabTestPrelogged
       End If
 
       If Not m_dataUtil.ExecuteNonQuery(strSQL, trans) Then
-        m_lastError = "Delete Associated Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
+        m_lastError = "Delete Associated Error:" & m_dataUtil.LastError
         Return False
       End If
 
