@@ -624,6 +624,7 @@ Partial Public Class frmDetailLabTestPrelogged
                         ' after the error text is cleared.
                         row("Status") = "Duplicate"
                     Else
+                        hashBarcodes.Add(barcode, Nothing)
                         Me.showBarcodeMatchRow(row)
                     End If
 
