@@ -126,6 +126,9 @@ Partial Public Class frmDetailLabTestPrelogged1
         frm.Dispose()
         ' This lets the closed picker repaint away before the lookups run.
         Application.DoEvents()
+        If result <> Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
 
         If (result = Windows.Forms.DialogResult.OK) And (Not retData Is Nothing) Then
             Select Case frm.SelectedExplorer.GetType.Name.ToLower
@@ -332,7 +335,7 @@ Partial Public Class frmDetailLabTestPrelogged1
             Dim MyLabID As Long = sender.selectedValue
 
             With _smDB
-                Dim list_ As List(Of String) = (From x In .TestTypes Where x.LabID = MyLabID Or IsNothing(x.LabID) = False Order By x.Code Select x.Code).ToList
+                Dim list_ As List(Of String) = (From x In .TestTypes Where x.LabID = MyLabID Order By x.Code Select x.Code).ToList
                 ' The codes are joined with "|", the FlexGrid ComboList format, e.g. codes A, B, C
                 ' give "A|B|C".
                 For Each s In list_
@@ -387,9 +390,10 @@ Partial Public Class frmDetailLabTestPrelogged1
         Dim trans As SqlTransaction
         Dim conStr As String = Nothing
 
-        ' Each barcode gets its own transaction. A failure leaves it uncommitted and returns the
+        ' Each barcode gets its own transaction. A failure is rolled back and returns the
         ' message instead of throwing.
         trans = DataUtil.OpenTransaction(conStr)
+        Dim con As SqlConnection = If(trans Is Nothing, Nothing, trans.Connection)
         Dim retVal As String = ""
 
         mySQL = ""
@@ -407,7 +411,15 @@ Partial Public Class frmDetailLabTestPrelogged1
             trans.Commit()
         Catch ex As Exception
             retVal = ex.Message
-
+            Try
+                trans.Rollback()
+            Catch
+            End Try
+        Finally
+            If Not trans Is Nothing Then trans.Dispose()
+            If Not con Is Nothing Then
+                con.Dispose()
+            End If
         End Try
 
 
