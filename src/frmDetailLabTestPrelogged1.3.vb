@@ -128,9 +128,9 @@ Partial Public Class frmDetailLabTestPrelogged1
                     End With
                     myRow.UserData = lbt
 
-                    ' The parent's edit mode decides whether every row shows stored values or is
-                    ' reset to blank defaults.
-                    If m_labTestPreloggedUtil.LabTestPrelogged.EditMode = EditModes.Edit Then
+                    ' The parent's edit mode decides whether each row shows stored values or is
+                    ' reset to blank defaults. A Nothing child is always reset to blank defaults.
+                    If m_labTestPreloggedUtil.LabTestPrelogged.EditMode = EditModes.Edit AndAlso surface IsNot Nothing Then
                         myRow("id") = surface.LabTestPrelogged.ID
                         myRow("barcode") = surface.LabTestPrelogged.Barcode
                         myRow("paddock") = surface.Paddock.PaddockName
