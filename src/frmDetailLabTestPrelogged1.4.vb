@@ -51,7 +51,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                         ' string empty, so the next code is treated as the first.
                         If products = "" Then
                             If t.Code IsNot Nothing Then products = t.Code.ToString
-                        Else
+                        ElseIf t.Code IsNot Nothing Then
                             products = String.Concat(products, "|", t.Code.ToString)
                         End If
 
@@ -60,7 +60,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                 End If
 
             Catch ex As Exception
-
+                MessageBox.Show("Error: loading test codes for the selected laboratory" & vbNewLine & ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
 
         End If
@@ -166,17 +166,17 @@ Partial Public Class frmDetailLabTestPrelogged1
                         ' Grain is checked before cotton, so an evaluation with both models only
                         ' gets the grain checks.
                         If eval.EvalModelExists(EvalModels.SoilMate_NPlanNGrain) Then
-                            blContinue = blContinue Or Not validateGrainSampleDepthFrom()
-                            blContinue = blContinue Or Not validateGrainSampleDepthTo()
-                            blContinue = blContinue Or Not validateGrainBulkDensity()
-                            blContinue = blContinue Or Not validateGrainTargetYield()
-                            blContinue = blContinue Or Not validateGrainTargetProtein()
+                            blContinue = blContinue And validateGrainSampleDepthFrom()
+                            blContinue = blContinue And validateGrainSampleDepthTo()
+                            blContinue = blContinue And validateGrainBulkDensity()
+                            blContinue = blContinue And validateGrainTargetYield()
+                            blContinue = blContinue And validateGrainTargetProtein()
                         ElseIf eval.EvalModelExists(EvalModels.SoilMate_NPlanNCotton) Then
-                            blContinue = blContinue Or Not validateCottonSampleDepthFrom()
-                            blContinue = blContinue Or Not validateCottonSampleDepthTo()
-                            blContinue = blContinue Or Not validateCottonBulkDensity()
-                            blContinue = blContinue Or Not validateCottonTargetYield()
-                            blContinue = blContinue Or Not validateCottonNAppliedPreplant()
+                            blContinue = blContinue And validateCottonSampleDepthFrom()
+                            blContinue = blContinue And validateCottonSampleDepthTo()
+                            blContinue = blContinue And validateCottonBulkDensity()
+                            blContinue = blContinue And validateCottonTargetYield()
+                            blContinue = blContinue And validateCottonNAppliedPreplant()
                         End If
 
                     End If
