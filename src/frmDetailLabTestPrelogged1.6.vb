@@ -366,7 +366,7 @@ Partial Public Class frmDetailLabTestPrelogged1
 
                 ' A product is required for every barcoded row. A missing product fails the whole
                 ' save, and the error names the grid row index.
-                If row("Product").ToString <> "" Then
+                If row("Product") IsNot Nothing AndAlso row("Product").ToString <> "" Then
                     l.LabTestPrelogged.TestTypeID = getProductID(row("Product"))
                     ' Clears any error text left from an earlier row.
                     m_lastError = ""
