@@ -83,8 +83,10 @@ Partial Public Class frmDetailLabTestPrelogged1
             If rt = Windows.Forms.DialogResult.OK Then
                 ' SaveSample creates the child array when it is Nothing, so Count below always has
                 ' an array to read.
+                Dim isFirstSample As Boolean = m_labTestPreloggedChild Is Nothing
                 SaveSample(myForm, True)
 
+                If Not isFirstSample Then
                 ' ReDim without Preserve clears the array, so the existing entries are copied out
                 ' first and back afterwards. With 3 entries the array grows to indices 0..3 and
                 ' the new sample goes at index 3.
@@ -101,6 +103,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                     counter = counter + 1
                 Next
                 m_labTestPreloggedChild(m_labTestPreloggedChild.Count - 1) = m_labTestPreloggedUtil
+                End If
 
                 ' The current util is reloaded in Edit mode for the first child's record, which is
                 ' the ID the save button later sends online.
@@ -136,10 +139,11 @@ Partial Public Class frmDetailLabTestPrelogged1
             thisRow("product") = getProductCode(myForm.TestTypeID)
             thisRow("sampleDate") = myForm.SamplingDate
 
-            ' The evaluation cell is written only when one is chosen, so on edit a cleared
-            ' evaluation leaves the old text in the cell.
+            ' The evaluation cell is written when one is chosen and cleared otherwise.
             If myForm.EvaluationID IsNot Nothing Then
                 thisRow("evaluation") = getEvaluation(myForm.EvaluationID)
+            Else
+                thisRow("evaluation") = Nothing
             End If
 
             thisRow("growingSeason") = myForm.GrowingSeason
