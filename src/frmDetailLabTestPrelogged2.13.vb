@@ -190,7 +190,8 @@ Partial Public Class frmDetailLabTestPrelogged2
                     Dim rowCmp = Me.grid_Samples.Rows(j)
                     If rowCmp.Item("SampleDepthFrom") IsNot Nothing Then
                         If compareVal > rowCmp.Item("SampleDepthFrom") Then
-                            Me.grid_Samples.Rows.MoveRange(i, 1, j)
+                            Me.grid_Samples.Rows.MoveRange(j, 1, i)
+                            compareVal = rowCmp.Item("SampleDepthFrom")
                         End If
                     End If
                 Next
