@@ -71,7 +71,7 @@ Partial Public Class frmDetailLabTestPrelogged2
 		' must stay.
 		If m_PaddockID.HasValue Then
 			m_paddock = New Data.Paddock
-			m_paddock.loadDetail(EditModes.Edit, m_PaddockID.Value)
+			If Not m_paddock.loadDetail(EditModes.Edit, m_PaddockID.Value) Then m_paddock = Nothing
 			If m_paddock IsNot Nothing Then
 				m_farm = New Farm
 				m_farm.loadDetail(EditModes.Edit, m_paddock.FarmID)
