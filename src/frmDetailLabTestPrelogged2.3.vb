@@ -63,6 +63,8 @@ Partial Public Class frmDetailLabTestPrelogged2
                                 targetRow = grid_Samples.Rows(2)
                             Case 2
                                 targetRow = grid_Samples.Rows(3)
+                            Case Else
+                                targetRow = Nothing
                         End Select
                         If targetRow IsNot Nothing Then
                             ' A child with no bulk density leaves its row's cell unchanged rather
@@ -89,7 +91,7 @@ Partial Public Class frmDetailLabTestPrelogged2
 
 
                 Else
-                    MsgBox("No other parameters required for the selected evaluation.", MsgBoxStyle.Information, "Evaluation")
+                    If ShowNoParamMsg Then MsgBox("No other parameters required for the selected evaluation.", MsgBoxStyle.Information, "Evaluation")
                 End If
         End Select
 
@@ -295,7 +297,7 @@ Partial Public Class frmDetailLabTestPrelogged2
 
         ' Products are reset only when the selected value reads as a number. Any other value
         ' leaves the product list as it was.
-        If IsNumeric(sender.selectedvalue.ToString) Then
+        If sender.selectedvalue IsNot Nothing AndAlso IsNumeric(sender.selectedvalue.ToString) Then
             Dim val = CLng(sender.selectedValue)
             setProducts(grid_Samples)
         End If
