@@ -24,7 +24,8 @@ Partial Public Class frmDetailLabTestPrelogged2
         If Me.m_labTestPreloggedUtil.AttachedLabResult Then
             ' text_GrowingSeasonSeason and text_PaddockSection are reassigned to the boxes
             ' returned here, so any later code must use these references.
-            text_GrowingSeasonSeason = MakeTextBoxFromComboBox(combo_GrowingSeasonSeason, Me.m_seasonID.ToString)
+            LoadCombo(combo_GrowingSeasonSeason, "Ref_Season", Me.m_seasonID)
+            text_GrowingSeasonSeason = MakeTextBoxFromComboBox(combo_GrowingSeasonSeason, combo_GrowingSeasonSeason.Text)
             text_PaddockSection = MakeTextBoxFromComboBox(combo_PaddockSection, Me.m_paddockSection.PaddockSectionName)
             combo_SoilTexture.SelectedValue = Me.m_paddockSection.SoilTextureID
             text_GrowingSeasonYear.ReadOnly = True
