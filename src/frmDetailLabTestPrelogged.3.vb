@@ -136,7 +136,8 @@ Partial Public Class frmDetailLabTestPrelogged
         ' match.
         If m_labTestPreloggedUtil.AttachedLabResult Then
             text_Barcode.ReadOnly = True
-            text_GrowingSeasonSeason = MakeTextBoxFromComboBox(combo_GrowingSeasonSeason, m_seasonID.ToString)
+            LoadCombo(combo_GrowingSeasonSeason, "Ref_Season", m_seasonID)
+            text_GrowingSeasonSeason = MakeTextBoxFromComboBox(combo_GrowingSeasonSeason, combo_GrowingSeasonSeason.Text)
             text_PaddockSection = MakeTextBoxFromComboBox(combo_PaddockSection, m_paddockSection.PaddockSectionName)
             combo_SoilTexture.SelectedValue = m_paddockSection.SoilTextureID
             text_GrowingSeasonYear.ReadOnly = True
