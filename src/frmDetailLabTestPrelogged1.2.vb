@@ -456,7 +456,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                 cboLaboratory.Enabled = True
             Else
                 ' A separate data context is used for the lookup.
-                Dim _smDB1 As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
+                Using _smDB1 As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
 
                 Dim po As SoilMate.Linq.LabTestPrelogged = (From x In _smDB1.LabTestPreloggeds Where x.PurchaseOrderNo = txtPurchaseOrderNo.Text).FirstOrDefault
 
@@ -471,6 +471,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                     cboLaboratory.SelectedValue = po.LabID
                     cboLaboratory.Enabled = False
                 End If
+                End Using
 
             End If
 

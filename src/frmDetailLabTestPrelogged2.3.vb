@@ -367,7 +367,7 @@ Partial Public Class frmDetailLabTestPrelogged2
         If DataUtil.isBlank(txtPurchaseOrderNo.Text) Then
             cboLaboratory.Enabled = True
         Else
-            Dim dc As New SoilMate_LinqDataContext(g_connectionString)
+            Using dc As New SoilMate_LinqDataContext(g_connectionString)
             ' Only records that have a lab count. A purchase order already used with a lab forces
             ' this form to that lab and locks the combo, so one purchase order stays tied to one
             ' lab.
@@ -380,6 +380,7 @@ Partial Public Class frmDetailLabTestPrelogged2
                 cboLaboratory.SelectedValue = myResult.LabID.Value
                 cboLaboratory.Enabled = False
             End If
+            End Using
         End If
     End Sub
 

@@ -77,7 +77,7 @@ Partial Public Class frmDetailLabTestPrelogged3
             If Data.DataUtil.isBlank(txtPurchaseOrderNo.Text) Then
                 Me.cboLaboratory.Enabled = True
             Else
-                Dim rSoilMateDbLinqContext = New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
+                Using rSoilMateDbLinqContext = New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
                 ' Any pre-logged sample with this PO number counts; the first match decides the
                 ' lab.
                 Dim otherLabTestPrelogged = rSoilMateDbLinqContext.LabTestPreloggeds.Where(Function(x) x.PurchaseOrderNo = Me.txtPurchaseOrderNo.Text).FirstOrDefault
@@ -89,6 +89,7 @@ Partial Public Class frmDetailLabTestPrelogged3
                     Me.cboLaboratory.SelectedValue = otherLabTestPrelogged.LabID.Value
                     Me.cboLaboratory.Enabled = False
                 End If
+                End Using
             End If
         Catch ex As Exception
             MsgBox("Failed to validate the PO Number : " + ex.Message, MsgBoxStyle.Critical, "PO Number")
