@@ -379,7 +379,7 @@ Partial Public Class frmDetailLabTestPrelogged2
                     sqlCommand = sqlCommand & " AND LabTestPreloggedID NOT IN (" & affectedRows & ")"
                 End If
                 If m_dataUtil.ExecuteNonQuery(sqlCommand, trn) = False Then
-                    m_lastError = "Delete Associated Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
+                    m_lastError = "Delete Associated Error:" & m_dataUtil.LastError
                     Return False
                 End If
 
@@ -388,7 +388,7 @@ Partial Public Class frmDetailLabTestPrelogged2
                     sqlCommand = sqlCommand & " AND LabTestPreloggedID NOT IN (" & affectedRows & ")"
                 End If
                 If m_dataUtil.ExecuteNonQuery(sqlCommand, trn) = False Then
-                    m_lastError = "Delete Associated Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
+                    m_lastError = "Delete Associated Error:" & m_dataUtil.LastError
                     Return False
                 End If
 
