@@ -46,6 +46,7 @@ Partial Public Class frmDetailLabTestPrelogged3
         Dim myTransactionID As String = Nothing
         Dim mySQLTransaction As SqlClient.SqlTransaction
         mySQLTransaction = Data.DataUtil.OpenTransaction(myTransactionID)
+        Dim mySQLConnection As SqlClient.SqlConnection = If(mySQLTransaction Is Nothing, Nothing, mySQLTransaction.Connection)
         removeSample = ""
         Dim mySQLQuery As String = ""
         ' Single quotes are doubled to keep the barcode inside the SQL literal, e.g. O'Brien
@@ -62,7 +63,13 @@ Partial Public Class frmDetailLabTestPrelogged3
 
         Catch mySQLEx As Exception
             removeSample = mySQLEx.Message
-
+            Try
+                mySQLTransaction.Rollback()
+            Catch
+            End Try
+        Finally
+            If Not mySQLTransaction Is Nothing Then mySQLTransaction.Dispose()
+            If Not mySQLConnection Is Nothing Then mySQLConnection.Dispose()
         End Try
     End Function
 
