@@ -96,19 +96,19 @@ Partial Public Class frmDetailLabTestPrelogged2
                     ' Grain is tested first, so an evaluation holding both models gets only the
                     ' grain checks.
                     If myEval.EvalModelExists(EvalModels.SoilMate_NPlanNGrain) Then
-                        ' VB's Or does not short-circuit, so every validator in the block runs,
+                        ' VB's And does not short-circuit, so every validator in the block runs,
                         ' not just those up to the first failure.
-                        checkEvaluations = checkEvaluations Or Not validateGrainSampleDepthFrom()
-                        checkEvaluations = checkEvaluations Or Not validateGrainSampleDepthTo()
-                        checkEvaluations = checkEvaluations Or Not validateGrainBulkDensity()
-                        checkEvaluations = checkEvaluations Or Not validateGrainTargetYield()
-                        checkEvaluations = checkEvaluations Or Not validateGrainTargetProtein()
+                        checkEvaluations = checkEvaluations And validateGrainSampleDepthFrom()
+                        checkEvaluations = checkEvaluations And validateGrainSampleDepthTo()
+                        checkEvaluations = checkEvaluations And validateGrainBulkDensity()
+                        checkEvaluations = checkEvaluations And validateGrainTargetYield()
+                        checkEvaluations = checkEvaluations And validateGrainTargetProtein()
                     ElseIf myEval.EvalModelExists(EvalModels.SoilMate_NPlanNCotton) Then
-                        checkEvaluations = checkEvaluations Or Not validateCottonSampleDepthFrom()
-                        checkEvaluations = checkEvaluations Or Not validateCottonSampleDepthTo()
-                        checkEvaluations = checkEvaluations Or Not validateCottonBulkDensity()
-                        checkEvaluations = checkEvaluations Or Not validateCottonTargetYield()
-                        checkEvaluations = checkEvaluations Or Not validateCottonNAppliedPreplant()
+                        checkEvaluations = checkEvaluations And validateCottonSampleDepthFrom()
+                        checkEvaluations = checkEvaluations And validateCottonSampleDepthTo()
+                        checkEvaluations = checkEvaluations And validateCottonBulkDensity()
+                        checkEvaluations = checkEvaluations And validateCottonTargetYield()
+                        checkEvaluations = checkEvaluations And validateCottonNAppliedPreplant()
                     End If
                 End If
             End If
