@@ -106,7 +106,7 @@ Partial Public Class frmDetailLabTestPrelogged
                 LabTestPreloggedChild.LabTestPrelogged.PurchaseOrderNo = Me.txtPurchaseOrderNo.Text
                 LabTestPreloggedChild.LabTestPrelogged.LabID = DataUtil.convNullableInteger(cboLaboratory.SelectedValue)
 
-                If row.Item("Product").ToString <> "" Then
+                If row.Item("Product") IsNot Nothing AndAlso row.Item("Product").ToString <> "" Then
                     LabTestPreloggedChild.LabTestPrelogged.TestTypeID = getProductID(row.Item("Product"))
                     m_lastError = ""
                 Else
