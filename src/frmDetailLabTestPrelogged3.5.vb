@@ -45,8 +45,8 @@ Partial Public Class frmDetailLabTestPrelogged3
                 ' state without another query.
                 dr.UserData = myLabTestPreloggedChild
 
-                'Edit mode?
-                If m_labTestPreloggedUtil.LabTestPrelogged.EditMode = EditModes.Edit Then
+                'Edit mode? A Nothing child is reset to blank defaults.
+                If m_labTestPreloggedUtil.LabTestPrelogged.EditMode = EditModes.Edit AndAlso labPreLog IsNot Nothing Then
 
                     dr.Item("id") = labPreLog.LabTestPrelogged.ID
 
