@@ -185,10 +185,12 @@ Partial Public Class frmDetailLabTestPrelogged3
 
                 If dr = Windows.Forms.DialogResult.OK Then
                     'add new row
+                    Dim isFirstSample As Boolean = m_labTestPreloggedChild Is Nothing
                     SaveSample(newForm, True)
 
-                    ' m_labTestPreloggedChild is never Nothing here, since SaveSample creates it
-                    ' on the first sample.
+                    ' SaveSample creates m_labTestPreloggedChild with the first sample in it, so
+                    ' only a later sample is appended here.
+                    If Not isFirstSample Then
                     Dim x(m_labTestPreloggedChild.Count - 1) As LabTest.LabTestPreloggedUtil
                     Dim xCount As Integer = 0
                     For Each a In m_labTestPreloggedChild
@@ -205,6 +207,7 @@ Partial Public Class frmDetailLabTestPrelogged3
                         xCount += 1
                     Next
                     m_labTestPreloggedChild(m_labTestPreloggedChild.Count - 1) = m_labTestPreloggedUtil
+                    End If
                     'save row
 
                     m_labTestPreloggedUtil = New SoilMate.LabTest.LabTestPreloggedUtil
