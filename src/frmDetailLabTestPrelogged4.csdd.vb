@@ -145,8 +145,9 @@ Partial Public Class frmDetailLabTestPrelogged4
                         rowNextDepth = Me.grid_Samples.Rows(j)
                         If Not rowNextDepth("SampleDepthFrom") Is Nothing Then
                             If l_decDepth > rowNextDepth("SampleDepthFrom") Then
-                                ' Moves row i to position j when a later row is shallower.
-                                Me.grid_Samples.Rows.MoveRange(i, 1, j)
+                                ' Moves the shallower row j up to position i.
+                                Me.grid_Samples.Rows.MoveRange(j, 1, i)
+                                l_decDepth = rowNextDepth("SampleDepthFrom")
                             End If
                         End If
                     Next
