@@ -54,6 +54,8 @@ Partial Public Class frmDetailLabTestPrelogged4
                                 chDr = grid_Samples.Rows(2)
                             Case 2
                                 chDr = grid_Samples.Rows(3)
+                            Case Else
+                                chDr = Nothing
                         End Select
 
                         If Not chDr Is Nothing Then
@@ -77,7 +79,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                     eParam.Dispose()
 
                 Else
-                    MsgBox("No other parameters required for the selected evaluation.", MsgBoxStyle.Information, "Evaluation")
+                    If ShowNoParamMsg Then MsgBox("No other parameters required for the selected evaluation.", MsgBoxStyle.Information, "Evaluation")
 
                 End If
         End Select
