@@ -75,7 +75,7 @@ Partial Public Class frmDetailLabTestPrelogged
 
     Private Sub cboLaboratory_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboLaboratory.SelectedIndexChanged
         ' Skips the reload while no laboratory ID is selected, such as a DBNull entry.
-        If IsNumeric(sender.selectedvalue.ToString) Then
+        If sender.selectedvalue IsNot Nothing AndAlso IsNumeric(sender.selectedvalue.ToString) Then
             Dim labID As Long = sender.selectedValue
             LoadCombo(cboProduct, "TestType", m_labTestPreloggedUtil.LabTestPrelogged.TestTypeID, "LabID", labID, "TestTypeID", "Code")
         End If

@@ -331,7 +331,7 @@ Partial Public Class frmDetailLabTestPrelogged1
         Dim list As String = ""
         ' SelectedValue is late-bound here and may not be numeric while the combo is binding. Such
         ' values are skipped.
-        If IsNumeric(sender.selectedvalue.ToString) Then
+        If sender.selectedvalue IsNot Nothing AndAlso IsNumeric(sender.selectedvalue.ToString) Then
             Dim MyLabID As Long = sender.selectedValue
 
             With _smDB

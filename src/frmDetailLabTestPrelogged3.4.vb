@@ -11,7 +11,7 @@ Partial Public Class frmDetailLabTestPrelogged3
         Dim testTypeList As String = ""
         ' Non-numeric selected values are skipped, so the test type list only changes once a lab
         ' ID is selected.
-        If IsNumeric(sender.selectedvalue.ToString) Then
+        If sender.selectedvalue IsNot Nothing AndAlso IsNumeric(sender.selectedvalue.ToString) Then
             Dim myLabID = CLng(sender.selectedValue)
             'get the list of test types based on the combobox selected laboratory ID
             Dim testTypes As List(Of String) = (From x In _smDB.TestTypes Where x.LabID = myLabID And x.Deleted = False Order By x.Code Select x.Code).ToList

@@ -94,7 +94,7 @@ Partial Public Class frmDetailLabTestPrelogged4
 
     Private Sub cboLaboratory_SelectedIndexChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboLaboratory.SelectedIndexChanged
 
-        If IsNumeric(sender.selectedvalue.ToString) = True Then
+        If sender.selectedvalue IsNot Nothing AndAlso IsNumeric(sender.selectedvalue.ToString) = True Then
 
             Dim labID As Long = CLng(sender.selectedValue)
             LoadCombo(cboProduct, "TestType", Nothing, "LabID", labID, "TestTypeID", "Code")

@@ -93,7 +93,7 @@ Partial Public Class frmPurchaseOrder
     Private Sub cboLaboratory_SelectedIndexChanged1(sender As Object, e As EventArgs) Handles cboLaboratory.SelectedIndexChanged
         ' Only a numeric selected value is stored; anything else leaves m_LabID at its previous
         ' value.
-        If IsNumeric(sender.selectedvalue.ToString) Then
+        If sender.selectedvalue IsNot Nothing AndAlso IsNumeric(sender.selectedvalue.ToString) Then
             m_LabID = sender.selectedValue
         End If
     End Sub

@@ -862,7 +862,7 @@ Public Class frmPurchaseOrder1
     ''' Same rule as the other selection handler: only numeric values update m_LabID.
     ''' </summary>
     Private Sub cboLaboratory_SelectedIndexChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboLaboratory.SelectedIndexChanged
-        If IsNumeric(sender.selectedvalue.ToString) Then
+        If sender.selectedvalue IsNot Nothing AndAlso IsNumeric(sender.selectedvalue.ToString) Then
             m_LabID = sender.selectedValue
         End If
     End Sub
