@@ -180,7 +180,7 @@ Partial Public Class frmDetailLabTestPrelogged2
           If GetSetting(ApplicationTitle, Me.Name, "PaddockID", "") <> "" Then
             m_PaddockID = CLng(GetSetting(ApplicationTitle, Me.Name, "PaddockID", ""))
             m_paddock = New Data.Paddock
-            m_paddock.loadDetail(EditModes.Edit, m_PaddockID.Value)
+            If Not m_paddock.loadDetail(EditModes.Edit, m_PaddockID.Value) Then m_paddock = Nothing
             If m_paddock IsNot Nothing Then
               m_farm = New Farm
               m_farm.loadDetail(EditModes.Edit, m_paddock.FarmID)
@@ -191,9 +191,11 @@ Partial Public Class frmDetailLabTestPrelogged2
               m_organisation.loadDetail(EditModes.Edit, m_farm.OrganisationID)
             End If
 
+            If m_paddock IsNot Nothing Then
             text_Organisation.Text = m_organisation.OrganisationName
             text_Farm.Text = m_farm.FarmName
             text_Paddock.Text = m_paddock.PaddockName
+            End If
 
           End If
 
