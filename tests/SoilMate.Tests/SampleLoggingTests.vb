@@ -361,4 +361,35 @@ Public Class SampleLoggingTests
         Assert.Equal(New Integer?() {1, added.LabTestPreloggedID, 40}, {added.PreLogTypeID, added.LabTestPreloggedIDBatch, CType(added.SampleDepthTo, Integer?)})
     End Sub
 
+    ' J16: in the single-depth Sample Logging window, Select of the farm cancelled in the farm picker keeps the rows'
+    ' paddocks and leaves Select open for another try.
+    <Fact>
+    Public Sub FarmPickerCancelledKeepsPaddocks()
+        Dim po As String = "FC" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Cancel " & po).ID, "Cancel paddock")
+        Dim batch As Integer = LoggedBatch(po, 1, S.NewSection(paddock.ID).ID)
+
+        Using window As frmDetailLabTestPrelogged1 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged1)
+            window.Show()
+            Application.DoEvents()
+            Dim cancel As New Timer With {.Interval = 200}
+            AddHandler cancel.Tick, Sub()
+                                        Dim picker As Form = Application.OpenForms.OfType(Of frmTreeSelection)().FirstOrDefault()
+                                        If picker Is Nothing OrElse Not picker.Visible Then Return
+                                        cancel.Stop()
+                                        CType(picker.Controls.Find("button_Cancel", True)(0), Button).PerformClick()
+                                    End Sub
+            Try
+                cancel.Start()
+                CallMember(window, "button_FarmPaddockSelect_Click", Nothing, EventArgs.Empty)
+            Finally
+                cancel.Dispose()
+            End Try
+            AssertNoUiErrors()
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grdSamples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal("Cancel paddock", CStr(grid(1, "paddock")))
+            Assert.True(window.Controls.Find("button_FarmPaddockSelect", True)(0).Enabled)
+        End Using
+    End Sub
+
 End Class
