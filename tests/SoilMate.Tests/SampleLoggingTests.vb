@@ -392,4 +392,24 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
+    ' J16: in the single-depth Sample Logging window, the samples' product list offers the products of the laboratory
+    ' picked after a new order number freed the choice (Export Laboratory: S9 only, not Soil and Plant Laboratory's S1,
+    ' P1, PT1).
+    <Fact>
+    Public Sub ProductListHoldsThePickedLaboratorysProducts()
+        Dim po As String = "PL" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Products " & po).ID, "Products paddock")
+        Dim batch As Integer = LoggedBatch(po, 1, S.NewSection(paddock.ID).ID)
+
+        Using window As frmDetailLabTestPrelogged1 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged1)
+            window.Show()
+            Application.DoEvents()
+            window.Controls.Find("txtPurchaseOrderNo", True)(0).Text = po & "N"
+            CType(window.Controls.Find("cboLaboratory", True)(0), ComboBox).SelectedValue = 9
+            AssertNoUiErrors()
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grdSamples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal("S9", grid.Cols("product").ComboList)
+        End Using
+    End Sub
+
 End Class
