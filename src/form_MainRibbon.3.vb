@@ -265,9 +265,9 @@ Partial Public Class form_MainRibbon
 
     Private Sub ChangeChildWindowState(ByVal state As FormWindowState)
         Dim child As Form
-        ' OpenForms includes this main form, so its own state changes too.
+        ' OpenForms includes this main form, which is skipped, so Minimize All leaves it open.
         For Each child In My.Application.OpenForms
-            child.WindowState = state
+            If child IsNot Me Then child.WindowState = state
         Next
     End Sub
 
