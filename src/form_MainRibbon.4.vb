@@ -78,7 +78,7 @@ Partial Public Class form_MainRibbon
     End Sub
 
     Private Sub cboTreeFilter_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTreeFilter.SelectionChangeCommitted
-        Dim tvIndex As Integer = tree_explorer.SelectedNode.Index
+        Dim tvIndex As Integer = If(tree_explorer.SelectedNode Is Nothing, -1, tree_explorer.SelectedNode.Index)
         Dim currentTreeNode As DevComponents.AdvTree.Node = tree_explorer.SelectedNode
         ' Changing the filter clears every tree and resets its TreeInit flag. Each tree is then
         ' rebuilt under the new filter on its next initTree, not only the current one.
