@@ -424,7 +424,7 @@ Partial Public Class form_MainRibbon
             End If
 
         Else
-            If tree_explorer.SelectedNode Is Nothing Then tree_explorer.SelectedNode = tree_explorer.Nodes(0)
+            If tree_explorer.SelectedNode Is Nothing AndAlso tree_explorer.Nodes.Count > 0 Then tree_explorer.SelectedNode = tree_explorer.Nodes(0)
         End If
         Application.DoEvents()
     End Sub
