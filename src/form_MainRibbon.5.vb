@@ -233,6 +233,7 @@ Partial Public Class form_MainRibbon
             End If
 
             list_Explorer.BeginUpdate()
+            Try
             Dim lastRow As Integer = oDataView.Count - 1
             ' A new pager is built from the filtered row count and 500 on every call that passes
             ' False (sort, filter, refresh). Only a page change from cboListPage passes True and
@@ -264,7 +265,9 @@ Partial Public Class form_MainRibbon
                 Dim dr As DataRow = dataRowView.Row
                 Me.updateListItem(oExplorerNode, row, dr, oExplorerListColumnCollection)
             Next
-            list_Explorer.EndUpdate()
+            Finally
+                list_Explorer.EndUpdate()
+            End Try
 
             Dim i_Status As String
             ' E.g. 1234 rows on page 2 of 3 gives "<NodeName>s - 1234 items listed (page 2/3)".
