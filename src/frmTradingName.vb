@@ -603,7 +603,7 @@ Public Class frmTradingName
         ExplorerNode = CType(tree_explorer.Tag, Data.ExplorerNode)
 
         ' The top level is built once per tree. Later visits only make sure some node is selected,
-        ' which expects the tree to have at least one node.
+        ' where the tree has one.
         If Not ExplorerNode.TreeInit Then
             TreeItemCollection = Nothing
             TreeItemIDCollection = Nothing
@@ -620,7 +620,7 @@ Public Class frmTradingName
                 ExplorerNode.TreeInit = True
             End If
         Else
-            If tree_explorer.SelectedNode Is Nothing Then
+            If tree_explorer.SelectedNode Is Nothing AndAlso tree_explorer.Nodes.Count > 0 Then
                 tree_explorer.SelectedNode = tree_explorer.Nodes(0)
             End If
         End If
