@@ -942,6 +942,7 @@ Public Class frmTradingName
             End If
 
             list_Explorer.BeginUpdate()
+            Try
 
             ' loop and add rows
             rowTo = dv.Count - 1
@@ -961,7 +962,9 @@ Public Class frmTradingName
                 updateListItem(explorerNode, row, dr, explorerListColumnCollection)
             Next
 
-            list_Explorer.EndUpdate()
+            Finally
+                list_Explorer.EndUpdate()
+            End Try
 
             ' update description field
             Dim sDescription As String = explorerNode.NodeObject.NodeName & "s - " & dv.Count & " item"
