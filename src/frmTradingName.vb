@@ -1416,7 +1416,7 @@ Public Class frmTradingName
                 End If
             Else
                 ' check if parent is valid
-                If m_treeDragNode Is Nothing OrElse m_treeDragNode.Parent Is Nothing Then
+                If m_treeDragNode Is Nothing OrElse m_treeDragNode.Parent Is Nothing OrElse m_treeDropNode.Parent Is Nothing Then
                     Exit Sub
                 End If
                 ' get dragdrop object
