@@ -109,7 +109,7 @@ Partial Public Class form_MainRibbon
 #End Region
 
   Private Sub loadLabLabel()
-    Dim dc As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
+    Using dc As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
     Dim items As List(Of bm(Of Integer, String)) = (From x In dc.Ref_Labs
                                                     Where x.Active = True
                                                     Order By x.LabName
@@ -124,6 +124,7 @@ Partial Public Class form_MainRibbon
       End With
       Me.rbmReportsLabLabel.Items.Add(rbtn)
     Next
+    End Using
 
   End Sub
 
