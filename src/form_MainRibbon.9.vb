@@ -430,6 +430,7 @@ Partial Public Class form_MainRibbon
                 SaveSetting(ApplicationTitle, "System", "CornerPost_LastDownload", CDate("01-Jan-1970"))
 
             Catch ex As Exception
+                MsgBox("The CornerPost synchronisation clock could not be reset." & vbCrLf & vbCrLf & ex.Message, vbExclamation, "CornerPost")
             End Try
         End If
     End Sub
