@@ -50,10 +50,11 @@ Partial Public Class form_MainRibbon
             ' Win32_LogicalDisk DriveType 4 is a network drive and 5 is a compact disc. These are
             ' the only drive types searched.
             Dim searchQuery As New System.Management.SelectQuery("SELECT DeviceID, DriveType FROM win32_logicaldisk")
-            Dim search As New System.Management.ManagementObjectSearcher(searchQuery)
+            Using search As New System.Management.ManagementObjectSearcher(searchQuery)
+            Using drives As System.Management.ManagementObjectCollection = search.Get()
             Dim info2 As System.Management.ManagementObject
 
-            For Each info2 In search.Get()
+            For Each info2 In drives
                 Select Case System.Convert.ToInt32(info2.Properties("DriveType").Value)
 
                     Case 4, 5
@@ -68,6 +69,8 @@ Partial Public Class form_MainRibbon
 
                 End Select
             Next
+            End Using
+            End Using
         Catch
             ' Failed to open help file by searching for disk
         End Try
