@@ -241,6 +241,7 @@ Partial Public Class form_MainRibbon
 
         If dataExplorer.ShowModalForm Then
           frmDetail.ShowDialog()
+          frmDetail.Dispose()
         Else
           ShowForm(frmDetail)
         End If
