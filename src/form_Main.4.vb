@@ -570,6 +570,7 @@ Partial Public Class form_Main
                     'Individually move rows to keep labtestanalyte in sync ListRecommendations
                     Dim Wizard As New frmWizardRecommendationMove(New Data.LabTest(LabTest.ResultSources.RALTEVIA), CType(dr.Item("LabTestID"), Long), TargetNodeID)
                     Wizard.ShowDialog()
+                    Wizard.Dispose()
                     ' Leaves the loop after the first row, so the wizard opens once, for the
                     ' first lab test only.
                     Exit For

@@ -1377,6 +1377,7 @@ Public Class frmTradingName
                     ' loop exits after one pass.
                     Dim frmWR As New frmWizardRecommendationMove(New Data.LabTest(Data.LabTest.ResultSources.RALTEVIA), dr("LabTestID"), NewParentID)
                     frmWR.ShowDialog()
+                    frmWR.Dispose()
                     ' use for one pass
                     Exit For
                 Next
