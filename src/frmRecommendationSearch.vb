@@ -324,6 +324,7 @@ Partial Public Class frmRecommendationSearch
             tfrmListView = New frmListViewSelection(CType(explorer, Data.LabTestPrelogged).NodeName, True)
         End If
 
+        Try
         tfrmListView.Icon = Me.Icon
 
         Dim tColumns As Data.ExplorerListColumnCollection = explorer.getListRowsColumns()
@@ -360,6 +361,9 @@ Partial Public Class frmRecommendationSearch
         Else
             Return -1
         End If
+        Finally
+            tfrmListView.Dispose()
+        End Try
     End Function
 
     Private Sub btnRefresh_Click(sender As System.Object, e As System.EventArgs) Handles btnRefresh.Click
