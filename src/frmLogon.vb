@@ -9,6 +9,7 @@ Public Class frmLogon
   Dim m_brandLeft As Integer, m_brandWidth As Integer, m_brandHeight As Integer, m_brandTop As Integer
   Dim m_dataUtil As New DataUtil
   Private m_bCustomSplash As Boolean = False
+  Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
   Private _strSplash As String = ""
   Private _defSplashImage As Image
   Private m_Message As String
@@ -72,12 +73,16 @@ Public Class frmLogon
       End With
       Dim bm As Bitmap = New Bitmap(25, 15)
       Dim gr As Graphics = Graphics.FromImage(bm)
+      gr.Dispose()
 
       Dim bm2 As Bitmap = New Bitmap(32, 32)
       Dim gr2 As Graphics = Graphics.FromImage(bm2)
       gr2.DrawImage(picture_Splash.Image, 0, 0, 32, 32)
+      gr2.Dispose()
 
-      Me.Icon = System.Drawing.Icon.FromHandle(bm2.GetHicon())
+      Dim hIcon As IntPtr = bm2.GetHicon()
+      Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+      DestroyIcon(hIcon)
     End If
   End Sub
 

@@ -19,6 +19,7 @@ Public Class frmSplash
     Private m_percentageRows As Single
     Private m_dataUtil As New SoilMate.Data.DataUtil
     Private m_bCustomSplash As Boolean = False
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
 
     'the default image - this is saved on loading and used if we switch 
@@ -362,14 +363,18 @@ Public Class frmSplash
                 Dim ico As Bitmap = New Bitmap(25, 15)
                 Dim iconG As Graphics
                 iconG = Graphics.FromImage(ico)
+                iconG.Dispose()
 
                 ' The title bar icon is the splash image scaled down to 32 x 32.
                 ico = New Bitmap(32, 32)
                 iconG = Graphics.FromImage(ico)
 
                 iconG.DrawImage(Me.picSplash.Image, 0, 0, 32, 32)
+                iconG.Dispose()
 
-                Me.Icon = System.Drawing.Icon.FromHandle(ico.GetHicon)
+                Dim hIcon As IntPtr = ico.GetHicon
+                Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+                DestroyIcon(hIcon)
             Else
                 m_bCustomSplash = False
                 With Me.picSplash
