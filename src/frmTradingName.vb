@@ -417,6 +417,7 @@ Public Class frmTradingName
             Dim objGraphics As System.Drawing.Graphics
             objGraphics = System.Drawing.Graphics.FromImage(objBitmap)
             objGraphics.DrawImage(tIcon, 0, 0, 16, 16)
+            objGraphics.Dispose()
             .Image = objBitmap
             .Name = "ButtonItem_" & Name
             ' All panel buttons share one option group, so checking one unchecks the others.
