@@ -117,6 +117,39 @@ Public Class RecommendationReportTests
         Assert.Contains(title, pdf)
     End Sub
 
+    ' J30: a lab test's stored position shows in the report as the farm's Easting/Northing format
+    ' gives it: the MGA northing and easting of its latitude and longitude.
+    <Fact>
+    Public Sub ReportShowsStoredPositionAsEastingNorthing()
+        Dim name As String = "Grid " & Environment.TickCount Mod 1000000
+        Dim barcode As String = "GN" & Environment.TickCount Mod 1000000
+        Dim id As Integer = NewRecommendation(name, barcode)
+        Dim util As New DataUtil
+        util.ExecuteNonQuery("UPDATE LabTest SET LatitudeGPS = -31.95, LongitudeGPS = 115.86 WHERE Barcode = '" & barcode & "'", Nothing)
+        util.ExecuteNonQuery("UPDATE Farm SET GPSFormatID = 4 WHERE FarmName = '" & name & " farm'", Nothing)
+
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        Dim titled As New Timer With {.Interval = 200}
+        AddHandler titled.Tick, Sub()
+                                    Dim dialog As Form = Application.OpenForms.OfType(Of frmDetailReportTitle)().FirstOrDefault()
+                                    If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                                    titled.Stop()
+                                    CType(dialog.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+                                End Sub
+        Dim file As String = Path.Combine(S.AppFolder, "grid" & id & ".pdf")
+        titled.Start()
+        FileDialogs.AnswerNext(file)
+        CallMember(window, "btnPDF_Click", window, EventArgs.Empty)
+        titled.Dispose()
+        AssertNoUiErrors()
+        window.Close()
+        Dim pdf As String = System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(file))
+        Assert.Contains("6464539.16", pdf)
+        Assert.Contains("392259.36", pdf)
+    End Sub
+
     ' J27/J32: "Save As" copies a recommendation with its evaluations as a new draft; deleting the
     ' copy leaves the original and queues the deletion for CornerPost.
     <Fact>
