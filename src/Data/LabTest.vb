@@ -317,9 +317,9 @@ Partial Public Class LabTest
         End If
 
         If m_barcode = "" Then
-            ' The fallback barcode uses 24-hour hours (HH). For example, 14:05 ends in 1405 and
-            ' 02:05 ends in 0205, so morning and afternoon exports get different codes.
-            labTest.SampleBarCode = Now.ToString("yyMMddHHmm")
+            ' The fallback barcode is the time to the second on the 24-hour clock (HH), so 14:05
+            ' and 02:05 give different codes, as do two exports in the same minute.
+            labTest.SampleBarCode = Now.ToString("yyMMddHHmmss")
         Else
             labTest.SampleBarCode = m_barcode
         End If
