@@ -164,6 +164,7 @@ Partial Public Class LabTest
         frm = New frmWizardRecommendationMove(New LabTest(m_resultSource), NodeID, 0)
 
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
