@@ -621,6 +621,7 @@ Public Class SeasonYear
 
         If dt Is Nothing Then
             m_lastError = m_dataUtil.lastError
+            Return Nothing
         End If
 
         'Rowfilter viap dtSeasonYear
@@ -633,7 +634,9 @@ Public Class SeasonYear
                     Dim sSql As String = "SELECT DISTINCT SeasonYearID FROM vw_LabTestRecommendation"
                     ExplorerFilter.dtSeasonYear = m_dataUtil.getData(sSql)
                     ' Rows.Find needs a primary key, so one is set on the freshly loaded table.
-                    ExplorerFilter.dtSeasonYear.PrimaryKey = New DataColumn() {ExplorerFilter.dtSeasonYear.Columns("SeasonYearID")}
+                    If Not ExplorerFilter.dtSeasonYear Is Nothing Then
+                        ExplorerFilter.dtSeasonYear.PrimaryKey = New DataColumn() {ExplorerFilter.dtSeasonYear.Columns("SeasonYearID")}
+                    End If
                 End If
 
                 ' The filter table is built once and cached on ExplorerFilter, so later list
