@@ -10408,10 +10408,10 @@ Namespace Linq
         Private _AdjustedAnalyteStatus4 As System.Nullable(Of Integer)
         Private _AdjustedAnalyteStatus5 As System.Nullable(Of Integer)
         Private _AdjustedApplyAmount As System.Nullable(Of Double)
-        Private _AdjustedApplyAmount2 As System.Nullable(Of Integer)
-        Private _AdjustedApplyAmount3 As System.Nullable(Of Integer)
-        Private _AdjustedApplyAmount4 As System.Nullable(Of Integer)
-        Private _AdjustedApplyAmount5 As System.Nullable(Of Integer)
+        Private _AdjustedApplyAmount2 As System.Nullable(Of Double)
+        Private _AdjustedApplyAmount3 As System.Nullable(Of Double)
+        Private _AdjustedApplyAmount4 As System.Nullable(Of Double)
+        Private _AdjustedApplyAmount5 As System.Nullable(Of Double)
         Private _AdjustedComment As String
         Private _AdjustedComment2 As String
         Private _AdjustedComment3 As String
@@ -10727,8 +10727,8 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AdjustedApplyAmount2", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property AdjustedApplyAmount2() As System.Nullable(Of Integer)
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AdjustedApplyAmount2", DbType:="Float", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property AdjustedApplyAmount2() As System.Nullable(Of Double)
             Get
                 Return Me._AdjustedApplyAmount2
             End Get
@@ -10741,8 +10741,8 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AdjustedApplyAmount3", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property AdjustedApplyAmount3() As System.Nullable(Of Integer)
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AdjustedApplyAmount3", DbType:="Float", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property AdjustedApplyAmount3() As System.Nullable(Of Double)
             Get
                 Return Me._AdjustedApplyAmount3
             End Get
@@ -10755,8 +10755,8 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AdjustedApplyAmount4", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property AdjustedApplyAmount4() As System.Nullable(Of Integer)
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AdjustedApplyAmount4", DbType:="Float", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property AdjustedApplyAmount4() As System.Nullable(Of Double)
             Get
                 Return Me._AdjustedApplyAmount4
             End Get
@@ -10769,8 +10769,8 @@ Namespace Linq
             End Set
         End Property
 
-        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AdjustedApplyAmount5", DbType:="Int", UpdateCheck:=UpdateCheck.Never)>  _
-        Public Property AdjustedApplyAmount5() As System.Nullable(Of Integer)
+        <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AdjustedApplyAmount5", DbType:="Float", UpdateCheck:=UpdateCheck.Never)>  _
+        Public Property AdjustedApplyAmount5() As System.Nullable(Of Double)
             Get
                 Return Me._AdjustedApplyAmount5
             End Get
