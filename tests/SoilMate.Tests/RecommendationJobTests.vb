@@ -39,6 +39,22 @@ Public Class RecommendationJobTests
         Assert.Equal(name & " edited", CStr(S.Rows("SELECT RecommendationName FROM Recommendation WHERE RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
+    ' J28: implementation comments 2 to 4 (filled by a synchronisation) stay when the window saves.
+    <Fact>
+    Public Sub SaveKeepsImplementationComments()
+        Dim name As String = "Comments " & Environment.TickCount Mod 1000000
+        Dim id As Integer = BlankRecommendation(name, S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID).ID)
+        Assert.True(New DataUtil().ExecuteNonQuery("UPDATE Recommendation SET ImplementationComments2 = 'Second', ImplementationComments3 = 'Third', ImplementationComments4 = 'Fourth' WHERE RecommendationID = " & id, Nothing))
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        CallMember(window, "btnSave_Click", window, EventArgs.Empty)
+        AssertNoUiErrors()
+        window.Dispose()
+        Dim row As DataRow = S.Rows("SELECT ImplementationComments2, ImplementationComments3, ImplementationComments4 FROM Recommendation WHERE RecommendationID = " & id).Rows(0)
+        Assert.Equal({"Second", "Third", "Fourth"}, row.ItemArray.Select(Function(v) v.ToString()).ToArray())
+    End Sub
+
     ' J24: a paddock's Recommendations folder lists a recommendation made without a lab test.
     <Fact>
     Public Sub PaddockFolderListsRecommendationWithoutLabTest()
