@@ -114,6 +114,11 @@ Partial Public Class form_CottonPetioleExportWizard
                 c1xlSheet(3, ColCount - OutputMode).Value = "Upper"
                 ColCount += 1
             Next
+        Else
+            For Each rAnalyte In m_analyteCollection
+                c1xlSheet(3, ColCount - OutputMode).Value = rAnalyte.Description
+                ColCount += 1
+            Next
         End If
 
         ' Row 3 holds the headings. RowCount is incremented before each write, so the first lab
