@@ -187,7 +187,7 @@ Partial Public Class form_TrendAnalysisExportWizard
             End If
 
             Dim C2 As Integer = 0
-            If evaluationID <> -1 Then
+            If m_evaluationID <> -1 Or m_htEvaluationPlant.Count > 0 Then
                 ' With an evaluation each analyte takes three columns (Result, Lower, Upper). For
                 ' example, analyte index 2 with outputModes 0 lands at 2 * 3 + 9 = 15, with its
                 ' range in 16 and 17.
@@ -249,8 +249,8 @@ Partial Public Class form_TrendAnalysisExportWizard
         Dim firstrow As Integer = 0
         Dim rowspanner As Integer = 1
 
-        ' The frame width follows m_evaluationID only, not m_htEvaluationPlant.
-        If m_evaluationID <> -1 Then
+        ' As for the headings, an evaluation of the form or of any test gives each analyte three columns.
+        If m_evaluationID <> -1 Or m_htEvaluationPlant.Count > 0 Then
             firstrow = 2
             rowspanner = 3
         End If
@@ -259,7 +259,7 @@ Partial Public Class form_TrendAnalysisExportWizard
         Dim framerange As New Rectangle(9 - outputModes, 2, m_analyteCollection.Count * rowspanner, R - 3 + 2)
         Dim tablestyle As New XLStyle(bk)
         tablestyle.BackColor = Color.SkyBlue
-        If m_evaluationID <> -1 Then
+        If m_evaluationID <> -1 Or m_htEvaluationPlant.Count > 0 Then
             For i As Integer = framerange.Top To framerange.Bottom - 1
                 ' Stepping by 6 shades three of every six columns, so every other analyte block of
                 ' Result/Lower/Upper is banded.
@@ -282,7 +282,7 @@ Partial Public Class form_TrendAnalysisExportWizard
         Dim tablestyleheader As XLStyle = tablestyle
         tablestyleheader.AlignHorz = XLAlignHorzEnum.Center
 
-        If m_evaluationID <> -1 Then
+        If m_evaluationID <> -1 Or m_htEvaluationPlant.Count > 0 Then
 
             ' Merge each analyte's name cell in row 2 across its three columns.
             For j As Integer = framerange.Left To framerange.Right - 1 Step 3
