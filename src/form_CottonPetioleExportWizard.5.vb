@@ -157,7 +157,7 @@ Partial Public Class form_CottonPetioleExportWizard
                 Dim strDepth As String = ""
                 ' Prelogged entries without a PaddockSectionID take priority for depth. From 0 and
                 ' To 10 gives "0 - 10", and only To 10 gives " - 10". When neither depth is set,
-                ' the prelogged path leaves "", but the RALTEVIA path still writes " - ".
+                ' the depth stays "".
                 If labTest.LabTestPreloggeds.Count > 0 Then
                     Dim preloggedTest As SoilMate.Linq.LabTestPrelogged = labTest.LabTestPreloggeds.Where(Function(LabTestPrelogged) Not LabTestPrelogged.PaddockSectionID.HasValue).FirstOrDefault
                     If preloggedTest IsNot Nothing Then
@@ -172,8 +172,8 @@ Partial Public Class form_CottonPetioleExportWizard
                         End If
                     End If
                 Else
-                    If labTest.LabTestRALTEVIASoil IsNot Nothing Then
-                        If labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue AndAlso (labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Or labTest.LabTestRALTEVIASoil.SampleDepthTo.HasValue) Then
+                    If labTest.LabTestRALTEVIASoil IsNot Nothing AndAlso (labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Or labTest.LabTestRALTEVIASoil.SampleDepthTo.HasValue) Then
+                        If labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Then
                             strDepth = labTest.LabTestRALTEVIASoil.SampleDepthFrom.Value
                         End If
                         strDepth = strDepth & " - "

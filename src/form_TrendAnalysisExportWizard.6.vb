@@ -165,10 +165,8 @@ Partial Public Class form_TrendAnalysisExportWizard
                     End If
                 Else
                     ' RALTEVIA tests
-                    If Not (labTest.LabTestRALTEVIASoil Is Nothing) Then
-                        ' Unlike the prelogged case, " - " is always written once a RALTEVIA soil
-                        ' record exists, even when neither depth has a value.
-                        If labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue AndAlso (labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Or labTest.LabTestRALTEVIASoil.SampleDepthTo.HasValue) Then prelogged &= labTest.LabTestRALTEVIASoil.SampleDepthFrom.Value
+                    If Not (labTest.LabTestRALTEVIASoil Is Nothing) AndAlso (labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Or labTest.LabTestRALTEVIASoil.SampleDepthTo.HasValue) Then
+                        If labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Then prelogged &= labTest.LabTestRALTEVIASoil.SampleDepthFrom.Value
                         prelogged &= " - "
                         If labTest.LabTestRALTEVIASoil.SampleDepthTo.HasValue Then prelogged &= labTest.LabTestRALTEVIASoil.SampleDepthTo.Value
                     End If

@@ -204,7 +204,7 @@ Partial Public Class form_TrendAnalysisExportWizard
                 End If
             End If
         Else
-            If Not _labTest.LabTestRALTEVIASoil Is Nothing Then
+            If Not _labTest.LabTestRALTEVIASoil Is Nothing AndAlso (_labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Or _labTest.LabTestRALTEVIASoil.SampleDepthTo.HasValue) Then
                 If _labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Then
                     sDepth &= _labTest.LabTestRALTEVIASoil.SampleDepthFrom.Value
                 End If
