@@ -87,7 +87,7 @@ Partial Public Class form_TrendAnalysisExportWizard
                     Dim pre = labTest.LabTestPreloggeds.Where(Function(p) Not p.PaddockSectionID.HasValue).FirstOrDefault
                     If pre IsNot Nothing AndAlso (pre.SampleDepthFrom.HasValue Or pre.SampleDepthTo.HasValue) Then
                         xlSheet.Cells(row, OutputCols.Depth - mode) = pre.SampleDepthFrom.ToString & " - " & pre.SampleDepthTo.ToString
-                    ElseIf labTest.LabTestPreloggeds.Count = 0 AndAlso labTest.LabTestRALTEVIASoil IsNot Nothing Then
+                    ElseIf labTest.LabTestPreloggeds.Count = 0 AndAlso labTest.LabTestRALTEVIASoil IsNot Nothing AndAlso (labTest.LabTestRALTEVIASoil.SampleDepthFrom.HasValue Or labTest.LabTestRALTEVIASoil.SampleDepthTo.HasValue) Then
                         xlSheet.Cells(row, OutputCols.Depth - mode) = labTest.LabTestRALTEVIASoil.SampleDepthFrom.ToString & " - " & labTest.LabTestRALTEVIASoil.SampleDepthTo.ToString
                     End If
                 End If
@@ -107,7 +107,7 @@ Partial Public Class form_TrendAnalysisExportWizard
                     Dim r2 = ranges(evaluationID, lta.AnalyteID)
                     If r2.Count = 0 Then r2 = ranges(evaluationID, (From x In db.AnalyteGroupAnalytes Where x.AnalyteID = lta.AnalyteID Select x.Ref_AnalyteGroup.AnalyteID).FirstOrDefault())
                     If r2.Count > 0 Then
-                        xlSheet.Cells(row, col + 1) = r2.Last.LowerLevel
+                        xlSheet.Cells(row, col + 1) = r2.First.LowerLevel
                         xlSheet.Cells(row, col + 2) = r2.First.UpperLevel
                     End If
                 End If
