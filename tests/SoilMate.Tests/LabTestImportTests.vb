@@ -137,6 +137,14 @@ Public Class LabTestImportTests
         Assert.EndsWith("is duplicated ", message)
     End Sub
 
+    ' J63: a soil colour the lab gives as text is stored with that text.
+    <Fact>
+    Public Sub SoilColourKeepsItsText()
+        Dim barcode As String = "SC" & Environment.TickCount Mod 1000000
+        Dim labTestID As Integer = S.ImportLabTest(S.NewLoggedSample("PO" & barcode, barcode, S.NewSection(S.NewPaddock(S.NewFarm("Colour " & barcode).ID, "West").ID).ID), "1=Brown")
+        Assert.Equal("Brown", Convert.ToString(S.Rows("SELECT ResultText FROM LabTestAnalyte WHERE AnalyteID = 1 AND LabTestID = " & labTestID).Rows(0)(0)))
+    End Sub
+
     ' J63: a file in neither lab format is rejected by the loader (the program then reports the errors).
     <Fact>
     Public Sub ForeignXmlIsNotALabResult()
