@@ -187,6 +187,38 @@ Public Class FarmReportTests
         Assert.True(New SSTExporter(New List(Of Linq.LabTest)).ValidateXML(xml), String.Join(" / ", DialogWatchdog.Closed))
     End Sub
 
+    ' J42: a result held as text only (as the NAS import keeps it), such as "<0.5", is written
+    ' escaped, so the paddock's file stays well-formed and is kept.
+    <Fact>
+    Public Sub SstExportEscapesTextResults()
+        Dim barcode As String = "SE" & Environment.TickCount Mod 1000000
+        Dim name As String = "Exported " & barcode
+        Dim labTestID As Integer = S.ImportLabTest(S.NewLoggedSample("PO" & barcode, barcode, S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID).ID), "4=5.6")
+        Execute("UPDATE LabTestAnalyte SET ResultValue = NULL, ResultText = @p0 WHERE LabTestID = @p1", "<0.5", labTestID)
+        For Each f As String In {"SSTSoilSample_1_3.xsd", "SSTAnalyteMapping.xml"}
+            File.Copy(f, Path.Combine(S.AppFolder, f), True)
+        Next
+
+        Dim zip As String = Path.Combine(S.AppFolder, barcode & ".zip")
+        Using window As New form_SSTExportWizard
+            window.Show()
+            Application.DoEvents()
+            Dim tree As DevComponents.AdvTree.AdvTree = CType(window.Controls.Find("tree_Export", True)(0), DevComponents.AdvTree.AdvTree)
+            tree.Nodes.Cast(Of DevComponents.AdvTree.Node)().Single(Function(n) n.Text = name).Checked = True
+            CallMember(window, "page_SelectItems_NextButtonClick", window, New System.ComponentModel.CancelEventArgs)
+            CType(window.Controls.Find("grdSamples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)(1, "sampleID") = 1
+            FileDialogs.AnswerNext(zip)
+            CallMember(window, "wizard_Main_FinishButtonClick", window, New System.ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+        End Using
+        Assert.True(File.Exists(zip), String.Join(" / ", DialogWatchdog.Closed))
+        Dim archive As New C1.C1Zip.C1ZipFile(zip)
+        Using reader As New StreamReader(archive.Entries(barcode & ".xml").OpenReader())
+            Assert.Contains("<s:pH_CaCl2><s:Value>&lt;0.5</s:Value></s:pH_CaCl2>", reader.ReadToEnd())
+        End Using
+        archive.Close()
+    End Sub
+
     ' J36: two soil tests of a farm imported from a RALTEVIA lab file, which keeps their sample
     ' depths, print side by side in the farm's analyte summary, and its spreadsheet holds their values.
     <Fact>
