@@ -253,11 +253,11 @@ Public Class frmEvalModelCSBPBNSSoil
         For Each localRecommendationEvaluationAnalyte As Recommendation.localRecommendationEvaluationAnalyte In localRecommendationEvaluation.Extra.localRecommendationEvaluationAnalyteCollection
             Select Case localRecommendationEvaluationAnalyte.analyteID
                 Case Data.Analytes.NO3
-                    N_userApp = localRecommendationEvaluationAnalyte.adjustedApplyAmount
+                    If Not localRecommendationEvaluationAnalyte.adjustedApplyAmount Is DBNull.Value Then N_userApp = localRecommendationEvaluationAnalyte.adjustedApplyAmount
                 Case Data.Analytes.P
-                    P_userApp = localRecommendationEvaluationAnalyte.adjustedApplyAmount
+                    If Not localRecommendationEvaluationAnalyte.adjustedApplyAmount Is DBNull.Value Then P_userApp = localRecommendationEvaluationAnalyte.adjustedApplyAmount
                 Case Data.Analytes.K
-                    K_userApp = localRecommendationEvaluationAnalyte.adjustedApplyAmount
+                    If Not localRecommendationEvaluationAnalyte.adjustedApplyAmount Is DBNull.Value Then K_userApp = localRecommendationEvaluationAnalyte.adjustedApplyAmount
                 Case Data.Analytes.S
                     If Not localRecommendationEvaluationAnalyte.adjustedApplyAmount Is DBNull.Value Then
                         S_userApp = localRecommendationEvaluationAnalyte.adjustedApplyAmount
