@@ -140,6 +140,31 @@ Public Class RalteviaModelTests
         Assert.Contains("Zone=Zone 2", shown)
     End Sub
 
+    ' J29: the BNS soil model's DSELink window opens a plan file of eleven months: the missing December
+    ' starts empty and every month row takes its month (the plan stayed eleven months long and the window
+    ' failed on December).
+    <Fact>
+    Public Sub DseLinkWindowOpensPlanOfElevenMonths()
+        Dim file As String = Path.Combine(S.AppFolder, "DSELink11.xml")
+        Dim plan As New Xml.XmlDocument
+        Using writer As New StringWriter
+            Call New Xml.Serialization.XmlSerializer(GetType(DSELink)).Serialize(writer, New DSELink)
+            plan.LoadXml(writer.ToString())
+        End Using
+        Dim months As Xml.XmlNode = plan.DocumentElement("DSELinkItems")
+        months.RemoveChild(months.LastChild)
+        plan.Save(file)
+        Using window As New form_EvalModelCSBPBNSDSELink(New List(Of localRecommendationEvaluation), 1)
+            window.Show()
+            Application.DoEvents()
+            FileDialogs.AnswerNext(file)
+            CallMember(window, "button_Open_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grid_MonthSelect", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.IsType(Of DSELinkItems)(grid.Rows(13).UserData)
+        End Using
+    End Sub
+
     ' The other plant test models (5-13, 15) on RM201 (N 4.2, P 0.35, K 3.1, S 0.3, Cu 6, Zn 30, Mn 50 at 0.3 g a plant,
     ' 56 days after emergence on day 139, zone 2, July), each run by its evaluation and shown in its window. One
     ' status each by hand (G = ln(0.3 + 0.1) = -0.916, POTYLD = (0.3 x 2 + 0.9) x 165 / 139 = 1.781):
