@@ -108,14 +108,14 @@ Partial Public Class rptGrainNPKS
             With wabaCropGrainParams
                 .CropTypeID = recGrains.RALTEVIABacreCropID
                 .TargetYield = recGrains.TargetYield
-                .TargetYieldLow = recGrains.TargetYieldLow.Value
-                .TargetYieldHigh = recGrains.TargetYieldHigh.Value
+                .TargetYieldLow = recGrains.TargetYieldLow.GetValueOrDefault()
+                .TargetYieldHigh = recGrains.TargetYieldHigh.GetValueOrDefault()
                 .InterestPeriod = recGrains.InterestPeriod
                 .InterestRate = recGrains.InterestRate
                 .ExpectedKPrice = recGrains.ExpKPrice
                 .ExpectedPPrice = recGrains.ExpPPrice
-                .FutureValueK = recGrains.FutureValueK.Value
-                .FutureValueP = recGrains.FutureValueP.Value
+                .FutureValueK = recGrains.FutureValueK.GetValueOrDefault()
+                .FutureValueP = recGrains.FutureValueP.GetValueOrDefault()
                 .ExpectedGrainPrice = recGrains.ExpectedGrainPrice
             End With
 
@@ -135,8 +135,8 @@ Partial Public Class rptGrainNPKS
             Me.text_ExpectedKPrice.Text = recGrains.ExpKPrice
             Me.text_ExpectedPPrice.Text = recGrains.ExpPPrice
             Me.text_ExpGrainPrice.Text = recGrains.ExpectedGrainPrice
-            Me.text_FutureKPrice.Text = recGrains.FutureValueK.Value
-            Me.text_FuturePPrice.Text = recGrains.FutureValueP.Value
+            Me.text_FutureKPrice.Text = recGrains.FutureValueK.GetValueOrDefault()
+            Me.text_FuturePPrice.Text = recGrains.FutureValueP.GetValueOrDefault()
             Me.text_InterestPeriod.Text = recGrains.InterestPeriod
             Me.text_InterestRate.Text = recGrains.InterestRate
 
