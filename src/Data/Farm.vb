@@ -710,7 +710,7 @@ Public Class Farm
                         ExplorerFilter.dtFarm.PrimaryKey = New DataColumn() {ExplorerFilter.dtFarm.Columns("FarmID")}
                     End If
                 End If
-                If Not ExplorerFilter.dtFarm Is Nothing Then
+                If Not ExplorerFilter.dtFarm Is Nothing AndAlso Not dataTable Is Nothing Then
                     ' Walk the rows backwards so RemoveAt does not shift rows that have not yet
                     ' been checked.
                     For i As Integer = dataTable.Rows.Count - 1 To 0 Step -1
