@@ -429,6 +429,7 @@ Public Class frmDetailFarm
                     End If
                 End If
                 Me.rtfGrowingSeasonComment.rtf = m_growingSeasonComment(curRow).Comments
+                Me.rtfGrowingSeasonComment.Enabled = True
                 Me.lblGrowingSeasonCommentText.Text = "Growing Season Comment Text for " & m_dtSeasonYear.Rows(curRow).Item(m_seasonYear.getColumnName)
             End If
         End If

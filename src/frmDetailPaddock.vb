@@ -257,6 +257,7 @@ Public Class frmDetailPaddock
         End If
 
         rtfPaddockPlanComment.rtf = m_paddockPlans(curRow).Comment
+        rtfPaddockPlanComment.Enabled = True
         Me.lblPaddockPlanText.Text = "Paddock Plan Text for " & m_dtSeasonYear.Rows(curRow).Item(m_seasonYear.getColumnName)
 
     End Sub
