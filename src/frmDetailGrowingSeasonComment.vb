@@ -128,8 +128,8 @@ Public Class frmDetailGrowingSeasonComment
 
         'Perform other data saving here - throw exception on any problems
         For Each gsc As GrowingSeasonComment In m_growingSeasonComment
-            If gsc IsNot Nothing Then
-                gsc.updateDetail(Nothing)
+            If gsc IsNot Nothing AndAlso Not gsc.updateDetail(Nothing) Then
+                MsgBox("Error saving growing season comment" & vbCrLf & "Error: " & gsc.LastError, MsgBoxStyle.Exclamation)
             End If
         Next
 
