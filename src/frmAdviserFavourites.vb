@@ -167,6 +167,7 @@ Public Class frmAdviserFavourites
         Dim fav As IFavourite = m_explorerFavourite
         If fav.UpdateFavourite(nodeKey, e.NewValue) = False Then
             MsgBox("Error changing " & m_explorerFavourite.NodeName & " Favourite." & vbCrLf & "Error: " & m_explorerFavourite.LastError, MsgBoxStyle.Exclamation)
+            e.NewValue = e.CurrentValue
         End If
 
     End Sub
