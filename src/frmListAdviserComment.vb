@@ -198,8 +198,12 @@ Public Class frmListAdviserComment
                     ' not RTF markup.
                     If explorerListColumn.FilterColumnType = FilterColumnTypes.RTF Then
                         'Detail may be binary coded 
-                        m_rtbConvert.Rtf = cellValue
-                        cellValue = m_rtbConvert.Text
+                        Try
+                            m_rtbConvert.Rtf = cellValue
+                            cellValue = m_rtbConvert.Text
+                        Catch ex As Exception
+                            cellValue = "#Error"
+                        End Try
                     End If
 
                     grdList.Item(i + 1, col) = cellValue

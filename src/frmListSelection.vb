@@ -204,8 +204,12 @@ Public Class frmListSelection
                     End Try
                     If explorerListColumn.FilterColumnType = Data.FilterColumnTypes.RTF Then
                         ' This property access strips out of the RTF to leave us with pure text
-                        m_rtbConvert.Rtf = text
-                        text = m_rtbConvert.Text
+                        Try
+                            m_rtbConvert.Rtf = text
+                            text = m_rtbConvert.Text
+                        Catch
+                            text = "#Error"
+                        End Try
                     End If
                     listItem.SubItems.Add(text)
                 End If
