@@ -254,6 +254,32 @@ Public Class RecommendationReportTests
         Assert.Empty(New AdviserRecommendation(AdviserRecommendation.KeyCols.AdviserID, S.AdviserID + 1000).getListRows().Rows)
     End Sub
 
+    ' J34: ticking an evaluation favourite leaves another adviser's favourites alone, also one for an
+    ' evaluation in development, which this adviser's licence does not show.
+    <Fact>
+    Public Sub EvaluationFavouriteKeepsOtherAdvisersFavourites()
+        Dim devID As Integer = 1000 + Environment.TickCount Mod 100000
+        Dim db As New DataUtil
+        Assert.True(db.ExecuteNonQuery("INSERT INTO Evaluation (EvaluationID, EvaluationName, EvaluationRef, CropID, SampleTypeID, Active, IsDevelopment) VALUES (" & devID & ", 'In development', 'DEV', 1, 1, 1, 1)"), db.lastError)
+        Dim licence As SoilMateWeb.LicenceDetail = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail)
+        Dim enterprises As String = licence.LicencedEnterprises
+        licence.LicencedEnterprises = "1"
+        Try
+            Dim other As New AdviserEvaluation(AdviserEvaluation.KeyCols.AdviserID, S.AdviserID + 1000)
+            Assert.True(other.UpdateFavourite(devID, True), other.LastError)
+            Using window As New frmAdviserFavourites(New Evaluation, New AdviserEvaluation(AdviserEvaluation.KeyCols.AdviserID, S.AdviserID))
+                window.Show()
+                Application.DoEvents()
+                FavouriteItem(window, 1).Checked = True
+                AssertNoUiErrors()
+                window.Close()
+            End Using
+        Finally
+            licence.LicencedEnterprises = enterprises
+        End Try
+        Assert.Equal(1, S.Rows("SELECT * FROM AdviserEvaluation WHERE AdviserID = " & S.AdviserID + 1000 & " AND EvaluationID = " & devID).Rows.Count)
+    End Sub
+
     ' J36: the Analyte Summary of a farm and season, exported to .xls, lists the paddocks and sections
     ' of its RALTEVIA soil tests with their depth.
     <Fact>
