@@ -48,4 +48,25 @@ Public Class ExplorerWindowTests
         main.Hide()
     End Sub
 
+    ' J8: a list's filter on its first column (Surname) finds a name with a percent sign inside it.
+    <Fact>
+    Public Sub ListFilterFindsTextWithPercentSign()
+        Dim contact As New SoilMate.Data.Contact
+        contact.loadDetail(SoilMate.Data.EditModes.Add, 0)
+        contact.Surname = "Lot 50%N " & Environment.TickCount Mod 1000000
+        Assert.True(contact.updateDetail(), contact.LastError)
+        Using window As New frmListSelection(New SoilMate.Data.Contact, contact.ID)
+            window.Show()
+            Application.DoEvents()
+            Dim filter As Control = window.Controls.Find("fltExplorer", True)(0)
+            CType(filter.Controls.Find("cboFilter", True)(0), ComboBox).SelectedIndex = 0
+            filter.Controls.Find("txtFilter", True)(0).Text = contact.Surname
+            CType(filter.Controls.Find("cmdFilter", True)(0), Button).PerformClick()
+            AssertNoUiErrors()
+            Dim list As ListView = CType(window.Controls.Find("list_Explorer", True)(0), ListView)
+            Assert.Equal(contact.Surname, list.Items.Cast(Of ListViewItem)().Single().Text)
+            window.Close()
+        End Using
+    End Sub
+
 End Class
