@@ -2697,7 +2697,7 @@ Public Class clsBSN
                     KValue = 0
                     m_NPKIntxnYield = PY() * (1.0 - Math.Exp(-cc / (1.0 - Math.Exp(-Decay * (NValue + m_NSoil))) * (PValue + Ps_B()))) * (1.0 - Math.Exp(-Decay * (NValue + m_NSoil)))
                 Else
-                    m_NPKIntxnYield = PY() * (1.0 - Math.Exp(-dWwwc_1 / (1.0 - Math.Exp(-Decay * (NAVAIL() + NValue)) * (-ck * (irat + KValue))) * (ss + PValue))) * (1.0 - Math.Exp(-Decay / (1.0 - Math.Exp(-ck * (irat + KValue))) * (NAVAIL() + NValue))) * (1.0 - Math.Exp(-ck * (KValue + irat)))
+                    m_NPKIntxnYield = PY() * (1.0 - Math.Exp(-dWwwc_1 / ((1.0 - Math.Exp(-Decay * (NAVAIL() + NValue))) * (1.0 - Math.Exp(-ck * (irat + KValue)))) * (ss + PValue))) * (1.0 - Math.Exp(-Decay / (1.0 - Math.Exp(-ck * (irat + KValue))) * (NAVAIL() + NValue))) * (1.0 - Math.Exp(-ck * (KValue + irat)))
 
                 End If
         End Select
