@@ -633,7 +633,7 @@ Public Class clsWheatWholeTops
         ' Status 1 at an adjusted Zn of about 39.5 and 40 at about 277; Cu_STATUS uses the
         ' same curve.
         TempStatus = 20 * Math.Log(Zn) - 72.5
-        If TempStatus < 1 Then
+        If TempStatus < 1 Or Double.IsNaN(TempStatus) Then
             Zn_STATUS = 1
         ElseIf TempStatus > 40 Then
             Zn_STATUS = 40
