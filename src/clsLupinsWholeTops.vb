@@ -437,6 +437,7 @@ Public Class clsLupinsWholeTops
         Dim D As Double = ((dMn_LAB / C) * 100)
         ' D has no +100 offset here. At 100 percent of critical, E is about 20.6, giving 21.
         Dim E As Double = (94 * System.Math.Log(118 - (100 / (D ^ 0.125)))) - 367
+        If Double.IsNaN(E) Then E = 1
         Select Case E
             Case Is < 1
                 Mn_STATUS = 1
