@@ -694,7 +694,7 @@ Public Class clsWheatWholeTops
         Cpot_Str = 100 / (0.66 * CuCRIT + Cpot)
         Cu = dCu_LAB / Cpot_Str * 100
         tempstatus = 20 * Math.Log(Cu) - 72.5
-        If tempstatus < 1 Then
+        If tempstatus < 1 Or Double.IsNaN(tempstatus) Then
             Cu_STATUS = 1
         ElseIf tempstatus > 40 Then
             Cu_STATUS = 40
