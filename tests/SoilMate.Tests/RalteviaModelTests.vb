@@ -16,20 +16,26 @@ Public Class RalteviaModelTests
         S = session
         SetWindowGlobals()
         If s_imported Then Return
-        ' Home > Import Lab Result with each file, as frmImportLabTestManual imports it.
         For Each file As String In {"RalteviaSoil.xml", "RalteviaPlant.xml"}
-            Dim result As LabResult
-            Using reader As New StreamReader(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", file))
-                result = CType(New Xml.Serialization.XmlSerializer(GetType(LabResult)).Deserialize(reader), LabResult)
-            End Using
-            Using window As New frmImportLabTestManual(result, LabTest.ImportOrigins.RALTEVIA)
-                window.Show()
-                Application.DoEvents()
-                CallMember(window, "button_Import_Click", window, EventArgs.Empty)
-                AssertNoUiErrors()
-            End Using
+            Import(Read(file))
         Next
         s_imported = True
+    End Sub
+
+    Private Shared Function Read(ByVal file As String) As LabResult
+        Using reader As New StreamReader(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", file))
+            Return CType(New Xml.Serialization.XmlSerializer(GetType(LabResult)).Deserialize(reader), LabResult)
+        End Using
+    End Function
+
+    ''' <summary>Home > Import Lab Result with the file's results, as frmImportLabTestManual imports them.</summary>
+    Private Shared Sub Import(ByVal result As LabResult)
+        Using window As New frmImportLabTestManual(result, LabTest.ImportOrigins.RALTEVIA)
+            window.Show()
+            Application.DoEvents()
+            CallMember(window, "button_Import_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
     End Sub
 
     ''' <summary>
@@ -202,6 +208,32 @@ Public Class RalteviaModelTests
             Dim id As Integer = Generated("RM201-2", CInt(check(0)))
             Assert.Contains("|" & CStr(check(2)) & "=" & CStr(check(4)) & "|", ModelWindow(id, CType(check(1), EvalModels)))
             Assert.Equal(CInt(check(4)), CInt(S.Rows("SELECT rea.ActualAnalyteStatus FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = " & CInt(check(3)) & " AND lt.ReportRef = 'RM201' AND re.RecommendationID = " & id).Rows(0)(0)))
+        Next
+    End Sub
+
+    ' A plant test sampled on its emergence day (0 days) without S and Mn results (RM201's others, as RM203): barley
+    ' and wheat whole tops (5, 14) rate Zn, barley, oats and wheat YEBs (6, 11, 15) rate S, and lupins whole tops (8)
+    ' and medic and subclover leaves/petioles (9, 12) rate Mn, at the lowest status, 1.
+    <Fact>
+    Public Sub PlantTestAtEmergenceWithoutSOrMnIsRated()
+        Dim result As LabResult = Read("RalteviaPlant.xml")
+        With result.LabTestGroup(0)
+            .LabTest = {.LabTest(0)}
+            .LabTest(0).LabNo = "RM203"
+            .LabTest(0).SampleRef = "RM203"
+            .LabTest(0).LabTestRALTEVIAPlant.EmergenceDate = .LabTest(0).SamplingDate
+            .LabTest(0).Analyte = .LabTest(0).Analyte.Where(Function(a) a.Test <> "S" AndAlso a.Test <> "Mn").ToArray()
+        End With
+        Import(result)
+        For Each check As Object() In {New Object() {610, EvalModels.RALTEVIA_PTBarleyWholeTops, "Zn"}, _
+                                       New Object() {604, EvalModels.RALTEVIA_PTWheatWholeTops, "Zn"}, _
+                                       New Object() {611, EvalModels.RALTEVIA_PTBarleyYEBs, "S"}, _
+                                       New Object() {616, EvalModels.RALTEVIA_PTOatsYEBs, "S"}, _
+                                       New Object() {619, EvalModels.RALTEVIA_PTWheatYEBs, "S"}, _
+                                       New Object() {613, EvalModels.RALTEVIA_PTLupinsWholeTops, "Mn"}, _
+                                       New Object() {614, EvalModels.RALTEVIA_PTMedicLeavesPetioles, "Mn"}, _
+                                       New Object() {617, EvalModels.RALTEVIA_PTSubcloverLeavesPetioles, "Mn"}}
+            Assert.Contains("|" & CStr(check(2)) & "=1|", ModelWindow(Generated("RM203", CInt(check(0))), CType(check(1), EvalModels)))
         Next
     End Sub
 
