@@ -1228,7 +1228,7 @@ Public Class clsBSN
         ' Math.Log of a negative VALPD gives NaN, which would fail both range cases below, so it
         ' is tested first and rated 1. Log of 0 gives negative infinity, which the first case
         ' clamps to 1.
-        If VALOUT.ToString.ToLower = "nan" Then
+        If Double.IsNaN(VALOUT) Then
             Return 1
         Else
             Select Case VALOUT
