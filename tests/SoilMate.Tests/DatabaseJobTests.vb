@@ -139,6 +139,35 @@ Public Class DatabaseJobTests
         AssertNoUiErrors()
     End Sub
 
+    ' Database Updater (J55): a script that fails in sqlcmd stays in the Database folder to run again,
+    ' and the catalog's version is not raised as if it had run.
+    <Fact>
+    Public Sub DatabaseUpdaterKeepsAFailingScriptAndTheVersion()
+        Dim other As String = Nothing
+        CopyCatalog("SoilMateFailing", other)
+        Dim script As String = IO.Path.Combine(S.AppFolder, "Database", "FailingCheck.sql")
+        IO.File.WriteAllText(script, "INSERT INTO dbo.NoSuchTable (Note) VALUES ('run')" & vbLf & "GO" & vbLf)
+        Dim version As Object = SqlHelper.ExecuteScalar(other, CommandType.Text, "SELECT Version FROM DBVersion")
+        Dim session As String = GetGlobal("g_connectionString").ToString()
+        Dim updater As New form_MultiDBUpdate
+        Try
+            SetGlobal("g_connectionString", other)
+            updater.Show()
+            updater.Controls.Find("txtUsername", True)(0).Text = DatabaseHelper.User
+            updater.Controls.Find("txtPassword", True)(0).Text = DatabaseHelper.Password
+            CallMember(updater, "btnAdmin_Click", updater, EventArgs.Empty)
+            CType(updater.Controls.Find("chkDBVersion", True)(0), CheckBox).Checked = True
+            CallMember(updater, "Button1_Click", updater, EventArgs.Empty)
+            Assert.True(IO.File.Exists(script))
+            Assert.Equal(version, SqlHelper.ExecuteScalar(other, CommandType.Text, "SELECT Version FROM DBVersion"))
+        Finally
+            IO.File.Delete(script)
+            SetGlobal("g_connectionString", session)
+            updater.Dispose()
+        End Try
+        AssertNoUiErrors()
+    End Sub
+
     Private Shared Function modMainDBName() As String
         Return CStr(CallMember(Friendly("SoilMate.modMain"), "getDBName"))
     End Function
