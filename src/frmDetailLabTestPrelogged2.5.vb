@@ -293,6 +293,8 @@ Partial Public Class frmDetailLabTestPrelogged2
 
             If Not DataUtil.isBlank(m_evaluation.TypicalYield) Then
                 label_TypicalYield.Text = "Typical Yield: " & m_evaluation.TypicalYield
+            Else
+                label_TypicalYield.Text = ""
             End If
             ' adjust the size and position of the Typical Yield label and evaluation select button
             adjustTypicalYield()
