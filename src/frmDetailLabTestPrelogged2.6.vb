@@ -77,6 +77,7 @@ Partial Public Class frmDetailLabTestPrelogged2
         For i As Integer = myGrid.Rows.Fixed To myGrid.Rows.Count - 1
 
             myRow = grid_Samples.Rows(i)
+            myEval = Nothing
 
             ' Rows with an empty barcode are skipped entirely.
             If myRow("Barcode") <> "" Then
