@@ -46,7 +46,7 @@ Partial Public Class frmDetailLabTestPrelogged2
         invalid = invalid Or Not validateGPSCoordinate(text_LongitudeGPS)
 
         If Not invalid Then
-            If evaluation IsNot Nothing Then
+            If getEvalIDFromRow(grid_SurfaceSample.Rows(1).Item("Evaluation")).HasValue Then
                 invalid = invalid Or Not validateBarcodes(Me.grid_Samples)
             End If
         End If
@@ -354,10 +354,15 @@ Partial Public Class frmDetailLabTestPrelogged2
                 ' step fails, and the Finally block then commits or rolls back only this second
                 ' transaction.
                 trn = SoilMate.Data.DataUtil.OpenTransaction(m_lastError)
+                If trn Is Nothing Then
+                    Return False
+                End If
             Catch ex As Exception
                 'something is wrong with current data
                 'Return to previous screen
                 trn.Rollback()
+                SoilMate.Data.DataUtil.CloseTransaction(trn)
+                trn = Nothing
                 Return False
             End Try
 
@@ -371,8 +376,8 @@ Partial Public Class frmDetailLabTestPrelogged2
             Try
                 Dim sqlCommand As String
                 ' Recommendation rows go before the LabTestPrelogged rows they point at. The
-                ' subquery's TOP 1 limits this delete to the first child it returns.
-                sqlCommand = "DELETE FROM RecommendationSoilMate WHERE LabTestPreLoggedID=(Select Top 1 LabTestPreloggedID From LabTestPrelogged Where ParentLabTestPreloggedID = " & m_labTestPreloggedUtil.LabTestPrelogged.ID & ") "
+                ' subquery covers every child of this parent.
+                sqlCommand = "DELETE FROM RecommendationSoilMate WHERE LabTestPreLoggedID IN (Select LabTestPreloggedID From LabTestPrelogged Where ParentLabTestPreloggedID = " & m_labTestPreloggedUtil.LabTestPrelogged.ID & ") "
                 ' affectedRows lists the child IDs kept by the save above. If it is empty, the NOT
                 ' IN filter is left off and every child of this parent is deleted.
                 If affectedRows.Length > 0 Then
@@ -393,6 +398,8 @@ Partial Public Class frmDetailLabTestPrelogged2
                 End If
 
             Catch ex As Exception
+                m_lastError = "Delete Associated Error:" & ex.Message
+                Return False
             End Try
             m_lastError = "[21] Orphaned associated samples checked."
 
@@ -442,12 +449,14 @@ Partial Public Class frmDetailLabTestPrelogged2
             m_lastError &= " - Error during update: " & ex.Message
             Return False
         Finally
-            If commit Then
-                trn.Commit()
-            Else
-                trn.Rollback()
+            If trn IsNot Nothing Then
+                If commit Then
+                    trn.Commit()
+                Else
+                    trn.Rollback()
+                End If
+                SoilMate.Data.DataUtil.CloseTransaction(trn)
             End If
-            SoilMate.Data.DataUtil.CloseTransaction(trn)
         End Try
 
     End Function
