@@ -134,11 +134,15 @@ Partial Public Class frmDetailLabTestPrelogged2
 
                     If labTest.loadDetail(Data.EditModes.Edit, LabTestPreloggedChild.MatchedLabTestID) = False Then
                         m_lastError = "Error loading associated (" & i & ") Lab Test - " & labTest.LastError
+                        trn.Rollback()
+                        Data.DataUtil.CloseTransaction(trn)
                         Return False
                     Else
                         labTest.PaddockSectionID = PaddockSectionID
                         If labTest.updateDetail(trn) = False Then
                             m_lastError = "Error updating Associated Lab Test - " & labTest.LastError
+                            trn.Rollback()
+                            Data.DataUtil.CloseTransaction(trn)
                             Return False
                         End If
                     End If
@@ -147,6 +151,7 @@ Partial Public Class frmDetailLabTestPrelogged2
                 ' The commit comes after both the child record and any matched lab test are
                 ' updated. Both changes for this row therefore land in the same transaction.
                 trn.Commit()
+                Data.DataUtil.CloseTransaction(trn)
             End If
         Next
 
