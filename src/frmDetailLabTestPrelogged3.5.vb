@@ -106,7 +106,7 @@ Partial Public Class frmDetailLabTestPrelogged3
 
         Else
 
-            If iRow > grid_mySurface.Rows.Fixed Then
+            If grid_mySurface.Rows.Count > iRow Then
 
                 Dim dr As C1.Win.C1FlexGrid.Row = grid_mySurface.Rows(iRow)
 
