@@ -122,8 +122,8 @@ Partial Public Class frmDetailLabTestPrelogged3
                 oTestType = (From x In _smDB.TestTypes Where x.Code = sProduct).FirstOrDefault()
                 If oTestType IsNot Nothing Then
                     If oTestType.Ref_SampleType.SampleTypeID = 1 Then
-                        If Not validateSampleCell("depthFrom", True) Then Return False 'depth from - soil samples only
-                        If Not validateSampleCell("depthTo", True) Then Return False   'depth to - soil samples only
+                        If Not IsNumeric(oRow("depthFrom")) Then error_Detail.SetError(grdSamples, "A numeric sample depth (from) must be entered." & vbCrLf & m_dataUtil.lastError) : Return False 'depth from - soil samples only
+                        If Not IsNumeric(oRow("depthTo")) Then error_Detail.SetError(grdSamples, "A numeric sample depth (to) must be entered." & vbCrLf & m_dataUtil.lastError) : Return False   'depth to - soil samples only
                     End If
                 End If
             End If
