@@ -183,9 +183,6 @@ Partial Public Class frmDetailLabTestPrelogged3
                                 .TargetProteinHigh = m_labTestPreloggedUtil.LabTestPrelogged.TargetProteinHigh
                                 .TargetProteinLow = m_labTestPreloggedUtil.LabTestPrelogged.TargetProteinLow
 
-                                ' This replaces the per-row evaluation set above with the header's
-                                ' evaluation.
-                                .EvaluationID = m_labTestPreloggedUtil.LabTestPrelogged.EvaluationID
                                 .LocationID = m_labTestPreloggedUtil.LabTestPrelogged.LocationID
                                 .LocationSoilID = m_labTestPreloggedUtil.LabTestPrelogged.LocationSoilID
                                 .InCropN = m_labTestPreloggedUtil.LabTestPrelogged.InCropN
@@ -233,7 +230,8 @@ Partial Public Class frmDetailLabTestPrelogged3
 
                                 ' add associated paddocks
                                 For Each associatedPaddockID As Int32 In m_labTestPreloggedUtil.LabTestPrelogged.AssociatedPaddocks
-                                    ' Each link is added to the row's collection and is inserted
+                                  If Not .LabTestPreloggedPaddocks.Any(Function(p) p.PaddockID = associatedPaddockID) Then
+                                    ' Each link not already on the row is added to its collection and is inserted
                                     ' by the SubmitChanges below. The link's LabTestPreloggedID is
                                     ' the header's ID, not this row's.
                                     Dim NewBlockPaddock As New Linq.LabTestPreloggedPaddock
@@ -242,6 +240,7 @@ Partial Public Class frmDetailLabTestPrelogged3
                                         .PaddockID = associatedPaddockID
                                     End With
                                     .LabTestPreloggedPaddocks.Add(NewBlockPaddock)
+                                  End If
                                 Next
 
                                 If labTestPreloggedBatchID IsNot Nothing Then
