@@ -68,7 +68,7 @@ Partial Public Class frmDetailLabTestPrelogged4
             ' keyed by form name so other forms keep their own values.
             SaveSetting(ApplicationTitle(), Me.Name, "LastPONumberUsed", txtPurchaseOrderNo.Text)
             SaveSetting(ApplicationTitle(), Me.Name, "LastLabID", Data.DataUtil.comboValue(cboLaboratory) & "")
-            Dim r As C1.Win.C1FlexGrid.Row
+            Dim r As C1.Win.C1FlexGrid.Row = grid_Samples.Rows(grid_Samples.Rows.Fixed)
 
             SaveSetting(ApplicationTitle(), Me.Name, "LastTestTypeID", getProductID(r("Product")) & "")
             If r("SampleDepthFrom") IsNot Nothing Then SaveSetting(ApplicationTitle(), Me.Name, "SampleDepthFrom", r("SampleDepthFrom"))
@@ -369,7 +369,7 @@ Partial Public Class frmDetailLabTestPrelogged4
         Try
             For Each r As Row In grid_Samples.Rows
                 ' Skip the header row, whose barcode cell holds the caption text.
-                If r("barcode").ToString.ToLower <> "barcode" Then
+                If (r("barcode") & "").ToLower <> "barcode" Then
                     ' Parents are found from the order's items, not the grid. The empty-barcode
                     ' check stops blank rows from matching items that have no parent.
                     If isParent(r("BarCode")) And r("BarCode") <> "" Then
@@ -408,7 +408,7 @@ Partial Public Class frmDetailLabTestPrelogged4
         For Each r In grid_Samples.Rows
             Try
                 If r("barcode") = pBarcode Then
-                    r.Node.Level = r.Node.Level
+                    Return r.Node.Level
                 End If
             Catch ex As Exception
 
