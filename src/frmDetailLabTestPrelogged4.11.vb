@@ -190,7 +190,8 @@ Partial Public Class frmDetailLabTestPrelogged4
 
                 End If
             Catch ex As Exception
-
+                cboEvaluation.DataSource = Nothing
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
 
