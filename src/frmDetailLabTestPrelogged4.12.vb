@@ -235,7 +235,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                 Try
                     m_PO.uploadPO(m_PO.PONo)
                 Catch ex As Exception
-
+                    MsgBox("The order was saved but could not be uploaded : " & ex.Message, MsgBoxStyle.Exclamation, "Order")
                 End Try
 
             Else
