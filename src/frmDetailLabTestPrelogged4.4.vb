@@ -23,8 +23,8 @@ Partial Public Class frmDetailLabTestPrelogged4
                        Join tt In _smDB.TestTypes On c.TestTypeID Equals tt.TestTypeID
             Select Sequence = c.Sequence, DepthFrom = c.DepthFrom, DepthTo = c.DepthTo, BarCode = c.BarCode, TestTypeID = c.TestTypeID, ParentBarcode = c.ParentBarcode, LabTestPreloggedID = c.LabTestPreloggedID,
                     Product = tt.Code,
-                    Paddock = IIf(el IsNot Nothing, el.ManagementZone.Paddock.PaddockName, ""), Farm = IIf(el IsNot Nothing, el.ManagementZone.Paddock.Farm.FarmName, ""),
-                    TradingName = IIf(el IsNot Nothing, el.ManagementZone.Paddock.Farm.Organisation.OrganisationName, "")).ToList
+                    Paddock = If(el IsNot Nothing, el.ManagementZone.Paddock.PaddockName, ""), Farm = If(el IsNot Nothing, el.ManagementZone.Paddock.Farm.FarmName, ""),
+                    TradingName = If(el IsNot Nothing, el.ManagementZone.Paddock.Farm.Organisation.OrganisationName, "")).ToList
 
         ' Sorted by Sequence, then DepthFrom, then DepthTo, so the depths of one sequence appear
         ' shallowest first.
