@@ -71,7 +71,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                 If ltp Is Nothing Then
                     ltp = New Linq.LabTestPrelogged()
                     addNew = True
-                    ltp.UniqueRefLocal = New Guid()
+                    ltp.UniqueRefLocal = Guid.NewGuid()
 
                 End If
 
@@ -97,7 +97,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                     .LatitudeGPS = sItem.LatitudeGPS
                     .LongitudeGPS = sItem.LongitudeGPS
                     .DateModified = Format(System.DateTime.Now.ToLocalTime, "yyyy-MM-ddTHH:mm:ss.fff")
-                    .DateCreated = Format(System.DateTime.Now.ToLocalTime, "yyyy-MM-ddTHH:mm:ss.fff")
+                    If addNew Then .DateCreated = Format(System.DateTime.Now.ToLocalTime, "yyyy-MM-ddTHH:mm:ss.fff")
 
 
                     ' EvalModel picks the crop block: 20 is sugarcane, 17 is grain and 18 is
@@ -129,9 +129,10 @@ Partial Public Class frmDetailLabTestPrelogged4
                             .Sugar_PlantTypeID = sItem.SugarcaneData.PlantTypeID
 
 
-                            ' Each associated paddock adds a new link row. Links already on this
-                            ' row are not removed here.
+                            ' Each associated paddock not yet linked adds a new link row. Links
+                            ' already on this row are not removed here.
                             For Each associatedPaddockID As Integer In sItem.SugarcaneData.AssociatedPaddocks
+                                If .LabTestPreloggedPaddocks.Any(Function(p) p.PaddockID = associatedPaddockID) Then Continue For
                                 Dim newPaddock As New Linq.LabTestPreloggedPaddock()
                                 With newPaddock
                                     .PaddockID = associatedPaddockID
@@ -231,6 +232,9 @@ Partial Public Class frmDetailLabTestPrelogged4
                 ' errMsg starts as Nothing. Appending to Nothing in VB works like appending to an
                 ' empty string.
                 errMsg &= vbCrLf & "Error saving " & sItem.BarCode & " : " & ex.Message
+                For Each pending As Object In _smDB.GetChangeSet().Inserts
+                    _smDB.GetTable(pending.GetType()).DeleteOnSubmit(pending)
+                Next
             End Try
 
             i = i + 1
