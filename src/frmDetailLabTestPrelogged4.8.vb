@@ -9,7 +9,7 @@ Partial Public Class frmDetailLabTestPrelogged4
     ''' from the saved sample, then loads the paddocks.
     ''' </summary>
     Private Sub LoadSugarCombos()
-        Dim db As New Linq.SoilMate_LinqDataContext(g_connectionString)
+        Using db As New Linq.SoilMate_LinqDataContext(g_connectionString)
         Dim id As Integer = 0
 
         ' district name
@@ -165,6 +165,7 @@ Partial Public Class frmDetailLabTestPrelogged4
         End If
 
         LoadSugarPaddocks()
+        End Using
     End Sub
 
 #End Region
