@@ -361,6 +361,9 @@ Public Class frmDetailLocationAdd
             Return False
         End If
         Dim success As Boolean = True
+        Dim newOrganisation As Boolean = Me.m_organisation Is Nothing
+        Dim newFarm As Boolean = Me.m_farm Is Nothing
+        Dim newPaddock As Boolean = Me.m_paddock Is Nothing
         ' Levels are created top down because each child is keyed on its parent's new ID. Every
         ' step runs only while success still holds.
         Try
@@ -414,7 +417,7 @@ Public Class frmDetailLocationAdd
                     Me.m_paddock.loadDetail(Data.EditModes.Add, 0)
                     Me.m_paddock.PaddockName = Me.text_Paddock.Text
                     If Not Me.m_paddock.updateDetail(sqlTransaction) Then
-                        MessageBox.Show("Error creating Paddock - " & Me.m_dataUtil.lastError, _
+                        MessageBox.Show("Error creating Paddock - " & Me.m_paddock.LastError, _
                                         ApplicationTitle, _
                                         MessageBoxButtons.OK, _
                                         MessageBoxIcon.Exclamation)
@@ -439,12 +442,18 @@ Public Class frmDetailLocationAdd
                             MessageBoxButtons.OK, _
                             MessageBoxIcon.Exclamation)
             sqlTransaction.Rollback()
+            success = False
         Finally
             ' Runs on every path, including the Return inside the Try, so the transaction is
             ' always closed.
+            If Not success Then
+                If newOrganisation Then Me.m_organisation = Nothing
+                If newFarm Then Me.m_farm = Nothing
+                If newPaddock Then Me.m_paddock = Nothing
+            End If
             Data.DataUtil.CloseTransaction(sqlTransaction)
         End Try
-        Return True
+        Return False
     End Function
 
     Private Function createLocationBlank(ByVal Value As String, _
