@@ -99,8 +99,8 @@ Public Class frmDetailOrganisation
             ' Add mode has no stored farms or references to show.
             Case Else
                 Try
-                    grdFarmContact.Rows.Count = 0
-                    grdOrganisationReference.Rows.Count = 0
+                    grdFarmContact.Rows.Count = 1
+                    grdOrganisationReference.Rows.Count = 1
                 Catch ex As Exception
                     MsgBox("Error : " & ex.Message, MsgBoxStyle.Critical)
                 End Try
