@@ -38,7 +38,12 @@ Public Class frmDetailOtherBlend
 
     ' Order matters. The nutrient table must load before the percent collection is sized from it,
     ' and the grid rows must exist before percents are written into them.
-    Call Me.loadNutrients()
+    If Not Me.loadNutrients() Then
+      MsgBox("Error loading nutrient list" & vbCrLf & "Error: " & m_dataUtil.lastError)
+      Me.DialogResult = Windows.Forms.DialogResult.Cancel
+      If Not Me.Modal Then Me.Close()
+      Exit Sub
+    End If
     Call Me.loadNutrientPercents()
     Call Me.displayDetail()
     Call Me.displayNutrientGridSetup()
@@ -184,7 +189,7 @@ Public Class frmDetailOtherBlend
           ' after that update.
           .OtherBlendID = m_otherBlend.ID
           status = .updateDetail(dbTn)
-          m_lastError = m_otherBlend.LastError
+          m_lastError = .LastError
         End With
         i += 1
       Loop
@@ -227,6 +232,7 @@ Public Class frmDetailOtherBlend
       loadNutrients = False
     Else
       m_dtNutrients = dt
+      loadNutrients = True
     End If
 
   End Function
