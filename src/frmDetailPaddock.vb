@@ -131,6 +131,7 @@ Public Class frmDetailPaddock
         m_paddock.FertilizerNotes = Me.rtbFertilizerNotes.rtf
         result = m_paddock.updateDetail(Nothing)
         m_lastError = m_paddock.LastError
+        If Not result Then Return False
 
         'Update the real paddock plan
         changeGrowingSeason(Me.grdGrowingSeason.Row - 1, Me.grdGrowingSeason.Row - 1)
@@ -141,7 +142,10 @@ Public Class frmDetailPaddock
         For Each paddockPlan In m_paddockPlans
             If paddockPlan Is Nothing Then Continue For
             paddockPlan.PaddockID = m_paddock.ID
-            paddockPlan.updateDetail(Nothing)
+            ' A plan that fails to save is reported; the paddock itself is already saved.
+            If Not paddockPlan.updateDetail(Nothing) Then
+                MsgBox("Error saving paddock plan" & vbNewLine & "Error: " & paddockPlan.LastError, MsgBoxStyle.Exclamation)
+            End If
         Next
 
         Return result
