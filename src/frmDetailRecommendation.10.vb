@@ -72,6 +72,7 @@ Partial Public Class frmDetailRecommendation
                         m_localRecommendation.ReportSubTitle3 = projectTitle.ReportSubTitle3
                         projectTitle.Dispose()
                     Else
+                        projectTitle.Dispose()
                         Return False
                     End If
 
@@ -141,10 +142,10 @@ Partial Public Class frmDetailRecommendation
 
     Private Sub combo_ReportType_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo_ReportType.Click
         Dim reprtType As Recommendation.ReportTypeItem = combo_ReportType.SelectedItem
-        ' The selected text is stored under the application title so the choice persists between
-        ' sessions.
-        SaveSetting(ApplicationTitle, "Recommendation", "ReportType", combo_ReportType.SelectedItem.text)
         If reprtType IsNot Nothing Then
+            ' The selected text is stored under the application title so the choice persists between
+            ' sessions.
+            SaveSetting(ApplicationTitle, "Recommendation", "ReportType", combo_ReportType.SelectedItem.text)
             ' This is a reference comparison, so parameters reload only when a different item
             ' object is picked.
             If m_reportTypeItem Is reprtType Then
