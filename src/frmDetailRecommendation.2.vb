@@ -71,7 +71,9 @@ Partial Public Class frmDetailRecommendation
                 Text = "Recommendation: " & m_recommendation.RecommendationName
             Case Else
                 MsgBox("Invalid form initialisation mode")
+                m_promptLoseChanges = False
                 Close()
+                Exit Sub
         End Select
 
         If m_userLimitedAccess Then
@@ -334,6 +336,7 @@ Partial Public Class frmDetailRecommendation
         For row As Integer = 0 To grdEvaluationAnalyte.Rows.Count - 1
             m_width = Math.Max(g.MeasureString(grdEvaluationAnalyte.Item(row, 0) & "", grdEvaluationAnalyte.Cols(0).StyleDisplay.Font).Width, m_width)
         Next row
+        g.Dispose()
         ' The widest heading across both grids sets column 0, so the detail and analyte grids line
         ' up.
         grdEvaluationDetail.Cols(0).Width = m_width
