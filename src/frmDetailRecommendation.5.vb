@@ -11,7 +11,7 @@ Partial Public Class frmDetailRecommendation
     ''' </summary>
     Private Function isSubDepth(ByVal LabTestID As Integer?) As Boolean
         isSubDepth = False
-        Dim myDC As New Linq.SoilMate_LinqDataContext(g_connectionString)
+        Using myDC As New Linq.SoilMate_LinqDataContext(g_connectionString)
         Try
             Dim parentLabTestPreloggedID As Integer? = (From x In myDC.LabTestPreloggeds
                                                         Where x.LabTestID = LabTestID
@@ -22,6 +22,7 @@ Partial Public Class frmDetailRecommendation
         Catch ex As Exception
 
         End Try
+        End Using
         Return isSubDepth
     End Function
     Private Sub displayRecommendationNutrient()
