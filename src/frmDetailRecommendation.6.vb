@@ -105,8 +105,10 @@ Partial Public Class frmDetailRecommendation
             If SoilMatePaddockCount > 0 Then
                 If MsgBox("Update recommendations of other paddocks configured with this recommendation?", _
                           MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                    ' The flag is set only on Yes; on No it keeps its earlier value.
+                    ' The flag follows the answer: True on Yes, False on No.
                     m_localRecommendation.localRecommendationSoilMate.UpdateRecommendation = True
+                Else
+                    m_localRecommendation.localRecommendationSoilMate.UpdateRecommendation = False
                 End If
             End If
 
