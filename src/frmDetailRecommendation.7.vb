@@ -73,6 +73,7 @@ Partial Public Class frmDetailRecommendation
         Dim localRecommendationEvaluation As Recommendation.localRecommendationEvaluation = Nothing
         Dim localRecommendationEvaluationAnalyte As Recommendation.localRecommendationEvaluationAnalyte = Nothing
         getEvaluationAnalytePos(e.Row, e.Col, curRecommendation, colStart, localRecommendationEvaluation, localRecommendationEvaluationAnalyte)
+        If localRecommendationEvaluationAnalyte Is Nothing Then Exit Sub
         Select Case e.Col
             Case colStart, colStart + 1
                 ' The result goes to the dialog as its [readOnly] argument and also decides below
@@ -338,10 +339,10 @@ Partial Public Class frmDetailRecommendation
                     For i As Integer = 0 To m_localRecommendation.localRecommendationEvaluationCollection.Count - 1
                         lrb.Rate(i) = frm.Rate
                     Next
-                    frm.Dispose()
                     displayRecommendationFertilizer()
                     displayRecommendationNutrient()
                 End If
+                frm.Dispose()
         End Select
     End Sub
     Private Sub grdRecommendationFertilizer_ValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles grdRecommendationFertilizer.ValidateEdit
@@ -353,7 +354,7 @@ Partial Public Class frmDetailRecommendation
         ' Test-type blends use checkboxes for selection. Other blends take a typed rate.
         If lrb.IsTestType Then
             Dim newValue As Boolean = (e.Checkbox = C1.Win.C1FlexGrid.CheckEnum.Checked)
-            If e.Col = grdActualFertilizer.Cols.Count - 1 Then
+            If e.Col = grdRecommendationFertilizer.Cols.Count - 1 Then
                 For i As Integer = 0 To m_localRecommendation.localRecommendationEvaluationCollection.Count - 1
                     lrb.Selected(i) = newValue
                 Next
