@@ -408,6 +408,8 @@ Partial Public Class frmDetailRecommendation
                         dlgResult = frmOne.ShowDialog()
                         frmOne.Dispose()
                         refreshModel(evalModel)
+                    Else
+                        frmOne.Dispose()
                     End If
                 Else
                     refreshModel(evalModel)
@@ -426,6 +428,8 @@ Partial Public Class frmDetailRecommendation
                         dlgResult = frmOne.ShowDialog()
                         frmOne.Dispose()
                         refreshModel(evalModel)
+                    Else
+                        frmOne.Dispose()
                     End If
                 Else
                     refreshModel(evalModel)
@@ -442,6 +446,8 @@ Partial Public Class frmDetailRecommendation
                         dlgResult = frmOne.ShowDialog()
                         frmOne.Dispose()
                         refreshModel(evalModel)
+                    Else
+                        frmOne.Dispose()
                     End If
                 Else
                     dlgResult = frmOne.ShowDialog()
@@ -456,6 +462,8 @@ Partial Public Class frmDetailRecommendation
                         dlgResult = frmView.ShowDialog()
                         frmView.Dispose()
                         refreshModel(evalModel)
+                    Else
+                        frmView.Dispose()
                     End If
                 Else
                     refreshModel(evalModel)
