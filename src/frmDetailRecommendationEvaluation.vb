@@ -76,6 +76,7 @@ Public Class frmDetailRecommendationEvaluation
         End If
 
         ' Disable extra paddock if not batch
+        Me.txtTargetYield.ReadOnly = False
         Me.cboScenario.DataSource = m_evaluationDetailCollection
         Me.cboScenario.Visible = (m_scenarioCount > 1)
         Me.lblScenario.Visible = Me.cboScenario.Visible
@@ -91,7 +92,6 @@ Public Class frmDetailRecommendationEvaluation
             Me.cboCrop.Visible = (m_localRecommendationEvaluation.Evaluation.CropID = 1)
         End If
         Me.txtCrop.Visible = Not Me.cboCrop.Visible
-        Me.txtTargetYield.ReadOnly = False
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
