@@ -22,6 +22,7 @@ Public Class frmDetailRecommendationNutrientBalanceLink
 
     Private m_localRecommendation As SoilMate.Recommendation.localRecommendation = Nothing
     Private m_tmpLocalRecommendationBlendCollection As SoilMate.Recommendation.localRecommendationBlendCollection = Nothing
+    Private m_boldFont As Font = Nothing
 
     ''' <summary>
     ''' The recommendation may be Nothing. Load then keeps the link's own recommendation and only
@@ -132,7 +133,7 @@ Public Class frmDetailRecommendationNutrientBalanceLink
 
         ' A CommodityID of 0 means none is stored, so the first list entry is shown instead.
         If m_nutrientBalanceLink.NutrientBalance.CommodityID = 0 Then
-            cboCommodity.SelectedIndex = 0
+            If cboCommodity.Items.Count > 0 Then cboCommodity.SelectedIndex = 0
         Else
             cboCommodity.SelectedValue = m_nutrientBalanceLink.NutrientBalance.CommodityID
         End If
@@ -143,9 +144,8 @@ Public Class frmDetailRecommendationNutrientBalanceLink
 
         ' A file saved with no fertilizers holds Nothing here, which matches saveLink writing
         ' Nothing for an empty collection.
-        If m_nutrientBalanceLink.NutrientBalance.NutrientBalanceFertlizerCollection Is Nothing Then
-            m_nutrientBalanceLink.localRecommendation.localRecommendationBlendCollection.Clear()
-        Else
+        m_nutrientBalanceLink.localRecommendation.localRecommendationBlendCollection.Clear()
+        If m_nutrientBalanceLink.NutrientBalance.NutrientBalanceFertlizerCollection IsNot Nothing Then
 
             For Each nutrientBalanceFertlizer As SoilMate.Link.NutrientBalanceFertlizer In m_nutrientBalanceLink.NutrientBalance.NutrientBalanceFertlizerCollection
 
@@ -417,12 +417,22 @@ Public Class frmDetailRecommendationNutrientBalanceLink
         For col As Integer = 0 To grdNutrientBalance.Cols.Count - 1
             cr = grdNutrientBalance.GetCellRange(row, col)
             cr.StyleNew.BackColor = rowColor
-            If Bold Then cr.StyleNew.Font = New Font(cr.StyleNew.Font, FontStyle.Bold)
+            If Bold Then
+                If m_boldFont Is Nothing Then m_boldFont = New Font(cr.StyleNew.Font, FontStyle.Bold)
+                cr.StyleNew.Font = m_boldFont
+            End If
         Next
 
         Return row
 
     End Function
+
+    Private Sub frmDetailRecommendationNutrientBalanceLink_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If m_boldFont IsNot Nothing Then
+            m_boldFont.Dispose()
+            m_boldFont = Nothing
+        End If
+    End Sub
 
     Private Function FormatValue(ByVal Value As Double, ByVal DecimalPlaces As Integer) As String
 
@@ -640,7 +650,7 @@ Public Class frmDetailRecommendationNutrientBalanceLink
         End If
 
         ' Written only after the user confirms a file name.
-        SaveSetting(ApplicationTitle, "System", "AdviserComment", Path.GetDirectoryName(filePath))
+        SaveSetting(ApplicationTitle, "Link", "NutrientBalance", Path.GetDirectoryName(filePath))
 
         Dim fs As FileStream = Nothing
         Try
