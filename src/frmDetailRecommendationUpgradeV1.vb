@@ -92,6 +92,7 @@ Partial Public Class frmDetailRecommendationUpgradeV1
 
         'Create a new evaluation with CL only having been changed, all other evaluations in current recommendation as in existing recommendation'
         updateStatus(0, "Duplicating Evaluation")
+        m_evaluationOldNewCollection.Clear()
         amount = 0
         For Each localRecommendationEvaluation As localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
             ' Untested evaluations are not duplicated. They get a pair without a new evaluation
