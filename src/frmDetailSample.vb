@@ -777,10 +777,10 @@ Public Class frmDetailSample
                 Me.Close()
             End If
         Catch ex As Exception
-            ' A failure before DialogResult is set closes the form as Cancel; a failure after it
+            ' A failure before DialogResult is set keeps the form open with its entries; a failure after it
             ' closes with OK still set.
             MsgBox("Error encountered saving pre-logging data." & vbCrLf & ex.Message, MsgBoxStyle.Critical, Title:="Lab Test")
-            Me.Close()
+            If Me.DialogResult = Windows.Forms.DialogResult.OK Then Me.Close()
         End Try
     End Sub
 
@@ -822,7 +822,7 @@ Public Class frmDetailSample
 
 
             If m_farm Is Nothing Then
-                If CStr(GetSettingInteger(ApplicationTitle, "newSampleDetail", "TradingNameID", 0)) <> "" Then
+                If GetSetting(ApplicationTitle, "newSampleDetail", "TradingNameID", "") <> "" Then
                     m_tradingNameID = GetSettingInteger(ApplicationTitle, "newSampleDetail", "TradingNameID", 0)
                     text_Organisation.Text = (From x In _smDB.Organisations _
                                               Where x.OrganisationID = m_tradingNameID _
@@ -833,7 +833,7 @@ Public Class frmDetailSample
                     m_organisationName = m_organisation.OrganisationName
                 End If
 
-                If CStr(GetSettingInteger(ApplicationTitle, "newSampleDetail", "FarmID", 0)) <> "" Then
+                If GetSetting(ApplicationTitle, "newSampleDetail", "FarmID", "") <> "" Then
                     m_farmID = GetSettingInteger(ApplicationTitle, "newSampleDetail", "FarmID", 0)
                     text_Farm.Text = (From x In _smDB.Farms _
                                               Where x.FarmID = m_farmID _
@@ -912,7 +912,7 @@ Public Class frmDetailSample
                 End While
             End If
 
-            If CStr(GetSettingInteger(ApplicationTitle, "newSampleDetail", "Evaluation", 0)) <> "" Then
+            If GetSetting(ApplicationTitle, "newSampleDetail", "Evaluation", "") <> "" Then
                 m_evaluationID = GetSettingInteger(ApplicationTitle, "newSampleDetail", "Evaluation", 0)
                 ' Shows only the evaluation name, not the bracketed form that getEvaluation
                 ' builds.
@@ -993,7 +993,7 @@ Public Class frmDetailSample
         error_detail.SetError(date_SamplingDate, "")
 
         '--- Depth From and Depth To are mandatory for sampleType = "soil" ONLY----
-        If combo_Product.SelectedIndex > 0 Then
+        If combo_Product.SelectedIndex >= 0 Then
             Dim testType As Linq.TestType
             testType = (From x In _smDB.TestTypes
                    Where x.TestTypeID = CInt(combo_Product.SelectedValue)).FirstOrDefault
