@@ -150,11 +150,13 @@ Public Class frmDownloadFromCentralDBConflicts
             linqDB = Nothing
 
         Catch ex As Exception
-            'do nothing!!!!
+            MessageBox.Show("The conflicts could not all be resolved : " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DialogResult = Windows.Forms.DialogResult.Cancel
+            Exit Sub
         End Try
 
-        ' This runs whether or not the loop finished, so the caller always gets OK from this
-        ' button.
+        ' This runs only when the loop finished, so the caller gets OK from this button only
+        ' after every conflict was handled.
         DialogResult = Windows.Forms.DialogResult.OK
 
     End Sub
