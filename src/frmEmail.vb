@@ -176,6 +176,18 @@ Public Class frmEmail
             Return
         End If
 
+        ' Every non-empty part must parse, so no recipient is dropped without notice.
+        For Each itm As String In text_To.Text.Split(";"c)
+            If itm.Trim() <> "" Then
+                Try
+                    Dim addr As New System.Net.Mail.MailAddress(itm)
+                Catch ex As Exception
+                    MessageBox.Show("Invalid To Email Address: " & itm, ApplicationTitle(), MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Return
+                End Try
+            End If
+        Next
+
         ' Setting DialogResult closes the modal dialog.
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
