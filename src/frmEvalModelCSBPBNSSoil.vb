@@ -306,18 +306,18 @@ Public Class frmEvalModelCSBPBNSSoil
                 With .EvaluationModelCSBPBNSSoil
                     If P_userApp IsNot Nothing Then
                         If Not P_userApp = .CSBPBNSSoil.P_REC Then
-                            P_appRec = .CSBPBNSSoil.P_REC
-                        Else
                             P_appRec = P_userApp
+                        Else
+                            P_appRec = .CSBPBNSSoil.P_REC
                         End If
                     Else
                         P_appRec = .CSBPBNSSoil.P_REC
                     End If
                     If K_userApp IsNot Nothing Then
                         If Not K_userApp = .CSBPBNSSoil.K_REC Then
-                            K_appRec = .CSBPBNSSoil.K_REC
-                        Else
                             K_appRec = K_userApp
+                        Else
+                            K_appRec = .CSBPBNSSoil.K_REC
                         End If
                     Else
                         K_appRec = .CSBPBNSSoil.K_REC
@@ -377,7 +377,7 @@ Public Class frmEvalModelCSBPBNSSoil
                     m_evalModelRows(EvalModelRowIDs.InterestRate, paddockSectionIndex) = .InterestRate
                     m_evalModelRows(EvalModelRowIDs.LoanMonths, paddockSectionIndex) = .LoanMonths
                     m_evalModelRows(EvalModelRowIDs.OverheadCosts, paddockSectionIndex) = .OverheadCosts
-                    Select Case clsBSN.CropTypeConvert(CInt(.advPUm1BacreCropID))
+                    Select Case clsBSN.CropTypeConvert(CInt(.advPU0BacreCropID))
                         Case clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Barley, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Canola, clsBSN.CropTypes.Hay
                             m_evalModelRows(EvalModelRowIDs.GrossMargin, paddockSectionIndex) = Math.Round(.CSBPBNSSoil.NPKMargin(N_appRec, P_appRec, K_appRec))
                         Case Else
@@ -476,7 +476,7 @@ Public Class frmEvalModelCSBPBNSSoil
         m_evalModelRows.Visible(EvalModelRowIDs.PUm1LupinHIID) = hideCropLastLupin
         m_evalModelRows.Visible(EvalModelRowIDs.PUm2PastureLegumePercent) = hideCropBeforeLast
         m_evalModelRows.Visible(EvalModelRowIDs.PUm2LupinHIID) = hideCropBeforeLastLupin
-        m_evalModelRows.Visible(EvalModelRowIDs.GrossMargin) = hideGrossMargin
+        m_evalModelRows.Visible(EvalModelRowIDs.GrossMargin) = Not hideGrossMargin
         Cursor.Current = Cursors.Default
     End Sub
 
@@ -569,18 +569,23 @@ Public Class frmEvalModelCSBPBNSSoil
             Case EvalModelRowEditType.Double
                 If m_dataUtil.validateDouble(strEditText, modelRow.OptionalValue, modelRow.PositiveValue) Then
                     e.Cancel = False
+                Else
+                    e.Cancel = True
                 End If
             Case EvalModelRowEditType.DoublePercentage
                 If m_dataUtil.validateDouble(strEditText, modelRow.OptionalValue, modelRow.PositiveValue) Then
                     e.Cancel = False
-                Else
                     If Not Data.DataUtil.isBlank(strEditText) AndAlso CDbl(strEditText) > 100 Then
                         e.Cancel = True
                     End If
+                Else
+                    e.Cancel = True
                 End If
             Case EvalModelRowEditType.Integer
                 If m_dataUtil.validateLong(strEditText, modelRow.OptionalValue, modelRow.PositiveValue) Then
                     e.Cancel = False
+                Else
+                    e.Cancel = True
                 End If
             Case EvalModelRowEditType.String
                 If Data.DataUtil.validateString(strEditText, modelRow.OptionalValue) Then
@@ -664,7 +669,7 @@ Public Class frmEvalModelCSBPBNSSoil
                         Select Case clsBSN.CropTypeConvert(CInt((.advPUm1BacreCropID)))
                             Case clsBSN.CropTypes.Lupins
                                 .advPUm1LupinYield = Data.DataUtil.convDouble(Value, 0)
-                            Case clsBSN.CropTypes.Bale_Silage_cut_both_ipb, clsBSN.CropTypes.Ryegrass
+                            Case clsBSN.CropTypes.Bale_Silage_cut_both_ipb, clsBSN.CropTypes.Ryegrass, clsBSN.CropTypes.Subclover, clsBSN.CropTypes.Medic
                                 .advPUm1PastureProduction = Data.DataUtil.convDouble(Value, 0)
                         End Select
                     Case EvalModelRowIDs.PUm1PastureLegumePercent
@@ -678,7 +683,7 @@ Public Class frmEvalModelCSBPBNSSoil
                         Select Case clsBSN.CropTypeConvert(CInt((.advPUm2BacreCropID)))
                             Case clsBSN.CropTypes.Lupins
                                 .advPUm2LupinYield = Data.DataUtil.convDouble(Value, 0)
-                            Case clsBSN.CropTypes.Bale_Silage_cut_both_ipb, clsBSN.CropTypes.Ryegrass
+                            Case clsBSN.CropTypes.Bale_Silage_cut_both_ipb, clsBSN.CropTypes.Ryegrass, clsBSN.CropTypes.Subclover, clsBSN.CropTypes.Medic
                                 .advPUm2PastureProduction = Data.DataUtil.convDouble(Value, 0)
                         End Select
                     Case EvalModelRowIDs.PUm2PastureLegumePercent
@@ -874,13 +879,13 @@ Public Class frmEvalModelCSBPBNSSoil
 
                     Select Case clsBSN.CropTypeConvert(CInt(.advPUm1BacreCropID))
                         Case clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Barley, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Canola
-                            .advPUm1PastureProduction = lastYearYield.Value
-                            .advPUm1PastureLegumePercent = lastYearLegumePct.Value
+                            If lastYearYield.HasValue Then .advPUm1PastureProduction = lastYearYield.Value
+                            If lastYearLegumePct.HasValue Then .advPUm1PastureLegumePercent = lastYearLegumePct.Value
                             m_evalModelRows(EvalModelRowIDs.PUm1PastureLegumePercent, paddockSectionIndex) = lastYearLegumePct
                             m_evalModelRows(EvalModelRowIDs.PUm1CropTargetYield, paddockSectionIndex) = lastYearYield
                         Case clsBSN.CropTypes.Lupins
-                            .advPUm1LupinYield = lastYearYield.Value
-                            .advPUm1PastureLegumePercent = lastYearLegumePct.Value
+                            If lastYearYield.HasValue Then .advPUm1LupinYield = lastYearYield.Value
+                            If lastYearLegumePct.HasValue Then .advPUm1PastureLegumePercent = lastYearLegumePct.Value
                             m_evalModelRows(EvalModelRowIDs.PUm1PastureLegumePercent, paddockSectionIndex) = lastYearLegumePct
                             m_evalModelRows(EvalModelRowIDs.PUm1CropTargetYield, paddockSectionIndex) = lastYearYield
                         Case Else
@@ -890,13 +895,13 @@ Public Class frmEvalModelCSBPBNSSoil
                     End Select
                     Select Case clsBSN.CropTypeConvert(CInt(.advPUm2BacreCropID))
                         Case clsBSN.CropTypes.Wheat, clsBSN.CropTypes.Barley, clsBSN.CropTypes.TriticaleOrOats, clsBSN.CropTypes.Canola
-                            .advPUm2PastureProduction = lastYear2YearsAgoYield.Value
-                            .advPUm2PastureLegumePercent = lastYear2YearsAgoLegumePct.Value
+                            If lastYear2YearsAgoYield.HasValue Then .advPUm2PastureProduction = lastYear2YearsAgoYield.Value
+                            If lastYear2YearsAgoLegumePct.HasValue Then .advPUm2PastureLegumePercent = lastYear2YearsAgoLegumePct.Value
                             m_evalModelRows(EvalModelRowIDs.PUm2PastureLegumePercent, paddockSectionIndex) = lastYear2YearsAgoLegumePct
                             m_evalModelRows(EvalModelRowIDs.PUm2CropTargetYield, paddockSectionIndex) = lastYear2YearsAgoYield
                         Case clsBSN.CropTypes.Lupins
-                            .advPUm2LupinYield = lastYear2YearsAgoYield.Value
-                            .advPUm2PastureLegumePercent = lastYear2YearsAgoLegumePct.Value
+                            If lastYear2YearsAgoYield.HasValue Then .advPUm2LupinYield = lastYear2YearsAgoYield.Value
+                            If lastYear2YearsAgoLegumePct.HasValue Then .advPUm2PastureLegumePercent = lastYear2YearsAgoLegumePct.Value
                             m_evalModelRows(EvalModelRowIDs.PUm2PastureLegumePercent, paddockSectionIndex) = lastYear2YearsAgoLegumePct
                             m_evalModelRows(EvalModelRowIDs.PUm2CropTargetYield, paddockSectionIndex) = lastYear2YearsAgoYield
                         Case Else
