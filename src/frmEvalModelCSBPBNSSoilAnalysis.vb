@@ -51,9 +51,11 @@ Public Class frmEvalModelCSBPBNSSoilAnalysis
                 End With
             End With
         Next recommendationEvaluation
-        ' Needs at least one section left after the filter. Setting index 0 on an empty list
-        ' throws ArgumentOutOfRangeException.
-        cboRecommendation.SelectedIndex = 0
+        ' The first section is selected only when one is left after the filter, since setting
+        ' index 0 on an empty list throws ArgumentOutOfRangeException.
+        If cboRecommendation.Items.Count > 0 Then
+            cboRecommendation.SelectedIndex = 0
+        End If
         calcMinMax()
     End Sub
     Private Sub frmEvalModelCSBPBNSSoilAnalysis_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
