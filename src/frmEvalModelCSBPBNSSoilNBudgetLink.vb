@@ -174,10 +174,10 @@ Public Class frmEvalModelCSBPBNSSoilNBudgetLink
         If selectedLocalRecommendationEvaluation Is Nothing Then Exit Sub
         If m_currentLocalRecommendationEvaluation IsNot Nothing Then
             With m_currentLocalRecommendationEvaluation(m_scenario).EvaluationModelCSBPBNSSoil
-                .tempTargetYield = selectedLocalRecommendationEvaluation(m_scenario).EvaluationModelCSBPBNSSoil.tempTargetYield
-                .tempTargetProtein = selectedLocalRecommendationEvaluation(m_scenario).EvaluationModelCSBPBNSSoil.tempTargetProtein
+                .tempTargetYield = DataUtil.convDouble(text_TargetYield.Text, 0)
+                .tempTargetProtein = DataUtil.convDouble(text_TargetProtein.Text, 0)
                 If .CSBPBNSSoil.isGrainGradeCalc Then
-                    .tempEfficency = selectedLocalRecommendationEvaluation(m_scenario).EvaluationModelCSBPBNSSoil.tempEfficency
+                    .tempEfficency = DataUtil.convDouble(text_NEfficency.Text, 0)
                     .tempEfficencyIndex = 0
                 Else
                     .tempEfficency = 0
@@ -276,6 +276,8 @@ Public Class frmEvalModelCSBPBNSSoilNBudgetLink
             ' The box holds a whole percent, so 50 becomes 0.5. Empty or non-numeric text converts
             ' to 0.
             NEfciency = DataUtil.convDouble(text_NEfficency.Text, 0) / 100
+            ' With no efficiency entered the diagram is left as it was.
+            If NEfciency = 0 Then Exit Sub
             If NEfciency > 1 Then
                 NEfciency = 1
                 ' Setting the text fires TextChanged and runs showLink again. At 100 the cap no
