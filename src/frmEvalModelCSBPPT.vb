@@ -176,24 +176,24 @@ Public Class frmEvalModelCSBPPT
         If prop <> "" AndAlso obj IsNot Nothing Then
             oType = obj.GetType
             mbrs = oType.GetMember(prop)
-            ' A member the object lacks ends the call before any row is made, so in the first
-            ' column that row is left out of the grid entirely.
+            ' A member the object lacks ends the call before any row is made, so that row is
+            ' only made by a section whose object has the member.
             If mbrs Is Nothing OrElse mbrs.Length = 0 Then
                 Exit Sub
             End If
         End If
 
-        ' Rows are created only while filling the first column. Later columns write into a row
-        ' only if the first section created it, so the first section fixes the row layout.
-        If col = 1 Then
+        ' A row is created by the first section that writes it, keyed by caption and member,
+        ' and later sections write into that same row.
+        Dim key As String = row & "|" & prop
+        If m_rows.ContainsKey(key) = False Then
             lRow = grdModel.Rows.Count
             grdModel.Rows.Count += 1
             ' The caption drops a leading "Status", ignoring case, so "StatusN" shows as "N".
             grdModel.Item(lRow, 0) = removeDescriptor(row, "Status")
-            m_rows.Add(row, lRow)
+            m_rows.Add(key, lRow)
         Else
-            If m_rows.ContainsKey(row) = False Then Exit Sub
-            lRow = m_rows(row)
+            lRow = m_rows(key)
         End If
 
         If prop = "" Then Exit Sub
