@@ -253,6 +253,7 @@ Public Class frmEvalModelRALTEVIAGypsum
                 If m_dataUtil.validateDouble(l_text, l_evalModelRow.OptionalValue, l_evalModelRow.PositiveValue) Then
                     e.Cancel = False
                 Else
+                    e.Cancel = True
                 End If
             Case EvalModelRowEditType.DoublePercentage
                 If m_dataUtil.validateDouble(l_text, l_evalModelRow.OptionalValue, l_evalModelRow.PositiveValue) Then
