@@ -47,11 +47,12 @@ Public Class frmEvalModelRALTEVIAProfitSummaryLink
                 End Select
             End With
         Next
-        ' This raises SelectedIndexChanged, which fills the grid the first time. It needs at least
-        ' one section that is not crop 19, or setting index 0 throws.
-        cboRecommendation.SelectedIndex = 0
+        ' This raises SelectedIndexChanged, which fills the grid the first time. It only runs when
+        ' at least one section is not crop 19.
+        If cboRecommendation.Items.Count > 0 Then cboRecommendation.SelectedIndex = 0
     End Sub
     Private Sub previewSummaryLink()
+        If m_currentLocalRecommendationEvaluation Is Nothing Then Exit Sub
         'Display the Profit
         Dim row As C1.Win.C1FlexGrid.Row
         ' The header row is made taller and wraps so the long yield target captions fit.
@@ -80,9 +81,9 @@ Public Class frmEvalModelRALTEVIAProfitSummaryLink
         targetYieldSelected = Math.Round(m_currentLocalRecommendationEvaluation(m_scenario).targetYield, 2)
         ' The division is floating point because VB "/" always returns Double, so a variance of 30
         ' gives a factor of 0.7, not 1. For example, a target of 2.5 t/ha gives 1.75 pessimistic
-        ' and 3.25 optimistic. txtVariance must hold numeric text here or CInt throws.
-        targetYieldPessimistic = Math.Round(m_currentLocalRecommendationEvaluation(m_scenario).targetYield * (1 - CInt(txtVariance.Text) / 100), 2)
-        targetYieldOptimistic = Math.Round(m_currentLocalRecommendationEvaluation(m_scenario).targetYield * (1 + CInt(txtVariance.Text) / 100), 2)
+        ' and 3.25 optimistic. When txtVariance does not hold a usable number, the trackbar value is used.
+        targetYieldPessimistic = Math.Round(m_currentLocalRecommendationEvaluation(m_scenario).targetYield * (1 - varianceValue() / 100), 2)
+        targetYieldOptimistic = Math.Round(m_currentLocalRecommendationEvaluation(m_scenario).targetYield * (1 + varianceValue() / 100), 2)
         '*** Pessimistic valued
         With m_currentLocalRecommendationEvaluation(m_scenario)
             ' The model object is changed in place: targetYield is set to each scenario in turn,
@@ -222,10 +223,10 @@ Public Class frmEvalModelRALTEVIAProfitSummaryLink
             ' The accepted range is 1 to TrackBar1.Maximum (100). Values outside it leave the
             ' trackbar unchanged and return focus to the box. CInt rounds decimals to even, so
             ' "2.5" becomes 2.
-            If CInt(txtVariance.Text) > TrackBar1.Maximum Then
+            If Math.Round(CDbl(txtVariance.Text)) > TrackBar1.Maximum Then
                 MsgBox("Variance should not be greater than " & TrackBar1.Maximum & ".", vbQuestion, "Variance")
                 txtVariance.Focus()
-            ElseIf CInt(txtVariance.Text) > 0 Then
+            ElseIf Math.Round(CDbl(txtVariance.Text)) > 0 Then
                 ' This only raises ValueChanged, and so refreshes the grid, when the value differs
                 ' from the current one.
                 TrackBar1.Value = CInt(txtVariance.Text)
@@ -239,6 +240,12 @@ Public Class frmEvalModelRALTEVIAProfitSummaryLink
         End If
 
     End Sub
+    Private Function varianceValue() As Integer
+        Dim value As Double
+        If Double.TryParse(txtVariance.Text, value) AndAlso value >= Integer.MinValue AndAlso value <= Integer.MaxValue Then Return CInt(value)
+        Return TrackBar1.Value
+    End Function
+
     Private Sub txtVariance_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtVariance.KeyUp
         If e.KeyCode = Keys.Enter Then
             checkVariance()
