@@ -137,7 +137,9 @@ Public Class frmEvalModelSMGeneric
 
         ' GetTempFileName returns a full path, so Path.Combine yields it unchanged and only the
         ' extension is switched to .pdf.
-        strFileName = Path.ChangeExtension(Path.Combine(Path.GetTempPath, Path.GetTempFileName), ".pdf")
+        Dim strTempFile As String = Path.GetTempFileName
+        strFileName = Path.ChangeExtension(Path.Combine(Path.GetTempPath, strTempFile), ".pdf")
+        File.Delete(strTempFile)
 
         Try
             report = New rptNPlanNGrain(m_localRecommendationEvaluationCollection, m_scenario)
@@ -150,6 +152,7 @@ Public Class frmEvalModelSMGeneric
 
         Catch ex As Exception
             MsgBox("Error exporting PDF file - " & ex.Message)
+            Return
         Finally
             report = Nothing
             pdf = Nothing
@@ -159,6 +162,11 @@ Public Class frmEvalModelSMGeneric
             SoilMate.Email.SendEmail(strFileName, "Report.pdf", "", "Report PDF")
         Catch ex As Exception
             MsgBox("Error Sending Email - " & ex.Message)
+        Finally
+            Try
+                File.Delete(strFileName)
+            Catch
+            End Try
         End Try
 
 
@@ -451,9 +459,13 @@ Public Class frmEvalModelSMGeneric
             Dim row As C1.Win.C1FlexGrid.Row = grid_Recommendation.Rows(r)
             ' Each row's share of the total rate is scaled to a tonne and rounded to a whole
             ' kilogram, so 200 of 500 gives 400.
-            kgTonne = Math.Round(row("apply") * (1000 / totalRate))
+            If totalRate <> 0 Then
+                kgTonne = Math.Round(row("apply") * (1000 / totalRate))
+            Else
+                kgTonne = 0
+            End If
             totalPctElement += kgTonne
-            If row("pctFactor") <> 0 Then
+            If row("pctFactor") <> 0 AndAlso totalRate <> 0 Then
                 ' Element percent is the row's rate share times its factor, to three places: 200
                 ' of 500 with a factor of 25 gives 10. Rows with a zero factor get 0.
                 pctElement = Math.Round((row("apply") / totalRate) * row("pctFactor"), 3)
