@@ -67,7 +67,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
             Me.m_location = New SoilMate.Data.Location
             Me.m_location.loadDetail(EditModes.Edit, Me.m_localRecommendationSoilMate.LocationID.Value)
             Me.m_locationSoilID = Me.m_localRecommendationSoilMate.LocationSoilID
-        ElseIf Me.m_localRecommendationSoilMate.LocationID.Value = Nothing Then
+        ElseIf Not Me.m_localRecommendationSoilMate.LocationID.HasValue OrElse Me.m_localRecommendationSoilMate.LocationID.Value = Nothing Then
             'error
         Else
             ' The location is loaded without a soil ID, so the soil type selection starts empty.
