@@ -128,8 +128,8 @@ Partial Public Class frmEvalModelSMNPlanNCotton
 		' A failed settings write is swallowed. The record has already been filled in by this
 		' point, so the save still returns True even if the defaults were not stored.
 		Try
-			SaveSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_PlantingDate", m_localRecommendationSoilMate.HarvestDate)
-			SaveSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_HarvestDate", m_localRecommendationSoilMate.PlantingDate)
+			SaveSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_PlantingDate", m_localRecommendationSoilMate.PlantingDate)
+			SaveSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_HarvestDate", m_localRecommendationSoilMate.HarvestDate)
 			SaveSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_TargetYieldLow", m_localRecommendationSoilMate.TargetYieldLow)
 			SaveSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_TargetYield", m_localRecommendationSoilMate.TargetYield)
 			SaveSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_TargetYieldHigh", m_localRecommendationSoilMate.TargetYieldHigh)
