@@ -221,8 +221,10 @@ Partial Public Class frmEvalModelSMNPlanNGrain
         Dim report As rptNPlanNGrain2
 
         ' GetTempFileName already returns a full path, so Combine passes it through.
-        ' ChangeExtension gives a new .pdf path and leaves the created .tmp file where it is.
-        filename = IO.Path.ChangeExtension(IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetTempFileName), ".pdf")
+        ' ChangeExtension gives a new .pdf path, and the created .tmp file is then deleted.
+        Dim tempName As String = IO.Path.GetTempFileName
+        filename = IO.Path.ChangeExtension(IO.Path.Combine(IO.Path.GetTempPath, tempName), ".pdf")
+        IO.File.Delete(tempName)
         Dim objPDF As New DataDynamics.ActiveReports.Export.Pdf.PdfExport
         Try
             ' Like Export, this uses the current state without saveDetail or recalcWithDM.
@@ -234,6 +236,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
             objPDF = Nothing
         Catch ex As Exception
             MsgBox("Error exporting PDF file - " + ex.Message)
+            Exit Sub
         Finally
             report = Nothing
             objPDF = Nothing
@@ -244,6 +247,12 @@ Partial Public Class frmEvalModelSMNPlanNGrain
             Email.SendEmail(filename, "Report.pdf", "", "Report PDF")
         Catch ex As Exception
             MsgBox("Error Sending Email - " + ex.Message)
+        End Try
+
+        Try
+            IO.File.Delete(filename)
+        Catch ex As IO.IOException
+
         End Try
 
     End Sub
