@@ -32,7 +32,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
             recWAPKS = temp.FirstOrDefault
             If recWAPKS Is Nothing = False Then
                 With recWAPKS
-                    ' CDec throws on blank or non-numeric text. The outer Catch then swallows it
+                    ' CDec throws on blank or non-numeric text. The outer Catch then reports it
                     ' before SubmitChanges, so none of the three yields is saved.
                     .TargetYield = CDec(Me.text_TargetYield.Text)
                     .TargetYieldLow = CDec(Me.text_TargetYieldLow.Text)
@@ -66,7 +66,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
             psdb = Nothing
 
         Catch ex As Exception
-
+            MsgBox("The grain recommendation could not be updated: " & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Target Yield")
         End Try
     End Sub
 
@@ -214,7 +214,9 @@ Partial Public Class frmEvalModelSMNPlanNGrain
             ' For a header at 0 with text "Comments for depth 0 to 10" (26 chars), c is 29, and
             ' the section later starts at c + 1 = 30, just after the closing bracket at 27 and the
             ' two characters that follow it.
-            c = (m_localRecommendationSoilMate.Comments.IndexOf("[" & tmpCollectionDepth & "]") + tmpCollectionDepth.Length + 3)
+            If m_localRecommendationSoilMate.Comments.IndexOf("[" & tmpCollectionDepth & "]") <> -1 Then
+                c = (m_localRecommendationSoilMate.Comments.IndexOf("[" & tmpCollectionDepth & "]") + tmpCollectionDepth.Length + 3)
+            End If
         End If
         j = Me.grid_AssociatedProfile.Rows.Fixed
         Me.grid_AssociatedProfile.Rows.Count = j + m_localRecommendationSoilMate.localRecommendationSoilMateAssociatedCollection.Count
