@@ -23,6 +23,8 @@ Partial Public Class frmEvalModelSMNPlanNGrain
             If m_localRecommendationSoilMate.LocationID.HasValue Then
                 mySql = "SELECT Top 1 * FROM CropLocation"
                 mySql += " WHERE CropID = " & m_localRecommendationEvaluation.Evaluation.CropID
+                ' The row for the sample's location comes first; the crop's shared row (no location) is the fallback.
+                mySql += " AND (LocationID = " & m_localRecommendationSoilMate.LocationID.Value & " OR LocationID IS NULL) ORDER BY LocationID DESC"
                 myDataTable = m_dataUtil.getData(mySql)
                 If myDataTable Is Nothing Then
                     MessageBox.Show("Error getting CropLocation - " & m_dataUtil.lastError, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
