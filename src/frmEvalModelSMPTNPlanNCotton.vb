@@ -151,6 +151,10 @@ Public Class frmEvalModelSMPTNPlanNCotton
                 rowCount += 1
             Next
         Catch ex As Exception
+            MessageBox.Show("Error displaying model properties" & vbCrLf & _
+                            ex.Message, _
+                            ApplicationTitle, _
+                            MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
