@@ -229,7 +229,11 @@ Partial Public Class frmEvalModelSMSugar
                                                           Order By x.FarmName
                                                           Select New bk(Of Integer, String)(x.FarmID, x.FarmName)
 
-        PopulateSugarCombo(dcf, cboFarm, OrganisationID, "[Select]")
+        Dim FarmID As Integer? = (From y In db.ManagementZones
+                                  Where y.ManagementZoneID = m_localRecommendationEvaluation.PaddockSection.ManagementZoneID
+                                  Select FrmID = y.Paddock.Farm.FarmID).FirstOrDefault
+
+        PopulateSugarCombo(dcf, cboFarm, FarmID, "[Select]")
 
         Dim recommandationTypePaddockID As List(Of Integer) = (From x In db.RecommendationSoilMatePaddocks
                                                                     Where x.RecommendationSoilMateID = m_localRecommendation.localRecommendationSoilMate.RecommendationSoilMateID).Select(Function(x) x.PaddockID).ToList
