@@ -107,6 +107,8 @@ Public Class frmEvalModelWABAcrePasture
                 Me.Cursor = Cursors.Default
             Catch ex As Exception
                 MsgBox("Error printing report: " & ex.Message)
+            Finally
+                Me.Cursor = Cursors.Default
             End Try
 
         End If
@@ -124,6 +126,8 @@ Public Class frmEvalModelWABAcrePasture
                 Me.Cursor = Cursors.Default
             Catch ex As Exception
                 MsgBox("Error printing report: " & ex.Message)
+            Finally
+                Me.Cursor = Cursors.Default
             End Try
 
         End If
@@ -141,12 +145,13 @@ Public Class frmEvalModelWABAcrePasture
     Private Sub button_Email_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_Email.Click
 
         ' GetTempFileName returns a full path and creates an empty .tmp file. Combine keeps that
-        ' rooted path, and ChangeExtension gives a .pdf name beside it, so the .tmp file stays in
-        ' place.
+        ' rooted path, and ChangeExtension gives a .pdf name beside it. The empty .tmp file is then
+        ' deleted.
         Dim tmpFilePath As String = System.IO.Path.ChangeExtension( _
                                                     System.IO.Path.Combine( _
                                                                 System.IO.Path.GetTempPath(), System.IO.Path.GetTempFileName), _
                                                     ".pdf")
+        System.IO.File.Delete(System.IO.Path.ChangeExtension(tmpFilePath, ".tmp"))
 
         Dim report As rptWABAcre
         Dim pdf As New DataDynamics.ActiveReports.Export.Pdf.PdfExport
@@ -160,6 +165,7 @@ Public Class frmEvalModelWABAcrePasture
                 pdf = Nothing
             Catch ex As Exception
                 MsgBox("Error exporting PDF file - " & ex.Message)
+                Return
             End Try
         Finally
             report = Nothing
@@ -167,7 +173,7 @@ Public Class frmEvalModelWABAcrePasture
         End Try
 
         Try
-            ' Runs after the export block whatever its outcome. The file at tmpFilePath is
+            ' Runs only when the export block succeeds. The file at tmpFilePath is
             ' attached under the name Report.pdf.
             Email.SendEmail(tmpFilePath, "Report.pdf", "", "Report PDF")
         Catch ex As Exception
@@ -337,7 +343,10 @@ Public Class frmEvalModelWABAcrePasture
 
         ' Must run after the controls are filled, because recalculate reads its inputs from them.
         ' The grids are filled afterwards so they show the recalculated model.
-        recalculate()
+        Try
+            recalculate()
+        Catch ex As Exception
+        End Try
         m_localRecommendationSoilMate.displayLabResults(grid_LabResults)
         displayEvalModelProperties()
     End Sub
@@ -379,12 +388,14 @@ Public Class frmEvalModelWABAcrePasture
 
     ''' <summary>
     ''' Searches evaluation scenarios 1 to 5 and stops at the first one whose evaluation contains
-    ''' the pasture model, so at most five lookups run. Any exception in a scenario is caught and
-    ''' the loop moves to the next index. If no scenario matches, m_WABAcrePasture keeps its
+    ''' the pasture model, so at most five lookups run. An exception before that scenario's model
+    ''' is loaded is caught and the loop moves to the next index; one after it is passed to the
+    ''' caller. If no scenario matches, m_WABAcrePasture keeps its
     ''' previous object and the status labels show that object's values.
     ''' </summary>
     Private Sub recalculate()
         Dim found As Boolean = False
+        Dim loaded As Boolean = False
         Dim i As Integer = 1
         While Not (found Or i > 5)
             Try
@@ -394,6 +405,7 @@ Public Class frmEvalModelWABAcrePasture
                     ' throws (for example, on an empty text box at load), the newly loaded model
                     ' stays in m_WABAcrePasture without the new inputs and without a calculation.
                     m_WABAcrePasture = evaluationScenario.loadEvaluationModel(Recommendation.EvalModels.SoilMate_WABAcrePasture)
+                    loaded = True
                     If Not m_WABAcrePasture.SoilTexture.HasValue Then
                         If cboSoilTexture.SelectedValue <> 0 Then
                             m_WABAcrePasture.SoilTexture = CType(cboSoilTexture.SelectedValue, Integer?)
@@ -414,7 +426,7 @@ Public Class frmEvalModelWABAcrePasture
                     found = True
                 End If
             Catch ex As Exception
-
+                If loaded Then Throw
             End Try
             i += 1
         End While
@@ -426,7 +438,7 @@ Public Class frmEvalModelWABAcrePasture
     ''' <summary>
     ''' Validates, recalculates, writes the inputs and computed model values to the row keyed by
     ''' RecommendationSoilMateID (inserting it if absent), then recalculates again. Returns False
-    ''' only for a validation or database failure. A failed second recalculation is reported but
+    ''' only for a validation, calculation or database failure. A failed second recalculation is reported but
     ''' still returns True.
     ''' </summary>
     Private Function saveDetail(ByVal IsPrint As Boolean) As Boolean
@@ -438,9 +450,8 @@ Public Class frmEvalModelWABAcrePasture
         hasChanged = invalidParams()
 
         If hasChanged Then
-            ' Only validation failures set m_lastError. A database failure shows its own message
-            ' below and leaves m_lastError as it was, and button_Close then displays that older
-            ' value.
+            ' Validation failures set m_lastError here. A database failure shows its own message
+            ' below and sets m_lastError to that message for button_Close.
             m_lastError = "Validation errors"
             Return False
         End If
@@ -465,8 +476,8 @@ Public Class frmEvalModelWABAcrePasture
 
             If rec IsNot Nothing Then
                 With rec
-                    ' SelectedValue is stored as is, so choosing the placeholder item saves an ID
-                    ' of 0.
+                    ' SelectedValue is stored as is; validation has already rejected the
+                    ' placeholder ID of 0.
                     .WA_RainfallZoneID = cboRainfall.SelectedValue
                     .WA_PastureCompositionID = cboPastureComposition.SelectedValue
                     .StockingRateTarget = CDec(txtStockingRateTarget.Text)
@@ -549,6 +560,7 @@ Public Class frmEvalModelWABAcrePasture
 
         Catch ex As Exception
             MsgBox("An error occured trying to save the model parameters : " & ex.Message, MsgBoxStyle.Critical, "Broadacre Model")
+            m_lastError = ex.Message
             Return False
         End Try
 
@@ -569,22 +581,23 @@ Public Class frmEvalModelWABAcrePasture
     ''' </summary>
     Private Function invalidParams() As Boolean
 
-        ' The placeholder rows have ID 0, not Nothing, so a placeholder selection passes these
-        ' three checks.
-        If cboSoilTexture.SelectedValue Is Nothing Then
+        error_Detail.Clear()
+
+        ' The placeholder rows have ID 0, so these three checks reject both Nothing and 0.
+        If cboSoilTexture.SelectedValue Is Nothing OrElse CInt(cboSoilTexture.SelectedValue) = 0 Then
             cboSoilTexture.Focus()
             error_Detail.SetError(cboSoilTexture, "Please select a soil texture.")
             Return True
         End If
 
-        If cboPastureComposition.SelectedValue Is Nothing Then
+        If cboPastureComposition.SelectedValue Is Nothing OrElse CInt(cboPastureComposition.SelectedValue) = 0 Then
             cboPastureComposition.Focus()
             error_Detail.SetError(cboPastureComposition, "Please select a pasture composition.")
             Return True
 
         End If
 
-        If cboRainfall.SelectedValue Is Nothing Then
+        If cboRainfall.SelectedValue Is Nothing OrElse CInt(cboRainfall.SelectedValue) = 0 Then
             cboRainfall.Focus()
             error_Detail.SetError(cboRainfall, "Please select a rainfall zone.")
             Return True
