@@ -42,13 +42,16 @@ Partial Public Class frmEvaluationParameter
         If (m_labTestPreloggedUtil.LabTestPrelogged.EditMode = EditModes.Add) Then
 
             ' If either setting is missing or not an integer, CInt throws and the catch leaves the
-            ' value Nothing. Both reads share one Try, so a failure on the first skips the second.
+            ' value Nothing. Each read has its own Try, so a failure on the first does not skip the second.
             ' Comparing an Integer with Nothing is not True, so with no usable setting nothing is
             ' loaded and every field starts empty.
             Dim newSamLastEvaluationID? As Integer = Nothing
             Dim lastEvaluationID? As Integer = Nothing
             Try
                 newSamLastEvaluationID = CInt(GetSetting(ApplicationTitle(), "newSampleDetail", "Evaluation", ""))
+            Catch ex As Exception
+            End Try
+            Try
                 lastEvaluationID = CInt(GetSetting(ApplicationTitle(), "frmDetailLabTestPrelogged2", "EvaluationID", ""))
             Catch ex As Exception
             End Try
