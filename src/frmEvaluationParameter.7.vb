@@ -51,9 +51,11 @@ Partial Public Class frmEvaluationParameter
                 m_labTestPreloggedUtil.LabTestPrelogged.LocationID = m_location.ID
                 m_labTestPreloggedUtil.LabTestPrelogged.LocationSoilID = combo_LocationSoil.SelectedValue
 
-                ' If in-crop N is checked add the Harvest Index value (starts as blank string ""), otherwise leave as null
+                ' If in-crop N is checked add the Harvest Index value (starts as blank string ""), otherwise set to null
                 If text_HarvestIndex.Text <> "" And chk_InCropN.Checked = True Then
                     m_labTestPreloggedUtil.LabTestPrelogged.HarvestIndexAvg = CDec(text_HarvestIndex.Text)
+                Else
+                    m_labTestPreloggedUtil.LabTestPrelogged.HarvestIndexAvg = Nothing
                 End If
 
                 m_labTestPreloggedUtil.LabTestPrelogged.InCropN = CBool(chk_InCropN.Checked)
