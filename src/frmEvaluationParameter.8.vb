@@ -242,7 +242,10 @@ Partial Public Class frmEvaluationParameter
                     entriesValidated = False
                 End If
 
-                If Me.combo_LocationSoil1.SelectedValue = 0 Then
+                If Me.combo_LocationSoil1.SelectedValue Is DBNull.Value Then
+                    error_detail.SetError(combo_LocationSoil1, "A Location Soil Type must be entered." & vbCrLf & Me.m_dataUtil.lastError)
+                    entriesValidated = False
+                ElseIf Me.combo_LocationSoil1.SelectedValue = 0 Then
                     error_detail.SetError(combo_LocationSoil1, "A Location Soil Type must be entered." & vbCrLf & Me.m_dataUtil.lastError)
                     entriesValidated = False
                 End If
