@@ -193,6 +193,7 @@ Partial Public Class frmEvaluationParameter
         ' When the district is not found, FirstOrDefault returns Nothing and the yield potential
         ' is cleared.
         l_SugarDistrict = l_SugarDistrictQuery.FirstOrDefault
+        l_SugarLinqDB.Dispose()
 
         If Not l_SugarDistrict Is Nothing Then
             text_DYP.Text = l_SugarDistrict.YieldPotential
