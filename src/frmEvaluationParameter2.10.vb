@@ -288,6 +288,9 @@ Partial Public Class frmEvaluationParameter2
                                 Me.text_GrainTargetYieldHigh.Text = CDbl(targetYieldGrain) + (CDbl(targetYieldGrain) * CDbl(text_YieldVariance.Text) / 100)
 
                             End If
+                        Else
+                            Me.text_GrainTargetYieldLow.Text = targetYieldGrain
+                            Me.text_GrainTargetYieldHigh.Text = targetYieldGrain
                         End If
                     Else
                         ' With variance off, the range collapses to the single target yield.
