@@ -31,6 +31,10 @@ Partial Public Class frmEvaluationParameter2
 
 
     Private Sub showRegionClimateExamples()
+        If combo_RegionClimate.SelectedValue Is Nothing Then
+            lblRegions.Text = ""
+            Exit Sub
+        End If
         Dim className As String = combo_RegionClimate.SelectedValue.GetType().Name.ToLower()
 
         ' While the combo is still being bound, SelectedValue can be the whole DataRowView row
