@@ -241,7 +241,7 @@ Partial Public Class frmEvaluationParameter2
                 text_CottonTargetYieldLow.Text = cotton.TargetYieldLow.Value
             Else
                 Try
-                    text_CottonTargetYieldLow.Text = GetSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_TargetYield", "")
+                    text_CottonTargetYieldLow.Text = GetSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_TargetYieldLow", "")
                 Catch ex As Exception
                 End Try
             End If
@@ -250,7 +250,7 @@ Partial Public Class frmEvaluationParameter2
                 text_CottonTargetYield.Text = cotton.TargetYield.Value
             Else
                 Try
-                    text_CottonTargetYield.Text = GetSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_TargetYieldLow", "")
+                    text_CottonTargetYield.Text = GetSetting(ApplicationTitle, "frmEvaluationParameter", "Cotton_TargetYield", "")
                 Catch ex As Exception
                 End Try
             End If
