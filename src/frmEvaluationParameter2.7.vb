@@ -41,10 +41,13 @@ Partial Public Class frmEvaluationParameter2
             Dim configurationForTest1New, configurationForTest2 As Nullable(Of Integer)
             configurationForTest1New = Nothing
             configurationForTest2 = Nothing
-            ' Converting a missing setting ("") or a non-numeric one to Integer throws. The catch
-            ' leaves that ID and any not yet read as Nothing instead of failing the screen.
+            ' Converting a missing setting ("") or a non-numeric one to Integer throws. Each catch
+            ' leaves that ID as Nothing instead of failing the screen.
             Try
                 configurationForTest1New = GetSetting(ApplicationTitle(), "newSampleDetail", "Evaluation")
+            Catch ex As Exception
+            End Try
+            Try
                 configurationForTest2 = GetSetting(ApplicationTitle(), "frmDetailLabTestPrelogged2", "EvaluationID")
             Catch ex As Exception
 
