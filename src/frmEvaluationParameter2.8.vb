@@ -18,20 +18,22 @@ Partial Public Class frmEvaluationParameter2
                     With mPOItem.GrainData
                         .PlantingDate = date_GrainPlantingDate.Value
                         .HarvestDate = date_GrainHarvestDate.Value
-                        .TargetProteinLow = IIf(text_GrainTargetProteinLow.Text <> "", CType(text_GrainTargetProteinLow.Text, Decimal), Nothing)
-                        .TargetProtein = IIf(text_GrainTargetProtein.Text <> "", CType(text_GrainTargetProtein.Text, Decimal), Nothing)
-                        .TargetProteinHigh = IIf(text_GrainTargetProteinHigh.Text <> "", CType(text_GrainTargetProteinHigh.Text, Decimal), Nothing)
+                        .TargetProteinLow = If(text_GrainTargetProteinLow.Text <> "", CObj(CType(text_GrainTargetProteinLow.Text, Decimal)), Nothing)
+                        .TargetProtein = If(text_GrainTargetProtein.Text <> "", CObj(CType(text_GrainTargetProtein.Text, Decimal)), Nothing)
+                        .TargetProteinHigh = If(text_GrainTargetProteinHigh.Text <> "", CObj(CType(text_GrainTargetProteinHigh.Text, Decimal)), Nothing)
 
-                        .TargetYieldLow = IIf(text_GrainTargetYield.Text <> "", CType(text_GrainTargetYieldLow.Text, Decimal), Nothing)
-                        .TargetYield = IIf(text_GrainTargetYieldLow.Text <> "", CType(text_GrainTargetYield.Text, Decimal), Nothing)
-                        .TargetYieldHigh = IIf(text_GrainTargetYieldHigh.Text <> "", CType(text_GrainTargetYieldHigh.Text, Decimal), Nothing)
+                        .TargetYieldLow = If(text_GrainTargetYieldLow.Text <> "", CObj(CType(text_GrainTargetYieldLow.Text, Decimal)), Nothing)
+                        .TargetYield = If(text_GrainTargetYield.Text <> "", CObj(CType(text_GrainTargetYield.Text, Decimal)), Nothing)
+                        .TargetYieldHigh = If(text_GrainTargetYieldHigh.Text <> "", CObj(CType(text_GrainTargetYieldHigh.Text, Decimal)), Nothing)
 
                         .LocationID = m_location.ID
                         .LocationSoilID = combo_LocationSoil.SelectedValue
                         .InCropN = chk_InCropN.Checked
-                        .HarvestIndexAvg = IIf(text_HarvestIndex.Text <> "", CType(text_HarvestIndex.Text, Decimal), Nothing)
-                        .UptakeEfficiency = IIf(text_UptakeEfficiency.Text <> "", CType(text_UptakeEfficiency.Text, Decimal), Nothing)
-                        .ZaddockDays = combo_growthStage.SelectedItem.value
+                        .HarvestIndexAvg = If(text_HarvestIndex.Text <> "", CObj(CType(text_HarvestIndex.Text, Decimal)), Nothing)
+                        .UptakeEfficiency = If(text_UptakeEfficiency.Text <> "", CObj(CType(text_UptakeEfficiency.Text, Decimal)), Nothing)
+                        If combo_growthStage.SelectedItem IsNot Nothing AndAlso combo_growthStage.SelectedItem IsNot System.DBNull.Value Then
+                            .ZaddockDays = combo_growthStage.SelectedItem.value
+                        End If
                         ' A DBNull selection is the combo's "none" entry and is stored as Nothing,
                         ' so an unused past crop or manure slot stays empty.
                         .PUM1PastPaddockCropID = IIf(combo_PUm1PastPaddockCropID.SelectedValue IsNot System.DBNull.Value, DataUtil.convToNullableInteger(combo_PUm1PastPaddockCropID.SelectedValue), Nothing)
