@@ -153,7 +153,10 @@ Partial Public Class frmEvaluationParameter2
                     error_detail.SetError(text_Location1, "A Location must be entered." + vbNewLine + m_dataUtil.lastError)
                     isValidated = False
                 End If
-                If combo_LocationSoil1.SelectedValue = 0 Then
+                If combo_LocationSoil1.SelectedValue Is DBNull.Value Then
+                    error_detail.SetError(combo_LocationSoil1, "A Location Soil Type must be entered." + vbNewLine + m_dataUtil.lastError)
+                    isValidated = False
+                ElseIf combo_LocationSoil1.SelectedValue = 0 Then
                     error_detail.SetError(combo_LocationSoil1, "A Location Soil Type must be entered." + vbNewLine + m_dataUtil.lastError)
                     isValidated = False
                 End If
