@@ -434,7 +434,10 @@ Public Class frmExplorer
                 If MessageBox.Show("Continuing with this action will cause you to lose any Notes Associated with " & moveNode.OrganisationName & vbCrLf & "Do you wish to continue?", _
                     "Organisation Merge", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Return
 
-                moveNode.combineOrganisation(dropNodeItemID)
+                If Not moveNode.combineOrganisation(dropNodeItemID) Then
+                    MessageBox.Show("Unable to Combine the selected Organisations." & vbCrLf & moveNode.LastError, _
+                    ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End If
             End If
 
         End If
@@ -718,6 +721,7 @@ Public Class frmExplorer
             Dim bmpUseIcon As New Bitmap(16, 16)
             Dim g As Graphics = Graphics.FromImage(bmpUseIcon)
             g.DrawImage(bmpIcon, 0, 0, 16, 16)
+            g.Dispose()
             .Image = bmpUseIcon
             .Name = "ButtonItem_" & Name
             .OptionGroup = "navBar"
@@ -1261,7 +1265,7 @@ Public Class frmExplorer
                 Case MenuSources.Tree
                     If m_rightClickTreeNode Is Nothing Then
                         selectedObject = Nothing
-                    ElseIf m_rightClickTreeNode.Parent Is Nothing Or selectedObject Is Nothing Then
+                    ElseIf m_rightClickTreeNode.Parent Is Nothing Then
                         selectedObject = CType(m_rightClickTreeNode.Tag, ExplorerNode).NodeObject
                     Else
                         selectedObject = CType(m_rightClickTreeNode.Parent.Tag, ExplorerNode).NodeObject
@@ -1417,7 +1421,7 @@ Public Class frmExplorer
                 Case MenuSources.Tree
                     If m_rightClickTreeNode Is Nothing Then
                         selectedObject = Nothing
-                    ElseIf m_rightClickTreeNode.Parent Is Nothing Or selectedObject Is Nothing Then
+                    ElseIf m_rightClickTreeNode.Parent Is Nothing Then
                         selectedObject = CType(m_rightClickTreeNode.Tag, ExplorerNode).NodeObject
                     Else
                         selectedObject = CType(m_rightClickTreeNode.Parent.Tag, ExplorerNode).NodeObject
