@@ -227,7 +227,7 @@ Public Class frmImportLabTestManual
             paddockArea = Nothing
             If labTest.PaddockAreaSpecified Then paddockArea = labTest.PaddockArea
 
-            If paddocks.BinarySearch(paddockName) < 0 Then
+            If paddocks.IndexOf(paddockName) < 0 Then
                 paddocks.Add(paddockName)
                 areas.Add(paddockArea)
             End If
@@ -962,10 +962,10 @@ Public Class frmImportLabTestManual
                     If DataUtil.isBlank(val) Then Beep() : e.Cancel = True : Exit Sub
 
                 Case "LatitudeGPS".ToLower
-                    If Not DataUtil.isBlank(val) And Not ValidateGPSCoord(val, GPSHelper.CoordTypes.LatitudeNorthing, col.Caption) Then Beep() : e.Cancel = True : Exit Sub
+                    If Not DataUtil.isBlank(val) AndAlso Not ValidateGPSCoord(val, GPSHelper.CoordTypes.LatitudeNorthing, col.Caption) Then Beep() : e.Cancel = True : Exit Sub
 
                 Case "LongitudeGPS".ToLower
-                    If Not DataUtil.isBlank(val) And Not ValidateGPSCoord(val, GPSHelper.CoordTypes.LongitudeEasting, col.Caption) Then Beep() : e.Cancel = True : Exit Sub
+                    If Not DataUtil.isBlank(val) AndAlso Not ValidateGPSCoord(val, GPSHelper.CoordTypes.LongitudeEasting, col.Caption) Then Beep() : e.Cancel = True : Exit Sub
 
                 Case "Farm".ToLower
                     If DataUtil.isBlank(val) Then Beep() : e.Cancel = True : Exit Sub
@@ -1168,6 +1168,7 @@ Public Class frmImportLabTestManual
                             If .Paddock Is Nothing OrElse Not (.Paddock.ID = selPaddock.ID) Then
                                 .Paddock = selPaddock
                                 .ManagementZone = Nothing
+                                .PaddockSection = Nothing
 
                                 defaultManagementZone(row)
                                 defaultPaddockSection(row)
@@ -1223,8 +1224,10 @@ Public Class frmImportLabTestManual
         ' loaded one is used as it is.
         If m_seasonYear Is Nothing Then
             hasError = hasError Or validateGrowingSeason() = False
-            growingseasonyear = CLng(Me.txtGrowingSeasonYear.Text)
-            growingseasonseason = CLng(Me.cboGrowingSeasonSeason.SelectedValue)
+            If Not hasError Then
+                growingseasonyear = CLng(Me.txtGrowingSeasonYear.Text)
+                growingseasonseason = CLng(Me.cboGrowingSeasonSeason.SelectedValue)
+            End If
         End If
 
         ' Besides checking, this fills each row's GPSCoords, LatitudeGPS and LongitudeGPS, which
@@ -1458,8 +1461,8 @@ Public Class frmImportLabTestManual
 
                         el.Paddock = importPaddock
 
-                        For a As Integer = el.Row To gridLabTestCollection.Length - 1
-                            If gridLabTestCollection(a).Paddock Is Nothing And _Farm = .grid_LabTests.Item(a + 1, "Farm") And _Paddock = .grid_LabTests.Item(a + 1, "Paddock") Then
+                        For a As Integer = 0 To gridLabTestCollection.Length - 1
+                            If gridLabTestCollection(a).Paddock Is Nothing And _Farm = .grid_LabTests.Item(gridLabTestCollection(a).Row, "Farm") And _Paddock = .grid_LabTests.Item(gridLabTestCollection(a).Row, "Paddock") Then
                                 gridLabTestCollection(a).Farm = importFarm.FarmName
                                 gridLabTestCollection(a).Paddock = importPaddock
                             End If
@@ -1508,9 +1511,9 @@ Public Class frmImportLabTestManual
 
                         el.PaddockSection = newPaddockSection
 
-                        For a As Integer = el.Row To gridLabTestCollection.Length - 1
+                        For a As Integer = 0 To gridLabTestCollection.Length - 1
                             If gridLabTestCollection(a).ManagementZone.ID = el.ManagementZone.ID And gridLabTestCollection(a).PaddockSection Is Nothing Then
-                                If psn = Me.grid_LabTests.Item(a + 1, "PaddockSection") Then
+                                If psn = Me.grid_LabTests.Item(gridLabTestCollection(a).Row, "PaddockSection") Then
                                     gridLabTestCollection(a).PaddockSection = newPaddockSection
                                 End If
                             End If
@@ -1914,6 +1917,10 @@ Public Class frmImportLabTestManual
                 Dim _paddock As New Paddock(Paddock.KeyCols.FarmID, m_farm.ID)
                 _paddock.loadDetail(EditModes.Edit, selPaddock.ID)
 
+                If row.Paddock Is Nothing OrElse Not (row.Paddock.ID = _paddock.ID) Then
+                    row.ManagementZone = Nothing
+                    row.PaddockSection = Nothing
+                End If
                 row.Paddock = _paddock
 
                 defaultManagementZone(row)
