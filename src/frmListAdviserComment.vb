@@ -215,6 +215,11 @@ Public Class frmListAdviserComment
             grdList.AutoSizeRows()
             'DC0114 Restore the sort order and column
             grdList.Sort(GetSettingInteger(ApplicationTitle, Me.Name, "SortOrder", 0), GetSettingInteger(ApplicationTitle, Me.Name, "SortCol", 0))
+            For i = 1 To grdList.Rows.Count - 1
+                If grdList.Rows(i).UserData & "" = m_ID & "" Then
+                    currentRowIndex = i
+                End If
+            Next
 
             'DC0107b Select (highlight) the original value
             If currentRowIndex > 0 Then
