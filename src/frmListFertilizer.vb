@@ -228,13 +228,16 @@ Public Class frmListFertilizer
         m_dataUtil.populateCombo("FPD_Supplier", supCombo, "FPDSupplierID in (Select Distinct x.FPDSupplierID From FPD_Blend x  Where x.EnterpriseID = " & g_currentUserLicenceDetail.licenceAdviser.primaryEnterpriseID & ") and IsActive=1", "FPDSupplierID", "SupplierName", "", SortSequences.Ascending, Nothing, False, False)
         AddHandler supCombo.SelectedIndexChanged, AddressOf filterProductBySupplier
         gbxBlendSelection.Controls.Add(supCombo)
+        If lastSupplier IsNot Nothing Then supCombo.SelectedValue = lastSupplier.Value
 
         m_dataUtil.populateCombo(combo_ApplicationType, "FPD_ApplicationType", "FPDApplicationTypeID", "ApplicationTypeName", "", SortSequences.Ascending, m_applicationType, False)
-        ' Any stored list type other than Favourites, including Others, opens on All. Checking the
-        ' button raises its CheckedChanged, which sets m_explorer and first fills the list.
+        ' Favourites and Others open on their own list; any other list type opens on All. Checking
+        ' the button raises its CheckedChanged, which sets m_explorer and first fills the list.
         Select Case m_listType
             Case ListTypes.Favourites
                 option_Favourites.Checked = True
+            Case ListTypes.Other
+                option_Other.Checked = True
             Case Else
                 option_All.Checked = True
         End Select
