@@ -56,11 +56,13 @@ Public Class frmListFertilizerLastUsed
     Private Sub frmListFertilizerLastUsed_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         m_recommendationListColumnCollection = m_recommendation.getListRowsColumns
         m_recommendationBlendListColumnCollection = m_recommendationBlend.getListRowsColumns
-        ' Rate is filled in by getFPDBlendRates, not read from the database.
-        m_recommendationBlendListColumnCollection.Add("Rate", 100, FilterColumnTypes.Number)
-        ' This column is filled only when CropCycleID has a value; see
-        ' refreshRecommendationBlendList.
-        m_recommendationBlendListColumnCollection.Add("CropCycleID", "Crop Cycle", 200, FilterColumnTypes.Text)
+        If m_recommendationBlendListColumnCollection IsNot Nothing Then
+            ' Rate is filled in by getFPDBlendRates, not read from the database.
+            m_recommendationBlendListColumnCollection.Add("Rate", 100, FilterColumnTypes.Number)
+            ' This column is filled only when CropCycleID has a value; see
+            ' refreshRecommendationBlendList.
+            m_recommendationBlendListColumnCollection.Add("CropCycleID", "Crop Cycle", 200, FilterColumnTypes.Text)
+        End If
 
         If m_recommendationListColumnCollection Is Nothing Then
             MsgBox("Explorer columns not defined for " & m_recommendation.NodeName & "s", MsgBoxStyle.OkOnly)
@@ -166,7 +168,7 @@ Public Class frmListFertilizerLastUsed
                         cnt = cnt + 1
                     Next
 
-                    If dr("FPDApplicationTypeID") IsNot Nothing Then
+                    If Not IsDBNull(dr("FPDApplicationTypeID")) Then
                         .FPDApplicationTypeID = CLng(dr("FPDApplicationTypeID"))
                     End If
                 End With
@@ -213,7 +215,7 @@ Public Class frmListFertilizerLastUsed
 
 
         If dt Is Nothing Then
-            MsgBox("Unable to display rows for " & m_recommendation.NodeName & "s" & vbCrLf & "Error: " & m_recommendation.LastError, MsgBoxStyle.OkOnly)
+            MsgBox("Unable to display rows for " & m_recommendation.NodeName & "s" & vbCrLf & "Error: " & If(Me.chkFavourites.Checked, m_adviserRecommendation.LastError, m_recommendation.LastError), MsgBoxStyle.OkOnly)
             Exit Sub
         End If
 
