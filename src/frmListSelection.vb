@@ -139,7 +139,7 @@ Public Class frmListSelection
         ' Load list with required columns
         fltExplorer.Text = "0 items"
 
-        If Me.check_Favourites.Checked Then
+        If Me.check_Favourites.Checked AndAlso m_explorerFavourite IsNot Nothing Then
             explorerRowList = m_explorerFavourite.getListRows(Nothing)
         Else
             explorerRowList = m_explorer.getListRows(Nothing)
@@ -436,7 +436,7 @@ Public Class frmListSelection
             Dim btn As DevComponents.DotNetBar.ButtonItem
             ' When exactly one row is selected, item 0 is Select, so the first user action sits at
             ' index 1.
-            If contextMenu_Action.SubItems.Count > 1 Then
+            If list_Explorer.SelectedItems.Count = 1 AndAlso contextMenu_Action.SubItems.Count > 1 Then
                 btn = CType(contextMenu_Action.SubItems(1), DevComponents.DotNetBar.ButtonItem)
             Else
                 btn = CType(contextMenu_Action.SubItems(0), DevComponents.DotNetBar.ButtonItem)
