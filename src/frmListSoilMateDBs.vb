@@ -27,6 +27,7 @@ Public Class frmListSoilMateDBs
             Catch ex As Exception
             End Try
         Next
+        _server.ConnectionContext.Disconnect()
         Me.Cursor = Cursors.Default
         ' The placeholder goes in after the loop so it sits at index 0 above the found names.
         ' Nothing is selected at load, so the change handler does not run until the user picks.
@@ -50,10 +51,12 @@ Public Class frmListSoilMateDBs
                     g_currentUserAdviserID = CType(drAdviser.Item("AdviserID"), Integer)
                 End If
             End If
-            ' An upgrade failure is ignored, and the dialog still closes.
+            ' An upgrade failure is reported, and the dialog stays open.
             Try
                 dbUpgradeUtil.ApplyDBChanges()
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "CornerPost")
+                Exit Sub
             End Try
             Me.Close()
         Else
