@@ -40,10 +40,12 @@ Public Class frmLiveUpdate
     Private Sub goUpdate()
         Cursor.Current = Cursors.WaitCursor()
 
-        Call doLiveUpdate()
-
-        Cursor.Current = Cursors.Default()
-        Me.Close()
+        Try
+            Call doLiveUpdate()
+        Finally
+            Cursor.Current = Cursors.Default()
+            Me.Close()
+        End Try
 
     End Sub
 #End Region
@@ -383,7 +385,7 @@ Public Class frmLiveUpdate
             ' An existing archive is renamed with a time suffix rather than overwritten, so
             ' File.Create below always starts an empty file.
             If System.IO.File.Exists(_zipFilePath) Then
-                System.IO.File.Move(_zipFilePath, g_appPath + "SoilMateExport_" + Format(Now, "ddmmyyhhmmss") + ".zip")
+                System.IO.File.Move(_zipFilePath, g_appPath + "SoilMateExport_" + Format(Now, "ddMMyyHHmmss") + ".zip")
             End If
 
             Dim fs As System.IO.FileStream
@@ -475,7 +477,7 @@ Public Class frmLiveUpdate
         ' A failed save of the version record is logged here rather than shown, unlike
         ' doLiveUpdateFull, which uses a message box.
         If dbVer.updateDetail(Nothing) = False Then
-            Data.DataUtil.writeToLog(logPath, Format(Now, "yyyy-MM-dd hh:mm:ss") & " - " & dbVer.LastError() & vbNewLine)
+            Data.DataUtil.writeToLog(logPath, Format(Now, "yyyy-MM-dd HH:mm:ss") & " - " & dbVer.LastError() & vbNewLine)
         End If
 
         updateStatus(100, "Live Update Complete.")
@@ -484,7 +486,7 @@ Public Class frmLiveUpdate
         ' On errors nothing is shown to the user and the text only goes to the log. Only a clean
         ' run produces a message box.
         If _webUpdateUtil.LastError() <> "" Then
-            Data.DataUtil.writeToLog(logPath, Format(Now, "yyyy-MM-dd hh:mm:ss") & " - " + _webUpdateUtil.LastError() & vbNewLine)
+            Data.DataUtil.writeToLog(logPath, Format(Now, "yyyy-MM-dd HH:mm:ss") & " - " + _webUpdateUtil.LastError() & vbNewLine)
         Else
             _message = "Live update completed successfully."
             MsgBox(_message)
