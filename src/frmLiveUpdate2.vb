@@ -45,9 +45,12 @@ Public Class frmLiveUpdate2
             m_referenceUpdateUtil = New ReferenceUpdateUtil
             ' The manifest entry's date is stored as the reference data date once the update ends.
             ' getWebImportZip has already rejected zips without this entry.
-            m_referenceUpdateUtil.Update(Me, zipFile, zipFile.Entries("ReferenceUpdate.Manifest").Date)
-            zipFile.Close()
-            zipFile = Nothing
+            Try
+                m_referenceUpdateUtil.Update(Me, zipFile, zipFile.Entries("ReferenceUpdate.Manifest").Date)
+            Finally
+                zipFile.Close()
+                zipFile = Nothing
+            End Try
         End If
 
     End Sub
