@@ -39,6 +39,7 @@ Public Class frmMatchStatus
         If Not ltp Is Nothing Then
             If ltp.RecommendationSoilMates.Count = 0 Then
                 m_detachable = True
+                m_labtestpreloggedID = ltp.LabTestPreloggedID
             End If
 
         End If
@@ -68,8 +69,8 @@ Public Class frmMatchStatus
 
     End Sub
     Private Sub btnXDetachBarcode_Click(sender As System.Object, e As System.EventArgs) Handles btnXDetachBarcode.Click
-        ' And does not short-circuit, so the prompt always appears; with no ID passed, a Yes
-        ' answer detaches nothing and leaves the dialog open.
+        ' And does not short-circuit, so the prompt always appears; with no detachable record found,
+        ' a Yes answer detaches nothing and leaves the dialog open.
         If MsgBox("Proceed to detach lab results from barcode '" & m_Barcode & "'?", MsgBoxStyle.YesNo, "Order") = MsgBoxResult.Yes And m_labtestpreloggedID.HasValue Then
             LabTest.LabTestPreloggedUtil.DetachLabTest(m_labtestpreloggedID.Value)
             m_detach = True
