@@ -168,6 +168,7 @@ Public Class frmOptions
             g_maxRecommendationForm = FormWindowState.Normal
         End If
 
+        frmDetailSizing.Dispose()
         frmDetailSizing = Nothing
 
         Call saveGraphColours()
@@ -421,7 +422,7 @@ Public Class frmOptions
     Private Sub CheckKeys(ByVal e As System.Windows.Forms.KeyEventArgs)
         Me.m_nonNumberEntered = False
         ' If not number and not backspace, stop processing input
-        If (e.KeyCode < Keys.D0 OrElse e.KeyCode > Keys.D9) AndAlso (e.KeyCode < Keys.NumPad0 OrElse e.KeyCode > Keys.NumPad9) AndAlso e.KeyCode <> Keys.Back Then
+        If ((e.KeyCode < Keys.D0 OrElse e.KeyCode > Keys.D9) AndAlso (e.KeyCode < Keys.NumPad0 OrElse e.KeyCode > Keys.NumPad9) AndAlso e.KeyCode <> Keys.Back) OrElse (e.Shift AndAlso e.KeyCode <> Keys.Back) Then
             Me.m_nonNumberEntered = True
         End If
     End Sub
@@ -526,7 +527,7 @@ Public Class frmOptions
         'Load the bitmap file - if the file is a valid bitmap file.
         If IO.File.Exists(Filename) Then
             Try
-                Dim stream As New FileStream(Filename, FileMode.Open)
+                Dim stream As New FileStream(Filename, FileMode.Open, FileAccess.Read)
                 ' Create a BinaryReader instance.
                 Dim r As New BinaryReader(stream)
                 ' Set initial buffer size.
