@@ -22,6 +22,7 @@ Public Class frmPOSearch
             loadPOList()
             listSummary()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -91,6 +92,7 @@ Public Class frmPOSearch
                 gridIndex += 1
             End If
         Next
+        grid_PO.Rows.Count = gridIndex
     End Sub
 
 #End Region
