@@ -52,7 +52,7 @@ Public Class frmPOSearch1
         Dim strStatus As String = ""
 
         ' Cut the grid back before refilling, so rows from a longer earlier list are dropped.
-        Me.grid_PO.Rows.Count = 2
+        Me.grid_PO.Rows.Count = Me.grid_PO.Rows.Fixed
 
         Dim listPO = _smDB.SP_PO_List_Status(Me._mSearch)
 
@@ -96,8 +96,8 @@ Public Class frmPOSearch1
             lblFilterText.Text = ""
         End If
 
-        ' Grow only. Rows past the last order keep whatever the earlier resize left; for example
-        ' 10 orders need 11 rows, the fixed row plus ten.
+        ' The grid was cut back above, so it grows to one row per order; for example 10 orders
+        ' need 11 rows, the fixed row plus ten.
         If Me.grid_PO.Rows.Count <= qOrder.Count Then
             Me.grid_PO.Rows.Count = qOrder.Count + 1
         End If
@@ -191,7 +191,7 @@ Public Class frmPOSearch1
         Dim thatCol As Integer = Me.grid_PO.MouseCol
 
         ' Row 0 is the header. Only the PO number column opens an order.
-        If thatRow = 0 Then
+        If thatRow <= 0 Then
             Exit Sub
         End If
 
