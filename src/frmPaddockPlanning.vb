@@ -141,7 +141,7 @@ Public Class frmPaddockPlanning
     ''' the selection moves to row 3. Grid row 4 is the last season and is skipped.
     ''' </summary>
     Private Sub btnMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
-        If grdGrowingSeason.Row < m_seasonYearCollection.Count Then
+        If grdGrowingSeason.Row > 0 AndAlso grdGrowingSeason.Row < m_seasonYearCollection.Count Then
             swapRow(grdGrowingSeason.Row)
             showGrowingSeasons()
             grdGrowingSeason.Row += 1
@@ -299,6 +299,7 @@ Public Class frmPaddockPlanning
 
         If m_farm Is Nothing Then
             text_Organisation.Text = ""
+            If Not m_organisation Is Nothing Then text_Organisation.Text = m_organisation.OrganisationName
             text_Farm.Text = ""
         Else
             text_Organisation.Text = m_organisation.OrganisationName
