@@ -96,13 +96,13 @@ Public Class frmPaddockSelection
                 ' level.
                 refreshNodes()
 
-                Dim n As Node = (From a As Node In tree_Export.Nodes.Find(qry.OrganisationName, False)).First
+                Dim n As Node = (From a As Node In tree_Export.Nodes.Find(qry.OrganisationName, False)).FirstOrDefault
                 If n IsNot Nothing Then
                     ' Children must be loaded before Find can see them; Expand raises BeforeExpand
                     ' again, which is harmless because populateTreeNodes merges by ID.
                     populateTreeNode(n)
                     n.Expand()
-                    Dim f As Node = (From a As Node In n.Nodes.Find(qry.FarmName, True)).First
+                    Dim f As Node = (From a As Node In n.Nodes.Find(qry.FarmName, True)).FirstOrDefault
                     If f IsNot Nothing Then
                         populateTreeNode(f)
                         f.ExpandAll()
