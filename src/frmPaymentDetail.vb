@@ -390,8 +390,8 @@ Public Class frmPaymentDetail
             Case FormType.LOCAL_DEALER
                 ' AndAlso stops at the first failing field, so only that field shows an error
                 ' icon.
-                If Me.validateTextBox(Me.txtCreditCardNumber) _
-                AndAlso Me.validateTextBox(Me.txtCardVerificationValue) _
+                If Me.validateTextBox(Me.txtCreditCardNumber, True) _
+                AndAlso Me.validateTextBox(Me.txtCardVerificationValue, True) _
                 AndAlso Me.validateComboBox(Me.cmbMonth) _
                 AndAlso Me.validateComboBox(Me.cmbYear) _
                 AndAlso Me.validateTextBox(Me.txtCreditCardHolderName) Then
