@@ -197,7 +197,9 @@ Public Class frmPrintPreview
         Dim Filename As String
         ' GetTempFileName returns a rooted path, so Combine yields that path, and only its
         ' extension changes to .pdf.
-        Filename = System.IO.Path.ChangeExtension(System.IO.Path.Combine(System.IO.Path.GetTempPath(), IO.Path.GetTempFileName), ".pdf")
+        Dim tempName As String = IO.Path.GetTempFileName
+        Filename = System.IO.Path.ChangeExtension(System.IO.Path.Combine(System.IO.Path.GetTempPath(), tempName), ".pdf")
+        IO.File.Delete(tempName)
         Try
 
             Dim export As New PdfExport()
@@ -209,6 +211,7 @@ Public Class frmPrintPreview
 
         Catch ex As Exception
             MsgBox("Error exporting PDF file - " & ex.Message)
+            Exit Sub
         End Try
 
         Try
@@ -216,6 +219,7 @@ Public Class frmPrintPreview
         Catch ex As Exception
             MsgBox("Error Sending Email - " & ex.Message)
         End Try
+        IO.File.Delete(Filename)
     End Sub
 
     Private Sub biClose_Click(sender As System.Object, e As System.EventArgs) Handles biClose.Click
