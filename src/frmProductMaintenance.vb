@@ -105,14 +105,13 @@ Public Class frmProductMaintenance
                                        Select x
                     End If
 
-                    ' When nothing matches, the rows from the previous data source stay in the
-                    ' grid.
+                    ' When nothing matches, the grid is bound to the empty result so no rows from
+                    ' the previous data source stay in it.
                     If myDataSource IsNot Nothing Then
-                        If myDataSource.Count > 0 Then
-                            cfgProducts.DataSource = myDataSource
-                        End If
+                        cfgProducts.DataSource = myDataSource
                     End If
                 Catch ex As Exception
+                    MsgBox("The product list could not be loaded: " & ex.Message, MsgBoxStyle.Exclamation, "Products")
                 End Try
             Case 1
                 Dim tmpDataSource = From x As Linq.OtherBlend _
@@ -130,9 +129,7 @@ Public Class frmProductMaintenance
                 End If
 
                 If tmpDataSource IsNot Nothing Then
-                    If tmpDataSource.Count > 0 Then
-                        cfgProducts.DataSource = tmpDataSource
-                    End If
+                    cfgProducts.DataSource = tmpDataSource
                 End If
 
 
