@@ -18,11 +18,11 @@ Partial Public Class frmPurchaseOrder
                  Join z In _smDB.TestTypes On x.TestTypeID Equals z.TestTypeID
                  Select x.Sequence, x.DepthFrom, x.DepthTo, x.BarCode, x.TestTypeID, x.ParentBarcode, x.LabTestPreloggedID,
                         Product = z.Code,
-                        Paddock = IIf(y IsNot Nothing, y.ManagementZone.Paddock.PaddockName, ""),
-                        Farm = IIf(y IsNot Nothing, y.ManagementZone.Paddock.Farm.FarmName, ""),
-                        TradingName = IIf(y IsNot Nothing, y.ManagementZone.Paddock.Farm.Organisation.OrganisationName, ""),
+                        Paddock = If(y IsNot Nothing, y.ManagementZone.Paddock.PaddockName, ""),
+                        Farm = If(y IsNot Nothing, y.ManagementZone.Paddock.Farm.FarmName, ""),
+                        TradingName = If(y IsNot Nothing, y.ManagementZone.Paddock.Farm.Organisation.OrganisationName, ""),
                         x.SampleDate, x.EvaluationID,
-                        PaddockID = y.ManagementZone.PaddockID,
+                        PaddockID = If(y IsNot Nothing, y.ManagementZone.PaddockID, Nothing),
                         Status = IIf(x.LabTestID.HasValue, "Attached", IIf(y1 IsNot Nothing, "Matched", ""))).ToList
         Dim qList = q.OrderBy(Function(x) x.Sequence).ThenBy(Function(x) x.DepthFrom).ThenBy(Function(x) x.DepthTo).Select(Function(x) x).ToList
         ' Setting the row count trims rows left from an earlier fill; the grid adds the new-row template after the data rows.
