@@ -31,7 +31,7 @@ Partial Public Class frmPurchaseOrder
             For Each r As Row In grid_Samples.Rows
                 ' The row holding the "barcode" caption is skipped so only sample rows become tree
                 ' nodes.
-                If r.Item("barcode").ToString.ToLower <> "barcode" Then
+                If r.Item("barcode") IsNot Nothing AndAlso r.Item("barcode").ToString.ToLower <> "barcode" Then
                     If isParent(r.Item("BarCode")) And r.Item("BarCode") <> "" Then
                         r.IsNode = True
                         With r.Node
@@ -60,6 +60,7 @@ Partial Public Class frmPurchaseOrder
                     With CType(r.Node, Node)
                         .Level = r.Node.Level
                     End With
+                    Return r.Node.Level
                 End If
             Catch ex As Exception
                 'do nothing
@@ -106,7 +107,7 @@ Partial Public Class frmPurchaseOrder
         Dim gRow As Row = Nothing
         For Each gr As Row In grid_Samples.Rows
             If gr.Index >= grid_Samples.Rows.Fixed Then
-                If gr.Item("barcode").ToString.ToLower = pBarcode.ToLower Then
+                If gr.Item("barcode") IsNot Nothing AndAlso gr.Item("barcode").ToString.ToLower = pBarcode.ToLower Then
                     gRow = gr
                     Exit For
                 End If
