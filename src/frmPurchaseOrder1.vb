@@ -5,7 +5,8 @@ Imports SoilMate.Recommendation
 Public Class frmPurchaseOrder1
 
     ''' <summary>
-    ''' One data context lives as long as the form. Every query, insert, delete and SubmitChanges
+    ''' One data context serves the form and is replaced only when an item fails to save, which
+    ''' drops its pending changes. Every query, insert, delete and SubmitChanges
     ''' below goes through it, so rows it has already tracked are updated in place rather than
     ''' fetched again.
     ''' </summary>
@@ -277,9 +278,12 @@ Public Class frmPurchaseOrder1
                                 TradingName = If(y IsNot Nothing, y.ManagementZone.Paddock.Farm.Organisation.OrganisationName, ""), _
                                 Status = IIf(x.LabTestID.HasValue, "Attached", IIf(y1 IsNot Nothing, "Matched", ""))).ToList
             Dim myList = (From x In myReturn Order By x.Sequence, x.DepthFrom, x.DepthTo Select x).ToList
-            ' Rows are filled, not added. The grid must already hold Fixed + item-count rows;
-            ' resetForm creates 25.
+            ' Rows are filled in place. The grid is first grown to Fixed + item-count rows when the
+            ' 25 that resetForm creates are not enough.
             Dim rowToAdd As Integer = Me.grid_Samples.Rows.Fixed
+            If Me.grid_Samples.Rows.Count < rowToAdd + myList.Count Then
+                Me.grid_Samples.Rows.Count = rowToAdd + myList.Count
+            End If
             For Each item In myList
                 With Me.grid_Samples.Rows(rowToAdd)
                     .Item("barcode") = item.BarCode
@@ -465,7 +469,7 @@ Public Class frmPurchaseOrder1
                     .LatitudeGPS = item.LatitudeGPS
                     .LongitudeGPS = item.LongitudeGPS
                     .DateModified = CDate(Format(Date.Now.ToLocalTime, "yyyy-MM-ddTHH:mm:ss.fff"))
-                    .DateCreated = CDate(Format(Date.Now.ToLocalTime, "yyyy-MM-ddTHH:mm:ss.fff"))
+                    If bln Then .DateCreated = CDate(Format(Date.Now.ToLocalTime, "yyyy-MM-ddTHH:mm:ss.fff"))
                     'if sugar cane
                     Select Case item.EvalModel
                         Case 20
@@ -490,14 +494,24 @@ Public Class frmPurchaseOrder1
                                 .Sugar_MillByProduct_AppRate = item.SugarcaneData.MillByProductAppRate
                                 .Sugar_MillByProductID = item.SugarcaneData.MillByProductID
                                 .Sugar_PlantTypeID = item.SugarcaneData.PlantTypeID
-                                ' Each associated paddock ID becomes a LabTestPreloggedPaddock row
-                                ' under this pre-logged record.
+                                ' Links to paddocks no longer associated are removed.
+                                For Each oldLink In .LabTestPreloggedPaddocks.ToList()
+                                    Dim stillLinked As Boolean = False
+                                    For Each ass In item.SugarcaneData.AssociatedPaddocks
+                                        If oldLink.PaddockID = ass Then stillLinked = True
+                                    Next
+                                    If Not stillLinked Then _smDB.GetTable(Of Linq.LabTestPreloggedPaddock)().DeleteOnSubmit(oldLink)
+                                Next
+                                ' Each associated paddock ID not yet linked becomes a
+                                ' LabTestPreloggedPaddock row under this pre-logged record.
                                 For Each ass In item.SugarcaneData.AssociatedPaddocks
-                                    Dim tpaddock As New Linq.LabTestPreloggedPaddock
-                                    With tpaddock
-                                        .PaddockID = ass
-                                    End With
-                                    .LabTestPreloggedPaddocks.Add(tpaddock)
+                                    If Not .LabTestPreloggedPaddocks.Any(Function(p) p.PaddockID = ass) Then
+                                        Dim tpaddock As New Linq.LabTestPreloggedPaddock
+                                        With tpaddock
+                                            .PaddockID = ass
+                                        End With
+                                        .LabTestPreloggedPaddocks.Add(tpaddock)
+                                    End If
                                 Next
 
                             End If
@@ -575,6 +589,8 @@ Public Class frmPurchaseOrder1
                 _smDB.SubmitChanges()
             Catch ex As Exception
                 tSaveDetailMessage &= vbNewLine & "Error saving " & item.BarCode & " : " & ex.Message
+                _smDB.Dispose()
+                _smDB = New Linq.SoilMate_LinqDataContext(g_connectionString)
             End Try
             ctr += 1
         Next
@@ -798,7 +814,7 @@ Public Class frmPurchaseOrder1
             Try
                 If row("barcode") = pBarcode Then
                     Dim tNode As C1.Win.C1FlexGrid.Node = row.Node
-                    tNode.Level = row.Node.Level
+                    Return tNode.Level
 
                 End If
             Catch ex As Exception
