@@ -90,11 +90,11 @@ Partial Public Class frmPurchaseOrderDetail
                             ' With in-crop N, harvest index and uptake efficiency come from their
                             ' own boxes, and a blank box gives Nothing.
                             If chk_InCropN.Checked Then
-                                .HarvestIndexAvg = IIf(text_HarvestIndex.Text <> "", CDec(text_HarvestIndex.Text), Nothing)
-                                .UptakeEfficiency = IIf(text_UptakeEfficiency.Text <> "", CDec(text_UptakeEfficiency.Text), Nothing)
+                                If text_HarvestIndex.Text <> "" Then .HarvestIndexAvg = CDec(text_HarvestIndex.Text) Else .HarvestIndexAvg = Nothing
+                                If text_UptakeEfficiency.Text <> "" Then .UptakeEfficiency = CDec(text_UptakeEfficiency.Text) Else .UptakeEfficiency = Nothing
                                 ' The growth stage is read only when the combo has items.
                                 ' SelectedItem.value is late bound.
-                                If combo_growthStage.Items.Count > 0 Then .ZaddockDays = combo_growthStage.SelectedItem.value
+                                If combo_growthStage.Items.Count > 0 AndAlso combo_growthStage.SelectedItem IsNot Nothing Then .ZaddockDays = combo_growthStage.SelectedItem.value
                             Else
                                 ' Without in-crop N, the override transfer efficiency feeds
                                 ' UptakeEfficiency, but only when it is numeric. Otherwise the
@@ -508,24 +508,6 @@ Partial Public Class frmPurchaseOrderDetail
                             If IsNumeric(txtExpectedGrainPrice.Text) Then .ExpectedGrainPrice = txtExpectedGrainPrice.Text
 
                         End With
-                    ElseIf thisEvaluation.EvalModelExists(EvalModels.SoilMate_WABAcrePasture) Then
-
-                        If m_POItem.LabTestPreloggedID.HasValue Then
-                            m_POItem.WABAcrePasture = New EvaluationModel.EvaluationModelWABAcrePasture(m_POItem.LabTestPreloggedID)
-                        Else
-                            m_POItem.WABAcrePasture = New EvaluationModel.EvaluationModelWABAcrePasture
-                        End If
-
-                        ' A new pasture model replaces any earlier one, built from the prelogged
-                        ' test when there is one.
-                        With m_POItem.WABAcrePasture
-                            .PastureComposition = cboPastureComposition.SelectedValue
-                            .RainfallZone = cboRainfall.SelectedValue
-                            .StockingRateTarget = txtStockingRateTarget.Text
-                            .TargetSoilBuildupRate = txtSoilBuildUpDepth.Text
-                            .BuildUpPeriod = txtBuildUpPd.Text
-                            .SoilTexture = cboSoilTexture.SelectedValue
-                        End With
 
                         If stWAGrain.Visible Then
                             Try
@@ -549,6 +531,24 @@ Partial Public Class frmPurchaseOrderDetail
 
                             End Try
                         End If
+                    ElseIf thisEvaluation.EvalModelExists(EvalModels.SoilMate_WABAcrePasture) Then
+
+                        If m_POItem.LabTestPreloggedID.HasValue Then
+                            m_POItem.WABAcrePasture = New EvaluationModel.EvaluationModelWABAcrePasture(m_POItem.LabTestPreloggedID)
+                        Else
+                            m_POItem.WABAcrePasture = New EvaluationModel.EvaluationModelWABAcrePasture
+                        End If
+
+                        ' A new pasture model replaces any earlier one, built from the prelogged
+                        ' test when there is one.
+                        With m_POItem.WABAcrePasture
+                            .PastureComposition = cboPastureComposition.SelectedValue
+                            .RainfallZone = cboRainfall.SelectedValue
+                            .StockingRateTarget = txtStockingRateTarget.Text
+                            .TargetSoilBuildupRate = txtSoilBuildUpDepth.Text
+                            .BuildUpPeriod = txtBuildUpPd.Text
+                            .SoilTexture = cboSoilTexture.SelectedValue
+                        End With
 
                         ' Pasture defaults are written only while the pasture panel is visible.
                         If stWAPasture.Visible Then
