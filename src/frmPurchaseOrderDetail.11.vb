@@ -191,7 +191,7 @@ Partial Public Class frmPurchaseOrderDetail
         Dim l_dr As DataRow
         ' Without a numeric target protein the table lookup is skipped and only the crop rule
         ' below runs.
-        If text_GrainTargetProtein.Text <> "" And IsNumeric(text_GrainTargetProtein.Text) Then
+        If text_GrainTargetProtein.Text <> "" And IsNumeric(text_GrainTargetProtein.Text) AndAlso m_location IsNot Nothing Then
             l_sql = "SELECT Top 1 * FROM CropLocationNEfficency"
             ' A location must already be chosen, because m_location.ID is read here.
             l_sql = l_sql & " WHERE CropLocationID = " & m_location.ID
