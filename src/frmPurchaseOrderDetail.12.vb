@@ -5,7 +5,7 @@ Partial Public Class frmPurchaseOrderDetail
 
         With Me
             'only reset if it's a valid region value
-            If .combo_RegionClimate.SelectedValue.GetType().Name.ToLower() = "datarowview" Then Exit Sub
+            If .combo_RegionClimate.SelectedValue Is Nothing OrElse .combo_RegionClimate.SelectedValue.GetType().Name.ToLower() = "datarowview" Then Exit Sub
 
             ' DBNull is handled separately because it cannot be converted to Nullable(Of Integer).
             If Not .combo_RegionClimate.SelectedValue Is DBNull.Value Then
@@ -131,11 +131,11 @@ Partial Public Class frmPurchaseOrderDetail
 
     Private Sub text_GrainTargetYield_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles text_GrainTargetYield.TextChanged
         resetTargetVariance(Me.text_GrainTargetYieldLow, Me.text_GrainTargetYield, Me.text_GrainTargetYieldHigh, Me.text_YieldVariance)
-        txtTargetYieldLow.Text = text_GrainTargetYieldLow.Text
         ' Setting txtTargetYield fires its own handler, which rebuilds txtTargetYieldLow and
-        ' txtTargetYieldHigh from txtYVWA when chkYVWA is checked. The next line then copies the
-        ' grain high value over the high box.
+        ' txtTargetYieldHigh from txtYVWA when chkYVWA is checked. The next lines then copy the
+        ' grain low and high values over the low and high boxes.
         txtTargetYield.Text = text_GrainTargetYield.Text
+        txtTargetYieldLow.Text = text_GrainTargetYieldLow.Text
         txtTargetYieldHigh.Text = text_GrainTargetYieldHigh.Text
     End Sub
 
