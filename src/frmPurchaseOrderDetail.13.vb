@@ -128,6 +128,8 @@ Partial Public Class frmPurchaseOrderDetail
             If m_locationID <> 0 Then
                 CommandStr = "SELECT Top 1 * FROM CropLocation"
                 CommandStr = CommandStr & " WHERE CropID = " & iCropID
+                CommandStr = CommandStr & " AND (LocationID = " & m_locationID & " OR LocationID IS NULL)"
+                CommandStr = CommandStr & " ORDER BY LocationID DESC"
                 dataTable = m_dataUtil.getData(CommandStr)
                 If dataTable Is Nothing Then
                     MessageBox.Show("Error getting CropLocation - " & m_dataUtil.lastError, ApplicationTitle(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
