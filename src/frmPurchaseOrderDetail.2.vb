@@ -154,11 +154,10 @@ Partial Public Class frmPurchaseOrderDetail
                         ' Only soil samples, SampleTypeID 1, get crop tabs. Other sample types
                         ' keep every crop tab hidden.
                         If tt.SampleTypeID = 1 Then
-                            ' And does not short-circuit, so DepthFrom must have a value whenever
-                            ' this line runs, even if no grain model exists. Grain tabs appear for
+                            ' DepthFrom is read only when it has a value. Grain tabs appear for
                             ' a top layer starting at depth 0, or for any depth when the WA grain
                             ' model is also present.
-                            If eval.EvalModelExists(EvalModels.SoilMate_NPlanNGrain) And (m_POItem.DepthFrom.Value = 0 Or eval.EvalModelExists(EvalModels.SoilMate_WABAcreGrain)) Then
+                            If eval.EvalModelExists(EvalModels.SoilMate_NPlanNGrain) AndAlso ((m_POItem.DepthFrom.HasValue AndAlso m_POItem.DepthFrom.Value = 0) Or eval.EvalModelExists(EvalModels.SoilMate_WABAcreGrain)) Then
                                 m_evalModelID = 17
                                 stSuperTab.Tabs("stGrain").Visible = True
                                 stSuperTab.Tabs("stPaddockHistory").Visible = True
@@ -286,7 +285,7 @@ Partial Public Class frmPurchaseOrderDetail
             End If
 
 
-            cboCropType.Enabled = False
+            If m_POItem.WABAcreGrain.CropType Then cboCropType.Enabled = False
 
             ' Yields stored in GrainData take precedence over the yields held on the WA grain
             ' record.
@@ -324,8 +323,8 @@ Partial Public Class frmPurchaseOrderDetail
         Else
 
             ' The order matters. The crop type from the evaluation is set first, then
-            ' loadlastWAPKS may overwrite it with the last saved WACropType. The combo stays
-            ' disabled only if an evaluation crop type was found.
+            ' loadlastWAPKS restores the last saved WACropType only while the combo is still
+            ' editable, i.e. when the evaluation yielded no crop type.
             setCropTypeFromET()
 
             'look for last WA PKS entry into the box
@@ -345,7 +344,7 @@ Partial Public Class frmPurchaseOrderDetail
         Try
 
 
-            If GetSetting(ApplicationTitle(), Me.Name, "WACropType", "") <> "" Then cboCropType.SelectedValue = CInt(GetSetting(ApplicationTitle(), Me.Name, "WACropType", ""))
+            If cboCropType.Enabled AndAlso GetSetting(ApplicationTitle(), Me.Name, "WACropType", "") <> "" Then cboCropType.SelectedValue = CInt(GetSetting(ApplicationTitle(), Me.Name, "WACropType", ""))
 
             ' The grain price key includes the evaluation ID, so each evaluation remembers its own
             ' price. A missing ID gives the plain key "WAGrainPrice".
