@@ -225,10 +225,17 @@ Partial Public Class frmPurchaseOrderDetail
                 text_BuildUpPeriod_P.Text = GetSetting(ApplicationTitle(), Me.Name, "Cotton_BuildUpPeriodP", "")
 
                 ' Both settings are converted to Integer before the check. If either is empty or
-                ' not numeric, the conversion throws into the outer Catch and the location and
-                ' past paddock steps are skipped.
-                m_locationID = GetSetting(ApplicationTitle(), Me.Name, "Cotton_Location", "")
-                m_locationSoilID = GetSetting(ApplicationTitle(), Me.Name, "Cotton_LocationSoil", "")
+                ' not numeric, it stays 0, and a location ID of 0 skips the location lookup.
+                m_locationID = 0
+                m_locationSoilID = 0
+                Try
+                    m_locationID = GetSetting(ApplicationTitle(), Me.Name, "Cotton_Location", "")
+                Catch ex As Exception
+                End Try
+                Try
+                    m_locationSoilID = GetSetting(ApplicationTitle(), Me.Name, "Cotton_LocationSoil", "")
+                Catch ex As Exception
+                End Try
                 If m_locationID Then
                     Dim locSoil = (From x In _smDB.LocationSoils Where x.LocationID = m_locationID Select x).FirstOrDefault
                     If locSoil IsNot Nothing Then
