@@ -9,7 +9,7 @@ Partial Public Class frmPurchaseOrderDetail1
     ''' </summary>
     Private Sub setSampleType()
         ' SelectedValue can be Nothing or not a number while the combo is binding. A failed lookup
-        ' leaves the earlier sample type and lists unchanged.
+        ' is reported and keeps the earlier sample type, though the controls may be partly updated.
         If IsNumeric(cboProduct.SelectedValue) Then
             Try
                 Dim tt As TestType = (From x In _smDB.TestTypes _
@@ -31,7 +31,7 @@ Partial Public Class frmPurchaseOrderDetail1
                     m_sampleTypeID = tt.SampleTypeID
                 End If
             Catch ex As Exception
-
+                System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             End Try
 
         End If
