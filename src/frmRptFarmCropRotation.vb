@@ -109,7 +109,7 @@ Public Class frmRptFarmCropRotation
     End Sub
 
     Private Sub btnMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
-        If grdGrowingSeason.Row < m_seasonYearCollection.Count Then
+        If grdGrowingSeason.Row > 0 AndAlso grdGrowingSeason.Row < m_seasonYearCollection.Count Then
             ' Grid row 3 passes index 3, which swaps the next item (index 3) with the selected one
             ' (index 2).
             swapRow(grdGrowingSeason.Row)
