@@ -125,8 +125,12 @@ Partial Public Class frmSearch
         Else
             ' An empty ReturnID is turned into "0" when no setting was saved.
             restoreLastSelection()
-            Dim x As Integer = CInt(m_returnID)
-            cboSearch.SelectedValue = x
+            Try
+                Dim x As Integer = CInt(m_returnID)
+                cboSearch.SelectedValue = x
+            Catch ex As Exception
+
+            End Try
         End If
         ' Marks that loading has finished.
         m_loadCtr = 1
