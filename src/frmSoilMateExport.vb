@@ -543,6 +543,7 @@ Public Class frmSoilMateExport
                 dt = m_dataUtil.getData(Table, "*", "OrganisationID IN (" & m_organisationIDsIn & ")", tableAttribute.columnID, SortSequences.Ascending, False)
 
             Case "Farm"
+                If m_farmIDsIn = "" Then Exit Sub
                 dt = m_dataUtil.getData(Table, "*", ParentColumn & " = " & CStr(ParentColumnID) & " AND FarmID IN (" & m_farmIDsIn & ")", tableAttribute.columnID, SortSequences.Ascending, False)
 
             Case "Recommendation"
