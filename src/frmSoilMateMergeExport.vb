@@ -171,7 +171,7 @@ Public Class frmSoilMateMergeExport
         End If
 
         For Each dr As DataRow In table.Rows
-            populateTreeNodeAdd(dr.Item(explorer.getColumnID), dr.Item(explorer.getColumnName), nodes, explorer, [checked])
+            populateTreeNodeAdd(dr.Item(explorer.getColumnID), CType(dr.Item(explorer.getColumnName) & "", String), nodes, explorer, [checked])
         Next
     End Sub
 
@@ -528,6 +528,11 @@ Public Class frmSoilMateMergeExport
                 itemCount += 1
             End If
 
+            If Table = "Organisation" Or Table = "Recommendation" Or Table = "LabTestGroup" Then
+                progress_bar.PerformStep()
+                Application.DoEvents()
+            End If
+
             Dim PropertyNodeAttribute As System.Reflection.PropertyInfo
             Dim PropertyNodeAttributeValue As Object
             Dim nodeAttributeColumnFound As Boolean
@@ -541,11 +546,6 @@ Public Class frmSoilMateMergeExport
 
                 If PropertyNodeAttribute.PropertyType IsNot GetType(String) Then
                     PropertyNodeAttributeSpecified = tableAttribute.itemType.GetProperty(PropertyNodeAttribute.Name & "Specified")
-                End If
-
-                If Table = "Organisation" Or Table = "Recommendation" Or Table = "LabTestGroup" Then
-                    progress_bar.PerformStep()
-                    Application.DoEvents()
                 End If
 
                 'populate attribute of the object
