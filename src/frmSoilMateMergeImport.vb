@@ -1095,6 +1095,7 @@ Public Class frmSoilMateMergeImport
                 End If
 
                 Dim MergeDocumentLabTestGroupLabTestSet() As MergeDocumentLabTestGroupLabTest = MergeDocumentLabTestGroup.LabTest
+                If MergeDocumentLabTestGroupLabTestSet Is Nothing Then MergeDocumentLabTestGroupLabTestSet = New MergeDocumentLabTestGroupLabTest() {}
                 For Each MergeDocumentLabTestGroupLabTest As MergeDocumentLabTestGroupLabTest In MergeDocumentLabTestGroupLabTestSet
                     Dim TableValueLabTest As TableValue = m_mergeImport.TableTableValueCollection("LabTest").getTableID(MergeDocumentLabTestGroupLabTest.LabTestID)
                     m_mergeImport.TableValueCollectionLabTest.Add(TableValueLabTest)
@@ -1112,9 +1113,9 @@ Public Class frmSoilMateMergeImport
                             Dim LabTestGroupID As Long = dtrMath.Item("LabTestGroupID")
 
 
-                            Dim dtblLabTestGroup As DataTable = m_dataUtil.getData("LabTestGroup", "LabTestGroup", LabTestGroupID, "", SortSequences.Ascending)
+                            Dim dtblLabTestGroup As DataTable = m_dataUtil.getData("LabTestGroup", "LabTestGroupID", LabTestGroupID, "", SortSequences.Ascending)
                             ' check labTestID only first row probably not correct
-                            Dim dtrLabTestGroup As DataRow = dtblMatch.Rows(0)
+                            Dim dtrLabTestGroup As DataRow = dtblLabTestGroup.Rows(0)
                             TableValue.MatchFound = True
                             TableValue.MatchID = LabTestGroupID
                             TableValue.NewTableName = dtrLabTestGroup.Item("ReportRef")
@@ -1260,7 +1261,7 @@ Public Class frmSoilMateMergeImport
                                 Dim dtrMath As DataRow = dtblMatch.Rows(0)
                                 RecommendationGroupTableValue.MatchFound = True
                                 RecommendationGroupTableValue.MatchID = dtrMath.Item("RecommendationGroupID")
-                                RecommendationGroupTableValue.MatchUpdated = (MergeDocumentRecommendation.DateModified > dtrMath.Item("DateModified"))
+                                RecommendationGroupTableValue.MatchUpdated = (MergeDocumentRecommendationGroup.DateModified > dtrMath.Item("DateModified"))
                             End If
                         End If
                     Next
