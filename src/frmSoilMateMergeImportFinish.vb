@@ -736,16 +736,16 @@ Public Class frmSoilMateMergeImportFinish
         Next
 
         ' Lab Test Prelogged
-        For Each tableValue In m_mergeImport.TableValueCollectionLabTestPrelogged
+        For i As Integer = 1 To 2
 
-            Dim preloggedi As MergeDocumentLabTestPrelogged = tableValue.ImportObject
+            For Each tableValue In m_mergeImport.TableValueCollectionLabTestPrelogged
 
-            For i As Integer = 1 To 2
+                Dim preloggedi As MergeDocumentLabTestPrelogged = tableValue.ImportObject
 
-                ' The condition holds for exactly one value of i per record: i = 1 when a parent
-                ' prelogged ID is given, i = 2 when not. Each prelogged record is therefore
-                ' processed once, and the passes do not reorder records across the collection.
-                If (i = 1 And preloggedi.ParentLabTestPreloggedIDSpecified) Or (i = 2 And Not preloggedi.ParentLabTestPreloggedIDSpecified) Then
+                ' The condition holds for exactly one value of i per record: i = 1 when no parent
+                ' prelogged ID is given, i = 2 when one is. Each prelogged record is therefore
+                ' processed once, and parent records are written before their children.
+                If (i = 1 And Not preloggedi.ParentLabTestPreloggedIDSpecified) Or (i = 2 And preloggedi.ParentLabTestPreloggedIDSpecified) Then
 
 
                     Dim Parent_labTestGroupId As Long
@@ -830,8 +830,8 @@ Public Class frmSoilMateMergeImportFinish
 
             Dim ltTableValue As Merge.TableValue = m_mergeImport.TableValueCollectionLabTest.getTableID(tableValue.ParentID)
 
-            ' Analytes are only added, never edited. No MatchID is recorded because nothing below
-            ' looks analytes up, so a second import click would add them again.
+            ' Analytes are only added, never edited. Added analytes are marked as matched so that
+            ' a second import click does not add them again.
             If Not tableValue.MatchFound Then
 
                 Dim lta As New Data.LabTestAnalyte
@@ -840,6 +840,9 @@ Public Class frmSoilMateMergeImportFinish
                     MsgBox("Error merging LabTestAnalyte - " & lta.LastError)
                     Exit Sub
                 End If
+
+                tableValue.MatchFound = True
+                tableValue.MatchUpdated = False
 
             End If
         Next
@@ -949,14 +952,13 @@ Public Class frmSoilMateMergeImportFinish
         Next
 
         ' Recommendations
-        For Each tableValue In m_mergeImport.TableValueCollectionRecommendation
+        ' Each pass runs over the whole collection, so base records are written in pass 1 ahead
+        ' of the records that refer to them.
+        For i = 1 To 2
 
-            Dim reci As MergeDocumentRecommendation = tableValue.ImportObject
+            For Each tableValue In m_mergeImport.TableValueCollectionRecommendation
 
-            ' Both passes run inside the loop for a single record, so they only order the work
-            ' within that record. They do not move base records ahead of other records in the
-            ' collection.
-            For i = 1 To 2
+                Dim reci As MergeDocumentRecommendation = tableValue.ImportObject
 
                 ' VB evaluates And before Or, so this reads (i = 1 And base) Or i = 2. A record
                 ' that another record uses as its base is handled in pass 1, and every record is
