@@ -217,7 +217,7 @@ Public Class frmTreeSelection
 
         For Each eRow As DataRow In eRows.Rows
             'add the node
-            populateTreeNodeAdd(CLng(eRow.Item(explorer.getColumnID)), CStr(eRow.Item(explorer.getColumnName)), nodes, explorer)
+            populateTreeNodeAdd(CLng(eRow.Item(explorer.getColumnID)), CStr(eRow.Item(explorer.getColumnName) & ""), nodes, explorer)
         Next
     End Sub
 
@@ -241,7 +241,7 @@ Public Class frmTreeSelection
             Exit Sub
         Else
             ' not a uiParent node
-            If m_explorerIconCollection(newExplorer.GetType.Name) Is Nothing Then
+            If newExplorer IsNot Nothing AndAlso m_explorerIconCollection(newExplorer.GetType.Name) Is Nothing Then
                 Return
             End If
             newExplorer = Nothing
