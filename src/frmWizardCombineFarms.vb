@@ -83,6 +83,7 @@ Public Class frmWizardCombineFarms
         ' MultiSelect is off, so the first selected item is the only one.
         If Not initialFarm.combineFarm(Me.list_Farms.SelectedItems(0).Tag) Then
             MsgBox("Unable to combine the selected Farms." & vbNewLine & initialFarm.LastError, MsgBoxStyle.OkOnly)
+            Me.list_Farms.SelectedItems.Clear()
             Exit Sub
         End If
 
