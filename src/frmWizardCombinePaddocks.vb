@@ -82,6 +82,7 @@ Public Class frmWizardCombinePaddocks
         ' MultiSelect is off, so the first selected item is the only one.
         If Not initialPaddock.combinePaddock(Me.list_Paddocks.SelectedItems(0).Tag) Then
             MsgBox("Unable to combine the selected Paddocks." & vbNewLine & initialPaddock.LastError, MsgBoxStyle.OkOnly)
+            Me.list_Paddocks.SelectedItems.Clear()
             Exit Sub
         End If
 
