@@ -286,8 +286,12 @@ Partial Public Class frmWizardEvaluation
 
         Dim paddockSectionAreaSum As Double = 0
         Dim emptyPaddockSectionAreaArray As New ArrayList
+        Dim countedPaddockSections As New Hashtable
 
         For Each ler As Recommendation.localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
+            ' Several lab tests can share a paddock section, so each section is counted once.
+            If countedPaddockSections.ContainsKey(ler.PaddockSection.ID) Then Continue For
+            countedPaddockSections.Add(ler.PaddockSection.ID, Nothing)
             If (ler.PaddockSection.Area & "") = "" Then
                 emptyPaddockSectionAreaArray.Add(ler.PaddockSection)
             Else
