@@ -358,7 +358,7 @@ Partial Public Class frmWizardEvaluation
                 localLabTest.loadDetail(Data.EditModes.Edit, localLabTest.ID)
                 localLabTest.labTestRALTEVIASoil.GravelPercent = dblGravelPercent
                 If Not localLabTest.labTestRALTEVIASoil.updateDetail(Nothing) Then
-                    MsgBox("Error updating LabTest Gravel (%) - " & localLabTest.LastError, MsgBoxStyle.Exclamation)
+                    MsgBox("Error updating LabTest Gravel (%) - " & localLabTest.labTestRALTEVIASoil.LastError, MsgBoxStyle.Exclamation)
                 End If
 
             Case Else
@@ -578,6 +578,7 @@ Partial Public Class frmWizardEvaluation
 
         ' This box is a one-shot "apply to all" field. The variety goes to every scenario of every
         ' evaluation, then the box is cleared.
+        If txtCropVariety.Text.Length = 0 Then Return
         For Each recEvaluation As localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
             For scenario As Integer = 1 To 3
                 recEvaluation(scenario).cropVariety = txtCropVariety.Text
