@@ -15,9 +15,10 @@ Partial Public Class frmWizardEvaluationSoilMate
         Dim targetYield As Decimal
         Dim warningMsg As String = ""
 
-        ' Only a True result here sets a warning; otherwise no prompt is shown and the fields
-        ' below are still overwritten.
-        If m_labTestPreloggedUtil.getDefaultTargetYieldProtein(m_location, m_evaluation, percentProtein, targetYield) Then
+        ' Only a True result here sets a warning; otherwise no prompt is shown and the yield and
+        ' protein fields below are left as entered.
+        Dim hasDefaults As Boolean = m_labTestPreloggedUtil.getDefaultTargetYieldProtein(m_location, m_evaluation, percentProtein, targetYield)
+        If hasDefaults Then
             Select Case Model
                 Case Models.Grain
                     warningMsg = "WARNING!" & vbCrLf & "Proceeding will overwrite data entered for bulk densities, yields, proteins." & vbCrLf & "OK to proceed?"
@@ -33,6 +34,7 @@ Partial Public Class frmWizardEvaluationSoilMate
                 Exit Sub
             End If
         End If
+        If hasDefaults Then
         Select Case Model
             Case Models.Grain
                 text_GrainTargetProtein.Text = percentProtein
@@ -61,6 +63,7 @@ Partial Public Class frmWizardEvaluationSoilMate
                     text_CottonTargetYieldHigh.Text = targetYield
                 End If
         End Select
+        End If
 
         ' Runs for every model once the user has not cancelled, so bulk densities are always
         ' replaced.
