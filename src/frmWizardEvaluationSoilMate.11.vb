@@ -42,7 +42,7 @@ Partial Public Class frmWizardEvaluationSoilMate
                     Dim s As String = ""
                     ' Strips unit suffixes from the evaluation's typical yield so only the number
                     ' remains. For example, "2.5 t/ha" becomes "2.5 ", which IsNumeric accepts.
-                    s = Replace(Replace(Replace(locRecommEval.Evaluation.TypicalYield, "t/ha", ""), "kg/ha", ""), "DM", "")
+                    s = Replace(Replace(Replace(locRecommEval.Evaluation.TypicalYield, "t/ha", ""), "kg/ha", ""), "T/DM/ha", "")
                     s = Replace(Replace(s, "kg", ""), "BF/ha", "")
                     s = Replace(Replace(s, "bales/ha", ""), "DSE", "")
                     s = Replace(Replace(s, "grain", ""), "T/DM/ha", "")
