@@ -166,7 +166,7 @@ Partial Public Class frmWizardEvaluationSoilMate  'Template
                            Where x.RecommendationEvaluation.RecommendationID = originalRecommendation.RecommendationID
                            Select x
 
-            For Each analyte In analytes
+            For Each analyte In analytes.ToList()
                 Dim newAnalyte As New SoilMate.Linq.RecommendationEvaluationAnalyte
                 Try
                     With newAnalyte
@@ -211,6 +211,7 @@ Partial Public Class frmWizardEvaluationSoilMate  'Template
                 Catch ex As Exception
                     Dim message As String = ""
                     message = ex.Message
+                    Throw
                 End Try
             Next
 
