@@ -374,7 +374,7 @@ Partial Class frmWizardEvaluationSoilMate
     Private Function validateGrainSampleDepthFrom() As Boolean
         ' Only the first data row of the surface grid is read, so the grid must hold at least one
         ' row below the fixed rows. The depth and bulk density checks share the grid's single
-        ' error slot, so the last one run decides which message is shown.
+        ' error slot, so a later check clears it only when the depths before it are valid.
         Dim myRow As C1.Win.C1FlexGrid.Row = grid_grainSurface.Rows(grid_grainSurface.Rows.Fixed)
         If Not m_dataUtil.validateDecimal(myRow("SampleDepthFrom"), False, True, True) Then
             error_Detail.SetError(grid_grainSurface, "A valid Sample Depth From must be entered")
@@ -390,7 +390,7 @@ Partial Class frmWizardEvaluationSoilMate
             error_Detail.SetError(grid_grainSurface, "A valid Sample Depth To must be entered")
             Return False
         Else
-            error_Detail.SetError(grid_grainSurface, "")
+            If m_dataUtil.validateDecimal(myRow("SampleDepthFrom"), False, True, True) Then error_Detail.SetError(grid_grainSurface, "")
             Return True
         End If
     End Function
@@ -464,7 +464,7 @@ Partial Class frmWizardEvaluationSoilMate
             error_Detail.SetError(grid_grainSurface, "A valid Bulk Density must be entered")
             Return False
         Else
-            error_Detail.SetError(grid_grainSurface, "")
+            If m_dataUtil.validateDecimal(myRow("SampleDepthFrom"), False, True, True) AndAlso m_dataUtil.validateDecimal(myRow("SampleDepthTo"), False, True, True) Then error_Detail.SetError(grid_grainSurface, "")
             Return True
         End If
     End Function
