@@ -421,7 +421,7 @@ Partial Public Class frmWizardEvaluationSoilMate
     Private Sub combo_ProductionType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo_ProductionType.SelectedIndexChanged
         ' SelectedValue can be a DataRowView, for example during binding. In that case the first
         ' column of the row is used as the production type ID.
-        If combo_ProductionType.SelectedValue.GetType.Name.ToLower = "datarowview" Then
+        If combo_ProductionType.SelectedValue IsNot Nothing AndAlso combo_ProductionType.SelectedValue.GetType.Name.ToLower = "datarowview" Then
             If combo_ProductionType.SelectedValue.item(0) IsNot DBNull.Value Then
                 LoadComboPlus(combo_PreviousCropFactor, "Ref_Cotton_PreviousCrop_Factor", m_labTestPreloggedUtil.LabTestPrelogged.Cotton_PreviousCrop_FactorID, "Cotton_ProductionTypeID", CLng(combo_ProductionType.SelectedValue.item(0)), "Cotton_PreviousCrop_FactorID", "Description")
             End If
@@ -436,8 +436,8 @@ Partial Public Class frmWizardEvaluationSoilMate
         End If
     End Sub
     Private Sub showRegionClimateExamples()
-        ' The label is not updated while SelectedValue is still a DataRowView.
-        If combo_RegionClimate.SelectedValue.GetType.Name.ToLower = "datarowview" Then
+        ' The label is not updated while SelectedValue is empty or still a DataRowView.
+        If combo_RegionClimate.SelectedValue Is Nothing OrElse combo_RegionClimate.SelectedValue.GetType.Name.ToLower = "datarowview" Then
             Exit Sub
         End If
 
