@@ -236,6 +236,8 @@ Partial Public Class frmWizardEvaluationSoilMate
                     'get location id
                     sql = "SELECT Top 1 * FROM CropLocation"
                     sql = sql + " WHERE CropID = " & cropId
+                    sql = sql + " AND (LocationID = " & m_location.ID & " OR LocationID IS NULL)"
+                    sql = sql + " ORDER BY LocationID DESC"
 
                     Dim dt As DataTable = m_dataUtil.getData(sql)
                     If dt Is Nothing Then
