@@ -302,8 +302,8 @@ Partial Public Class frmWizardEvaluationSoilMate
             displaySurfaceProfile(grid_CottonSurfaceProfile)
             displayDetailEvaluation()
             ' assign the value of the crop id to the grid_growth stage crop - from the control
-            If Not m_labTestPreloggedUtil.Evaluation Is Nothing Then
-                Me.loadGrowthStages(m_labTestPreloggedUtil.Evaluation.CropID)
+            If Not m_evaluation Is Nothing Then
+                Me.loadGrowthStages(m_evaluation.CropID)
             End If
             forceHarvestIndex()
         End If
