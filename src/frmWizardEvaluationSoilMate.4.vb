@@ -327,7 +327,9 @@ Partial Public Class frmWizardEvaluationSoilMate
 
             ' Adds and shows the Finalise page before saving. The page change then runs
             ' displayFinishButton, and Finalise is now the last page.
-            wizard_Main.WizardPages.Add(WizardPage_Finalise)
+            If Not wizard_Main.WizardPages.Contains(WizardPage_Finalise) Then
+                wizard_Main.WizardPages.Add(WizardPage_Finalise)
+            End If
             wizard_Main.SelectedPage = WizardPage_Finalise
 
             ' generate evaluation data
@@ -417,6 +419,9 @@ Partial Public Class frmWizardEvaluationSoilMate
                 Dim currentRow As C1.Win.C1FlexGrid.Row = myGrid.Rows(e.Row)
                 'get the selected Evaluation id
                 Dim EvalID As Integer? = getEvalIDFromRow(currentRow("Evaluation"))
+                If Not EvalID.HasValue Then
+                    Return
+                End If
                 'check if nplan applies to crop
                 Dim Eval = New Recommendation.Evaluation(EvalID.Value)
 
