@@ -42,12 +42,14 @@ Partial Public Class frmWizardEvaluationSoilMate
             LoadCombo(Me.combo_SoilTexture, "Ref_SoilTexture", m_labTestPreloggedUtil.PaddockSection.SoilTextureID)
         End Try
 
-        Dim _SoilMateDB As New SoilMate_LinqDataContext(g_connectionString)
         ' This row is read separately and used only for its sample date on the grain and cotton
         ' tabs.
-        Dim _labtest As SoilMate.Linq.LabTest = (From x In _SoilMateDB.LabTests _
+        Dim _labtest As SoilMate.Linq.LabTest
+        Using _SoilMateDB As New SoilMate_LinqDataContext(g_connectionString)
+            _labtest = (From x In _SoilMateDB.LabTests _
                                       Where x.LabTestID = m_labTestPreloggedUtil.LabTestPrelogged.LabTestID
                                       Select x).FirstOrDefault()
+        End Using
         SetControlDate(date_GrainSampleDate, _labtest.SampleDate, Now.Date)
         ' Grain and cotton both read the same pre-logged planting and harvest dates. Their saved
         ' fallbacks use separate keys, so the two tabs can start with different dates.
