@@ -194,7 +194,7 @@ Partial Public Class frmWizardEvaluationSoilMate
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         If defaultValue <> "" Then
