@@ -104,9 +104,9 @@ Partial Public Class frmWizardEvaluationSoilMate
             ' Any failure while restoring is swallowed; controls assigned before it keep their
             ' restored values and the rest stay at their defaults.
             Try
-                ' If SoilTextureID is null, .Value throws and the Catch skips every later field,
-                ' so only the fields set before the failure are restored.
-                Me.cboSoilTexture.SelectedValue = _r.SoilTextureID.Value
+                ' If SoilTextureID is null, the combo falls back to the [Select Soil Texture] row
+                ' (ID 0) and the later fields are still restored.
+                Me.cboSoilTexture.SelectedValue = _r.SoilTextureID.GetValueOrDefault()
                 Me.cboPastureComposition.SelectedValue = _r.WA_PastureCompositionID
                 Me.cboRainfall.SelectedValue = _r.WA_RainfallZoneID
                 Me.txtStockingRateTarget.Text = _r.StockingRateTarget
