@@ -1193,6 +1193,8 @@ Public Class frmWizardFertilizerSelection
         Else
             If dt.Rows.Count <= 0 Then
                 MsgBox("No rows to display.")
+                lvwExplorer.Items.Clear()
+                If wizard_Main.SelectedPageIndex = 2 Then enableButtons(2, DevComponents.DotNetBar.eWizardButtonState.Auto)
                 Cursor.Current = Cursors.Default
                 Exit Sub
             End If
@@ -1395,6 +1397,12 @@ Public Class frmWizardFertilizerSelection
 
 
         m_explorerListColumnCollection = m_explorer.getListRowsColumns
+        ' A plain list drops the rated tables of an earlier rating run.
+        If m_blendRatingCollection Is Nothing Then
+            If m_dtBlendRating IsNot Nothing Then m_sortColumn = ""
+            m_dtBlendRating = Nothing
+            m_dtBlendRatingFavs = Nothing
+        End If
         Select Case m_blendSelectionMode
             Case BlendSelectionModes.Choose_a_product_Other_Products_List
                 With cmdDetails
