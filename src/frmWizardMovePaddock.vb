@@ -68,10 +68,6 @@ Public Class frmWizardMovePaddock
 
         movePaddock()
 
-        If m_farm Is Nothing Then
-        Else
-            Me.DialogResult = Windows.Forms.DialogResult.OK
-        End If
         Cursor.Current = Cursors.Default
 
     End Sub
@@ -145,6 +141,10 @@ Public Class frmWizardMovePaddock
 
 
     Private Sub movePaddock()
+        If m_paddock Is Nothing Then
+            MsgBox("You must select a paddock")
+            Exit Sub
+        End If
         If m_currentFarm = m_farm.ID Then
             MsgBox("You must change the farm stupid")
             Exit Sub
