@@ -234,9 +234,8 @@ Public Class frmWizardRecommendationBlank
             If recommendationEvaluation IsNot Nothing Then
 
                 ' create rea for each analyte
-                recommendationEvaluationAnalyte = New Data.RecommendationEvaluationAnalyte
-
                 For Each dtRow As DataRow In l_recommendation.dtNutrients.Rows
+                    recommendationEvaluationAnalyte = New Data.RecommendationEvaluationAnalyte
                     With recommendationEvaluationAnalyte
                         .loadDetail(Data.EditModes.Add, 0)
                         .RecommendationEvaluationID = recommendationEvaluation.ID
