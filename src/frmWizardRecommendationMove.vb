@@ -92,8 +92,10 @@ Public Class frmWizardRecommendationMove
             Dim row As DataRow
             Dim allID As Integer = 0
             For Each row In zoneList.getListRows(Nothing).Rows
-                allID = CType(row("ManagementZoneID"), Integer)
-                If CType(row("ManagementZoneName"), String).StartsWith("All") Then Exit For
+                If CType(row("ManagementZoneName"), String).StartsWith("All") Then
+                    allID = CType(row("ManagementZoneID"), Integer)
+                    Exit For
+                End If
             Next
 
             ' -- Find an All in this list
@@ -234,11 +236,13 @@ Public Class frmWizardRecommendationMove
                 End If
             Next
 
-            ' NewPaddockSection is only overwritten on a match. Without one it keeps its previous
-            ' value.
+            ' NewPaddockSection is overwritten on a match. Without one it keeps its previous
+            ' value only while that section belongs to the target zone.
             If id > 0 Then
                 NewPaddockSection = New PaddockSection
                 NewPaddockSection.loadDetail(EditModes.Edit, id)
+            ElseIf Not NewPaddockSection Is Nothing AndAlso NewPaddockSection.ManagementZoneID <> m_newManagementZoneID Then
+                NewPaddockSection = Nothing
             End If
 
             Return
@@ -397,7 +401,7 @@ Public Class frmWizardRecommendationMove
         If Not completeWizard() Then Return
 
         ' -- Verify all Management Zones and PaddockSections are valid. If not prompt the user to create them or drop the recommendation
-        If CreateManagementZones() And CreatePaddockSections() Then
+        If CreateManagementZones() AndAlso CreatePaddockSections() Then
 
             ' -- Open a transaction
             Dim error_message As String = Nothing
@@ -410,7 +414,8 @@ Public Class frmWizardRecommendationMove
 
             ' Lab tests move only if every recommendation moved. Each Move call rolls back on its
             ' own failure, so Commit is reached only when both succeed.
-            If (MoveRecommendations(transaction)) AndAlso (MoveLabTest(transaction)) Then
+            Dim moved As Boolean = (MoveRecommendations(transaction)) AndAlso (MoveLabTest(transaction))
+            If moved Then
 
                 ' -- Issue the commit.
                 transaction.Commit()
@@ -420,7 +425,7 @@ Public Class frmWizardRecommendationMove
             ' -- Close the transaction
             DataUtil.CloseTransaction(transaction)
 
-            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            If moved Then Me.DialogResult = System.Windows.Forms.DialogResult.OK
 
         Else
             MsgBox("The Operation was cancelled due to a previous failure.")
@@ -545,7 +550,10 @@ Public Class frmWizardRecommendationMove
         Dim listSelectionForm As frmListSelection = New frmListSelection(explorer, originalID, Nothing, False)
         With listSelectionForm
             returnValue = .ShowDialog()
-            If returnValue <> Windows.Forms.DialogResult.OK Then Return returnValue
+            If returnValue <> Windows.Forms.DialogResult.OK Then
+                .Dispose()
+                Return returnValue
+            End If
 
             ' -- At this point, the explorer will be updated with whatever had been selected and its LoadDetail method will have been fired.
             If Not explorer.loadDetail(EditModes.Edit, .ID) Then
@@ -652,6 +660,7 @@ Public Class frmWizardRecommendationMove
 
                 ' A zone that will be created has no sections yet, so the section must be created
                 ' too.
+                sectionRow.NewPaddockSection = Nothing
                 row.Item(4) = sectionRow.OriginalPaddockSection.PaddockSectionName
                 row.Item(6) = True
 
