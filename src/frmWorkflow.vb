@@ -186,6 +186,7 @@ Public Class frmWorkflow
             Next
 
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
 
@@ -220,10 +221,10 @@ Public Class frmWorkflow
             Dim findTotalTests = (From x In dc.LabTests _
                             Select x).Count
 
-            ' This counts join rows, one for each prelogged row that refers to a lab test.
+            ' This counts distinct lab tests that at least one prelogged row refers to.
             Dim findMatchedTests = (From x In dc.LabTests _
                 Join y In dc.LabTestPreloggeds On x.LabTestID Equals y.LabTestID _
-                Select x).Count
+                Select x.LabTestID).Distinct.Count
 
             Dim intUnmatchedTests As Integer = findTotalTests - findMatchedTests
 
@@ -231,6 +232,7 @@ Public Class frmWorkflow
             chTests.Series("Series1").Points.AddXY("Matched (" & findMatchedTests.ToString & ")", findMatchedTests)
 
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
         
