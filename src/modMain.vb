@@ -406,7 +406,7 @@ Module modMain
     ''' </summary>
     Public Sub ProcessStart(ByVal FileName As String)
         Try
-            If Environment.OSVersion.Version.Major >= 5 And Environment.OSVersion.Version.Minor >= 1 Then
+            If Environment.OSVersion.Version.Major > 5 OrElse (Environment.OSVersion.Version.Major = 5 AndAlso Environment.OSVersion.Version.Minor >= 1) Then
                 StartDocument(FileName)
             Else
                 ' On this branch, web and mail links are opened through explorer.exe rather than
@@ -518,6 +518,8 @@ Module modMain
                 'NOTE: These values may get changed when using different country specific print drivers
                 '      and/or changing default paper sizes in Windows
                 graphicsHandle.ReleaseHdc(hdc)
+                graphicsHandle.Dispose()
+                prtDoc.Dispose()
             End Try
         Catch ex As Exception
             ' If anything above fails, including having no printer, every margin falls back to 5
