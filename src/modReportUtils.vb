@@ -112,6 +112,7 @@ Module modReportUtils
             If LicenceDetail.ShowLabMate Or LicenceDetail.ShowLabMatePlus Then
                 'must have a customer logo
                 If IO.File.Exists(imageFile) Then
+                    If img IsNot Nothing Then img.Dispose()
                     img = Drawing.Bitmap.FromFile(imageFile)
                 End If
             End If
