@@ -93,7 +93,7 @@ Public Class rep_DSELinkMonth
 
         m_DSELinkItem = Nothing
 
-        If m_currentItem >= m_DSELinkItems.Items.Count Then
+        While m_currentItem >= m_DSELinkItems.Items.Count
             m_currentMonth += 1
             If m_currentMonth > 11 Then
                 eArgs.EOF = True
@@ -102,7 +102,7 @@ Public Class rep_DSELinkMonth
                 m_DSELinkItems = m_DSELink.DSELinkItems(m_currentMonth)
                 m_currentItem = 0
             End If
-        End If
+        End While
         ' m_currentItem is advanced only after this read, so it always points at the next unread
         ' item of the current month.
         m_DSELinkItem = m_DSELinkItems.Items(m_currentItem)
