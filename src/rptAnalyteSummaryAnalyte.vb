@@ -222,9 +222,14 @@ Partial Public Class rptAnalyteSummaryAnalyte
         Exit Sub
       End If
 
-      ' When requirements are excluded, the rates heading comes straight after the analytes.
+      ' When requirements are excluded, the rates heading comes straight after the analytes, and
+      ' with rates excluded too the report ends there.
       If m_reportMode = ReportModes.NutrientRequirements And m_analyteSummary.IncludeNutrientRequirements = False Then
         m_reportMode = ReportModes.NutrientRates
+        If m_analyteSummary.IncludeNutrientRates = False Then
+          eArgs.EOF = True
+          Exit Sub
+        End If
       End If
       Dim include As Boolean
       Do
