@@ -151,8 +151,7 @@ Public Class rptEvalComments
             txtComments.SelectionFont = New Font(txtComments.SelectionFont, _
                                      txtComments.SelectionFont.Style Or _
                                      FontStyle.Bold Or _
-                                     FontStyle.Italic Or _
-                                     FontStyle.Strikeout)
+                                     FontStyle.Italic)
         End If
     End Sub
 End Class
