@@ -129,9 +129,9 @@ Public Class rptEvalGraphicalShortNutrient
 
             ' A result whose text equals 9.999999E+06 prints as "-" rather than a number.
             If evaluation.analyteResult & "" = 9.999999E+06.ToString Then
-                Me.Fields("ResultValue").Value = "-"
+                Me.Fields("Result").Value = "-"
             Else
-                Me.Fields("ResultValue").Value = _
+                Me.Fields("Result").Value = _
                     Format(evaluation.analyteResult, sFormat) & reportLine.enterpriseAnalyte.AnalyteUnit
             End If
 
