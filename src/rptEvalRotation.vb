@@ -198,7 +198,7 @@ Partial Public Class rptEvalRotation
             pLocalRecommendationEvaluation = m_localRecommendation.localRecommendationEvaluationCollection(ct)
 
             ' When a section has no model data, all ten of its cells are left unset.
-            If pLocalRecommendationEvaluation.Extra.EvaluationModelCSBPBNSSoil IsNot Nothing Then
+            If pLocalRecommendationEvaluation IsNot Nothing AndAlso pLocalRecommendationEvaluation.Extra.EvaluationModelCSBPBNSSoil IsNot Nothing Then
 
                 '***Set data for last year's crop
                 With pLocalRecommendationEvaluation.Extra.EvaluationModelCSBPBNSSoil
