@@ -85,9 +85,12 @@ Public Class rptFertilizerPlanning
         ' Comments are stored as RTF and loaded through the RTF property, not Text.
         Me.txtComments.RTF = m_growingSeasonComments
 
-        ' The rows are built before the first FetchData, and the cursor is reset so a rerun starts
-        ' from the first row.
-        SetupDataCollection()
+        ' The rows are built before the first FetchData, and the collection and cursor are reset so
+        ' a rerun starts from the first row.
+        m_reportRowCollection = New ReportRowCollection(m_cellCt)
+        If m_dtPaddockInfo IsNot Nothing Then
+            SetupDataCollection()
+        End If
         m_reportRowCurrent = 0
     End Sub
 
@@ -209,6 +212,10 @@ Public Class rptFertilizerPlanning
         parms(0) = New SqlParameter("@SeasonYearID", m_seasonYearID)
         parms(1) = New SqlParameter("@PaddockID", paddockID)
         dt = m_dataUtil.GetDataSP("sp_rpt_FarmPlanning_FertilizerPlanning_PaddockCropInfo", parms)
+        If dt Is Nothing Then
+            MsgBox("Error executing sp_rpt_FarmPlanning_FertilizerPlanning_PaddockCropInfo - " & m_dataUtil.lastError)
+            Return ""
+        End If
 
         Dim delimitComma As String = ""
         For Each dataRow In dt.Rows
