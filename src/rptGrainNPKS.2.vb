@@ -121,13 +121,12 @@ Partial Public Class rptGrainNPKS
 
             Me.m_evalWABAcreGrain = New EvaluationModel.EvaluationModelWABAcreGrain(Me.m_localRecommendationEvaluation(1), wabaCropGrainParams)
             With Me.m_evalWABAcreGrain
-                ' A failure in calculateModel is caught and ignored, so the report still prints.
-                ' The P, K and S rates below then show whatever values the model holds after the
-                ' failed run.
+                ' A failure in calculateModel is passed on to the caller, so the report does not
+                ' print P, K and S rates from an unfinished model.
                 Try
                     .calculateModel()
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End With
 
