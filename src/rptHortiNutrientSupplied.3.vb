@@ -214,9 +214,9 @@ Partial Public Class rptHortiNutrientSupplied
             _mySequence = mySequence
             _myUnit = myUnit
             _NutrientRates = myNutrientRateas
-            ' The key joins the two numbers as text, so CropCycleID 12 with Sequence 3 gives
-            ' "123".
-            _mySortColumn = _CropCycleID.ToString + _mySequence.ToString 'Used to order by CropCycleID, then Sequence.
+            ' The key joins the two numbers as text, each padded to 10 digits, so CropCycleID 12
+            ' with Sequence 3 gives "00000000120000000003".
+            _mySortColumn = _CropCycleID.ToString("D10") + _mySequence.ToString("D10") 'Used to order by CropCycleID, then Sequence.
         End Sub
     End Class
 
