@@ -332,10 +332,11 @@ Partial Public Class rptHortiNutrientSuppliedL
             _mySequence = mySequence
             _myUnit = myUnit
             _NutrientRates = myNutrientRateas
-            ' The sort key is text made by joining the two numbers with no separator. For example,
-            ' CropCycleID 12 and Sequence 3 give "123". It is built only here, so later changes to
+            ' The sort key is text made by joining the two numbers, each padded to ten digits, so
+            ' that text order matches numeric order. For example, CropCycleID 12 and Sequence 3 give
+            ' "00000000120000000003". It is built only here, so later changes to
             ' CropCycleID or Sequence through their setters do not change SortColumn.
-            _mySortColumn = _CropCycleID.ToString & _mySequence.ToString
+            _mySortColumn = _CropCycleID.ToString("D10") & _mySequence.ToString("D10")
         End Sub
     End Class
 
