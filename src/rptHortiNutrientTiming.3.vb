@@ -203,10 +203,10 @@ Partial Public Class rptHortiNutrientTiming
             _mySequence = mySequence
             _myUnit = myUnit
             _NutrientRates = myNutrientRateas
-            ' The key is text joined from both values and is fixed here. For example, CropCycleID
-            ' 12 and Sequence 3 give "123". Setting CropCycleID or Sequence later does not update
-            ' it.
-            _mySortColumn = _CropCycleID.ToString & _mySequence.ToString
+            ' The key is text joined from both values and is fixed here. Each value is padded with
+            ' zeros to ten digits so the text sorts in number order. Setting CropCycleID or
+            ' Sequence later does not update it.
+            _mySortColumn = _CropCycleID.ToString("D10") & _mySequence.ToString("D10")
         End Sub
     End Class
 End Class
