@@ -22,7 +22,7 @@ Public Class rptLabLabel
 
 	Private Sub rptLabLabel_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
         'Set up the Lab name and address
-        Dim db As New SoilMate_LinqDataContext(g_connectionString)
+        Using db As New SoilMate_LinqDataContext(g_connectionString)
         Dim result As Ref_Lab = (From x In db.Ref_Labs Where x.LabID = _labID).FirstOrDefault
 
         ' With no matching LabID the fields keep their empty defaults, so the labels print blank.
@@ -36,6 +36,7 @@ Public Class rptLabLabel
 
 
         End If
+        End Using
 
 	End Sub
 
