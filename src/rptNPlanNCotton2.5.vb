@@ -40,7 +40,9 @@ Partial Public Class rptNPlanNCotton2
         End If
         ' Both paths reach this call, so the model is calculated once here whether it came from
         ' Extra or was just loaded. All calculation happens while the report is being constructed.
-        m_evaluationModelSMNPlanNCotton.calculateModel()
+        If (m_evaluationModelSMNPlanNCotton IsNot Nothing) Then
+            m_evaluationModelSMNPlanNCotton.calculateModel()
+        End If
 
         ' Reset first, so that a recommendation with neither ID leaves the report with no location
         ' and no soil ID.
