@@ -232,7 +232,7 @@ Partial Public Class rptNPlanNCotton2
         text_TargetYield.Text = m_localRecommendationSoilMate.TargetYield.ToString
         text_TargetProtein.Text = m_evaluationModelSMNPlanNCotton.NUptake.ToString("0") & " kg/ha"
         text_TargetProteinLow.Text = m_evaluationModelSMNPlanNCotton.NUptakeLow.ToString("0") & " kg/ha"
-        text_TargetProteinLow.Text = m_evaluationModelSMNPlanNCotton.NUptakeLow.ToString("0") & " kg/ha"
+        text_TargetProteinHigh.Text = m_evaluationModelSMNPlanNCotton.NUptakeHigh.ToString("0") & " kg/ha"
         text_GND.Text = m_evaluationModelSMNPlanNCotton.NRemoval.ToString("0") & " kg/ha"
         text_SMN.Text = m_evaluationModelSMNPlanNCotton.SMN.ToString("0") & " kg/ha"
         text_RC.Text = m_evaluationModelSMNPlanNCotton.RC.ToString("0") & " kg/ha"
