@@ -144,6 +144,7 @@ Partial Public Class rptNPlanNCotton2
         ' When no OC result can be read, the non-tested organic carbon value is shown instead.
         Try
             text_S1OC.Text = getAnalyteValue(EvalModelParameters.OC_LAB)
+            If text_S1OC.Text = "" Then text_S1OC.Text = m_localRecommendation.localRecommendationSoilMate.NonTestedOrganicC.ToString
         Catch ex As Exception
             text_S1OC.Text = m_localRecommendation.localRecommendationSoilMate.NonTestedOrganicC.ToString
         End Try

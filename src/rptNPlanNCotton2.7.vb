@@ -96,8 +96,8 @@ Partial Public Class rptNPlanNCotton2
 
         myAnalyteValue = m_localRecommendationEvaluation.getAnalyteValue(Recommendation.EvalModels.SoilMate_NPlanNGrain, EvalModelParameter, Nothing)
 
-        myValue = CStr(myAnalyteValue)
-        ' CStr of an empty Double? can give Nothing, and the <> test below needs a string.
+        myValue = If(myAnalyteValue.HasValue, CStr(myAnalyteValue.Value), "")
+        ' The <> test below needs a string, so Nothing becomes "".
         If myValue Is Nothing Then myValue = ""
         If myValue <> "" Then myAnalyteValue = CDbl(myValue)
 
