@@ -279,28 +279,32 @@ Public Class rptNutrientRateAssum
         ' set each evaluation's values.
         For idx = 0 To Me.m_labTestCt - 1
             objEval = Me.m_localRecommendation.localRecommendationEvaluationCollection(idx)
-            With objEval.Extra
-                If .EvaluationModelCSBPBNSSoil IsNot Nothing Then
-                    oReportRow.rowCells(idx).cellValue = CStr(.EvaluationModelCSBPBNSSoil.LoanMonths) & ""
-                End If
-            End With
+            If objEval IsNot Nothing Then
+                With objEval.Extra
+                    If .EvaluationModelCSBPBNSSoil IsNot Nothing Then
+                        oReportRow.rowCells(idx).cellValue = CStr(.EvaluationModelCSBPBNSSoil.LoanMonths) & ""
+                    End If
+                End With
+            End If
         Next
 
         oReportRow = Me.m_reportRowCollection.addRow("Anticipated legume in pasture (%)", False)
         ' set each evaluation's values.
         For idx = 0 To Me.m_labTestCt - 1
             objEval = Me.m_localRecommendation.localRecommendationEvaluationCollection(idx)
-            With objEval.Extra
-                If .EvaluationModelCSBPBNSSoil IsNot Nothing Then
-                    ' There is no Case Else, so cells for any other crop ID are never written. The
-                    ' legume share therefore appears only for IDs 6, 7 and 8, the same IDs the
-                    ' "Pasture value" row uses.
-                    Select Case .EvaluationModelCSBPBNSSoil.advPU0BacreCropID
-                        Case 6, 7, 8
-                            oReportRow.rowCells(idx).cellValue = CStr(.EvaluationModelCSBPBNSSoil.advPU0PastureLegumePercent) & ""
-                    End Select
-                End If
-            End With
+            If objEval IsNot Nothing Then
+                With objEval.Extra
+                    If .EvaluationModelCSBPBNSSoil IsNot Nothing Then
+                        ' There is no Case Else, so cells for any other crop ID are never written. The
+                        ' legume share therefore appears only for IDs 6, 7 and 8, the same IDs the
+                        ' "Pasture value" row uses.
+                        Select Case .EvaluationModelCSBPBNSSoil.advPU0BacreCropID
+                            Case 6, 7, 8
+                                oReportRow.rowCells(idx).cellValue = CStr(.EvaluationModelCSBPBNSSoil.advPU0PastureLegumePercent) & ""
+                        End Select
+                    End If
+                End With
+            End If
         Next
     End Sub
 End Class
