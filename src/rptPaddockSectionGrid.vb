@@ -224,7 +224,7 @@ Partial Public Class rptPaddockSectionGrid
                 ' total.
                 If Not g_currentUserLicenceDetail.ShowRALTEVIA Then
                     If pareaTotal = 0 Then
-                        Dim dc As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
+                        Using dc As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
                         Dim p As SoilMate.Linq.Paddock = _
                             (From x In dc.Paddocks
                             Where x.PaddockName = m_localRecommendation.localRecommendationEvaluationCollection.Item(ix).PaddockName
@@ -234,7 +234,7 @@ Partial Public Class rptPaddockSectionGrid
                         Else
                             pareaTotal = 0
                         End If
-                        dc = Nothing
+                        End Using
                     End If
                     If pareaTotal = 0 Then
                         reportRow.rowCells(ix).cellValue = ""
