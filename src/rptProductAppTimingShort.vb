@@ -493,11 +493,11 @@ Public Class rptProductAppTimingShort
             text_Column3.Alignment = DataDynamics.ActiveReports.TextAlignment.Left
 
             If g_currentUserLicenceDetail.ShowRALTEVIA Then
-                ' With ShowRALTEVIA the first column is always bold. Otherwise only nutrient rows
-                ' are bold.
+                ' With ShowRALTEVIA the first column is always bold. Otherwise only rows marked
+                ' bold are bold.
                 text_Column1.Font = New Font(text_Column1.Font.FontFamily, m_normalSize, FontStyle.Bold)
             Else
-                If m_reportRow.displayNutrient Then
+                If m_reportRow.boldRow Then
                     text_Column1.Font = New Font(text_Column1.Font.FontFamily, m_normalSize, FontStyle.Bold)
                 Else
                     text_Column1.Font = New Font(text_Column1.Font.FontFamily, m_normalSize, FontStyle.Regular)
