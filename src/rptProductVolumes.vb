@@ -214,6 +214,7 @@ Partial Public Class rptProductVolumes
 
     Private Sub MakeTextBoxBold(ByRef txtControl As DataDynamics.ActiveReports.TextBox, ByVal makeBold As Boolean)
         '   Conditionally make text bold
+        Dim oldFont As Drawing.Font = txtControl.Font
         If makeBold = True Then
             ' Building from the existing font keeps its family and size and changes only the
             ' style.
@@ -221,6 +222,7 @@ Partial Public Class rptProductVolumes
         Else
             txtControl.Font = New Drawing.Font(txtControl.Font, System.Drawing.FontStyle.Regular)
         End If
+        oldFont.Dispose()
     End Sub
 
 End Class
