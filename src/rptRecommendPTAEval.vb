@@ -114,12 +114,12 @@ Public Class rptRecommendPTAEval
                     End If
                 End If
                 dtx = Nothing
-                ' A zero area prints blank rather than "0".
-                If sectionArea = 0 Then
-                    rptRow.rowCells(0).cellValue = ""
-                Else
-                    rptRow.rowCells(0).cellValue = sectionArea.ToString
-                End If
+            End If
+            ' A zero area prints blank rather than "0".
+            If sectionArea = 0 Then
+                rptRow.rowCells(0).cellValue = ""
+            Else
+                rptRow.rowCells(0).cellValue = sectionArea.ToString
             End If
         End If
 
