@@ -414,6 +414,26 @@ Public Class rptSoilAmendAssum
             .Border.BottomStyle = BorderLineStyle.Solid
         End With
 
+        Dim HeaderGtx As New DataDynamics.ActiveReports.TextBox
+        Me.ReportHeader.Controls.Add(HeaderGtx)
+
+        With HeaderGtx
+            .Name = "hdr" & sFieldName
+            .Text = sFieldDscr
+
+            ' column header placed below the title, above the matching detail field
+            .Top = txtLabTestTitle.Top + txtLabTestTitle.Height
+            .Left = _pLeft
+            .Height = txtAmendAssumption.Height
+            .Width = m_controlWidth
+
+            .Alignment = TextAlignment.Center
+            .VerticalAlignment = VerticalTextAlignment.Middle
+            .CanGrow = True
+            .MultiLine = True
+            .Font = New System.Drawing.Font(txtAmendAssumption.Font, System.Drawing.FontStyle.Bold)
+        End With
+
         _pLeft = _pLeft + m_controlWidth
     End Sub
 
