@@ -155,8 +155,7 @@ Public Class rptSoilAnalysisAnalyteMulti
             ' The first matching Case wins. If a lab uses the same ID for import and export, the
             ' export handling runs and the row is kept.
             Select Case myAnalyteID
-                ' Texture codes are turned into descriptions for the first four samples only; E
-                ' and F keep the values the procedure returned.
+                ' Texture codes are turned into descriptions for all six samples.
                 Case SoilTextureAnalyteIDExport
                     myAnalyte = "Soil Texture"
 
@@ -231,12 +230,44 @@ Public Class rptSoilAnalysisAnalyteMulti
                     myDResultText = m_dataUtil.GetDBField("Ref_SoilTexture", "SoilTextureID", "Description", textureColourID) & ""
                     myDResultValue = DBNull.Value
 
+                    If Data.DataUtil.isBlank(myDR("E_ResultText")) Then
+                        textureColourID = Data.DataUtil.convLong(myDR("E_ResultValue"), 0)
+                    Else
+                        importRAlias = myDR("E_ResultText")
+                        textureColourID =
+                        (From x In dc.AnalyteSoilTextureImports
+                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Select x.SoilTextureID).FirstOrDefault
+                        If textureColourID = 0 Then
+                            If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
+                        End If
+                    End If
+
+                    myEResultText = m_dataUtil.GetDBField("Ref_SoilTexture", "SoilTextureID", "Description", textureColourID) & ""
+                    myEResultValue = DBNull.Value
+
+                    If Data.DataUtil.isBlank(myDR("F_ResultText")) Then
+                        textureColourID = Data.DataUtil.convLong(myDR("F_ResultValue"), 0)
+                    Else
+                        importRAlias = myDR("F_ResultText")
+                        textureColourID =
+                        (From x In dc.AnalyteSoilTextureImports
+                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Select x.SoilTextureID).FirstOrDefault
+                        If textureColourID = 0 Then
+                            If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
+                        End If
+                    End If
+
+                    myFResultText = m_dataUtil.GetDBField("Ref_SoilTexture", "SoilTextureID", "Description", textureColourID) & ""
+                    myFResultValue = DBNull.Value
+
 
                 Case SoilColourAnalyteIDExport
                     myAnalyte = "Soil Colour"
 
                     ' Colour follows the same rules as texture, using the colour alias table and
-                    ' Ref_SoilColour. Again only the first four samples are converted.
+                    ' Ref_SoilColour. Again all six samples are converted.
                     If Data.DataUtil.isBlank(myDR("ResultText")) Then
                         textureColourID = Data.DataUtil.convLong(myDR("ResultValue"), 0)
                     Else
@@ -302,6 +333,38 @@ Public Class rptSoilAnalysisAnalyteMulti
 
                     myDResultText = m_dataUtil.GetDBField("Ref_SoilColour", "SoilColourID", "Description", textureColourID) & ""
                     myDResultValue = DBNull.Value
+
+                    If Data.DataUtil.isBlank(myDR("E_ResultText")) Then
+                        textureColourID = Data.DataUtil.convLong(myDR("E_ResultValue"), 0)
+                    Else
+                        importRAlias = myDR("E_ResultText")
+                        textureColourID =
+                        (From x In dc.AnalyteSoilColourImports
+                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Select x.SoilColourID).FirstOrDefault
+                        If textureColourID = 0 Then
+                            If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
+                        End If
+                    End If
+
+                    myEResultText = m_dataUtil.GetDBField("Ref_SoilColour", "SoilColourID", "Description", textureColourID) & ""
+                    myEResultValue = DBNull.Value
+
+                    If Data.DataUtil.isBlank(myDR("F_ResultText")) Then
+                        textureColourID = Data.DataUtil.convLong(myDR("F_ResultValue"), 0)
+                    Else
+                        importRAlias = myDR("F_ResultText")
+                        textureColourID =
+                        (From x In dc.AnalyteSoilColourImports
+                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Select x.SoilColourID).FirstOrDefault
+                        If textureColourID = 0 Then
+                            If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
+                        End If
+                    End If
+
+                    myFResultText = m_dataUtil.GetDBField("Ref_SoilColour", "SoilColourID", "Description", textureColourID) & ""
+                    myFResultValue = DBNull.Value
 
                 ' Rows for the import-side texture and colour analytes are always dropped; only
                 ' the export-side rows are shown.
