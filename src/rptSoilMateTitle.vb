@@ -186,9 +186,9 @@ Public Class rptSoilMateTitle : Inherits ActiveReport3
                     "Left Join ManagementZone MZ on MZ.PaddockID = P.PaddockID " & _
                     "Left Join PaddockSection PS on PS.ManagementZoneID = MZ.ManagementZoneID  " & _
                     "Where PS.PaddockSectionID = (Select Top 1 x.PaddockSectionID From LabTestPrelogged x Where x.LabTestPreloggedID = @LabTestPreloggedID)"
-                Dim dbConnection As New SqlClient.SqlConnection(g_connectionString)
+                Using dbConnection As New SqlClient.SqlConnection(g_connectionString)
                 dbConnection.Open()
-                Dim dbCommand As New SqlClient.SqlCommand(SQL, dbConnection)
+                Using dbCommand As New SqlClient.SqlCommand(SQL, dbConnection)
                 dbCommand.Parameters.AddWithValue("@LabTestPreloggedID", m_localRecommendation.localRecommendationSoilMate.LabTestPreloggedID)
                 ' If no row matches, ExecuteScalar returns Nothing, which converts to 0, and
                 ' loadDetail is then called with ID 0.
@@ -210,6 +210,8 @@ Public Class rptSoilMateTitle : Inherits ActiveReport3
                 m_farm.loadDetail(EditModes.Edit, FarmID)
 
                 dbConnection.Close()
+                End Using
+                End Using
             End If
             If Not m_organisation Is Nothing Then m_line1 = m_organisation.OrganisationName Else m_line1 = "[Trading Name Unknown]"
             If Not m_farm Is Nothing Then m_line2 = "Contact: " & m_farm.Contact.FirstName & " " & m_farm.Contact.Surname Else m_line2 = "[Farm Unknown]"
