@@ -71,11 +71,12 @@ Partial Public Class rptWABAcrePasture
             ' built above.
             m_evalModelWABAcrePasture = New EvaluationModel.EvaluationModelWABAcrePasture(Me.m_localRecommendationEvaluation(1), lAcrePastureParams)
             With m_evalModelWABAcrePasture
-                ' If calculateModel throws, the report still prints, and the model fields below
-                ' show whatever values the model holds at that point.
+                ' If calculateModel throws, the error is passed on to the caller and the model
+                ' fields below are not filled.
                 Try
                     .calculateModel()
                 Catch ex As Exception
+                    Throw
 
                 End Try
 
