@@ -46,7 +46,7 @@ Partial Public Class xlsReport_Generic_MISARA
             rowNum += 1
             .Cells(rowNum, 3).Value = "Client:"
             ' This data context is kept open and used again for the Boron lookup further down.
-            Dim c As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
+            Using c As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
 
             ' The lab test is read again by ID to reach the paddock section and then the farm. The
             ' Client cell stays empty if either lookup finds nothing.
@@ -347,6 +347,7 @@ Partial Public Class xlsReport_Generic_MISARA
                                  m_evaluationModelSMGeneric.Comment_Mo, " Ideal 0.8 - 1.2")
             End If
 
+            End Using
 
         End With
     End Sub
