@@ -80,12 +80,22 @@ Partial Public Class xlsReport_Generic_MISARA
         iRow += 1 : WriteBarGraphRowData("Na", 0.5, 7, m_localRecommendationEvaluation.getAnalyteValue(NA_0530, Nothing).Value, iRow, sheet)
 
         ' K
-        lBase = (((m_localRecommendationEvaluation.getAnalyteValue(K_DESIRED, Nothing) / 780) / m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing)) * 100 / 1.123) - 0.5 ' reduce by 0.5
-        hBase = (((m_localRecommendationEvaluation.getAnalyteValue(K_DESIRED, Nothing) / 780) / m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing)) * 100 / 1.123) + 0.5 ' increase by 0.5
+        If m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing).HasValue Then
+            lBase = (((m_localRecommendationEvaluation.getAnalyteValue(K_DESIRED, Nothing) / 780) / m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing)) * 100 / 1.123) - 0.5 ' reduce by 0.5
+            hBase = (((m_localRecommendationEvaluation.getAnalyteValue(K_DESIRED, Nothing) / 780) / m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing)) * 100 / 1.123) + 0.5 ' increase by 0.5
+        Else
+            lBase = 0
+            hBase = 0
+        End If
         iRow += 1 : WriteBarGraphRowData("K", lBase, hBase, m_localRecommendationEvaluation.getAnalyteValue(K_25, Nothing).Value, iRow, sheet)
         ' Mg
-        lBase = (((m_localRecommendationEvaluation.getAnalyteValue(MG_DESIRED, Nothing) / 240) / m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing)) * 100 / 1.123) - 1 ' reduce by 1
-        hBase = (((m_localRecommendationEvaluation.getAnalyteValue(MG_DESIRED, Nothing) / 240) / m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing)) * 100 / 1.123) + 2 ' increase by 2.0
+        If m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing).HasValue Then
+            lBase = (((m_localRecommendationEvaluation.getAnalyteValue(MG_DESIRED, Nothing) / 240) / m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing)) * 100 / 1.123) - 1 ' reduce by 1
+            hBase = (((m_localRecommendationEvaluation.getAnalyteValue(MG_DESIRED, Nothing) / 240) / m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing)) * 100 / 1.123) + 2 ' increase by 2.0
+        Else
+            lBase = 0
+            hBase = 0
+        End If
         iRow += 1 : WriteBarGraphRowData("Mg", lBase, hBase, m_localRecommendationEvaluation.getAnalyteValue(MG_1020, Nothing).Value, iRow, sheet)
         ' SEASONALLY ADJUSTED Ca
         If m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing) < 7 Then : lBase = 58 : hBase = 64
@@ -116,7 +126,7 @@ Partial Public Class xlsReport_Generic_MISARA
         ElseIf lPFoundW > hBase Then
             lPFound_per = (lPFoundW / hBase) * 115
         Else
-            lPFound_per = 90 + (30 / (hBase - lPFoundW) + (lPFoundW - lBase))
+            lPFound_per = 85 + (30 / (hBase - lBase)) * (lPFoundW - lBase)
         End If
 
         ' This is a second P reading (analyte 14) scored against the same lower and upper limits
@@ -128,13 +138,16 @@ Partial Public Class xlsReport_Generic_MISARA
         ElseIf lPFound > hBase Then
             hPFound_per = (lPFound / hBase) * 115
         Else
-            hPFound_per = 90 + (30 / (hBase - lPFound) + (lPFound - lBase))
+            hPFound_per = 85 + (30 / (hBase - lBase)) * (lPFound - lBase)
         End If
         iRow += 1 : WriteBarGraphRowData("S", 20, 60, m_localRecommendationEvaluation.getAnalyteValue(9, Nothing).Value, iRow, sheet)
         iRow += 1 : WriteBarGraphRowData("N", 90, 120, m_localRecommendationEvaluation.getAnalyteValue(NITROGEN, Nothing).Value, iRow, sheet)
         iRow += 1 : WriteBarGraphRowData("pH", 6, 6.5, m_localRecommendationEvaluation.getAnalyteValue(3, Nothing).Value, iRow, sheet)
         iRow += 1 : WriteBarGraphRowData("OM", 4, 6, m_localRecommendationEvaluation.getAnalyteValue(COLLOIDAL_ORGANIC_MATTER, Nothing).Value, iRow, sheet)
-        iRow += 1 : WriteBarGraphRowData("TEC", 10, 25, m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing).Value, iRow, sheet)
+        iRow += 1
+        If m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing).HasValue Then
+            WriteBarGraphRowData("TEC", 10, 25, m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing).Value, iRow, sheet)
+        End If
 
         iRow += 1 : sheet.Cells(iRow, 1).Value = "P<7.5" : sheet.Cells(iRow, 2).Value = lPFound_per
 
