@@ -98,12 +98,12 @@ Partial Public Class xlsReport_Generic_MISARA
         sheet.Cells(rowIndex, 3).Value = "Unit"
 
         sheet.Cells(rowIndex, 4).Value = "Desired Level"
-        sheet.Range(sheet.Cells(rowIndex, 4), sheet.Cells(rowIndex, 4)).HorizontalAlignment = Windows.Forms.HorizontalAlignment.Center
+        sheet.Range(sheet.Cells(rowIndex, 4), sheet.Cells(rowIndex, 4)).HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
         sheet.Cells(rowIndex, 4).WrapText = True
 
         sheet.Cells(rowIndex, 5).Value = "Level Found"
         sheet.Cells(rowIndex, 5).WrapText = True
-        sheet.Range(sheet.Cells(rowIndex, 5), sheet.Cells(rowIndex, 5)).HorizontalAlignment = Windows.Forms.HorizontalAlignment.Center
+        sheet.Range(sheet.Cells(rowIndex, 5), sheet.Cells(rowIndex, 5)).HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
         rowIndex = rowIndex + 1
         ' The 6-point rows are spacers between groups. The charts are placed at fixed point
         ' offsets, so changing any row height moves the rows relative to the bars.
@@ -264,7 +264,7 @@ Partial Public Class xlsReport_Generic_MISARA
         ' These sub-headers sit over columns 4 and 5 for the Ca, Mg and K rows below.
         sheet.Cells(rowIndex, 4).Value = "ppm"
         sheet.Cells(rowIndex, 5).Value = "kg/ha"
-        sheet.Range(sheet.Cells(rowIndex, 4), sheet.Cells(rowIndex, 5)).HorizontalAlignment = Windows.Forms.HorizontalAlignment.Center
+        sheet.Range(sheet.Cells(rowIndex, 4), sheet.Cells(rowIndex, 5)).HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
         rowIndex = rowIndex + 1
 
         WriteBarChartData(sheet, rowIndex, "Calcium (Ca)", _
