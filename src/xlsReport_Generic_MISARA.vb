@@ -184,7 +184,12 @@ Partial Public Class xlsReport_Generic_MISARA
         Try
           ' Omitted arguments take Excel's defaults, and xlNoChange keeps the workbook's current
           ' access mode.
-          _oWorkbook.SaveAs(fileName, , , , , , excel.XlSaveAsAccessMode.xlNoChange)
+          If m_nExcelVersion >= 12 Then
+            ' 56 is the Excel 97-2003 workbook format, matching the .xls extension.
+            _oWorkbook.SaveAs(fileName, 56, , , , , excel.XlSaveAsAccessMode.xlNoChange)
+          Else
+            _oWorkbook.SaveAs(fileName, , , , , , excel.XlSaveAsAccessMode.xlNoChange)
+          End If
           MessageBox.Show("Report generation Successful.", modMain.ApplicationTitle(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         Catch ex As Exception
           MessageBox.Show("Error generating report to Excel file - " & ex.Message, modMain.ApplicationTitle(), MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -202,6 +207,12 @@ Partial Public Class xlsReport_Generic_MISARA
           _oWorkbook = Nothing
           _oExcelApp = Nothing
         End Try
+      Else
+        If _oWorkbook IsNot Nothing Then _oWorkbook.Close(TriState.False)
+        If _oExcelApp IsNot Nothing Then _oExcelApp.Quit()
+        _oWorksheet = Nothing
+        _oWorkbook = Nothing
+        _oExcelApp = Nothing
       End If
     End If
   End Sub
