@@ -15,9 +15,9 @@ Partial Public Class frmDetailLabTestPrelogged4
             Case 7, 9
 
                 Dim dr As C1.Win.C1FlexGrid.Row = myGrid.Rows(e.Row)
-                ' The row's Evaluation text must resolve to an ID. Calling .Value on an empty
-                ' Integer? throws InvalidOperationException.
+                ' A row whose Evaluation text gives no ID has no parameters to show.
                 Dim evalID As Integer? = getEvalIDFromRow(CStr(dr("Evaluation")))
+                If Not evalID.HasValue Then Exit Sub
                 Dim eval As New Recommendation.Evaluation(evalID.Value)
 
                 ' Check if evaluation has supplementary screen and if so, show the screen
