@@ -105,7 +105,7 @@ Partial Public Class frmDetailLabTestPrelogged4
             If row("Barcode") <> "" Then
                 ' Any entry holding "[0]" counts as no evaluation, which covers the "<No
                 ' Evaluation> [0]" placeholder that listEvaluations puts first.
-                If row("Evaluation") = "" Or row("evaluation") = "<No Evaluation> [0]" Or row("Evaluation").ToString.Contains("[0]") Then
+                If row("Evaluation") = "" OrElse row("evaluation") = "<No Evaluation> [0]" OrElse row("Evaluation").ToString.Contains("[0]") Then
                     ' Checking stops at the first failing row, and the error is set on the whole
                     ' grid rather than on the cell.
                     Me.error_Detail.SetError(grid_Samples, "An evaluation must be selected for barcode " & row("Barcode") & ".")
