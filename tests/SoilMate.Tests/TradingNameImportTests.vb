@@ -93,4 +93,22 @@ Public Class TradingNameImportTests
         Assert.Equal({"G100", "G200"}.Where(Function(a) a <> cleared).ToArray(), S.Rows("SELECT Reference FROM OrganisationReference WHERE OrganisationID = " & org.ID).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 
+    ' J9: a grower account typed into Add Trading Name is saved with the new trading name.
+    <Fact>
+    Public Sub GrowerAccountTypedInNewTradingNameIsSaved()
+        Dim name As String = "New accounts " & Environment.TickCount Mod 100000
+        Using window As Form = New SoilMate.Data.Organisation().formDetail(SoilMate.Data.EditModes.Add, 0)
+            window.Show()
+            Application.DoEvents()
+            window.Controls.Find("txtOrganisationName", True)(0).Text = name
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(window.Controls.Find("grdOrganisationReference", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            grid.StartEditing(1, 1)
+            grid.Editor.Text = "G300"
+            grid.FinishEditing()
+            CallMember(window, "cmdOK_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
+        Assert.Equal({"G300"}, S.Rows("SELECT r.Reference FROM OrganisationReference r INNER JOIN Organisation o ON o.OrganisationID = r.OrganisationID WHERE o.OrganisationName = '" & name & "'").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
 End Class
