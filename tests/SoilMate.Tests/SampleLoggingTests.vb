@@ -309,6 +309,32 @@ Public Class SampleLoggingTests
         Assert.Equal(30, CInt(added("SampleDepthTo")))
     End Sub
 
+    ' J16: Save Changes in a sample's Sample Detail with a mistyped Depth To ("3O") keeps the dialog open with the
+    ' entries, and the corrected depth is then saved (the dialog closed as cancelled and the edits were lost).
+    <Fact>
+    Public Sub MistypedDepthKeepsSampleDetailOpen()
+        Dim po As String = "MD" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Mistyped " & po).ID, "Mistyped paddock")
+        Dim batch As Integer = LoggedBatch(po, 3, S.NewSection(paddock.ID).ID)
+        Dim kept As String = Nothing
+        Using window As frmDetailLabTestPrelogged3 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
+            window.Show()
+            Application.DoEvents()
+            WithSampleDetail(window, "grdSamples_CellButtonClick", Sub(dialog)
+                                                                       Dim closing As Boolean = False
+                                                                       AddHandler dialog.FormClosing, Sub() closing = True
+                                                                       ChangedDepthTo("3O")(dialog)
+                                                                       If closing Then Return
+                                                                       kept = dialog.Controls.Find("text_DepthTo", True)(0).Text
+                                                                       ChangedDepthTo("30")(dialog)
+                                                                   End Sub, Nothing, New C1.Win.C1FlexGrid.RowColEventArgs(1, 1))
+            CallMember(window, "ebgButtonSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Assert.Equal("3O", kept)
+        Assert.Equal(30, CInt(S.Rows("SELECT SampleDepthTo FROM LabTestPrelogged WHERE Barcode = '" & po & "A'").Rows(0)(0)))
+    End Sub
+
     ' J16: in the Sample Logging window of a single-depth batch (type 1), a sample added with Add Sample without an
     ' evaluation (Sample Detail's 0, as for a user who never picked one) is saved without one, and the order opens again.
     <Fact>
