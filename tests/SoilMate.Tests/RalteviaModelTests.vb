@@ -128,6 +128,15 @@ Public Class RalteviaModelTests
         Assert.Equal(20, CInt(S.Rows("SELECT rea.ActualAnalyteStatus FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = 9 AND lt.ReportRef = 'RM101' AND re.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
+    ' J29: a phosphorus rate adjusted on the recommendation (15.5 kg/ha) is the BNS soil window's rate, as an
+    ' adjusted nitrogen rate is (the window showed the model's rate instead).
+    <Fact>
+    Public Sub BnsSoilWindowShowsAdjustedPhosphorusRate()
+        Dim id As Integer = Generated("RM101-2", 602, True)
+        Assert.True(New DataUtil().ExecuteNonQuery("UPDATE RecommendationEvaluationAnalyte SET AdjustedApplyAmount = 15.5 WHERE AnalyteID = 13 AND RecommendationEvaluationID IN (SELECT RecommendationEvaluationID FROM RecommendationEvaluation WHERE RecommendationID = " & id & ")"))
+        Assert.Contains("|PHOSPHORUS=15.5|", ModelWindow(id, EvalModels.RALTEVIA_BNSModel_V2))
+    End Sub
+
     ' Plant test wheat whole tops (14) on RM201: 12 g over 40 plants = 0.3 g, emerged 20 May and sampled
     ' 15 July = 56 days.
     <Fact>
