@@ -116,6 +116,33 @@ Public Class ServerJobTests
         Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("%PDF-1.4 report")), message)
     End Sub
 
+    ' J30: a mistyped second address in the e-mail dialog ("adviser@@farm.example") keeps the dialog open, and once
+    ' corrected the report goes to both addresses (it went to the first one only, without a word).
+    <Fact>
+    Public Sub MistypedSecondAddressKeepsEmailDialogOpen()
+        Dim pdf As String = Path.Combine(S.AppFolder, "report2.pdf")
+        File.WriteAllText(pdf, "%PDF-1.4 report")
+        Dim subject As String = "Report PDF " & Guid.NewGuid().ToString("N")
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog As Form = Application.OpenForms.OfType(Of frmEmail)().FirstOrDefault()
+                                   If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                                   timer.Stop()
+                                   dialog.Controls.Find("text_To", True)(0).Text = "grower@farm.example;adviser@@farm.example"
+                                   dialog.Controls.Find("text_Subject", True)(0).Text = subject
+                                   CType(dialog.Controls.Find("button_Send", True)(0), Button).PerformClick()
+                                   If dialog.DialogResult <> DialogResult.None Then Return
+                                   dialog.Controls.Find("text_To", True)(0).Text = "grower@farm.example;adviser@farm.example"
+                                   CType(dialog.Controls.Find("button_Send", True)(0), Button).PerformClick()
+                               End Sub
+        timer.Start()
+        Email.SendEmail(pdf, "Report.pdf", "", "Report PDF")
+        timer.Dispose()
+        AssertNoUiErrors()
+        Dim message As String = Directory.GetFiles(Path.Combine(ServerData(), "mail", "new")).Select(Function(f) File.ReadAllText(f)).Single(Function(m) m.Contains(subject))
+        Assert.Contains("adviser@farm.example", message)
+    End Sub
+
     ' J2: an Updater.xml on the update server that names a newer version makes the start offer it.
     <Fact>
     Public Sub UpdaterXmlOfANewerVersionIsOffered()
