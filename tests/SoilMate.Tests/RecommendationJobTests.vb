@@ -24,6 +24,26 @@ Public Class RecommendationJobTests
         End Using
     End Function
 
+    ' J28: a nutrient balance file of one fertiliser (Urea), opened twice in the Nutrient Balance window, lists it
+    ' once (the second opening added it again and the balance counted it twice).
+    <Fact>
+    Public Sub NutrientBalanceFileOpenedTwiceListsItsFertiliserOnce()
+        Dim file As String = IO.Path.Combine(S.AppFolder, "balance.xml")
+        Using writer As New IO.StreamWriter(file)
+            Call New Xml.Serialization.XmlSerializer(GetType(SoilMate.Link.NutrientBalance)).Serialize(writer, New SoilMate.Link.NutrientBalance With {.NutrientBalanceFertlizerCollection = {New SoilMate.Link.NutrientBalanceFertlizer With {.BlendSelection = 1, .FPDBlendID = 1, .RateLink = 100}}})
+        End Using
+        Using window As New frmDetailRecommendationNutrientBalanceLink(Nothing)
+            window.Show()
+            Application.DoEvents()
+            For i As Integer = 1 To 2
+                FileDialogs.AnswerNext(file)
+                CallMember(window, "btnOpen_Click", window, EventArgs.Empty)
+            Next
+            AssertNoUiErrors()
+            Assert.Equal(2, CType(window.Controls.Find("grdFertilizer", True)(0), C1.Win.C1FlexGrid.C1FlexGrid).Rows.Count)
+        End Using
+    End Sub
+
     ' J26/J28: a recommendation without a lab test saves from its window (Save runs doSave).
     <Fact>
     Public Sub RecommendationWithoutLabTestSaves()
