@@ -396,7 +396,7 @@ Public Class frmAbout
                 End If
                 ' An earlier export is kept under a timestamped name instead of being overwritten.
                 If File.Exists(strExportFile) Then
-                    strOldPath = targetPath & "SoilMateExport_" & Format(Now, "ddmmyyhhmmss") & ".zip"
+                    strOldPath = targetPath & "SoilMateExport_" & Format(Now, "ddMMyyHHmmss") & ".zip"
                     File.Move(strExportFile, strOldPath)
                 End If
                 Dim compFile As System.IO.FileStream
@@ -479,7 +479,7 @@ Public Class frmAbout
             ' A failure to save the version record is only logged, not shown.
             If Not objVersion.updateDetail(Nothing) Then
                 If objVersion.LastError <> "" Then
-                    DataUtil.writeToLog(strLogFile, Format(Now(), "yyyy-MM-dd hh:mm:ss") & " - " & objVersion.LastError & vbCrLf)
+                    DataUtil.writeToLog(strLogFile, Format(Now(), "yyyy-MM-dd HH:mm:ss") & " - " & objVersion.LastError & vbCrLf)
                 End If
             End If
 
@@ -491,7 +491,7 @@ Public Class frmAbout
                 'Write msg to log file
                 strMsg = "Reference data update completed.  To check the details," & _
                          "  please see the log file " & strLogFile & "."
-                DataUtil.writeToLog(strLogFile, Format(Now(), "yyyy-MM-dd hh:mm:ss") & " - " & udt.LastError & vbCrLf)
+                DataUtil.writeToLog(strLogFile, Format(Now(), "yyyy-MM-dd HH:mm:ss") & " - " & udt.LastError & vbCrLf)
             Else
                 strMsg = "Reference data update completed successfully."
             End If

@@ -243,7 +243,7 @@ Partial Public Class WebUpdateUtil
 
         Catch ex As Exception
             'log errors to file
-            Data.DataUtil.writeToLog(_errorlogpath, Format(Now, "yyyy-MM-dd hh:mm:ss") _
+            Data.DataUtil.writeToLog(_errorlogpath, Format(Now, "yyyy-MM-dd HH:mm:ss") _
                & " - Update to table " & sTable & ", primary id " & ex.Message & vbNewLine)
             Throw
         End Try
