@@ -176,6 +176,7 @@ Public Class frmEvalModelWABAcreGrain
         ' GetTempFileName creates an empty .tmp file and returns its full path, so Combine returns
         ' it unchanged. The PDF is written to the same name with a .pdf extension.
         file = System.IO.Path.ChangeExtension(System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetTempFileName), ".pdf")
+        System.IO.File.Delete(System.IO.Path.ChangeExtension(file, ".tmp"))
         pdf = New PdfExport
 
         Try
@@ -187,6 +188,7 @@ Public Class frmEvalModelWABAcreGrain
             pdf = Nothing
         Catch ex As Exception
             MsgBox("Error exporting PDF file - " & ex.Message)
+            Exit Sub
         Finally
             myReport = Nothing
             pdf = Nothing
@@ -198,6 +200,7 @@ Public Class frmEvalModelWABAcreGrain
         Catch ex As Exception
             MsgBox("Error Sending Email - " & ex.Message)
         End Try
+        System.IO.File.Delete(file)
 
     End Sub
 #End Region
