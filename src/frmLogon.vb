@@ -74,6 +74,7 @@ Public Class frmLogon
       Dim bm As Bitmap = New Bitmap(25, 15)
       Dim gr As Graphics = Graphics.FromImage(bm)
       gr.Dispose()
+      bm.Dispose()
 
       Dim bm2 As Bitmap = New Bitmap(32, 32)
       Dim gr2 As Graphics = Graphics.FromImage(bm2)
@@ -83,6 +84,7 @@ Public Class frmLogon
       Dim hIcon As IntPtr = bm2.GetHicon()
       Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
       DestroyIcon(hIcon)
+      bm2.Dispose()
     End If
   End Sub
 
@@ -313,7 +315,7 @@ Public Class frmLogon
           picture_Brand.Visible = True
           Dim img = CType(GetReportImage(licence, True), Bitmap)
           If img Is Nothing Then
-            picture_Brand.Visible = True
+            picture_Brand.Visible = False
           Else
             picture_Brand.Image = img
             picture_Brand.Width = CInt(img.Width * Math.Min(m_brandHeight / img.Height, m_brandWidth / img.Width))
