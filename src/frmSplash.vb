@@ -290,7 +290,7 @@ Public Class frmSplash
         If Me.InvokeRequired Then
             Return Me.Invoke(New WillUpdateReferenceData(AddressOf WillUpdate_Threadsafe), {bResponse})
         Else
-            Return WillUpdate_Threadsafe(Me.Handle)
+            Return WillUpdate_Threadsafe(bResponse)
         End If
     End Function
     Private Function WillUpdate_Threadsafe(ByVal bResponse As Boolean) As MsgBoxResult
@@ -318,8 +318,9 @@ Public Class frmSplash
     Public Sub CloseForm()
         If Me.InvokeRequired Then
             Me.Invoke(New CloseFormDelegate(AddressOf CloseForm_Threadsafe), Nothing)
+        Else
+            CloseForm_Threadsafe()
         End If
-        CloseForm_Threadsafe()
 
     End Sub
     Private Sub CloseForm_Threadsafe()
@@ -364,6 +365,7 @@ Public Class frmSplash
                 Dim iconG As Graphics
                 iconG = Graphics.FromImage(ico)
                 iconG.Dispose()
+                ico.Dispose()
 
                 ' The title bar icon is the splash image scaled down to 32 x 32.
                 ico = New Bitmap(32, 32)
@@ -375,6 +377,7 @@ Public Class frmSplash
                 Dim hIcon As IntPtr = ico.GetHicon
                 Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
                 DestroyIcon(hIcon)
+                ico.Dispose()
             Else
                 m_bCustomSplash = False
                 With Me.picSplash
