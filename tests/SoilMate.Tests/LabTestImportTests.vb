@@ -145,6 +145,32 @@ Public Class LabTestImportTests
         Assert.Equal("Brown", Convert.ToString(S.Rows("SELECT ResultText FROM LabTestAnalyte WHERE AnalyteID = 1 AND LabTestID = " & labTestID).Rows(0)(0)))
     End Sub
 
+    ' J63: a RALTEVIA file whose middle test is already stored imports the other two, each into its own paddock.
+    <Fact>
+    Public Sub RalteviaTestsAfterAStoredOneKeepTheirPaddocks()
+        SetWindowGlobals()
+        Dim ref As String = "SK" & Environment.TickCount Mod 1000000
+        Dim sample As Func(Of String, String, String) =
+            Function(labNo, paddock) "<LabTest LabNo='" & labNo & "' SampleRef='" & labNo & "' SamplingDate='2025-03-04' PaddockName='" & paddock & "' PaddockSectionName='" & paddock & " flat'>" &
+                "<LabTestRALTEVIA AnalysisDate='2025-03-12' ReceivedDate='2025-03-07' SampleType='Soil' BacreHortiType='Broadacre' Zone='1' PU0BacreCrop='1' />" &
+                "<LabTestRALTEVIASoil SampleDepthFrom='0' SampleDepthTo='10' /><Analyte Test='pH_CaCl2' Value='5.4' /></LabTest>"
+        For Each grower As String In {"Earlier " & ref, "Later " & ref}
+            Dim xml As String = "<LabResult Orgin='RALTEVIA' Version='1'><LabTestGroup GrowerName='" & grower & "' FarmName='" & grower & " farm' CropYear='2025' CropSeason='1'>" &
+                "<LabTestGroupRALTEVIA GrowerAccount='" & grower & "' />" & If(grower.StartsWith("Earlier"), sample(ref & "2", "Creek"), sample(ref & "1", "Creek") & sample(ref & "2", "Creek") & sample(ref & "3", "Hill")) &
+                "</LabTestGroup></LabResult>"
+            Using window As New frmImportLabTestManual(CType(New Xml.Serialization.XmlSerializer(GetType(LabResult)).Deserialize(New StringReader(xml)), LabResult), SoilMate.LabTest.ImportOrigins.RALTEVIA)
+                window.Show()
+                Application.DoEvents()
+                CallMember(window, "button_Import_Click", window, EventArgs.Empty)
+                AssertNoUiErrors()
+            End Using
+        Next
+        Dim paddocks As DataTable = S.Rows("SELECT lt.ReportRef, p.PaddockName FROM LabTest lt INNER JOIN PaddockSection ps ON ps.PaddockSectionID = lt.PaddockSectionID " &
+                                           "INNER JOIN ManagementZone m ON m.ManagementZoneID = ps.ManagementZoneID INNER JOIN Paddock p ON p.PaddockID = m.PaddockID " &
+                                           "WHERE lt.ReportRef LIKE '" & ref & "%' ORDER BY lt.ReportRef")
+        Assert.Equal({ref & "1=Creek", ref & "2=Creek", ref & "3=Hill"}, paddocks.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "=" & r(1)).ToArray())
+    End Sub
+
     ' J63: a file in neither lab format is rejected by the loader (the program then reports the errors).
     <Fact>
     Public Sub ForeignXmlIsNotALabResult()
