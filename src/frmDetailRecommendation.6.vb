@@ -527,7 +527,7 @@ Partial Public Class frmDetailRecommendation
                         ' A failed update shows a message but does not cancel the edit, so the
                         ' cell keeps the new value.
                         If Not .labTestRALTEVIASoil.updateDetail(Nothing) Then
-                            MsgBox("Error updating LabTest Gravel (%) - " & .LastError, MsgBoxStyle.Exclamation)
+                            MsgBox("Error updating LabTest Gravel (%) - " & .labTestRALTEVIASoil.LastError, MsgBoxStyle.Exclamation)
                         End If
 
                     End With
