@@ -557,6 +557,7 @@ Partial Public Class frmDetailRecommendation
             ' then gives the .pdf name; for example, ...\Temp\tmp1A2B.tmp becomes
             ' ...\Temp\tmp1A2B.pdf.
             filePath = Path.ChangeExtension(Path.Combine(Path.GetTempPath, Path.GetTempFileName), ".pdf")
+            File.Delete(Path.ChangeExtension(filePath, ".tmp"))
             Dim econv As New DataDynamics.ActiveReports.Export.Pdf.PdfExport
             Try
                 'Get the recommendation report
@@ -567,6 +568,7 @@ Partial Public Class frmDetailRecommendation
                 econv.Export(rpt.Document, filePath)
             Catch ex As Exception
                 MsgBox("Error exporting PDF file - " & ex.Message)
+                Exit Sub
             Finally
                 rpt = Nothing
                 econv = Nothing
@@ -577,6 +579,7 @@ Partial Public Class frmDetailRecommendation
             Catch ex As Exception
                 MsgBox("Error Sending Email - " & ex.Message)
             End Try
+            File.Delete(filePath)
         Finally
             Me.Cursor = Cursors.Default
         End Try
