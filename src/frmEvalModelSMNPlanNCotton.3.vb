@@ -132,8 +132,10 @@ Partial Public Class frmEvalModelSMNPlanNCotton
   End Sub
   Private Sub button_Email_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_Email.Click
      ' GetTempFileName already returns a full path, so Combine yields it unchanged. Swapping the
-     ' extension gives a unique .pdf name next to the empty .tmp file that the call creates.
-     Dim reportFileName As String = Path.ChangeExtension(Path.Combine(IO.Path.GetTempPath, Path.GetTempFileName()), ".pdf")
+     ' extension gives a .pdf name next to the empty .tmp file that the call creates, which is then deleted.
+     Dim tempName As String = Path.GetTempFileName()
+     Dim reportFileName As String = Path.ChangeExtension(Path.Combine(IO.Path.GetTempPath, tempName), ".pdf")
+     File.Delete(tempName)
      Dim r As rptNPlanNCotton2
      Dim _pdfe As New PdfExport
      Try
@@ -144,6 +146,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
         _pdfe = Nothing
      Catch ex As Exception
         MsgBox("Error exporting PDF file - " & ex.Message)
+        Exit Sub
      Finally
         r = Nothing
         _pdfe = Nothing
@@ -155,6 +158,10 @@ Partial Public Class frmEvalModelSMNPlanNCotton
      Catch ex As Exception
         MsgBox("Error Sending Email - " & ex.Message)
 
+     End Try
+     Try
+        File.Delete(reportFileName)
+     Catch ex As IOException
      End Try
   End Sub
 #End Region 'Form Control
