@@ -125,7 +125,8 @@ Public Class frmEvalModelWABAcreGrain
 
         Catch ex As Exception
             MsgBox("Error printing report: " & ex.Message)
-
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
@@ -144,7 +145,8 @@ Public Class frmEvalModelWABAcreGrain
 
         Catch ex As Exception
             MsgBox("Error printing report: " & ex.Message)
-
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub button_Export_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles button_Export.Click
