@@ -518,6 +518,7 @@ Public Class frmEvalModelWABAcreGrain
     Private Function invalidParams() As Boolean
         'checks that the minimum value fields contain valid data
         'if valid only returns false (ie do not halt the execution)
+        error_Detail.Clear()
         If cboCropType.SelectedValue Is Nothing Then
             cboCropType.Focus()
             error_Detail.SetError(cboCropType, "Please select a crop type.")
