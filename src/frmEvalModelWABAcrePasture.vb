@@ -178,6 +178,11 @@ Public Class frmEvalModelWABAcrePasture
             Email.SendEmail(tmpFilePath, "Report.pdf", "", "Report PDF")
         Catch ex As Exception
             MsgBox("Error Sending Email - " & ex.Message)
+        Finally
+            Try
+                System.IO.File.Delete(tmpFilePath)
+            Catch
+            End Try
         End Try
 
     End Sub
