@@ -87,10 +87,13 @@ Partial Public Class frmEvaluationParameter
                         If Not text_YieldVariance.Text = "" AndAlso IsNumeric(text_YieldVariance.Text) Then
                             ' With variance on, low and high are the target yield minus and plus
                             ' that percentage. For example, a yield of 5 with a variance of 10
-                            ' gives a low of 4.5 and a high of 5.5. A blank or non-numeric
-                            ' variance leaves both fields as they were.
+                            ' gives a low of 4.5 and a high of 5.5. A blank variance sets both to
+                            ' the target yield; a non-numeric one leaves both as they were.
                             Me.text_GrainTargetYieldLow.Text = (Convert.ToDouble(yield) - Convert.ToDouble(yield) * CDbl(text_YieldVariance.Text) / 100.0)
                             Me.text_GrainTargetYieldHigh.Text = (Convert.ToDouble(yield) + Convert.ToDouble(yield) * CDbl(text_YieldVariance.Text) / 100.0)
+                        ElseIf text_YieldVariance.Text = "" Then
+                            Me.text_GrainTargetYieldLow.Text = yield
+                            Me.text_GrainTargetYieldHigh.Text = yield
                         End If
                     Else
                         ' Without variance, the low and high yields equal the target yield.
