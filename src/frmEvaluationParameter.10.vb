@@ -138,6 +138,10 @@ Partial Public Class frmEvaluationParameter
     ''' Shows example towns for the selected climate region.
     ''' </summary>
     Private Sub showRegionClimateExamples()
+        If combo_RegionClimate.SelectedValue Is Nothing Then
+            lblRegions.Text = ""
+            Exit Sub
+        End If
 
         ' A DataRowView value appears while the list is still binding, so no example towns are
         ' shown then.
