@@ -86,7 +86,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
             Dim nS As String = displayBlankForNonZero(getPropertyValue("S Rate", mymodelProperties, "value"))
 
             ' Rows 1 to 4 are addressed by fixed index, so grdCalcRates must already hold at least
-            ' five rows. An out-of-range row throws, and the outer Catch swallows it.
+            ' five rows. An out-of-range row throws, and the outer Catch reports it.
             grdCalcRates.Item(1, "nutrient") = "Nitrogen"
             ' When the lab test gives no amount, m_oN has no value, the comparison yields Nothing
             ' and the If falls to Else, so the model's own low, expected and high rates are shown.
@@ -137,6 +137,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
             End If
 
         Catch ex As Exception
+            MessageBox.Show("Error displaying model properties" & vbCrLf & ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
