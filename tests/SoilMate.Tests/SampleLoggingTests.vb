@@ -438,4 +438,25 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
+    ' J16: an order row's grain evaluation parameters (frmEvaluationParameter2, as the order detail opens
+    ' them) save with in-crop N off and the optional low and high protein, harvest index and uptake
+    ' efficiency left blank.
+    <Fact>
+    Public Sub GrainParametersSaveWithOptionalBoxesBlank()
+        Dim item As New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.EvaluationID = 1, .EvalModel = 17}
+        item.GrainData = New GrainNData With {.PlantingDate = New Date(2025, 4, 1), .HarvestDate = New Date(2025, 11, 1), .TargetYield = 2.5D, .TargetProtein = 11, .LocationID = 1, .LocationSoilID = 210, .InCropN = False}
+        Using parameters As New frmEvaluationParameter2(17, 1, item)
+            parameters.Show()
+            Application.DoEvents()
+            For Each box In {"text_GrainTargetProteinLow", "text_GrainTargetProteinHigh", "text_HarvestIndex", "text_UptakeEfficiency"}
+                parameters.Controls.Find(box, True)(0).Text = ""
+            Next
+            parameters.Controls.Find("text_GrainTargetYield", True)(0).Text = "3"
+            CallMember(parameters, "btnSave_Click", parameters, EventArgs.Empty)
+            AssertNoUiErrors()
+            Assert.Equal(3D, parameters.POItem.GrainData.TargetYield)
+            Assert.Null(parameters.POItem.GrainData.HarvestIndexAvg)
+        End Using
+    End Sub
+
 End Class
