@@ -397,6 +397,42 @@ Public Class EvaluationModelTests
         Assert.Equal({420.0, 3.0, 420.0, 10.0, 10.0, 4.0}, S.Rows("SELECT w.WA_PastureCompositionID, w.SoilTextureID, w.WA_RainfallZoneID, w.StockingRateTarget, w.TargetSoilBuildUpDepth, w.BuildUpDevPeriod FROM RecommendationWBAcrePasture w INNER JOIN RecommendationSoilMate rs ON rs.RecommendationSoilMateID = w.RecommendationSoilMateID WHERE rs.RecommendationID = " & id).Rows.Cast(Of DataRow)().Single().ItemArray.Select(Function(v) CDbl(v)).ToArray())
     End Sub
 
+    ' J29: in the WA pasture model window, Calculate with the rainfall zone left on its "[Select Rainfall
+    ' Zone]" prompt is refused, and the saved zone stays 420.
+    <Fact>
+    Public Sub WAPastureWindowRefusesRainfallPrompt()
+        Dim id As Integer = WizardRecommendation("WA pasture prompt " & Environment.TickCount Mod 1000000, 420, {"13=20", "388=40", "9=4", "440=100"},
+                                                 Sub(wizard)
+                                                     For Each combo In {"cboPastureComposition=420", "cboSoilTexture=3", "cboRainfall=420"}
+                                                         CType(wizard.Controls.Find(combo.Split("="c)(0), True)(0), ComboBox).SelectedValue = CInt(combo.Split("="c)(1))
+                                                     Next
+                                                     For Each box In {"txtStockingRateTarget=10", "txtSoilBuildUpDepth=10", "txtBuildUpPd=4"}
+                                                         wizard.Controls.Find(box.Split("="c)(0), True)(0).Text = box.Split("="c)(1)
+                                                     Next
+                                                 End Sub)
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim model As Form = Application.OpenForms.OfType(Of frmEvalModelWABAcrePasture)().FirstOrDefault()
+                                    If model Is Nothing OrElse Not model.Visible Then Return
+                                    answer.Stop()
+                                    CType(model.Controls.Find("cboRainfall", True)(0), ComboBox).SelectedValue = 0
+                                    CallMember(model, "button_Calculate_Click", model, EventArgs.Empty)
+                                    model.Close()
+                                End Sub
+        Try
+            answer.Start()
+            CallMember(window, "loadEvalModel", Recommendation.EvalModels.SoilMate_WABAcrePasture)
+        Finally
+            answer.Dispose()
+        End Try
+        AssertNoUiErrors()
+        window.Dispose()
+        Assert.Equal(420, CInt(S.Rows("SELECT w.WA_RainfallZoneID FROM RecommendationWBAcrePasture w INNER JOIN RecommendationSoilMate rs ON rs.RecommendationSoilMateID = w.RecommendationSoilMateID WHERE rs.RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
     ' J16/J30: a farm made with its paddock in the order window's paddock picker (frmDetailLocationAdd)
     ' gets the contact it prepares, so the Full report of a grain N recommendation on it, whose GrainN
     ' section prints the farm's address, exports (it failed with "Object reference not set").
