@@ -166,7 +166,7 @@ Partial Public Class frmEvaluationParameter
     Public Function getHarvestIndex(ByVal myHI As String) As Double?
         Dim tcHI As Double? = Nothing
         Dim mySQL As String = ""
-        If text_GrainTargetProtein.Text <> "" And IsNumeric(text_GrainTargetProtein.Text) Then
+        If text_GrainTargetProtein.Text <> "" And IsNumeric(text_GrainTargetProtein.Text) AndAlso m_location IsNot Nothing Then
 
             ' Try with user specified value.
             mySQL = "SELECT Top 1 * FROM CropLocationNEfficency"
