@@ -219,6 +219,7 @@ Public Class frmEvalModelSMSoilAmendments
                 If m_dataUtil.validateDouble(l_text, l_evalModelRow.OptionalValue, l_evalModelRow.PositiveValue) Then
                     e.Cancel = False
                 Else
+                    e.Cancel = True
                 End If
             Case EvalModelRowEditType.DoublePercentage
                 If m_dataUtil.validateDouble(l_text, l_evalModelRow.OptionalValue, l_evalModelRow.PositiveValue) Then
