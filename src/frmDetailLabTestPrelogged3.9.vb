@@ -83,7 +83,7 @@ Partial Public Class frmDetailLabTestPrelogged3
                     ' errSymbol is Nothing for the first message and a newline afterwards, so
                     ' messages come out one per line with no leading blank line.
                     errMsg &= errSymbol & "Barcode '" & barcode & "' is duplicated"
-                    errSymbol &= ControlChars.NewLine
+                    errSymbol = ControlChars.NewLine
                     currentRow("Status") = "Duplicate"
                 Else
                     htBarcodes.Add(barcode, i)
