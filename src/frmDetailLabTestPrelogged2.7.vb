@@ -349,6 +349,7 @@ Partial Public Class frmDetailLabTestPrelogged2
             'causing the system to freeze up
             Try
                 trn.Commit()
+                SoilMate.Data.DataUtil.CloseTransaction(trn)
                 m_lastError = ""
                 ' The first commit is final: everything saved above stays saved even if a later
                 ' step fails, and the Finally block then commits or rolls back only this second
