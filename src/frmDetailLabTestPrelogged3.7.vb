@@ -109,6 +109,7 @@ Partial Public Class frmDetailLabTestPrelogged3
         ' Each step is committed and a new transaction opened, so a later failure does not roll
         ' back rows already saved.
         tran.Commit()
+        CloseTransaction(tran)
         m_lastError = ""
         tran = OpenTransaction(m_lastError)
         ' The batch ID is written by direct SQL rather than through updateDetail. For example,
@@ -122,6 +123,7 @@ Partial Public Class frmDetailLabTestPrelogged3
 
 
         tran.Commit()
+        CloseTransaction(tran)
         m_lastError = ""
         tran = OpenTransaction(m_lastError)
 
@@ -238,6 +240,7 @@ Partial Public Class frmDetailLabTestPrelogged3
           End If
         End If
 
+        CloseTransaction(tran)
         m_lastError = ""
         tran = OpenTransaction(m_lastError)
         Dim dr2 As Linq.LabTestPrelogged = (From x In _smDB.LabTestPreloggeds Where x.Barcode = lptm.LabTestPrelogged.Barcode).FirstOrDefault
@@ -265,6 +268,7 @@ Partial Public Class frmDetailLabTestPrelogged3
 
 
           tran.Commit()
+          CloseTransaction(tran)
           m_lastError = ""
           tran = OpenTransaction(m_lastError)
 
@@ -275,6 +279,7 @@ Partial Public Class frmDetailLabTestPrelogged3
     Next
 
 
+    CloseTransaction(tran)
     Return True
 
   End Function
