@@ -119,6 +119,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                     ' Each write is committed and a fresh transaction opened, so a failure on a
                     ' later row does not undo earlier rows.
                     sqlt.Commit()
+                    DataUtil.CloseTransaction(sqlt)
                     m_lastError = ""
                     sqlt = DataUtil.OpenTransaction(m_lastError)
                     ' Links the updated record to the parent's batch ID.
@@ -129,6 +130,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                     End If
 
                     sqlt.Commit()
+                    DataUtil.CloseTransaction(sqlt)
                     m_lastError = ""
                     sqlt = DataUtil.OpenTransaction(m_lastError)
                 Else
@@ -233,6 +235,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                     End With
                     m_labTestPreloggedUtil.LabTestPrelogged.updateDetail(sqlt)
                     sqlt.Commit()
+                    DataUtil.CloseTransaction(sqlt)
                     m_lastError = ""
                     sqlt = DataUtil.OpenTransaction(m_lastError)
 
@@ -260,6 +263,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                         End If
 
                         sqlt.Commit()
+                        DataUtil.CloseTransaction(sqlt)
                         m_lastError = ""
                         sqlt = DataUtil.OpenTransaction(m_lastError)
 
@@ -268,6 +272,7 @@ Partial Public Class frmDetailLabTestPrelogged1
 
             End If
         Next
+        DataUtil.CloseTransaction(sqlt)
         Return True
 
     End Function
