@@ -61,6 +61,7 @@ Partial Public Class frmDetailLabTestPrelogged3
                 If myRow("Barcode") <> "" Then
 
                     'Get the evaluation
+                    Evaluation = Nothing
                     If myRow("Evaluation") <> "" Then
                         evalID = getEvalIDFromRow(myRow("Evaluation"))
                         Evaluation = New Recommendation.Evaluation(evalID)
