@@ -154,6 +154,7 @@ Partial Public Class frmDetailLabTestPrelogged1
 
                 If .Item("Barcode") <> "" Then
 
+                    eval = Nothing
                     If .Item("Evaluation") <> "" Then
 
                         evalID = getEvalIDFromRow(.Item("Evaluation"))
