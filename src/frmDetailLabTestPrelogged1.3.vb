@@ -170,7 +170,7 @@ Partial Public Class frmDetailLabTestPrelogged1
 
         Else
             Try
-                If iRow > grid_mySurface.Rows.Fixed Then
+                If grid_mySurface.Rows.Count > iRow Then
 
                     Dim myRow As C1.Win.C1FlexGrid.Row = grid_mySurface.Rows.Item(iRow)
 
