@@ -339,11 +339,8 @@ Partial Public Class frmDetailLabTestPrelogged1
                     ' If the sample type is a 'Soil Sample', process kick in the depth
                     ' error checking 
                     If oTestType.Ref_SampleType.SampleTypeID = 1 Then
-                        ' Once any row holds a soil product, both depth columns are checked on
-                        ' every data row, not only the soil rows. The check is also repeated for
-                        ' each soil row found.
-                        If validateSampleCell("depthFrom", True) = False Then Return False
-                        If validateSampleCell("depthTo", True) = False Then Return False
+                        If Not IsNumeric(objRow("depthFrom")) Then error_Detail.SetError(grdSamples, "A numeric sample depth (from) must be entered." & vbCrLf & m_dataUtil.lastError) : Return False
+                        If Not IsNumeric(objRow("depthTo")) Then error_Detail.SetError(grdSamples, "A numeric sample depth (to) must be entered." & vbCrLf & m_dataUtil.lastError) : Return False
                     End If
 
                 End If
