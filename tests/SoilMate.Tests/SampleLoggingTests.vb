@@ -335,6 +335,30 @@ Public Class SampleLoggingTests
         Assert.Equal(30, CInt(S.Rows("SELECT SampleDepthTo FROM LabTestPrelogged WHERE Barcode = '" & po & "A'").Rows(0)(0)))
     End Sub
 
+    ' J16: in the same window, a batch holding a plant sample (no depths) beside its soil sample still saves a sample
+    ' added with Add Sample: only soil rows need depths.
+    <Fact>
+    Public Sub PlantSampleWithoutDepthsDoesNotBlockMultiFarmSave()
+        Dim po As String = "MP" & Environment.TickCount Mod 1000000
+        Dim paddockB As Paddock = S.NewPaddock(S.NewFarm("Farm B " & po).ID, "Paddock B")
+        Dim batch As Integer = LoggedBatch(po, 3, S.NewSection(S.NewPaddock(S.NewFarm("Farm A " & po).ID, "Paddock A").ID).ID, S.NewSection(paddockB.ID).ID)
+        Dim db As New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString")))
+        Dim plant As Linq.LabTestPrelogged = db.LabTestPreloggeds.Single(Function(p) p.Barcode = po & "B")
+        plant.TestTypeID = 2
+        plant.SampleDepthFrom = Nothing
+        plant.SampleDepthTo = Nothing
+        db.SubmitChanges()
+
+        Using window As frmDetailLabTestPrelogged3 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddockB.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
+            window.Show()
+            Application.DoEvents()
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddockB, po & "C"), Nothing, EventArgs.Empty)
+            CallMember(window, "ebgButtonSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Assert.Equal(1, S.Rows("SELECT * FROM LabTestPrelogged WHERE Barcode = '" & po & "C'").Rows.Count)
+    End Sub
+
     ' J16: in the Sample Logging window of a single-depth batch (type 1), a sample added with Add Sample without an
     ' evaluation (Sample Detail's 0, as for a user who never picked one) is saved without one, and the order opens again.
     <Fact>
