@@ -26,7 +26,7 @@ Partial Public Class frmEvaluationParameter2
                 ' GetSetting returns "" when the key is absent, and converting "" to a Date
                 ' throws, so the picker keeps its current value when no date was saved.
                 Try
-                    date_GrainPlantingDate.Value = GetSetting(ApplicationTitle, "frmEvaluationParameter", "Grain_PlaintingDate", "")
+                    date_GrainPlantingDate.Value = GetSetting(ApplicationTitle, "frmEvaluationParameter", "Grain_PlantingDate", "")
                 Catch ex As Exception
                 End Try
             End If
