@@ -360,10 +360,12 @@ Partial Public Class frmPurchaseOrderDetail
                 End If
             Next
 
-            ' This line has no inner Try, unlike loadGrainData. An empty or non-numeric
-            ' DefaultLocationID makes the conversion throw, which skips the location lookup and
-            ' both display calls.
-            m_locationID = GetSetting(ApplicationTitle, "System", "DefaultLocationID", "")
+            ' As in loadGrainData, an empty or non-numeric DefaultLocationID keeps the previous
+            ' m_locationID, and the display calls below still run.
+            Try
+                m_locationID = GetSetting(ApplicationTitle, "System", "DefaultLocationID", "")
+            Catch ex As Exception
+            End Try
 
             Dim par_ls = (From x In _smDB.LocationSoils Where x.LocationID = m_locationID Select x).FirstOrDefault
             If par_ls IsNot Nothing Then
