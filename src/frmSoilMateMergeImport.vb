@@ -429,7 +429,7 @@ Public Class frmSoilMateMergeImport
             ' add any new explorer nodes that have been inserted since last polpulated
 
             For Each dtrExplorer As DataRow In dtblExplorer.Rows
-                populateTreeNodeAdd(dtrExplorer.Item(explorer.getColumnID), dtrExplorer.Item(explorer.getColumnName), nodes, explorer, checked)
+                populateTreeNodeAdd(dtrExplorer.Item(explorer.getColumnID), dtrExplorer.Item(explorer.getColumnName) & "", nodes, explorer, checked)
             Next
         Else
             Dim tableValueCollection As TableValueCollection = m_mergeImport.TableTableValueCollection(explorer.GetType.Name)
