@@ -205,7 +205,7 @@ Public Class frmSoilMateExport
             MsgBox("Unable to display tree node for object " & explorer.GetType.ToString & vbCrLf & "Error: " & explorer.LastError)
         Else
             For Each dr As DataRow In dt.Rows
-                populateTreeNodeAdd(CLng(dr(explorer.getColumnID)), dr(explorer.getColumnName), nodes, explorer, checked)
+                populateTreeNodeAdd(CLng(dr(explorer.getColumnID)), dr(explorer.getColumnName) & "", nodes, explorer, checked)
             Next
         End If
     End Sub
