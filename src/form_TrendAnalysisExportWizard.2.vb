@@ -173,7 +173,7 @@ Partial Public Class form_TrendAnalysisExportWizard
         End If
 
         For Each datarow As DataRow In datatable.Rows
-            populateTreeNodeAdd(datarow(explorer.getColumnID), datarow(explorer.getColumnName), nodes, explorer, checked)
+            populateTreeNodeAdd(datarow(explorer.getColumnID), datarow(explorer.getColumnName) & "", nodes, explorer, checked)
         Next
     End Sub
 
