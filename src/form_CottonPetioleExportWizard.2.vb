@@ -197,7 +197,7 @@ Partial Public Class form_CottonPetioleExportWizard
                             "Error: " & explorer.LastError)
         Else
             For Each dataRow As DataRow In dataTable.Rows
-                populateTreeNodeAdd(dataRow(explorer.getColumnID), dataRow(explorer.getColumnName), nodes, explorer, checked)
+                populateTreeNodeAdd(dataRow(explorer.getColumnID), dataRow(explorer.getColumnName) & "", nodes, explorer, checked)
             Next
         End If
 
