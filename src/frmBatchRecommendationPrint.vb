@@ -288,7 +288,7 @@ Public Class frmBatchRecommendationPrint
             MsgBox("Unable to display tree node for object " & explorer.GetType.ToString & vbNewLine & "Error: " & explorer.LastError)
         Else
             For Each dataRow As DataRow In dataResults.Rows
-                populateTreeNodeAdd(CLng(dataRow.Item(explorer.getColumnID)), dataRow.Item(explorer.getColumnName), nodes, explorer)
+                populateTreeNodeAdd(CLng(dataRow.Item(explorer.getColumnID)), dataRow.Item(explorer.getColumnName) & "", nodes, explorer)
             Next
         End If
 
