@@ -175,6 +175,7 @@ Partial Public Class frmRecommendationSearch
         Try
             Dim tempLTID As Integer? = Nothing
             For Each r As C1.Win.C1FlexGrid.Row In grid_R.Rows
+                If r.Index < Me.grid_R.Rows.Fixed Then Continue For
                 If tempLTID <> r.Item("labtestpreloggedid") Then
                     tempLTID = r.Item("labtestpreloggedid")
                 End If
