@@ -103,6 +103,24 @@ Public Class SampleLoggingTests
         Assert.Equal(1, CInt(S.Rows("SELECT EvaluationID FROM LabTestPrelogged WHERE PurchaseOrderNo = '" & po & "'").Rows(0)(0)))
     End Sub
 
+    ' J16: the options of an ordered soil sample with an evaluation but no depth yet open without a warning.
+    <Fact>
+    Public Sub OptionsOfSampleWithoutDepthOpen()
+        Dim po As String = "ND" & Environment.TickCount Mod 1000000
+        Dim order As New SoilMate.Data.PurchaseOrder With {.PONo = po, .LabID = 1}
+        Dim item As New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "A", .TestTypeID = 1, .PaddockSectionID = S.NewSection(S.NewPaddock(S.NewFarm("No depth").ID, "No depth paddock").ID).ID, .SampleDate = New Date(2025, 3, 4), .EvaluationID = 1}
+        order.AddItem(item)
+        SyncLock DialogWatchdog.Closed
+            DialogWatchdog.Closed.Clear()
+        End SyncLock
+        Using window As New frmPurchaseOrderDetail(item, order)
+            window.Show()
+            Application.DoEvents()
+            AssertNoUiErrors()
+        End Using
+        Assert.DoesNotContain(DialogWatchdog.Closed, Function(text) text.Contains("Could not load PO item details"))
+    End Sub
+
     ' J16: in an order opened for a paddock, the first row (prefilled with the paddock) whose product is
     ' picked with the grid's search button and which has no depths is saved on the paddock's section,
     ' and the saved order loads back into the window.
