@@ -339,8 +339,8 @@ Public Class frmSoilMateExport
         End If
 
         ' The IDs were stored as strings, which is what ToArray(GetType(String)) needs.
-        m_organisationIDsIn = String.Join(",", m_organisationID.ToArray(GetType(String)))
-        m_farmIDsIn = String.Join(",", m_farmID.ToArray(GetType(String)))
+        m_organisationIDsIn = String.Join(",", CType(m_organisationID.ToArray(GetType(String)), String()))
+        m_farmIDsIn = String.Join(",", CType(m_farmID.ToArray(GetType(String)), String()))
 
         'get ID lists for child tables
         getRecommendationIDs()
@@ -470,7 +470,7 @@ Public Class frmSoilMateExport
         Dim seasonYearIDsIn As String
         Do While enumValue.MoveNext()
             dictionaryEntry1 = DirectCast(enumValue.Current, DictionaryEntry)
-            seasonYearIDsIn = String.Join(",", DirectCast(dictionaryEntry1.Value, ArrayList).ToArray(GetType(String)))
+            seasonYearIDsIn = String.Join(",", CType(DirectCast(dictionaryEntry1.Value, ArrayList).ToArray(GetType(String)), String()))
             dt = m_dataUtil.getData(sql & " AND FarmID = " & dictionaryEntry1.Key & " AND SeasonYearID IN (" & seasonYearIDsIn & ")")
             If dt Is Nothing Then
                 MsgBox("Error reading table vw_Recommendation_List to populate." & vbCrLf & "Error: " & m_dataUtil.lastError, MsgBoxStyle.Exclamation)
@@ -501,7 +501,7 @@ Public Class frmSoilMateExport
         Do While enumValue.MoveNext()
             dictionaryEntry1 = DirectCast(enumValue.Current, DictionaryEntry)
             seasonYearIDsIn = ""
-            seasonYearIDsIn = String.Join(",", DirectCast(dictionaryEntry1.Value, ArrayList).ToArray(GetType(String)))
+            seasonYearIDsIn = String.Join(",", CType(DirectCast(dictionaryEntry1.Value, ArrayList).ToArray(GetType(String)), String()))
             dt = m_dataUtil.getData("SELECT LabTestGroupID FROM vw_LabTestGroup_List WHERE FarmID = " & dictionaryEntry1.Key & " AND SeasonYearID IN (" & seasonYearIDsIn & ")")
             If dt Is Nothing Then
                 MsgBox("Error reading table vw_LabTestGroup_List to populate." & vbCrLf & "Error: " & m_dataUtil.lastError, MsgBoxStyle.Exclamation)
