@@ -147,7 +147,7 @@ Public Class LabTestImport
                 ' If a file parses but Orgin does not match, the list can be empty and only the
                 ' heading is shown. Every entry added is a String, which ToArray(GetType(String))
                 ' requires.
-                Dim strErrors As String = String.Join(vbCrLf, XMLErrorCollection.ToArray(GetType(String)))
+                Dim strErrors As String = String.Join(vbCrLf, CType(XMLErrorCollection.ToArray(GetType(String)), String()))
                 System.Windows.Forms.MessageBox.Show("Error/s loading nominated Lab Result File """ & m_importFilename & """, the following errors were encountered" & vbCrLf & strErrors, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End If
@@ -172,7 +172,7 @@ Public Class LabTestImport
                 m_importFileTypes = ImportFileTypes.SoilMateXML
 
             Else
-                Dim strErrors As String = String.Join(vbCrLf, XMLErrorCollection.ToArray(GetType(String)))
+                Dim strErrors As String = String.Join(vbCrLf, CType(XMLErrorCollection.ToArray(GetType(String)), String()))
                 System.Windows.Forms.MessageBox.Show("Error/s loading nominated Lab Result File """ & m_importFilename & """, the following errors were encountered" & vbCrLf & strErrors, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End If
