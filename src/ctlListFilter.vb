@@ -16,7 +16,7 @@ Public Class ctlListFilter
 
     Public Sub setDefaultFilter(ByVal myFilter As String)
         For Each col As Data.ExplorerListColumn In cboFilter.Items
-            If col.Caption = myFilter Then
+            If col.Column = myFilter Then
                 cboFilter.SelectedItem = col
                 Exit For
             End If
