@@ -119,4 +119,37 @@ Public Class EvaluationWizardTests
         Assert.Equal("", rate)
     End Sub
 
+    ' With in-crop N off, the grain page takes its N transfer efficiency from the crop's row for the
+    ' sample's location, else from the crop's general row (wheat, general row: 0.6 x 0.75 = 45 at 11 %
+    ' protein; a row of location 1 with 0.8 x 0.5 gives 40).
+    <Fact>
+    Public Sub GrainEfficiencyComesFromTheLocationsCropRow()
+        Dim name As String = "Location " & Environment.TickCount Mod 1000000
+        Dim logged As LabTestPrelogged = S.NewLoggedSample("PO" & name, "EL" & Environment.TickCount Mod 1000000, S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name).ID).ID)
+        logged.EvaluationID = 1
+        Assert.True(logged.updateDetail(), logged.LastError)
+        Dim util As New LabTest.LabTestPreloggedUtil
+        Assert.True(util.LoadLabTestPrelogged(EditModes.Edit, logged.ID, Nothing, True, True), util.LastError)
+        Dim data As New DataUtil
+        Using wizard As New frmWizardEvaluationSoilMate(util)
+            Dim place As New Location
+            Assert.True(place.loadDetail(EditModes.Edit, 1))
+            GetType(frmWizardEvaluationSoilMate).GetField("m_location", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(wizard, place)
+            wizard.Controls.Find("text_GrainTargetProtein", True)(0).Text = "11"
+            Dim efficiency As Control = wizard.Controls.Find("text_OverrideNTransferEfficiency", True)(0)
+            CallMember(wizard, "displayNitrogenEfficienciesDefault", False)
+            Assert.Equal("45", efficiency.Text)
+            Try
+                Assert.True(data.ExecuteNonQuery("INSERT INTO CropLocation (CropLocationID, CropID, LocationID) VALUES (9101, 1, 1)", Nothing))
+                Assert.True(data.ExecuteNonQuery("INSERT INTO CropLocationNEfficency (CropLocationNEfficencyID, CropLocationID, GrainProtein, NHarvestIndex, NFertUseEfficency) VALUES (9101, 9101, 12, 0.5, 0.8)", Nothing))
+                CallMember(wizard, "displayNitrogenEfficienciesDefault", False)
+                Assert.Equal("40", efficiency.Text)
+            Finally
+                data.ExecuteNonQuery("DELETE FROM CropLocationNEfficency WHERE CropLocationNEfficencyID = 9101", Nothing)
+                data.ExecuteNonQuery("DELETE FROM CropLocation WHERE CropLocationID = 9101", Nothing)
+            End Try
+        End Using
+        AssertNoUiErrors()
+    End Sub
+
 End Class
