@@ -138,6 +138,32 @@ Public Class RecommendationJobTests
                                           "JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE re.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
+    ' J33: the target paddock's "All" zone holds a section of the same name, so the move first maps
+    ' onto it; the user then names a new zone instead, and Finish moves the evaluation into a new
+    ' section of that new zone.
+    <Fact>
+    Public Sub RecommendationMovesIntoTheNewZoneNamed()
+        Dim name As String = "Rezoned " & Environment.TickCount Mod 1000000
+        Dim farm As Farm = S.NewFarm(name)
+        Dim id As Integer = BlankRecommendation(name, S.NewSection(S.NewPaddock(farm.ID, name & " A").ID).ID)
+        Dim target As PaddockSection = S.NewSection(S.NewPaddock(farm.ID, name & " B").ID)
+        Assert.True(New DataUtil().ExecuteNonQuery("UPDATE ManagementZone SET ManagementZoneName = 'All' WHERE ManagementZoneID = " & target.ManagementZoneID))
+        Using wizard As New frmWizardRecommendationMove(New Data.Recommendation, id, CInt(S.Rows("SELECT PaddockID FROM ManagementZone WHERE ManagementZoneID = " & target.ManagementZoneID).Rows(0)(0)))
+            wizard.Show()
+            Application.DoEvents()
+            CallMember(wizard, "LoadManagementZones")
+            CallMember(wizard, "LoadPaddockSections")
+            Dim zones As C1.Win.C1FlexGrid.C1FlexGrid = CType(wizard.Controls.Find("flex_ManagementZones", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            zones(1, 2) = "Fresh"
+            CallMember(wizard, "flex_ManagementZones_AfterEdit", zones, New C1.Win.C1FlexGrid.RowColEventArgs(1, 2))
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            Assert.Equal(DialogResult.OK, wizard.DialogResult)
+        End Using
+        Assert.Equal("Fresh", CStr(S.Rows("SELECT mz.ManagementZoneName FROM RecommendationEvaluation re JOIN PaddockSection ps ON ps.PaddockSectionID = re.PaddockSectionID " &
+                                          "JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE re.RecommendationID = " & id).Rows(0)(0)))
+    End Sub
+
     ' J33: a copy made by "Recommendation from Recommendation" of a recommendation made from a lab
     ' test (its evaluation holds the lab test and a section) moves to another paddock with the lab test.
     <Fact>
