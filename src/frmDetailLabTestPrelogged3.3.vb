@@ -67,6 +67,7 @@ Partial Public Class frmDetailLabTestPrelogged3
                     Next
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         End If
 
