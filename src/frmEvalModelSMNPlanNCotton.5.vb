@@ -388,7 +388,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
 	Private Sub combo_ProductionType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_ProductionType.SelectedIndexChanged
 		'changed to load based on Productio type- as described on Issue 195
 
-		If (combo_ProductionType.SelectedValue.GetType.Name.ToLower = "datarowview") Then
+		If (combo_ProductionType.SelectedValue IsNot Nothing AndAlso combo_ProductionType.SelectedValue.GetType.Name.ToLower = "datarowview") Then
 			If combo_ProductionType.SelectedValue.item(0) IsNot DBNull.Value Then
 				' The previous-crop factor list is filtered by production type, so it has to be
 				' reloaded whenever the production type changes. The saved factor ID is passed in
@@ -402,9 +402,9 @@ Partial Public Class frmEvalModelSMNPlanNCotton
 	End Sub
 
 	Private Sub showRegionClimateExamples()
-		' When SelectedValue is still a DataRowView, the example label is left as it is. A DBNull
+		' When SelectedValue is empty or still a DataRowView, the example label is left as it is. A DBNull
 		' selection clears the label.
-		If combo_RegionClimate.SelectedValue.GetType.Name.ToLower = "datarowview" Then
+		If combo_RegionClimate.SelectedValue Is Nothing OrElse combo_RegionClimate.SelectedValue.GetType.Name.ToLower = "datarowview" Then
 			Return
 		Else
 			If combo_RegionClimate.SelectedValue Is DBNull.Value Then

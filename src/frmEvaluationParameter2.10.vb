@@ -62,7 +62,7 @@ Partial Public Class frmEvaluationParameter2
     Private Sub combo_ProductionType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         ' SelectedValue can be a whole DataRowView rather than the ID. In that case the ID is read
         ' from column 0, and a DBNull ID leaves the previous-crop list as it is.
-        If combo_ProductionType.SelectedValue.GetType.Name.ToLower = "datarowview" Then
+        If combo_ProductionType.SelectedValue IsNot Nothing AndAlso combo_ProductionType.SelectedValue.GetType.Name.ToLower = "datarowview" Then
             If combo_ProductionType.SelectedValue.item(0) IsNot DBNull.Value Then
                 LoadComboPlus(Me.combo_PreviousCropFactor, "Ref_Cotton_PreviousCrop_Factor", Me.m_labTestPreloggedUtil.LabTestPrelogged.Cotton_PreviousCrop_FactorID, "Cotton_ProductionTypeID", CLng(Me.combo_ProductionType.SelectedValue.item(0)), "Cotton_PreviousCrop_FactorID", "Description")
             End If
