@@ -567,11 +567,11 @@ Inherits DataDynamics.ActiveReports.ActiveReport3
             Me.text_Column2.Alignment = TextAlignment.Left
             Me.text_Column3.Alignment = TextAlignment.Left
             ' Column 1 is bold on every non-title row under ShowRALTEVIA, and otherwise only on
-            ' nutrient rows.
+            ' rows marked bold.
             If g_currentUserLicenceDetail.ShowRALTEVIA Then
                 Me.text_Column1.Font = New Font(text_Column1.Font.FontFamily, m_normalSize, FontStyle.Bold)
             Else
-                If m_reportRow.displayNutrient Then
+                If m_reportRow.boldRow Then
                     Me.text_Column1.Font = New Font(text_Column1.Font.FontFamily, m_normalSize, FontStyle.Bold)
                 Else
                     Me.text_Column1.Font = New Font(text_Column1.Font.FontFamily, m_normalSize, FontStyle.Regular)
