@@ -18,7 +18,7 @@ Public Class rptLabLabel1
     End Sub
 
     Private Sub rptLabLabel_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart
-        Dim db As New Linq.SoilMate_LinqDataContext(g_connectionString)
+        Using db As New Linq.SoilMate_LinqDataContext(g_connectionString)
         Dim l As Linq.Ref_Lab
 
         l = (From x As Linq.Ref_Lab In db.Ref_Labs Where x.LabID = _labID).FirstOrDefault
@@ -30,6 +30,7 @@ Public Class rptLabLabel1
             _addr2 = l.City & " " & l.State
             _addr3 = l.PostCode & " " & l.Country
         End If
+        End Using
 
     End Sub
 
