@@ -102,7 +102,7 @@ Public Class rptRecommendPTAEval
             ' A zero section area falls back to the area of the paddock with the same name. The
             ' first match is used, and if none is found the area stays 0.
             If sectionArea = 0 Then
-                Dim dtx = New Linq.SoilMate_LinqDataContext(g_connectionString)
+                Using dtx As New Linq.SoilMate_LinqDataContext(g_connectionString)
                 Dim paddock = (From x In dtx.Paddocks
                         Where x.PaddockName = m_localRecommendationEvaluation.PaddockName()
                         Select x).FirstOrDefault
@@ -113,7 +113,7 @@ Public Class rptRecommendPTAEval
                         sectionArea = 0
                     End If
                 End If
-                dtx = Nothing
+                End Using
             End If
             ' A zero area prints blank rather than "0".
             If sectionArea = 0 Then
