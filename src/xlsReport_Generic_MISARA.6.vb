@@ -114,10 +114,12 @@ Partial Public Class xlsReport_Generic_MISARA
         ' Every value read with .Value must be present, because .Value on an empty nullable throws
         ' InvalidOperationException. The leading apostrophe, wherever Excel receives it as cell
         ' input, keeps the text as a literal.
-        WriteBarChartData(sheet, rowIndex, "Total Exchange Capacity (TEC)", _
-                              "", _
-                              "'12 - 25", _
-                          m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY).Value)
+        If m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY).HasValue Then
+            WriteBarChartData(sheet, rowIndex, "Total Exchange Capacity (TEC)", _
+                                  "", _
+                                  "'12 - 25", _
+                              m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY).Value)
+        End If
         rowIndex = rowIndex + 1
         sheet.Rows(rowIndex).rowHeight = 6
         rowIndex = rowIndex + 1
