@@ -176,6 +176,26 @@ Public Class rptNutrientRateAssum
             .Border.BottomStyle = DataDynamics.ActiveReports.BorderLineStyle.Solid
         End With
 
+        Dim oHeader As New DataDynamics.ActiveReports.TextBox()
+        Me.ReportHeader.Controls.Add(oHeader)
+
+        With oHeader
+            .Name = "hdr" & sFieldName
+            .Text = sFieldDscr
+
+            ' column header placed below the title, above the matching detail field
+            .Top = Me.txtLabTestTitle.Top + Me.txtLabTestTitle.Height
+            .Left = CSng(_pLeft)
+            .Height = Me.txtRateAssumption.Height
+            .Width = CSng(Me.m_controlWidth)
+
+            .Alignment = DataDynamics.ActiveReports.TextAlignment.Center
+            .VerticalAlignment = DataDynamics.ActiveReports.VerticalTextAlignment.Middle
+            .CanGrow = True
+            .MultiLine = True
+            .Font = New System.Drawing.Font(Me.txtRateAssumption.Font, System.Drawing.FontStyle.Bold)
+        End With
+
         ' increment the left value for the next Lab Test.
         _pLeft = _pLeft + m_controlWidth
     End Sub
