@@ -159,6 +159,24 @@ Partial Public Class rptEvalRotation
 
         End With
 
+        Dim hdr As New DataDynamics.ActiveReports.TextBox
+        ReportHeader.Controls.Add(hdr)
+        With hdr
+            .Name = "hdr" & sFieldName
+            .Text = sFieldDscr
+            ' column header placed below the title, above the matching detail field
+            .Top = txtLabTestTitle.Top + txtLabTestTitle.Height
+            .Left = _pLeft
+            .Height = txtRotation.Height
+            .Width = m_controlWidth
+
+            .Alignment = TextAlignment.Center
+            .VerticalAlignment = VerticalTextAlignment.Middle
+            .CanGrow = True
+            .MultiLine = True
+            .Font = New Font(txtRotation.Font, FontStyle.Bold)
+        End With
+
         _pLeft = _pLeft + m_controlWidth
 
     End Sub
