@@ -338,6 +338,61 @@ Public Class EvaluationModelTests
         End Try
     End Sub
 
+    ' J29: the generic lookup model's MISARA spreadsheet plots a found P inside its desired range on
+    ' the bar graph's 85 - 115 scale: desired P 30 at pH 6.2 gives the range 20 - 130, so found P 35
+    ' plots at 85 + 30 / 110 x 15 = 89.1 and Olsen P 20, at the lower limit, at 85.
+    <Fact>
+    Public Sub MisaraSheetPlotsPhosphorusInsideItsRange()
+        Dim licence As SoilMateWeb.LicenceDetail = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail)
+        Dim primary As Integer = licence.licenceAdviser.primaryEnterpriseID
+        licence.licenceAdviser.primaryEnterpriseID = 16
+        Try
+            Dim lab As String() = {"3=6.2", "380=10", "400=5", "402=80", "401=60", "9=15", "14=20", "406=20", "382=30", "383=35", "415=1800", "416=1500", "417=240", "418=200", "419=300", "420=250", "403=40", "395=8", "390=65", "391=12", "392=4", "393=1.5",
+                                   "7=10", "423=5", "414=1", "399=1", "413=10", "412=3", "411=100", "410=200", "46=1", "398=2", "36=0.1", "35=50"}
+            ' The sheet names the farm's contact, as the farm window keeps one.
+            Dim name As String = "Misara " & Environment.TickCount Mod 1000000
+            Dim farm As Farm = S.NewFarm(name)
+            Dim contact As New Contact
+            contact.loadDetail(EditModes.Add, 0)
+            contact.Surname = "Grower"
+            Assert.True(contact.updateDetail(), contact.LastError)
+            Using cn As New SqlClient.SqlConnection(CStr(GetGlobal("g_connectionString")))
+                cn.Open()
+                Dim command As New SqlClient.SqlCommand("UPDATE Farm SET ContactID = @ContactID WHERE FarmID = @FarmID", cn)
+                command.Parameters.AddWithValue("@ContactID", contact.ID)
+                command.Parameters.AddWithValue("@FarmID", farm.ID)
+                command.ExecuteNonQuery()
+            End Using
+            Dim id As Integer = WizardRecommendation(name, 350, lab,
+                                                     Sub(wizard)
+                                                         wizard.Controls.Find("text_SodiumBaseSaturation", True)(0).Text = "1"
+                                                         wizard.Controls.Find("text_ExchangeableHydrogen", True)(0).Text = "10"
+                                                     End Sub, S.NewPaddock(farm.ID, name & " paddock").ID)
+            Dim reco As New Data.Recommendation
+            Assert.True(reco.loadDetail(EditModes.Edit, id), reco.LastError)
+            Dim local As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
+            Assert.True(local.loadRecommendation(reco), local.LastError)
+            ' The model is loaded and calculated as the recommendation window does before opening it.
+            local.localRecommendationEvaluationCollection(0).Extra.loadEvaluationModel(SoilMate.Recommendation.EvalModels.SoilMate_SoilGenericLookup).calculateModel()
+            Dim file As String = IO.Path.Combine(S.AppFolder, "Misara" & id & ".xls")
+            FileDialogs.AnswerNext(file)
+            Try
+                Call New xlsReport_Generic_MISARA().GenerateReport(local.localRecommendationEvaluationCollection(0), True)
+            Catch ex As EntryPointNotFoundException
+                ' The user32 PostMessage after the save, which Mono lacks (README); the file is saved.
+            End Try
+            AssertNoUiErrors()
+            Dim book As New C1.C1Excel.C1XLBook
+            book.Load(file)
+            Dim sheet As C1.C1Excel.XLSheet = book.Sheets(3)
+            Dim plotted = Enumerable.Range(0, 60).Where(Function(r) Convert.ToString(sheet(r, 0).Value).StartsWith("P")).ToDictionary(Function(r) Convert.ToString(sheet(r, 0).Value), Function(r) Math.Round(CDbl(sheet(r, 1).Value), 1))
+            Assert.Equal(89.1, plotted("P<7.5"))
+            Assert.Equal(85.0, plotted("P>7.5"))
+        Finally
+            licence.licenceAdviser.primaryEnterpriseID = primary
+        End Try
+    End Sub
+
     ' J29: the WA grain model (23) of the Soil - WA Barley evaluation on Colwell P 20 with 25 % gravel
     ' (P 25) and PBI 100 (factor 0.7118 + 0.71 + 0.3 = 1.7218), barley's CstP and CFertP 0.05: b = 1 -
     ' e^(-0.05 / 1.7218 x 25) = 0.5162, c = 0.02904; 2.5 t/ha at $300/t, P $3/kg, 8 % over 12 months,
