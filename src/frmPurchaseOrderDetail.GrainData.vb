@@ -38,8 +38,8 @@ Partial Public Class frmPurchaseOrderDetail
                 End If
 
                 Dim bCheck As Boolean?
-                Dim bIsMungBean As Boolean? = (pGrainCrop = 6)
-                Dim bIsSesame As Boolean? = (pGrainCrop = 252)
+                Dim bIsMungBean As Boolean? = (pGrainCrop = GRAIN_CROP_TYPE.Canola)
+                Dim bIsSesame As Boolean? = (pGrainCrop = GRAIN_CROP_TYPE.WACanola)
                 bCheck = bIsMungBean OrElse bIsSesame
                 bCheck = If(pGrainCrop.HasValue, bCheck, False)
                 If bCheck Then

@@ -142,7 +142,7 @@ Partial Public Class frmPurchaseOrderDetail
                              Where x.TestTypeID = m_POItem.TestTypeID
                              Select x).FirstOrDefault()
 
-                    If tt.SampleTypeID <> 1 Then 'NON-SOIL
+                    If tt.SampleTypeID <> SAMPLE_TYPE.SOIL Then 'NON-SOIL
                         grpSoilDepth.Enabled = False
                         txtSoilBuildUpDepth.Enabled = False
                     End If
@@ -151,14 +151,14 @@ Partial Public Class frmPurchaseOrderDetail
 
                         Dim eval As New SoilMate.Recommendation.Evaluation(m_POItem.EvaluationID.Value)
 
-                        ' Only soil samples, SampleTypeID 1, get crop tabs. Other sample types
+                        ' Only soil samples, SAMPLE_TYPE.SOIL, get crop tabs. Other sample types
                         ' keep every crop tab hidden.
-                        If tt.SampleTypeID = 1 Then
+                        If tt.SampleTypeID = SAMPLE_TYPE.SOIL Then
                             ' DepthFrom is read only when it has a value. Grain tabs appear for
                             ' a top layer starting at depth 0, or for any depth when the WA grain
                             ' model is also present.
                             If eval.EvalModelExists(EvalModels.SoilMate_NPlanNGrain) AndAlso ((m_POItem.DepthFrom.HasValue AndAlso m_POItem.DepthFrom.Value = 0) Or eval.EvalModelExists(EvalModels.SoilMate_WABAcreGrain)) Then
-                                m_evalModelID = 17
+                                m_evalModelID = EvalModels.SoilMate_NPlanNGrain
                                 stSuperTab.Tabs("stGrain").Visible = True
                                 stSuperTab.Tabs("stPaddockHistory").Visible = True
                                 stSuperTab.Tabs("stCotton").Visible = False
@@ -172,7 +172,7 @@ Partial Public Class frmPurchaseOrderDetail
                             ' overwrites m_evalModelID and the tab visibility set by an earlier
                             ' one, so sugarcane wins over cotton, and cotton wins over grain.
                             If eval.EvalModelExists(EvalModels.SoilMate_NPlanNCotton) Then
-                                m_evalModelID = 18
+                                m_evalModelID = EvalModels.SoilMate_NPlanNCotton
                                 stSuperTab.Tabs("stGrain").Visible = False
                                 stSuperTab.Tabs("stPaddockHistory").Visible = True
                                 stSuperTab.Tabs("stCotton").Visible = True
@@ -183,7 +183,7 @@ Partial Public Class frmPurchaseOrderDetail
                             End If
 
                             If eval.EvalModelExists(EvalModels.SoilMate_Sugarcane) Then 'sugarcane
-                                m_evalModelID = 20
+                                m_evalModelID = EvalModels.SoilMate_Sugarcane
                                 stSuperTab.Tabs("stGrain").Visible = False
                                 stSuperTab.Tabs("stPaddockHistory").Visible = False
                                 stSuperTab.Tabs("stCotton").Visible = False
@@ -196,7 +196,7 @@ Partial Public Class frmPurchaseOrderDetail
                             ' are. An evaluation with both grain models therefore shows stGrain
                             ' and stWAGrain together.
                             If eval.EvalModelExists(EvalModels.SoilMate_WABAcreGrain) Then 'WA BAcre
-                                m_evalModelID = 23
+                                m_evalModelID = EvalModels.SoilMate_WABAcreGrain
                                 stSuperTab.Tabs("stWAGrain").Visible = True
                                 stSuperTab.Tabs("stWAPasture").Visible = False
                                 loadWABAcreGrain()
@@ -204,7 +204,7 @@ Partial Public Class frmPurchaseOrderDetail
                             End If
 
                             If eval.EvalModelExists(EvalModels.SoilMate_WABAcrePasture) Then 'WA BAcre
-                                m_evalModelID = 24
+                                m_evalModelID = EvalModels.SoilMate_WABAcrePasture
                                 stSuperTab.Tabs("stWAGrain").Visible = False
                                 stSuperTab.Tabs("stWAPasture").Visible = True
                                 loadWABAcrePasture()

@@ -65,9 +65,9 @@ Partial Public Class frmPurchaseOrderDetail
                         With m_POItem.GrainData
                             .PlantingDate = date_GrainPlantingDate.ValueObject
                             .HarvestDate = date_GrainHarvestDate.ValueObject
-                            ' Oil targets are set only for crop IDs 6 and 252. The oil textboxes
+                            ' Oil targets are set only for the GRAIN_CROP_TYPE crops. The oil textboxes
                             ' are still written to the defaults further down for every crop.
-                            If thisEvaluation.CropID = 6 Or thisEvaluation.CropID = 252 Then
+                            If thisEvaluation.CropID = GRAIN_CROP_TYPE.Canola Or thisEvaluation.CropID = GRAIN_CROP_TYPE.WACanola Then
                                 If text_GrainTargetOilLow.Text <> "" Then .TargetOilLow = text_GrainTargetOilLow.Text
                                 If text_GrainTargetOil.Text <> "" Then .TargetOil = text_GrainTargetOil.Text
                                 If text_GrainTargetOilHigh.Text <> "" Then .TargetOilHigh = text_GrainTargetOilHigh.Text

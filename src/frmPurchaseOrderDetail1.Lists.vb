@@ -18,7 +18,7 @@ Partial Public Class frmPurchaseOrderDetail1
                 If tt IsNot Nothing Then
                     ' Soil turns both groups on and defaults the choice to surface. Every other
                     ' sample type turns them off.
-                    If tt.Ref_SampleType.SampleTypeID = 1 Then    'Soil
+                    If tt.Ref_SampleType.SampleTypeID = SAMPLE_TYPE.SOIL Then    'Soil
                         grpBSoil.Enabled = True
                         radSurface.Checked = True
                         grpSoilDepth.Enabled = True

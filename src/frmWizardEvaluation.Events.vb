@@ -507,11 +507,11 @@ Partial Public Class frmWizardEvaluation
                             Exit Sub
                         End If
                     ElseIf eval.isGrainGradeHay Then
-                        ' A hay evaluation is always given the grain grade with ID 29, replacing
+                        ' A hay evaluation is always given the c_defaultGrainGrade_Hay grade, replacing
                         ' any existing grade. If that record fails to load, the grade is left
                         ' Nothing.
                         eval.GrainGrade = New Data.RALTEVIA_GrainGrade
-                        If Not eval.GrainGrade.loadDetail(Data.EditModes.Edit, 29) Then
+                        If Not eval.GrainGrade.loadDetail(Data.EditModes.Edit, c_defaultGrainGrade_Hay) Then
                             eval.GrainGrade = Nothing
                         End If
 

@@ -358,7 +358,7 @@ Partial Public Class frmWizardEvaluation
                         ' Nothing below, so no half-loaded grade is left on the evaluation.
                         localRecommendationEvaluation.GrainGrade = New Data.RALTEVIA_GrainGrade
                         ' Hay Post-harvest
-                        If Not localRecommendationEvaluation.GrainGrade.loadDetail(Data.EditModes.Edit, 29) Then
+                        If Not localRecommendationEvaluation.GrainGrade.loadDetail(Data.EditModes.Edit, c_defaultGrainGrade_Hay) Then
                             localRecommendationEvaluation.GrainGrade = Nothing
                         End If
                     End If

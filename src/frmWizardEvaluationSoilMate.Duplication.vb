@@ -172,8 +172,8 @@ Partial Public Class frmWizardEvaluationSoilMate  'Template
                     With newAnalyte
                         .RecommendationEvaluationID = newEvaluation.RecommendationEvaluationID
                         .AnalyteID = analyte.AnalyteID
-                        .AnalyteSourceID = 2
-                        .EvalModelIOModeID = 3
+                        .AnalyteSourceID = AnalyteSources.NonTested
+                        .EvalModelIOModeID = EvalModelIOModes.Output
                         .ActualAnalyteStatus = analyte.ActualAnalyteStatus
                         .AnalyteResult = analyte.AnalyteResult
                         .ActualApplyAmount = analyte.ActualApplyAmount
