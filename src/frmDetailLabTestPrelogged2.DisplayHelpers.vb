@@ -235,7 +235,7 @@ Partial Public Class frmDetailLabTestPrelogged2
         Else
             Dim seasonYearLookup As New SeasonYear
             ' lookup the SeasonYear for the Selected Season and Year
-            If seasonYearLookup.getSeasonYear(CInt(m_year), CInt(m_seasonID)) Then
+            If seasonYearLookup.getSeasonYear(m_year, CInt(m_seasonID)) Then
                 ' save the current PaddockSectionID selected
                 Dim paddockSectionID As Object = combo_PaddockSection.SelectedValue
 
@@ -364,7 +364,7 @@ Partial Public Class frmDetailLabTestPrelogged2
 
             ' m_locationSoilID is passed so the saved soil can be reselected after loading.
             If m_dataUtil.populateCombo(combo_LocationSoil, "LocationSoil", "LocationID", _
-                                CLng(m_location.ID), "LocationSoilID", "SoilName", _
+                                m_location.ID, "LocationSoilID", "SoilName", _
                                 "", SortSequences.Ascending, m_locationSoilID, False) Then
                 combo_LocationSoil.Enabled = True
             Else
@@ -396,7 +396,7 @@ Partial Public Class frmDetailLabTestPrelogged2
                 Case "Evaluation".ToLower
                     ' Grids whose control name contains "surface" get the evaluation list built
                     ' with True. All others get False.
-                    If CType(grid_AssociatedProfile, Control).Name.ToLower.Contains("surface") Then
+                    If grid_AssociatedProfile.Name.ToLower.Contains("surface") Then
                         col.ComboList = listEvaluations("", True)
                     Else
                         col.ComboList = listEvaluations("", False)
@@ -448,9 +448,9 @@ Partial Public Class frmDetailLabTestPrelogged2
                 For Each bxb As CodeValue(Of Integer, String) In l
                     ' A Nothing code is not allowed to start the list.
                     If acc = "" Then
-                        If Not bxb.Code Is Nothing Then acc = CStr(bxb.Code)
+                        If Not bxb.Code Is Nothing Then acc = bxb.Code
                     Else
-                        acc = acc & "|" & CStr(bxb.Code)
+                        acc = acc & "|" & bxb.Code
                     End If
                 Next
 

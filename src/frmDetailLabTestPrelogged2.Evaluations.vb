@@ -52,9 +52,9 @@ Partial Public Class frmDetailLabTestPrelogged2
         properEvaluations = "<No Evaluation> [0]"
         For Each e In scriptEvaluations
             If properEvaluations = "" Then
-                properEvaluations = e.EvaluationName & " [" & e.EvaluationID.ToString & "]".ToString
+                properEvaluations = e.EvaluationName & " [" & e.EvaluationID.ToString & "]"
             Else
-                properEvaluations = properEvaluations & "|" & e.EvaluationName & " [" & e.EvaluationID.ToString & "]".ToString
+                properEvaluations = properEvaluations & "|" & e.EvaluationName & " [" & e.EvaluationID.ToString & "]"
             End If
         Next
 

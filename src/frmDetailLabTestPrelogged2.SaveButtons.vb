@@ -111,9 +111,9 @@ Partial Public Class frmDetailLabTestPrelogged2
 
         For Each Evaluation In evaluationsList
             If output = "" Then
-                output = Evaluation.EvaluationName & " [" & Evaluation.EvaluationID.ToString & "]".ToString
+                output = Evaluation.EvaluationName & " [" & Evaluation.EvaluationID.ToString & "]"
             Else
-                output = output & "|" & Evaluation.EvaluationName & " [" & Evaluation.EvaluationID.ToString & "]".ToString
+                output = output & "|" & Evaluation.EvaluationName & " [" & Evaluation.EvaluationID.ToString & "]"
             End If
         Next
 

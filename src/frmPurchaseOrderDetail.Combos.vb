@@ -53,7 +53,7 @@ Partial Public Class frmPurchaseOrderDetail
         ' space, so "Low" with rate 3 shows as "Low(3)".
         Dim myItemsQuery5 = From myItem In _smDB.Ref_Sugar_DryMass_Rates Order By myItem.DryMassRate
                  Select ID = myItem.Sugar_DryMass_RateID, _
-                        Description = myItem.Description & "(" & CStr(myItem.DryMassRate.ToString) & ")"
+                        Description = myItem.Description & "(" & myItem.DryMassRate.ToString & ")"
         Dim myItemList5 = myItemsQuery5.ToList
 
         Dim myTable2 As New DataTable

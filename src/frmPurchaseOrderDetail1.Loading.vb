@@ -260,7 +260,7 @@ Partial Public Class frmPurchaseOrderDetail1
             If dt IsNot Nothing Then
                 If dt.Rows.Count > 0 Then
                     ' The code is taken from the second column of the TestType row.
-                    _retID = CStr(dt.Rows(0)(1).ToString)
+                    _retID = dt.Rows(0)(1).ToString
                 End If
             End If
         End If

@@ -148,7 +148,7 @@ Partial Public Class frmPurchaseOrderDetail1
         Dim evaluationName As String
         evaluationName = ""
         If (EvaluationID.HasValue) Then
-            Dim resultTable As DataTable = m_dataUtil.getData("Evaluation", "EvaluationID", CLng(EvaluationID.Value))
+            Dim resultTable As DataTable = m_dataUtil.getData("Evaluation", "EvaluationID", EvaluationID.Value)
             If Not resultTable Is Nothing Then
                 ' Expects at least one row whenever a table is returned. Shows column 2 followed
                 ' by column 0 in brackets, e.g. "Name [5]".

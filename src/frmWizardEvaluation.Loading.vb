@@ -352,7 +352,7 @@ Partial Public Class frmWizardEvaluation
         Dim mz As New Data.ManagementZone
         ' The season year in the name comes from the first evaluation's management zone only. This
         ' needs at least one evaluation.
-        mz.loadDetail(Data.EditModes.Edit, CType(m_localRecommendation.localRecommendationEvaluationCollection(0).PaddockSection.ManagementZoneID, Long))
+        mz.loadDetail(Data.EditModes.Edit, m_localRecommendation.localRecommendationEvaluationCollection(0).PaddockSection.ManagementZoneID)
 
         Dim sy As New Data.SeasonYear
         sy.loadDetail(Data.EditModes.Edit, mz.SeasonYearID)

@@ -225,7 +225,7 @@ Partial Public Class frmWizardEvaluationSoilMate
                 Else
                     ' With no saved pair, the list is filtered to production type 1 and nothing is
                     ' selected.
-                    LoadComboPlus(combo_PreviousCropFactor, "Ref_Cotton_PreviousCrop_Factor", Nothing, "Cotton_ProductionTypeID", CLng(1), "Cotton_PreviousCrop_FactorID", "Description")
+                    LoadComboPlus(combo_PreviousCropFactor, "Ref_Cotton_PreviousCrop_Factor", Nothing, "Cotton_ProductionTypeID", 1, "Cotton_PreviousCrop_FactorID", "Description")
 
                 End If
             Else

@@ -257,9 +257,9 @@ Partial Public Class frmWizardEvaluationSoilMate
             If matches.Count > 0 Then
                 For Each record In matches
                     If evalList = "" Then
-                        evalList = record.EvaluationName & " [" & record.EvaluationID.ToString() & "]".ToString()
+                        evalList = record.EvaluationName & " [" & record.EvaluationID.ToString() & "]"
                     Else
-                        evalList &= "|" & record.EvaluationName & " [" & record.EvaluationID.ToString() & "]".ToString()
+                        evalList &= "|" & record.EvaluationName & " [" & record.EvaluationID.ToString() & "]"
                     End If
 
                 Next
