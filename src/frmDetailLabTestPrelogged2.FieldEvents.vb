@@ -298,7 +298,6 @@ Partial Public Class frmDetailLabTestPrelogged2
         ' Products are reset only when the selected value reads as a number. Any other value
         ' leaves the product list as it was.
         If sender.selectedvalue IsNot Nothing AndAlso IsNumeric(sender.selectedvalue.ToString) Then
-            Dim val = CLng(sender.selectedValue)
             setProducts(grid_Samples)
         End If
     End Sub

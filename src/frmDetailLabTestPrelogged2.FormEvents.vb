@@ -554,7 +554,6 @@ Partial Public Class frmDetailLabTestPrelogged2
     ' reaches this branch.
     Select Case e.Col
       Case 6 'Seems to only change the Sample Type ID from the Product.
-        Dim stid As String = ""
         Dim evalgrid As C1.Win.C1FlexGrid.Row
         evalgrid = CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Rows(e.Row)
         resetEvaluationFromSampleType(CType(sender, C1.Win.C1FlexGrid.C1FlexGrid), evalgrid)
@@ -585,7 +584,6 @@ Partial Public Class frmDetailLabTestPrelogged2
         setMainEvaluation(CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Rows(e.Row), True, e)
         Select Case e.Col
             Case 6 'Seems to only change the Sample Type ID from the Product.
-                Dim stid As String = ""
                 Dim evalgrid As C1.Win.C1FlexGrid.Row
                 evalgrid = CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Rows(e.Row)
                 resetEvaluationFromSampleType(CType(sender, C1.Win.C1FlexGrid.C1FlexGrid), evalgrid)

@@ -95,7 +95,6 @@ Partial Public Class frmDetailLabTestPrelogged2
                 ElseIf evaluation.EvalModelExists(Recommendation.EvalModels.SoilMate_NPlanNCotton) Then
                     saveDetailMatchAssociatedProfile(Me.grid_Samples)
                 Else
-                    Dim row2 As Row = grid_Samples.Rows(1)
                     If rowProduct.Item("Barcode") <> "" Then
                         saveDetailMatchAssociatedProfile(Me.grid_Samples)
                     End If

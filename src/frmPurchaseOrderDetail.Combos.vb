@@ -206,7 +206,6 @@ Partial Public Class frmPurchaseOrderDetail
     ''' the overload that takes ID and description column names.
     ''' </summary>
     Private Sub prepCombos()
-        Dim mySeasonYear As New SoilMate.Data.SeasonYear
         LoadCombo(cboSeason, "Ref_Season", m_POItem.SeasonID, "SeasonID", "Description")
     End Sub
 

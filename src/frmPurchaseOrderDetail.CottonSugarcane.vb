@@ -330,8 +330,6 @@ Partial Public Class frmPurchaseOrderDetail
                         Dim vat As New ValueAndText(itm.PaddockID, itm.PaddockName)
                         lbxSelectedPaddocks.Items.Add(vat)
                     Next
-
-                    Dim pdksD As List(Of Integer) = (From itm In pdks Select itm.PaddockID).ToList()
                 End If
             Catch ex As Exception
             End Try

@@ -236,8 +236,6 @@ Partial Public Class frmPurchaseOrderDetail
     End Sub
 
     Private Function entriesValidated(ByVal EvalModelID As Integer) As Boolean
-        Dim valid As Boolean = True
-
         Return True
 
     End Function

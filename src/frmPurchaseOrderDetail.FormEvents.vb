@@ -150,7 +150,6 @@ Partial Public Class frmPurchaseOrderDetail
             If MsgBox("Proceed to remove the selected paddock?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Order") = MsgBoxResult.Yes Then
                 ' Only the item at SelectedIndex is removed, even when several are selected.
                 Dim l_ind As Integer? = lbxSelectedPaddocks.SelectedIndex
-                Dim l_remG As New ValueAndText(lbxSelectedPaddocks.Items(l_ind).value, lbxSelectedPaddocks.Items(l_ind).text)
                 Call lbxSelectedPaddocks.Items.RemoveAt(l_ind)
             End If
         Else

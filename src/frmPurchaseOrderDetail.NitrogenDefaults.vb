@@ -207,10 +207,9 @@ Partial Public Class frmPurchaseOrderDetail
         Else
             text_HarvestIndex.Enabled = True
 
-            Dim cropTypeID As Integer? = iCropClass
-            If cropTypeID = 2 Then
+            If iCropClass = 2 Then
                 text_HarvestIndex.Text = "45"
-            ElseIf cropTypeID = 10 Then
+            ElseIf iCropClass = 10 Then
                 text_HarvestIndex.Text = "30"
             Else
 

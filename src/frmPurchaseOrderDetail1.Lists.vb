@@ -40,11 +40,9 @@ Partial Public Class frmPurchaseOrderDetail1
 
     Private Sub setETs(ByVal pSampleTypeID As Integer?)
 
-        Dim sType As Integer? = pSampleTypeID
-
-        If sType.HasValue Then
+        If pSampleTypeID.HasValue Then
             Dim ets = (From x In _smDB.Evaluations
-                        Where x.SampleTypeID = sType _
+                        Where x.SampleTypeID = pSampleTypeID _
                         And x.IsDevelopment = False _
                         And x.IsTemplate = False _
                         And x.Active = True _
@@ -57,7 +55,7 @@ Partial Public Class frmPurchaseOrderDetail1
                 ' select the same two fields, so the result fits the same variable.
                 ets = (From x In _smDB.AdviserEvaluations
                         Join y In _smDB.Evaluations On x.EvaluationID Equals y.EvaluationID
-                        Where y.SampleTypeID = sType _
+                        Where y.SampleTypeID = pSampleTypeID _
                        Select x.EvaluationID, y.EvaluationName).ToList
             End If
 

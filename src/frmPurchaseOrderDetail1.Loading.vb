@@ -243,9 +243,7 @@ Partial Public Class frmPurchaseOrderDetail1
     End Sub
 
     Private Function getProductID(ByVal product As String) As Integer
-        Dim _retID As Integer = 0
-
-        Return _retID
+        Return 0
     End Function
 
     ''' <summary>

@@ -123,14 +123,10 @@ Partial Public Class frmPurchaseOrderDetail1
     End Sub
 
     Private Sub combo_District_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Dim smDB As New Linq.SoilMate_LinqDataContext(g_connectionString)
-        Dim iDistrictID As Integer = 0
 
     End Sub
 
     Private Sub button_SelectPaddock_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
-        Dim iPaddockID As Integer?
 
     End Sub
 

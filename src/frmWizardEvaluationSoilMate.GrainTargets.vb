@@ -331,12 +331,10 @@ Partial Public Class frmWizardEvaluationSoilMate
                 text_HarvestIndex.Enabled = True
 
                 'set harvest index to the defualt value by crop type
-                Dim cropType As Int32? = cropTypeID
-
                 ' Keep these crop-type defaults the same as in forceHarvestIndex. Crop type 2
                 ' gives 45, crop type 10 gives 30, and anything else gets the last looked-up
                 ' index.
-                Select Case cropType
+                Select Case cropTypeID
                     Case 2 'grain
                         text_HarvestIndex.Text = 45
                     Case 10 'barley
