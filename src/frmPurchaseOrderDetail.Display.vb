@@ -28,19 +28,19 @@ Partial Public Class frmPurchaseOrderDetail
 		' The saved settings are used only when the item has no grain, cotton or sugarcane data.
 		' If only SugarcaneData is set, neither Case below matches and every value stays Nothing.
 		If m_POItem.GrainData Is Nothing And m_POItem.CottonData Is Nothing And m_POItem.SugarcaneData Is Nothing Then
-			Dim myPaddockID As Integer?
+			Dim mySavedEvaluationID As Integer?
 			Try
 				' CInt throws on the empty default when nothing has been saved yet. The exception
-				' is swallowed, so myPaddockID keeps its unset value.
-				myPaddockID = CInt(GetSetting(ApplicationTitle, Me.Name, "EvaluationID", ""))
+				' is swallowed, so mySavedEvaluationID keeps its unset value.
+				mySavedEvaluationID = CInt(GetSetting(ApplicationTitle, Me.Name, "EvaluationID", ""))
 			Catch ex As Exception
 
 			End Try
 
-			' If no ID was saved, myPaddockID stays Nothing and this comparison is not True. The
+			' If no ID was saved, mySavedEvaluationID stays Nothing and this comparison is not True. The
 			' saved values are then skipped, so they are only reused for the same evaluation they
 			' were stored with.
-			If m_POItem.EvaluationID = myPaddockID Then
+			If m_POItem.EvaluationID = mySavedEvaluationID Then
 				' Each key is checked for "" before converting, so a missing setting leaves its
 				' value as Nothing instead of making CInt or CDbl throw.
 				If GetSetting(ApplicationTitle, Me.Name, "PUm1PastPaddockCropID", "") <> "" Then myPUM1PastPaddockCropID = CInt(GetSetting(ApplicationTitle, Me.Name, "PUm1PastPaddockCropID", ""))

@@ -38,9 +38,9 @@ Partial Public Class frmPurchaseOrderDetail
                 End If
 
                 Dim bCheck As Boolean?
-                Dim bIsMungBean As Boolean? = (pGrainCrop = GRAIN_CROP_TYPE.Canola)
-                Dim bIsSesame As Boolean? = (pGrainCrop = GRAIN_CROP_TYPE.WACanola)
-                bCheck = bIsMungBean OrElse bIsSesame
+                Dim bIsCanola As Boolean? = (pGrainCrop = GRAIN_CROP_TYPE.Canola)
+                Dim bIsWACanola As Boolean? = (pGrainCrop = GRAIN_CROP_TYPE.WACanola)
+                bCheck = bIsCanola OrElse bIsWACanola
                 bCheck = If(pGrainCrop.HasValue, bCheck, False)
                 If bCheck Then
                     label_GrainTargetProtein.ForeColor = Drawing.Color.Gray
