@@ -136,7 +136,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                             _smDB.SubmitChanges()
                         End If
 
-                        'update the local labtestprelogged with data   card 735
+                        'update the local labtestprelogged with data
                         sb = row("barcode") & " - [6] Checking matched lab test result."
 
                         ' The form's working record is pointed at the row just inserted, so after
@@ -342,7 +342,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                 l.LabTestPrelogged.Description = m_labTestPreloggedUtil.LabTestPrelogged.Description
                 l.LabTestPrelogged.Barcode = row("BarCode")
 
-                'begin: card 903 -- set the labtestprelogged.paddockSectionID
+                'set the labtestprelogged.paddockSectionID
                 'if reading has been entered against it
                 If l.AttachedLabResult Then
                     l.LabTestPrelogged.PaddockSectionID = Nothing
@@ -354,7 +354,6 @@ Partial Public Class frmDetailLabTestPrelogged1
                         l.LabTestPrelogged.PaddockSectionID = PaddockSectionID
                         l.LabTestPrelogged.LabTestID = Nothing
                     End If
-                    'end
                 End If
                 'set the prelogging associated details
                 l.LabTestPrelogged.SampleDepthFrom = DataUtil.convNullableDecimal(row("SampleDepthFrom"))

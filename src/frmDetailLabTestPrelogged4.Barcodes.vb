@@ -25,7 +25,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                     ' Only non-surface rows open the parameter form and re-sort the samples;
                     ' surface rows just take the typical yield.
                     showEvalParamForm(grid_Samples, e, False)
-                    '20170412_Task 15464 Need function to check duplicate evaluation to reorder sample
+                    'check for a duplicate evaluation and reorder the samples
                     autoReorderSamples()
                 Else
                     'do nothing
@@ -37,7 +37,6 @@ Partial Public Class frmDetailLabTestPrelogged4
     Private Function getEvalIDFromRow(ByVal rowString As String) As Nullable(Of Integer)
         Dim evaluationID As Nullable(Of Integer) = Nothing
         Dim evaluationIDString As String = ""
-        '20170412_Task 15464 13.8.2 Need function to check duplicate evaluation to reorder sample
         If rowString <> "" Then
             If rowString.Length > 0 Then
                 ' The text must end in "[id]". Example: "Wheat [42]" has "[" at 6 and length 10,
@@ -79,7 +78,6 @@ Partial Public Class frmDetailLabTestPrelogged4
                 ' would then throw.
                 If r("Evaluation") <> "" And r("evaluation") <> "<No Evaluation> [0]" And Not r("Evaluation").ToString.Contains("[0]") Then
 
-                    '20170412_Task 15464 -13.8.3 QC fix- end
                     SaveSetting(ApplicationTitle(), Me.Name, "EvaluationID", getEvalIDFromRow(r("Evaluation")).Value & "")
                 End If
             End If
