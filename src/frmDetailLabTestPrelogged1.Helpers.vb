@@ -205,13 +205,13 @@ Partial Public Class frmDetailLabTestPrelogged1
         ' Matching ignores case. An unrecognised season leaves seasonID at 0.
         Select Case season.ToLower
             Case "summer"
-                seasonID = 1
+                seasonID = Data.Seasons.Summer
             Case "autumn"
-                seasonID = 2
+                seasonID = Data.Seasons.Autumn
             Case "winter"
-                seasonID = 3
+                seasonID = Data.Seasons.Winter
             Case "spring"
-                seasonID = 4
+                seasonID = Data.Seasons.Spring
         End Select
 
         Dim paddock = (From x In _smDB.Paddocks

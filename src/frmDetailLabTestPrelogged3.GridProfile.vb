@@ -196,13 +196,13 @@ Partial Public Class frmDetailLabTestPrelogged3
         Select Case season.ToLower
 
             Case "summer"
-                mySeasonID = 1
+                mySeasonID = Data.Seasons.Summer
             Case "autumn"
-                mySeasonID = 2
+                mySeasonID = Data.Seasons.Autumn
             Case "winter"
-                mySeasonID = 3
+                mySeasonID = Data.Seasons.Winter
             Case "spring"
-                mySeasonID = 4
+                mySeasonID = Data.Seasons.Spring
         End Select
 
         ' CInt throws on a year string that is not numeric, before anything is written.

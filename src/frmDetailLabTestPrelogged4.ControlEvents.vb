@@ -27,7 +27,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                 ' more than one model gets only the first matching dialog.
                 If eval.EvalModelExists(EvalModels.SoilMate_NPlanNGrain) Then
 
-                    Dim eParam As New frmEvaluationParameter(17, evalID.Value, m_labTestPreloggedUtil)
+                    Dim eParam As New frmEvaluationParameter(EvalModels.SoilMate_NPlanNGrain, evalID.Value, m_labTestPreloggedUtil)
                     result = eParam.ShowDialog()
                     ' A form shown with ShowDialog is not disposed when it closes. It is disposed
                     ' here after its result has been read.
@@ -69,12 +69,12 @@ Partial Public Class frmDetailLabTestPrelogged4
 
                 ElseIf eval.EvalModelExists(EvalModels.SoilMate_NPlanNCotton) Then
 
-                    Dim eParam As New frmEvaluationParameter(18, evalID.Value, m_labTestPreloggedUtil)
+                    Dim eParam As New frmEvaluationParameter(EvalModels.SoilMate_NPlanNCotton, evalID.Value, m_labTestPreloggedUtil)
                     result = eParam.ShowDialog()
                     eParam.Dispose()
 
                 ElseIf eval.EvalModelExists(EvalModels.SoilMate_Sugarcane) Then
-                    Dim eParam As New frmEvaluationParameter(20, evalID.Value, m_labTestPreloggedUtil, m_paddock)
+                    Dim eParam As New frmEvaluationParameter(EvalModels.SoilMate_Sugarcane, evalID.Value, m_labTestPreloggedUtil, m_paddock)
                     result = eParam.ShowDialog()
                     eParam.Dispose()
 

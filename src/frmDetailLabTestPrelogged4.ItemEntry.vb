@@ -172,7 +172,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                 If lRow IsNot Nothing Then
                     ' Sample type 1 is treated as soil and every other type as plant. Choosing
                     ' soil forces Surface, which also disables the surface barcode list.
-                    If lRow.Ref_SampleType.SampleTypeID = 1 Then
+                    If lRow.Ref_SampleType.SampleTypeID = SAMPLE_TYPE.SOIL Then
 
                         'Soil is checked
                         grpBSoil.Enabled = True

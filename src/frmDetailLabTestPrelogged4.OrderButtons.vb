@@ -178,12 +178,12 @@ Partial Public Class frmDetailLabTestPrelogged4
             ' The first match wins, in the order 18, 17, 20, when an evaluation links several
             ' models. The Select Case below copies CottonData for 18, GrainData for 17 and
             ' SugarcaneData for 20.
-            If eval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 18) Then
-                model = 18
-            ElseIf eval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 17) Then
-                model = 17
-            ElseIf eval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 20) Then
-                model = 20
+            If eval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = Recommendation.EvalModels.SoilMate_NPlanNCotton) Then
+                model = Recommendation.EvalModels.SoilMate_NPlanNCotton
+            ElseIf eval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = Recommendation.EvalModels.SoilMate_NPlanNGrain) Then
+                model = Recommendation.EvalModels.SoilMate_NPlanNGrain
+            ElseIf eval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = Recommendation.EvalModels.SoilMate_Sugarcane) Then
+                model = Recommendation.EvalModels.SoilMate_Sugarcane
             Else
                 model = Nothing
             End If
@@ -207,11 +207,11 @@ Partial Public Class frmDetailLabTestPrelogged4
                 ' copied back.
                 If dr = Windows.Forms.DialogResult.OK Or dr = Windows.Forms.DialogResult.Yes Then
                     Select Case model
-                        Case 18
+                        Case Recommendation.EvalModels.SoilMate_NPlanNCotton
                             Me.m_POItem.CottonData = p.POItem.CottonData
-                        Case 17
+                        Case Recommendation.EvalModels.SoilMate_NPlanNGrain
                             Me.m_POItem.GrainData = p.POItem.GrainData
-                        Case 20
+                        Case Recommendation.EvalModels.SoilMate_Sugarcane
                             Me.m_POItem.SugarcaneData = p.POItem.SugarcaneData
                     End Select
                 End If
@@ -255,7 +255,7 @@ Partial Public Class frmDetailLabTestPrelogged4
 
     Private Sub btnXNewPO_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnXNewPO.Click
         If MsgBox("OK to create new PO?" & vbNewLine & "Changes made to the current PO will be discarded if it has not been saved. To save changes made to current PO, click 'Cancel', then save.", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Order") = MsgBoxResult.Ok Then
-            m_editMode = 0
+            m_editMode = Data.EditModes.Invalid
             resetForm()
         End If
     End Sub

@@ -103,7 +103,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                     ' EvalModel picks the crop block: 20 is sugarcane, 17 is grain and 18 is
                     ' cotton. Any other value, or missing crop data, saves only the common fields.
                     ' On an existing row the crop fields then keep their earlier values.
-                    If (sItem.EvalModel = 20) Then
+                    If (sItem.EvalModel = Recommendation.EvalModels.SoilMate_Sugarcane) Then
                         ' Sugarcane. 
 
                         If sItem.SugarcaneData IsNot Nothing Then
@@ -140,7 +140,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                                 .LabTestPreloggedPaddocks.Add(newPaddock)
                             Next
                         End If
-                    ElseIf (sItem.EvalModel = 17) Then
+                    ElseIf (sItem.EvalModel = Recommendation.EvalModels.SoilMate_NPlanNGrain) Then
                         '2:Grains Evalaution
 
                         If sItem.GrainData IsNot Nothing Then
@@ -176,7 +176,7 @@ Partial Public Class frmDetailLabTestPrelogged4
                             .OverrideNTransferEfficiency = sItem.GrainData.UptakeEfficiency
                             .ZaddocksDays = sItem.GrainData.ZaddockDays
                         End If
-                    ElseIf (sItem.EvalModel = 18) Then
+                    ElseIf (sItem.EvalModel = Recommendation.EvalModels.SoilMate_NPlanNCotton) Then
                         ' Cotton,	
                         If sItem.CottonData IsNot Nothing Then
                             .CottonNAppliedPreplant = sItem.CottonData.AppliedPrePlant
