@@ -42,9 +42,9 @@ Partial Public Class frmDetailLabTestPrelogged1
             ' The result is pipe-separated, e.g. "Nitrate [4]|Sulphur [9]"; an empty string means
             ' none matched.
             If lstReturn = "" Then
-                lstReturn = itm.EvaluationName & " [" & itm.EvaluationID.ToString & "]".ToString
+                lstReturn = itm.EvaluationName & " [" & itm.EvaluationID.ToString & "]"
             Else
-                lstReturn = lstReturn & "|" & itm.EvaluationName & " [" & itm.EvaluationID.ToString & "]".ToString
+                lstReturn = lstReturn & "|" & itm.EvaluationName & " [" & itm.EvaluationID.ToString & "]"
             End If
 
         Next

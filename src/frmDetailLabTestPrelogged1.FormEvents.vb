@@ -277,9 +277,9 @@ Partial Public Class frmDetailLabTestPrelogged1
 
         Dim myRow As C1.Win.C1FlexGrid.Row = CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Rows(e.Row)
 
-        If Not CType(myRow, C1.Win.C1FlexGrid.RowCol).UserData Is Nothing Then
+        If Not myRow.UserData Is Nothing Then
             ' Rows with an attached lab result are read-only, so any edit on them is cancelled.
-            If CType(CType(myRow, C1.Win.C1FlexGrid.RowCol).UserData, SoilMate.LabTest.LabTestPreloggedChild).AttachedLabResult Then
+            If CType(myRow.UserData, SoilMate.LabTest.LabTestPreloggedChild).AttachedLabResult Then
                 e.Cancel = True
             End If
 

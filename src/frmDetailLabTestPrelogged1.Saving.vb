@@ -249,7 +249,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                         ' ID and is stored in oldID, so later rows join the same batch.
                         If Not oldID.HasValue OrElse oldID = 0 Then
                             newIdString = _labTestPreloggedLinq.LabTestPreloggedID.ToString
-                            oldID = CInt(newIdString.ToString)
+                            oldID = CInt(newIdString)
                         Else
                             newIdString = oldID.ToString
                         End If

@@ -39,9 +39,9 @@ Partial Public Class frmDetailLabTestPrelogged3
         For Each e In ee
             If result = "" Then
                 ' Evaluation 7 named Basic becomes "Basic [7]".
-                result = e.EvaluationName & " [" & e.EvaluationID.ToString & "]".ToString
+                result = e.EvaluationName & " [" & e.EvaluationID.ToString & "]"
             Else
-                result = result & "|" & e.EvaluationName & " [" & e.EvaluationID.ToString & "]".ToString
+                result = result & "|" & e.EvaluationName & " [" & e.EvaluationID.ToString & "]"
             End If
         Next
 

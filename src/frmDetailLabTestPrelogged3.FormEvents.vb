@@ -155,7 +155,7 @@ Partial Public Class frmDetailLabTestPrelogged3
 
         ' Only rows carrying a child in UserData are checked. A child with an attached lab result
         ' is read-only.
-        If CObj(_row.UserData) IsNot Nothing Then
+        If _row.UserData IsNot Nothing Then
             If CType(_row.UserData, LabTest.LabTestPreloggedChild).AttachedLabResult = True Then
                 e.Cancel = True
             End If

@@ -151,9 +151,9 @@ Partial Public Class frmDetailLabTestPrelogged3
         ' Entries are joined with "|", e.g. "Nitrate [3]|Sulphur [7]".
         For Each a In lstTest
             If result = "" Then
-                result = a.EvaluationName & " [" & a.EvaluationID.ToString & "]".ToString
+                result = a.EvaluationName & " [" & a.EvaluationID.ToString & "]"
             Else
-                result &= "|" & a.EvaluationName & " [" & a.EvaluationID.ToString & "]".ToString
+                result &= "|" & a.EvaluationName & " [" & a.EvaluationID.ToString & "]"
             End If
         Next
 
@@ -214,7 +214,7 @@ Partial Public Class frmDetailLabTestPrelogged3
                     ' The working util is reloaded in Edit mode from the first child's record ID,
                     ' so the next sample dialog starts from that saved record instead of a fresh
                     ' Add.
-                    m_labTestPreloggedUtil.LoadLabTestPrelogged(Data.EditModes.Edit, CType(m_labTestPreloggedChild(0).LabTestPrelogged.ID, Long), Nothing, True, False)
+                    m_labTestPreloggedUtil.LoadLabTestPrelogged(Data.EditModes.Edit, m_labTestPreloggedChild(0).LabTestPrelogged.ID, Nothing, True, False)
 
                 End If
                 newForm.Dispose()

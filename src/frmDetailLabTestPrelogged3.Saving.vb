@@ -251,7 +251,7 @@ Partial Public Class frmDetailLabTestPrelogged3
           ' the rest. For example, a new ID of 105 makes this row and later rows batch 105.
           If Not batchID.HasValue OrElse batchID = 0 Then
             bt = dr2.LabTestPreloggedID.ToString()
-            batchID = CInt(bt.ToString())
+            batchID = CInt(bt)
           Else
             bt = batchID.ToString()
           End If

@@ -288,7 +288,7 @@ Partial Public Class frmDetailLabTestPrelogged4
             Dim LabPreLoggedId As Integer? = New Integer?
             ' The ID is read after a successful save and before Close. The form is then reopened
             ' from a fresh load in Edit mode, behind other windows.
-            LabPreLoggedId = CInt(m_labTestPreloggedUtil.LabTestPrelogged.ID)
+            LabPreLoggedId = m_labTestPreloggedUtil.LabTestPrelogged.ID
             LabTestPreloggedUtil.PrintSIFSOF(LabPreLoggedId.Value, True)
             Me.Close()
 

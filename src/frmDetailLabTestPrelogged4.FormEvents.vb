@@ -282,7 +282,7 @@ Partial Public Class frmDetailLabTestPrelogged4
       ' save defaults to the .ini file
       SaveSetting(modMain.ApplicationTitle(), Me.Name, "LastPONumberUsed", txtPurchaseOrderNo.Text)
       ' Concatenating "" turns a Nothing combo value into an empty string before it is saved.
-      SaveSetting(modMain.ApplicationTitle(), Me.Name, "LastLabID", CStr(SoilMate.Data.DataUtil.comboValue(cboLaboratory) & ""))
+      SaveSetting(modMain.ApplicationTitle(), Me.Name, "LastLabID", SoilMate.Data.DataUtil.comboValue(cboLaboratory) & "")
       'get the code number for the selected Product (was commodity/testTypeID) and save it.
       SaveSetting(modMain.ApplicationTitle(), Me.Name, "LastTestTypeID", If(CStr(getProductID(CStr(myGridRow.Item("Product")))), ""))
 
