@@ -264,7 +264,6 @@ Partial Public Class frmDetailLabTestPrelogged1
             Case 12
 
                 Dim newRow As C1.Win.C1FlexGrid.Row
-                Dim sampleID As String = ""
                 newRow = CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Rows(e.Row)
                 resetEvaluationFromSampleType(CType(sender, C1.Win.C1FlexGrid.C1FlexGrid), newRow)
 

@@ -184,7 +184,6 @@ Partial Public Class frmDetailLabTestPrelogged3
                 showBarcodeMatchRow(CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Rows(e.Row))
 
             Case 14
-                Dim sResults As String = ""
                 '   check against SampleTypeID
 
                 r = CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Rows.Item(e.Row)

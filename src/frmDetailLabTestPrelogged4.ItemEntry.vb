@@ -200,12 +200,11 @@ Partial Public Class frmDetailLabTestPrelogged4
     End Sub
 
     Private Sub setETs(ByVal pSampleTypeID As Integer?)
-        Dim bsc = pSampleTypeID
-        If bsc.HasValue Then
+        If pSampleTypeID.HasValue Then
             ' Only active evaluations that are neither development nor template are offered for
             ' the sample type, sorted by name.
             Dim items = (From x In _smDB.Evaluations
-                                            Where x.SampleTypeID = bsc _
+                                            Where x.SampleTypeID = pSampleTypeID _
                                                   AndAlso x.IsDevelopment = False _
                                                   AndAlso x.IsTemplate = False _
                                                   AndAlso x.Active = True

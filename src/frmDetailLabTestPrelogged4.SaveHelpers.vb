@@ -111,9 +111,7 @@ Partial Public Class frmDetailLabTestPrelogged4
 
     Private Function getProductID(ByVal product As String) As Integer
 
-        Dim ID As Integer = 0
-
-        Return ID
+        Return 0
 
     End Function
 

@@ -57,7 +57,6 @@ Partial Public Class frmDetailLabTestPrelogged4
                 Where x.Barcode = sItem.BarCode).FirstOrDefault()
                 If ltFound IsNot Nothing Then
                     matched = True
-                    Dim LabTestID As Long = ltFound.LabTestID
                     sItem.LabTestID = ltFound.LabTestID
                 End If
 
