@@ -27,16 +27,16 @@ Partial Public Class frmPurchaseOrder
             ' below.
             Select Case e.Col
 
-                Case 5
+                Case GridColIndex.Paddock
                     formID = 2
                     paddockID = grid_Samples.Rows(e.Row).Item("paddockID")
-                Case 6
+                Case GridColIndex.Product
                     formID = 1
                     pLabId = m_PO.LabID
                     ' Despite its name, paddockID here holds the current test type id, which is
                     ' later passed to the search form as ReturnID to pre-fill it.
                     paddockID = m_POItem.TestTypeID
-                Case 12
+                Case GridColIndex.Evaluation
                     'product
                     formID = 3
                     If .Item("product") IsNot Nothing Then
@@ -49,11 +49,11 @@ Partial Public Class frmPurchaseOrder
                         MsgBox("Please select a product first.", MsgBoxStyle.Information, "Order")
                         Exit Sub
                     End If
-                Case 13
+                Case GridColIndex.OptionalData
                     ' The options column opens its own form, leaving formID unset so nothing after
                     ' the Select runs for it.
                     launchOptionalForm()
-                Case 2
+                Case GridColIndex.MatchStatus
                     'Status
                     sampleType = "NOT MATCHED"
                     ' Any statusid other than 1 or 2, as well as an empty one, is shown as NOT
@@ -74,7 +74,7 @@ Partial Public Class frmPurchaseOrder
                         If objStatus.detachBarcode Then
                             ' A detached barcode only changes the status cell's style here; the
                             ' statusid value in the row is left as it was.
-                            dr = grid_Samples.GetCellRange(e.Row, 2, e.Row, 2)
+                            dr = grid_Samples.GetCellRange(e.Row, GridColIndex.MatchStatus, e.Row, GridColIndex.MatchStatus)
                             dr.Style = grid_Samples.Styles("NoImageBG")
                         End If
                     End If
@@ -176,19 +176,19 @@ Partial Public Class frmPurchaseOrder
                                     ' marks the options cell in column 13.
                                     If objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 18) Then
                                         m_POItem.EvalModel = 18
-                                        setCellBackground(e.Row, 13, "options")
+                                        setCellBackground(e.Row, GridColIndex.OptionalData, "options")
                                     ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 17) Then
                                         m_POItem.EvalModel = 17
-                                        setCellBackground(e.Row, 13, "options")
+                                        setCellBackground(e.Row, GridColIndex.OptionalData, "options")
                                     ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 20) Then
                                         m_POItem.EvalModel = 20
-                                        setCellBackground(e.Row, 13, "options")
+                                        setCellBackground(e.Row, GridColIndex.OptionalData, "options")
                                     ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 23) Then
                                         m_POItem.EvalModel = 23
-                                        setCellBackground(e.Row, 13, "options")
+                                        setCellBackground(e.Row, GridColIndex.OptionalData, "options")
                                     ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 24) Then
                                         m_POItem.EvalModel = 24
-                                        setCellBackground(e.Row, 13, "options")
+                                        setCellBackground(e.Row, GridColIndex.OptionalData, "options")
                                     Else
                                         m_POItem.EvalModel = Nothing
                                     End If

@@ -72,7 +72,7 @@ Partial Class frmPurchaseOrder
 
             Case grid_Samples.Cols("depthFrom").Index
                 Dim tRange As CellRange
-                tRange = grid_Samples.GetCellRange(e.Row, 9, e.Row, 9)
+                tRange = grid_Samples.GetCellRange(e.Row, GridColIndex.Parent, e.Row, GridColIndex.Parent)
                 ' A depthFrom of zero or less greys column 9 of this row and clears the parent
                 ' barcode in both the grid and the item. BeforeEdit only offers the parent barcode
                 ' list when depthFrom is above zero.
@@ -237,7 +237,7 @@ Partial Class frmPurchaseOrder
                 End If
             Case grid_Samples.Cols("label").Index
                 grid_Samples.CellButtonImage = My.Resources.gear_wheel
-            Case grid_Samples.Cols("paddock").Index, grid_Samples.Cols("product").Index, 12
+            Case grid_Samples.Cols("paddock").Index, grid_Samples.Cols("product").Index, GridColIndex.Evaluation
                 grid_Samples.CellButtonImage = My.Resources.magnifying_glass_icon
                 grid_Samples.ComboList = Nothing
             Case grid_Samples.Cols("statusid").Index

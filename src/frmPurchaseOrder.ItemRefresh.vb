@@ -55,13 +55,13 @@ Partial Public Class frmPurchaseOrder
             ' value.
             Select Case q1.Status.ToString.ToLower
                 Case "attached"
-                    setCellBackground(row.Index, 2, "attached")
+                    setCellBackground(row.Index, GridColIndex.MatchStatus, "attached")
                     row("statusID") = MatchStatus.Attached
                 Case "matched"
-                    setCellBackground(row.Index, 2, "matched")
+                    setCellBackground(row.Index, GridColIndex.MatchStatus, "matched")
                     row("statusID") = MatchStatus.Matched
                 Case Else
-                    setCellBackground(row.Index, 2, "unmatched")
+                    setCellBackground(row.Index, GridColIndex.MatchStatus, "unmatched")
                     row("statusID") = MatchStatus.None
             End Select
 
@@ -70,7 +70,7 @@ Partial Public Class frmPurchaseOrder
 
             setCellStyleBySampleType(str, row.Index)
 
-            With grid_Samples.GetCellRange(row.Index, 9, row.Index, 9)
+            With grid_Samples.GetCellRange(row.Index, GridColIndex.Parent, row.Index, GridColIndex.Parent)
 
                 ' A sample starting at depth 0 or above the surface gets no parent barcode, and
                 ' its column 9 is greyed.

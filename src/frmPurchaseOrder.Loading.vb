@@ -82,8 +82,8 @@ Partial Public Class frmPurchaseOrder
         c1LblMsg.Font = New Drawing.Font("Verdana", 7)
 
         ' With no combo list, columns 3 and 4 are edited as plain cells rather than dropdowns.
-        grid_Samples.Cols(3).ComboList = Nothing
-        grid_Samples.Cols(4).ComboList = Nothing
+        grid_Samples.Cols(GridColIndex.Barcode).ComboList = Nothing
+        grid_Samples.Cols(GridColIndex.SampleDate).ComboList = Nothing
 
         enableAddEdit()
     End Sub

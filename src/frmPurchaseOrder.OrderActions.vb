@@ -21,7 +21,7 @@ Partial Public Class frmPurchaseOrder
 #End Region
 
     Private Sub setOptionColImage(ByVal pRow As Integer, Optional ByVal pEvalID As Integer? = Nothing)
-        setCellBackground(pRow, 13, "options")
+        setCellBackground(pRow, GridColIndex.OptionalData, "options")
     End Sub
 
     Private Sub drawSampleTree()
@@ -287,7 +287,7 @@ Partial Public Class frmPurchaseOrder
         tmpRow.Item("parentBarcode") = ""
         tmpRow.Item("paddockID") = ""
         tmpRow.Item("evaluationID") = ""
-        Me.setCellBackground(tmpRow.Index, 2, "unmatched")
+        Me.setCellBackground(tmpRow.Index, GridColIndex.MatchStatus, "unmatched")
         tmpRow.Item("statusID") = MatchStatus.None
         tmpRow.Item("depthFrom") = ""
         tmpRow.Item("depthTo") = ""

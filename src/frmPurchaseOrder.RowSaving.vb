@@ -10,29 +10,29 @@ Partial Public Class frmPurchaseOrder
     Private Function validRow(pRow As C1.Win.C1FlexGrid.Row) As Boolean
         Dim valid As Boolean = True
         ' Clear any earlier icon first, so a row that now passes shows no stale warning.
-        grid_Samples.SetCellImage(pRow.Index, 2, Nothing)
+        grid_Samples.SetCellImage(pRow.Index, GridColIndex.MatchStatus, Nothing)
         If Not validCell("barcode", pRow, 3) Then
-            grid_Samples.SetCellImage(pRow.Index, 2, My.Resources.exclamation_small_red)
+            grid_Samples.SetCellImage(pRow.Index, GridColIndex.MatchStatus, My.Resources.exclamation_small_red)
             m_lastError = "Invalid barcode."
             Return False
         End If
         If Not validCell("sampleDate", pRow, 3) Then
-            grid_Samples.SetCellImage(pRow.Index, 2, My.Resources.exclamation_small_red)
+            grid_Samples.SetCellImage(pRow.Index, GridColIndex.MatchStatus, My.Resources.exclamation_small_red)
             m_lastError = "Invalid Sample Date."
             Return False
         End If
         If Not validCell("paddock", pRow, 5) Then
-            grid_Samples.SetCellImage(pRow.Index, 2, My.Resources.exclamation_small_red)
+            grid_Samples.SetCellImage(pRow.Index, GridColIndex.MatchStatus, My.Resources.exclamation_small_red)
             m_lastError = "Invalid Paddock."
             Return False
         End If
         If Not validCell("product", pRow, 3) Then
-            grid_Samples.SetCellImage(pRow.Index, 2, My.Resources.exclamation_small_red)
+            grid_Samples.SetCellImage(pRow.Index, GridColIndex.MatchStatus, My.Resources.exclamation_small_red)
             m_lastError = "Invalid Product."
             Return False
         End If
         If Not validSoilDetail(pRow) Then
-            grid_Samples.SetCellImage(pRow.Index, 2, My.Resources.exclamation_small_red)
+            grid_Samples.SetCellImage(pRow.Index, GridColIndex.MatchStatus, My.Resources.exclamation_small_red)
             m_lastError = "Invalid soil depth details."
             Return False
         End If
@@ -205,11 +205,11 @@ Partial Public Class frmPurchaseOrder
         Dim hit As C1.Win.C1FlexGrid.HitTestInfo
         hit = grid_Samples.HitTest(e.X, e.Y)
         'Check that you are at the correct column if you have more than one tooltip.
-        If hit.Column = 2 Then
+        If hit.Column = GridColIndex.MatchStatus Then
             If hit.Row >= grid_Samples.Rows.Fixed Then
                 Dim currRow As C1.Win.C1FlexGrid.Row = grid_Samples.Rows(hit.Row)
-                Dim cr As C1.Win.C1FlexGrid.CellRange = grid_Samples.GetCellRange(hit.Row, 2, hit.Row, 2)
-                If Not grid_Samples.GetCellImage(hit.Row, 2) Is Nothing Then
+                Dim cr As C1.Win.C1FlexGrid.CellRange = grid_Samples.GetCellRange(hit.Row, GridColIndex.MatchStatus, hit.Row, GridColIndex.MatchStatus)
+                If Not grid_Samples.GetCellImage(hit.Row, GridColIndex.MatchStatus) Is Nothing Then
                     C1SuperTooltip1.SetToolTip(CType(Me.grid_Samples, System.Windows.Forms.Control), String.Format(m_tip, hit.Row, hit.Column, "xyz"))
                 Else
                     C1SuperTooltip1.SetToolTip(CType(Me.grid_Samples, System.Windows.Forms.Control), "")
@@ -332,9 +332,9 @@ Partial Public Class frmPurchaseOrder
         If r >= grid_Samples.Rows.Fixed Then
 
             Select Case c
-                Case 13
+                Case GridColIndex.OptionalData
                     launchOptionalForm()
-                Case 2
+                Case GridColIndex.MatchStatus
                     Dim currRow = grid_Samples.Rows(r)
                     launchMatchStatusForm(currRow)
                     Exit Select
@@ -363,7 +363,7 @@ Partial Public Class frmPurchaseOrder
         If result = Windows.Forms.DialogResult.OK Then
             'refresh the grid to reflect the change in verification status
             If frm.detachBarcode Then
-                Dim cr As C1.Win.C1FlexGrid.CellRange = grid_Samples.GetCellRange(pRow.Index, 2, pRow.Index, 2)
+                Dim cr As C1.Win.C1FlexGrid.CellRange = grid_Samples.GetCellRange(pRow.Index, GridColIndex.MatchStatus, pRow.Index, GridColIndex.MatchStatus)
                 cr.Style = grid_Samples.Styles("NoImageBG")
             End If
 
