@@ -174,20 +174,20 @@ Partial Public Class frmPurchaseOrder
                                     ' The order of these checks sets precedence: an evaluation
                                     ' linked to both models 18 and 17 gets 18. Any listed model
                                     ' marks the options cell in column 13.
-                                    If objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 18) Then
-                                        m_POItem.EvalModel = 18
+                                    If objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = Recommendation.EvalModels.SoilMate_NPlanNCotton) Then
+                                        m_POItem.EvalModel = Recommendation.EvalModels.SoilMate_NPlanNCotton
                                         setCellBackground(e.Row, GridColIndex.OptionalData, "options")
-                                    ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 17) Then
-                                        m_POItem.EvalModel = 17
+                                    ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = Recommendation.EvalModels.SoilMate_NPlanNGrain) Then
+                                        m_POItem.EvalModel = Recommendation.EvalModels.SoilMate_NPlanNGrain
                                         setCellBackground(e.Row, GridColIndex.OptionalData, "options")
-                                    ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 20) Then
-                                        m_POItem.EvalModel = 20
+                                    ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = Recommendation.EvalModels.SoilMate_Sugarcane) Then
+                                        m_POItem.EvalModel = Recommendation.EvalModels.SoilMate_Sugarcane
                                         setCellBackground(e.Row, GridColIndex.OptionalData, "options")
-                                    ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 23) Then
-                                        m_POItem.EvalModel = 23
+                                    ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = Recommendation.EvalModels.SoilMate_WABAcreGrain) Then
+                                        m_POItem.EvalModel = Recommendation.EvalModels.SoilMate_WABAcreGrain
                                         setCellBackground(e.Row, GridColIndex.OptionalData, "options")
-                                    ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = 24) Then
-                                        m_POItem.EvalModel = 24
+                                    ElseIf objEval.EvaluationEvalModels.Any(Function(p) p.EvalModelID = Recommendation.EvalModels.SoilMate_WABAcrePasture) Then
+                                        m_POItem.EvalModel = Recommendation.EvalModels.SoilMate_WABAcrePasture
                                         setCellBackground(e.Row, GridColIndex.OptionalData, "options")
                                     Else
                                         m_POItem.EvalModel = Nothing
@@ -239,7 +239,7 @@ Partial Public Class frmPurchaseOrder
                             Where x.Code.ToLower = pProduct.ToLower
                             Select x).FirstOrDefault
             If objTest IsNot Nothing Then
-                If objTest.SampleTypeID = 1 Then soilTest = True
+                If objTest.SampleTypeID = SAMPLE_TYPE.SOIL Then soilTest = True
             End If
         End If
         Return soilTest
@@ -297,7 +297,7 @@ Partial Public Class frmPurchaseOrder
                         Where x.Code = CStr(pRow.Item("product"))
                         Select x).FirstOrDefault
         If objTest IsNot Nothing Then
-            If objTest.SampleTypeID = 1 Then
+            If objTest.SampleTypeID = SAMPLE_TYPE.SOIL Then
                 If pRow.Item("depthFrom") IsNot Nothing Then
                     If CInt(pRow.Item("depthFrom")) > 0 Then
                         If pRow.Item("parentBarCode") Is Nothing Then

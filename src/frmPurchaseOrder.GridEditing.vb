@@ -185,7 +185,7 @@ Partial Class frmPurchaseOrder
                     grid_Samples.ComboList = Nothing
                     If Not tTT Is Nothing Then
                         If Not tTT.SampleTypeID Is Nothing Then
-                            If Not tTT.SampleTypeID = 1 Then
+                            If Not tTT.SampleTypeID = SAMPLE_TYPE.SOIL Then
                                 oBarCodePaddockProduct.bpd.Item("parentBarCode") = ""
                                 oBarCodePaddockProduct.bpd.Item("depthFrom") = "" : oBarCodePaddockProduct.bpd.Item("depthTo") = ""
                                 e.Cancel = True
@@ -208,7 +208,7 @@ Partial Class frmPurchaseOrder
                         ' The parent barcode dropdown is offered only for SampleTypeID 1 rows with
                         ' depthFrom above zero. An unknown product cancels the edit, while a
                         ' Nothing product leaves the edit and the ComboList untouched.
-                        If tTT.SampleTypeID = 1 And oBarCodePaddockProduct.bpd.Item("depthFrom") > 0 Then
+                        If tTT.SampleTypeID = SAMPLE_TYPE.SOIL And oBarCodePaddockProduct.bpd.Item("depthFrom") > 0 Then
                             grid_Samples.ComboList = getParentBarcodes(oBarCodePaddockProduct.bpd.Item("paddockID"), oBarCodePaddockProduct.bpd.Item("barcode"))
                         Else
                             grid_Samples.ComboList = Nothing
@@ -257,7 +257,7 @@ Partial Class frmPurchaseOrder
         tRow = grid_Samples.Rows.Item(pRow)
         If Not pTT Is Nothing Then
             tRow("product") = pTT.Code
-            If pTT.SampleTypeID = 1 Then
+            If pTT.SampleTypeID = SAMPLE_TYPE.SOIL Then
                 ' SampleTypeID 1 rows also get the parent barcode dropdown and the plain style, so
                 ' depth and parent can be entered.
                 grid_Samples.ComboList = getParentBarcodes(tRow("paddockID"), tRow("barcode"))
