@@ -210,13 +210,13 @@ Partial Public Class frmPurchaseOrder
                 Dim currRow As C1.Win.C1FlexGrid.Row = grid_Samples.Rows(hit.Row)
                 Dim cr As C1.Win.C1FlexGrid.CellRange = grid_Samples.GetCellRange(hit.Row, GridColIndex.MatchStatus, hit.Row, GridColIndex.MatchStatus)
                 If Not grid_Samples.GetCellImage(hit.Row, GridColIndex.MatchStatus) Is Nothing Then
-                    C1SuperTooltip1.SetToolTip(CType(Me.grid_Samples, System.Windows.Forms.Control), String.Format(m_tip, hit.Row, hit.Column, "xyz"))
+                    C1SuperTooltip1.SetToolTip(Me.grid_Samples, String.Format(m_tip, hit.Row, hit.Column, "xyz"))
                 Else
-                    C1SuperTooltip1.SetToolTip(CType(Me.grid_Samples, System.Windows.Forms.Control), "")
+                    C1SuperTooltip1.SetToolTip(Me.grid_Samples, "")
                 End If
             End If
         Else
-            C1SuperTooltip1.SetToolTip(CType(Me.grid_Samples, System.Windows.Forms.Control), "")
+            C1SuperTooltip1.SetToolTip(Me.grid_Samples, "")
         End If
     End Sub
     Private Function getTooltipText(ByVal pStatus As String, ByVal pBarcode As String) As String
