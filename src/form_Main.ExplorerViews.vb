@@ -112,7 +112,7 @@ Partial Public Class form_Main
 
         '  Define the tree drop element style
         m_treeDropElementStyle.BackColor = System.Drawing.Color.White
-        m_treeDropElementStyle.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(228, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(240, Byte), Integer))
+        m_treeDropElementStyle.BackColor2 = System.Drawing.Color.FromArgb(228, 228, 240)
         m_treeDropElementStyle.BackColorGradientAngle = 90
         m_treeDropElementStyle.BorderBottom = DevComponents.DotNetBar.eStyleBorderType.Solid
         m_treeDropElementStyle.BorderColor = System.Drawing.Color.DarkGray
