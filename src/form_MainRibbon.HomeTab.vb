@@ -201,7 +201,7 @@ Partial Public Class form_MainRibbon
 
     selectedID = getSelectedID(prelogged)
 
-    If selectedID < -1 Then
+    If selectedID < ExplorerStatus.stNoResult Then
       MessageBox.Show("Unable to get detail information from a selected LabTest", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
     ElseIf selectedID >= 0 Then
       Dim preloggedUtil As New LabTestPreloggedUtil
@@ -263,7 +263,7 @@ Partial Public Class form_MainRibbon
 
     selectedID = getSelectedID(prelogged)
 
-    If selectedID < -1 Then
+    If selectedID < ExplorerStatus.stNoResult Then
       MessageBox.Show("Unable to get detail information from a Prelogged LabTest", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
     ElseIf selectedID >= 0 Then
       prelogged.executeEdit(prelogged, selectedID)

@@ -348,19 +348,19 @@ Partial Public Class form_MainRibbon
 
     Private Sub rbnPreLog1_Click(sender As System.Object, e As System.EventArgs)
         Dim labPreLogged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
-        labPreLogged.AddMode = 1
+        labPreLogged.AddMode = LabTestPrelogged.PreLogAddMode.SingleDepthMultiPaddock
         labPreLogged.executeAdd(labPreLogged, 0, Nothing)
     End Sub
 
     Private Sub rbnPreLog2_Click(sender As System.Object, e As System.EventArgs)
         Dim labPreLogged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
-        labPreLogged.AddMode = 2
+        labPreLogged.AddMode = LabTestPrelogged.PreLogAddMode.MultiDepthSinglePaddock
         labPreLogged.executeAdd(labPreLogged, 0, Nothing)
     End Sub
 
     Private Sub rbnPreLog3_Click(sender As System.Object, e As System.EventArgs)
         Dim labPreLogged As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged)
-        labPreLogged.AddMode = 3
+        labPreLogged.AddMode = LabTestPrelogged.PreLogAddMode.SingleDepthMultiFarm
         labPreLogged.executeAdd(labPreLogged, 0, Nothing)
     End Sub
 
