@@ -1008,7 +1008,7 @@ Partial Public Class form_CottonPetioleExportWizard
                 mWorksheet.Cells(rowNum, colNum) = "Low"
                 mWorksheet.Range(mWorksheet.Cells(rowNum, colNum), mWorksheet.Cells(rowNum, colNum)).Font.Size = 8
                 mWorksheet.Range(mWorksheet.Cells(rowNum, colNum), mWorksheet.Cells(rowNum, colNum)).Font.Bold = True
-                mWorksheet.Range(mWorksheet.Cells(rowNum, colNum), mWorksheet.Cells(rowNum, colNum)).Font.ColorIndex = 1
+                mWorksheet.Range(mWorksheet.Cells(rowNum, colNum), mWorksheet.Cells(rowNum, colNum)).Font.ColorIndex = COLOR_DEFAULT
 
                 mWorksheet.Cells(rowNum, colNum + 1) = "Deficient"
                 mWorksheet.Range(mWorksheet.Cells(rowNum, colNum + 1), mWorksheet.Cells(rowNum, colNum + 1)).Font.Size = 8
@@ -1028,7 +1028,7 @@ Partial Public Class form_CottonPetioleExportWizard
                 mWorksheet.Cells(rowNum, colNum + 4) = "High"
                 mWorksheet.Range(mWorksheet.Cells(rowNum, colNum + 4), mWorksheet.Cells(rowNum, colNum + 4)).Font.Size = 8
                 mWorksheet.Range(mWorksheet.Cells(rowNum, colNum + 4), mWorksheet.Cells(rowNum, colNum + 4)).Font.Bold = True
-                mWorksheet.Range(mWorksheet.Cells(rowNum, colNum + 4), mWorksheet.Cells(rowNum, colNum + 4)).Font.ColorIndex = 3
+                mWorksheet.Range(mWorksheet.Cells(rowNum, colNum + 4), mWorksheet.Cells(rowNum, colNum + 4)).Font.ColorIndex = COLOR_EXCESSIVE
 
                 populateInCropN(myExcelWorksheet)
 

@@ -118,9 +118,9 @@ Partial Public Class form_CottonPetioleExportWizard
             Case "SATISFACTORY", "ADEQUATE"
                 myReturnColour = COLOR_SATISFACTORY 'green
             Case "EXCESSIVE"
-                myReturnColour = 3 'red
+                myReturnColour = COLOR_EXCESSIVE 'red
             Case Else
-                myReturnColour = 1
+                myReturnColour = COLOR_DEFAULT
         End Select
         Return myReturnColour
     End Function
