@@ -58,7 +58,7 @@ Partial Public Class form_TrendAnalysisExportWizard
         Dim oSheet As Microsoft.Office.Interop.Excel.ChartObjects = CType(_oWorkbook.Worksheets(1).ChartObjects(Type.Missing), Microsoft.Office.Interop.Excel.ChartObjects)
         ' Charts go on the first worksheet in a grid of 215 by 165 point cells. Each chart is 200
         ' by 150, which leaves a 15 point gap between neighbours.
-        Dim chartColumn As Microsoft.Office.Interop.Excel.ChartObject = oSheet.Add(nIndexX * 215, nIndexY * 165, 200, 150)
+        Dim chartColumn As Microsoft.Office.Interop.Excel.ChartObject = oSheet.Add(nIndexX * 215, nIndexY * 165, CHART_WIDTH, CHART_HEIGHT)
 
         ' VB array bounds are inclusive, so this holds nColumnSize + 1 flags, one for each
         ' candidate column.
