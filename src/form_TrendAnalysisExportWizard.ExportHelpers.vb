@@ -62,7 +62,7 @@ Partial Public Class form_TrendAnalysisExportWizard
 
         ' VB array bounds are inclusive, so this holds nColumnSize + 1 flags, one for each
         ' candidate column.
-        Dim iSkipSeries() As Boolean = CType(New Boolean(nColumnSize) {}, Boolean())
+        Dim iSkipSeries() As Boolean = New Boolean(nColumnSize) {}
         Dim iCount As Integer = 0
         Dim r As Integer = 0
         Dim n As Integer = 0
