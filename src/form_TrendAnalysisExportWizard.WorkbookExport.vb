@@ -86,8 +86,8 @@ Partial Public Class form_TrendAnalysisExportWizard
         sheet(0, 0).Value = heading
 
         If outputModes = OutputModes.byOrganisation Then
-            sheet(3, 0).Value = "TradingName"
-            sheet(3, 1).Value = "Farm"
+            sheet(3, OutputColsC1.TradingName).Value = "TradingName"
+            sheet(3, OutputColsC1.Farm).Value = "Farm"
         ElseIf outputModes = OutputModes.byFarm Then
             sheet(3, 0).Value = "Farm"
         End If
@@ -95,15 +95,15 @@ Partial Public Class form_TrendAnalysisExportWizard
         ' The mode's numeric value is subtracted from every fixed column, shifting them left. The
         ' TradingName and Farm headers above only line up if that shift drops exactly the grouping
         ' columns the mode leaves out.
-        sheet(3, 2 - outputModes).Value = "Paddock"
-        sheet(3, 3 - outputModes).Value = "LabTest"
-        sheet(3, 4 - outputModes).Value = "Barcode"
-        sheet(3, 5 - outputModes).Value = "Year"
-        sheet(3, 6 - outputModes).Value = "Season"
-        sheet(3, 7 - outputModes).Value = "SampleDate"
-        sheet(3, 8 - outputModes).Value = "Depth"
+        sheet(3, OutputColsC1.Paddock - outputModes).Value = "Paddock"
+        sheet(3, OutputColsC1.LabTest - outputModes).Value = "LabTest"
+        sheet(3, OutputColsC1.SampleBarcode - outputModes).Value = "Barcode"
+        sheet(3, OutputColsC1.Year - outputModes).Value = "Year"
+        sheet(3, OutputColsC1.Season - outputModes).Value = "Season"
+        sheet(3, OutputColsC1.SampleDate - outputModes).Value = "SampleDate"
+        sheet(3, OutputColsC1.Depth - outputModes).Value = "Depth"
 
-        Dim N As Integer = 9
+        Dim N As Integer = OutputColsC1.Analyte
         If m_evaluationID <> -1 Or m_htEvaluationPlant.Count > 0 Then
             For Each analyte As Linq.Ref_Analyte In m_analyteCollection
                 sheet(2, N - outputModes).Value = analyte.Description
@@ -132,22 +132,22 @@ Partial Public Class form_TrendAnalysisExportWizard
             If labTest Is Nothing OrElse labTest.LabTestID <> element.LabTestID Then
                 R += 1
                 labTest = element.LTLabTest
-                sheet(R, 3 - outputModes).Value = labTest.SampleBagRef
-                sheet(R, 4 - outputModes).Value = labTest.Barcode
+                sheet(R, OutputColsC1.LabTest - outputModes).Value = labTest.SampleBagRef
+                sheet(R, OutputColsC1.SampleBarcode - outputModes).Value = labTest.Barcode
                 pdk = labTest.PaddockSection.ManagementZone.Paddock
                 farm = pdk.Farm
 
                 org = farm.Organisation
                 If outputModes = OutputModes.byFarm Then
-                    sheet(R, 1 - outputModes).Value = farm.FarmName
+                    sheet(R, OutputColsC1.Farm - outputModes).Value = farm.FarmName
                 ElseIf outputModes = OutputModes.byOrganisation Then
-                    sheet(R, 1 - outputModes).Value = farm.FarmName
-                    sheet(R, 0).Value = org.OrganisationName
+                    sheet(R, OutputColsC1.Farm - outputModes).Value = farm.FarmName
+                    sheet(R, OutputColsC1.TradingName).Value = org.OrganisationName
                 End If
-                sheet(R, 2 - outputModes).Value = pdk.PaddockName
-                sheet(R, 5 - outputModes).Value = labTest.PaddockSection.ManagementZone.SeasonYear.GrowingYear
-                sheet(R, 6 - outputModes).Value = labTest.PaddockSection.ManagementZone.SeasonYear.Ref_Season.Description
-                sheet(R, 7 - outputModes).Value = labTest.SampleDate.ToShortDateString
+                sheet(R, OutputColsC1.Paddock - outputModes).Value = pdk.PaddockName
+                sheet(R, OutputColsC1.Year - outputModes).Value = labTest.PaddockSection.ManagementZone.SeasonYear.GrowingYear
+                sheet(R, OutputColsC1.Season - outputModes).Value = labTest.PaddockSection.ManagementZone.SeasonYear.Ref_Season.Description
+                sheet(R, OutputColsC1.SampleDate - outputModes).Value = labTest.SampleDate.ToShortDateString
                 Dim prelogged As String = ""
 
                 If labTest.LabTestPreloggeds.Count > 0 Then
@@ -171,7 +171,7 @@ Partial Public Class form_TrendAnalysisExportWizard
                         If labTest.LabTestRALTEVIASoil.SampleDepthTo.HasValue Then prelogged &= labTest.LabTestRALTEVIASoil.SampleDepthTo.Value
                     End If
                 End If
-                sheet(R, 8 - outputModes).Value = prelogged
+                sheet(R, OutputColsC1.Depth - outputModes).Value = prelogged
 
             End If
 
@@ -189,9 +189,9 @@ Partial Public Class form_TrendAnalysisExportWizard
                 ' With an evaluation each analyte takes three columns (Result, Lower, Upper). For
                 ' example, analyte index 2 with outputModes 0 lands at 2 * 3 + 9 = 15, with its
                 ' range in 16 and 17.
-                C2 = (m_analyteIDCollection.IndexOf(element.AnalyteID) * 3) + 9 - outputModes
+                C2 = (m_analyteIDCollection.IndexOf(element.AnalyteID) * 3) + OutputColsC1.Analyte - outputModes
             Else
-                C2 = m_analyteIDCollection.IndexOf(element.AnalyteID) + 9 - outputModes
+                C2 = m_analyteIDCollection.IndexOf(element.AnalyteID) + OutputColsC1.Analyte - outputModes
             End If
 
 
@@ -254,7 +254,7 @@ Partial Public Class form_TrendAnalysisExportWizard
         End If
         ' The frame starts at row 2 and its height is R - 1, so the loops cover rows 2 through R.
         ' With R = 10 that is rows 2 to 10.
-        Dim framerange As New Rectangle(9 - outputModes, 2, m_analyteCollection.Count * rowspanner, R - 3 + 2)
+        Dim framerange As New Rectangle(OutputColsC1.Analyte - outputModes, 2, m_analyteCollection.Count * rowspanner, R - 3 + 2)
         Dim tablestyle As New XLStyle(bk)
         tablestyle.BackColor = Color.SkyBlue
         If m_evaluationID <> -1 Or m_htEvaluationPlant.Count > 0 Then
