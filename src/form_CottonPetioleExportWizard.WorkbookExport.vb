@@ -83,8 +83,8 @@ Partial Public Class form_CottonPetioleExportWizard
 
         c1xlSheet(0, 0).Value = ReportTitle
         If OutputMode = OutputModes.byOrganisation Then   ' by OrganisationID selected
-            c1xlSheet(3, 0).Value = "TradingName"
-            c1xlSheet(3, 1).Value = "Farm"
+            c1xlSheet(3, OutputColsC1.TradingName).Value = "TradingName"
+            c1xlSheet(3, OutputColsC1.Farm).Value = "Farm"
         ElseIf OutputMode = OutputModes.byFarm Then
             c1xlSheet(3, 0).Value = "Farm"
         End If
@@ -92,18 +92,18 @@ Partial Public Class form_CottonPetioleExportWizard
         ' Every fixed column is offset by the numeric OutputMode value, dropping leading columns
         ' that a narrower selection makes redundant. Header writes and row writes must use the
         ' same subtraction or they fall out of line.
-        c1xlSheet(3, 2 - OutputMode).Value = "Paddock"
-        c1xlSheet(3, 3 - OutputMode).Value = "LabTest"
-        c1xlSheet(3, 4 - OutputMode).Value = "Barcode"
-        c1xlSheet(3, 5 - OutputMode).Value = "Year"
-        c1xlSheet(3, 6 - OutputMode).Value = "Season"
-        c1xlSheet(3, 7 - OutputMode).Value = "SampleDate"
-        c1xlSheet(3, 8 - OutputMode).Value = "Depth"
+        c1xlSheet(3, OutputColsC1.Paddock - OutputMode).Value = "Paddock"
+        c1xlSheet(3, OutputColsC1.LabTest - OutputMode).Value = "LabTest"
+        c1xlSheet(3, OutputColsC1.SampleBarcode - OutputMode).Value = "Barcode"
+        c1xlSheet(3, OutputColsC1.Year - OutputMode).Value = "Year"
+        c1xlSheet(3, OutputColsC1.Season - OutputMode).Value = "Season"
+        c1xlSheet(3, OutputColsC1.SampleDate - OutputMode).Value = "SampleDate"
+        c1xlSheet(3, OutputColsC1.Depth - OutputMode).Value = "Depth"
 
         ' Analyte columns start at 9 - OutputMode. With an evaluation, each analyte takes three
         ' columns: Result, Lower and Upper. Row 2 carries the analyte description above its Result
         ' column.
-        Dim ColCount As Integer = 9
+        Dim ColCount As Integer = OutputColsC1.Analyte
         If (m_evaluationID <> -1) Or (m_htEvaluationPlant.Count > 0) Then
             For Each rAnalyte In m_analyteCollection
                 c1xlSheet(2, ColCount - OutputMode).Value = rAnalyte.Description
@@ -133,8 +133,8 @@ Partial Public Class form_CottonPetioleExportWizard
 
                 RowCount += 1
                 labTest = EvalAnalytes.EvalLabTest
-                c1xlSheet(RowCount, 3 - OutputMode).Value = labTest.SampleBagRef
-                c1xlSheet(RowCount, 4 - OutputMode).Value = labTest.Barcode
+                c1xlSheet(RowCount, OutputColsC1.LabTest - OutputMode).Value = labTest.SampleBagRef
+                c1xlSheet(RowCount, OutputColsC1.SampleBarcode - OutputMode).Value = labTest.Barcode
 
                 ' The farm and organisation are taken from each lab test, replacing the ones
                 ' loaded for the title.
@@ -143,16 +143,16 @@ Partial Public Class form_CottonPetioleExportWizard
                 currentOrganisation = currentFarm.Organisation
 
                 If OutputMode = OutputModes.byFarm Then
-                    c1xlSheet(RowCount, 1 - OutputMode).Value = currentFarm.FarmName
+                    c1xlSheet(RowCount, OutputColsC1.Farm - OutputMode).Value = currentFarm.FarmName
                 ElseIf OutputMode = OutputModes.byOrganisation Then
-                    c1xlSheet(RowCount, 1 - OutputMode).Value = currentFarm.FarmName
-                    c1xlSheet(RowCount, 0).Value = currentOrganisation.OrganisationName
+                    c1xlSheet(RowCount, OutputColsC1.Farm - OutputMode).Value = currentFarm.FarmName
+                    c1xlSheet(RowCount, OutputColsC1.TradingName).Value = currentOrganisation.OrganisationName
                 End If
-                c1xlSheet(RowCount, 2 - OutputMode).Value = paddock.PaddockName
+                c1xlSheet(RowCount, OutputColsC1.Paddock - OutputMode).Value = paddock.PaddockName
 
-                c1xlSheet(RowCount, 5 - OutputMode).Value = labTest.PaddockSection.ManagementZone.SeasonYear.GrowingYear
-                c1xlSheet(RowCount, 6 - OutputMode).Value = labTest.PaddockSection.ManagementZone.SeasonYear.Ref_Season.Description
-                c1xlSheet(RowCount, 7 - OutputMode).Value = labTest.SampleDate.ToShortDateString
+                c1xlSheet(RowCount, OutputColsC1.Year - OutputMode).Value = labTest.PaddockSection.ManagementZone.SeasonYear.GrowingYear
+                c1xlSheet(RowCount, OutputColsC1.Season - OutputMode).Value = labTest.PaddockSection.ManagementZone.SeasonYear.Ref_Season.Description
+                c1xlSheet(RowCount, OutputColsC1.SampleDate - OutputMode).Value = labTest.SampleDate.ToShortDateString
 
                 Dim strDepth As String = ""
                 ' Prelogged entries without a PaddockSectionID take priority for depth. From 0 and
@@ -183,7 +183,7 @@ Partial Public Class form_CottonPetioleExportWizard
                     End If
                 End If
 
-                c1xlSheet(RowCount, 8 - OutputMode).Value = strDepth
+                c1xlSheet(RowCount, OutputColsC1.Depth - OutputMode).Value = strDepth
             End If
 
             ' A per-lab-test evaluation in m_htEvaluationPlant overrides m_evaluationID. -1 means
@@ -199,9 +199,9 @@ Partial Public Class form_CottonPetioleExportWizard
             If (m_evaluationID <> -1) Or (m_htEvaluationPlant.Count > 0) Then
                 ' With an evaluation, an analyte at index 2 lands 6 columns right of the first
                 ' analyte's Result column. Without one, it lands 2 columns right.
-                colIndex = m_analyteIDCollection.IndexOf(EvalAnalytes.AnalyteID) * 3 + 9 - OutputMode
+                colIndex = m_analyteIDCollection.IndexOf(EvalAnalytes.AnalyteID) * 3 + OutputColsC1.Analyte - OutputMode
             Else
-                colIndex = m_analyteIDCollection.IndexOf(EvalAnalytes.AnalyteID) + 9 - OutputMode
+                colIndex = m_analyteIDCollection.IndexOf(EvalAnalytes.AnalyteID) + OutputColsC1.Analyte - OutputMode
             End If
 
             ' Analytes of soil and plant tests export the measured result. Every other sample type exports the
@@ -259,7 +259,7 @@ Partial Public Class form_CottonPetioleExportWizard
         ' The rectangle spans the analyte columns and the data rows plus the two heading rows. For
         ' example, 4 analytes with an evaluation and RowCount 13 gives width 12 and height 12,
         ' covering rows 2 to 13.
-        Dim rect As New System.Drawing.Rectangle(9 - OutputMode, 2, m_analyteCollection.Count * evalRowCount, RowCount - 3 + 2)
+        Dim rect As New System.Drawing.Rectangle(OutputColsC1.Analyte - OutputMode, 2, m_analyteCollection.Count * evalRowCount, RowCount - 3 + 2)
 
         Dim xlsColumnStyleHeading As C1.C1Excel.XLStyle = New XLStyle(c1xlApp)
         xlsColumnStyleHeading.BackColor = Color.SkyBlue
