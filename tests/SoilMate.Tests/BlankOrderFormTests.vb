@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>J18: Form > Blank Order Form opens the form's PDF in a viewer; under Xvfb with xdg-open.</summary>
+''' <summary>Form > Blank Order Form opens the form's PDF in a viewer; under Xvfb with xdg-open.</summary>
 <Collection("Session")>
 Public Class BlankOrderFormTests
 

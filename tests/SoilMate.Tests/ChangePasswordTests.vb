@@ -1,6 +1,6 @@
 Imports SoilMate.Data
 
-''' <summary>J48: Tools - Change Password, through the ribbon's handler and its dialog.</summary>
+''' <summary>Tools - Change Password, through the ribbon's handler and its dialog.</summary>
 <Collection("Session")>
 Public Class ChangePasswordTests
 

@@ -2,8 +2,8 @@ Imports System.IO
 Imports SoilMate.Data
 
 ''' <summary>
-''' The jobs that talk to the CornerPost service (J3 key range, J13 season save, J16 online order, J6 upload at
-''' close, J54 live reference update). They expect the service stand-in at the address in App.config
+''' The jobs that talk to the CornerPost service (key range, season save, online order, upload at
+''' close, live reference update). They expect the service stand-in at the address in App.config
 ''' (stubs/SoilMateService/start.sh, started by stubs/start.sh).
 ''' </summary>
 <Collection("Session")>
@@ -31,7 +31,7 @@ Public Class CornerPostTests
         Return Environment.TickCount And &HFFFFFF
     End Function
 
-    ' J3: the logon step gets the adviser's own key block, the same on a later logon, with no message box.
+    ' The logon step gets the adviser's own key block, the same on a later logon, with no message box.
     <Fact>
     Public Sub LogonGetsKeyRange()
         Dim before = S.Rows("SELECT IDSeriesFrom, IDSeriesTo FROM DBVersion WHERE DBVersionID = 1").Rows(0)
@@ -53,7 +53,7 @@ Public Class CornerPostTests
         End Try
     End Sub
 
-    ' J13: a new growing season is saved under the ID the server keeps for its year and season.
+    ' A new growing season is saved under the ID the server keeps for its year and season.
     <Fact>
     Public Sub GrowingSeasonSavedWithServerID()
         Dim year As Integer = 2200 + Unique() Mod 700
@@ -68,7 +68,7 @@ Public Class CornerPostTests
         Assert.Equal(serverID.Value, CInt(saved.Rows(0)(0)))
     End Sub
 
-    ' J13 lists: the growing seasons list shows a season once however many farms use it; a farm's list
+    ' The growing seasons list shows a season once however many farms use it; a farm's list
     ' holds only the seasons that farm uses.
     <Fact>
     Public Sub SeasonListsOnceEachAndPerFarm()
@@ -91,7 +91,7 @@ Public Class CornerPostTests
         Assert.Equal({onlyB, shared2025}.OrderBy(Function(i) i), listB.OrderBy(Function(i) i))
     End Sub
 
-    ' J16/J6: at close the saved sample orders not yet online are uploaded and listed among the adviser's orders.
+    ' At close the saved sample orders not yet online are uploaded and listed among the adviser's orders.
     <Fact>
     Public Sub SampleOrderUploadedAtCloseAndListed()
         Dim farm As Farm = S.NewFarm("CP order " & Unique())
@@ -105,7 +105,7 @@ Public Class CornerPostTests
         Assert.Contains(po, CType(Service().getExistingPOs(email), String()))
     End Sub
 
-    ' J6: at close the adviser's changed rows are pushed and come back from the server; the pushed
+    ' At close the adviser's changed rows are pushed and come back from the server; the pushed
     ' DeletedData files are pushed and then removed.
     <Fact>
     Public Sub CloseUploadsChangesAndDeletions()
@@ -134,7 +134,7 @@ Public Class CornerPostTests
         Assert.Contains(ds.Tables("Farm").Rows.Cast(Of DataRow), Function(r) CInt(r("FarmID")) = farm.ID)
     End Sub
 
-    ' J54: the live update loads the server's reference rows over local changes, stamps the date and,
+    ' The live update loads the server's reference rows over local changes, stamps the date and,
     ' every table loaded, says so.
     <Fact>
     Public Sub LiveReferenceUpdateRestoresRowsAndStampsDate()

@@ -1,4 +1,4 @@
-''' <summary>J7: the dashboard's recent list stays in view through the dashboard's layout passes.</summary>
+''' <summary>The dashboard's recent list stays in view through the dashboard's layout passes.</summary>
 <Collection("Session")>
 Public Class DashboardTests
 

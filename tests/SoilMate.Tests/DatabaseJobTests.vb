@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports SoilMate.Data
 
-''' <summary>J52 Tools - Backup and Restore, J57 Tools - CornerPost - Open Database, J55 Help - Database Updater.</summary>
+''' <summary>Tools - Backup and Restore, Tools - CornerPost - Open Database, Help - Database Updater.</summary>
 <Collection("Session")>
 Public Class DatabaseJobTests
 
@@ -105,7 +105,7 @@ Public Class DatabaseJobTests
         AssertNoUiErrors()
     End Sub
 
-    ' Database Updater (J55): a login without a name is refused; an administrator login then runs
+    ' Database Updater: a login without a name is refused; an administrator login then runs
     ' the update scripts of the program's Database folder with sqlcmd on the session's catalog.
     <Fact>
     Public Sub DatabaseUpdaterRunsTheUpdateScriptsOnTheSessionCatalog()
@@ -139,7 +139,7 @@ Public Class DatabaseJobTests
         AssertNoUiErrors()
     End Sub
 
-    ' Database Updater (J55): a script that fails in sqlcmd stays in the Database folder to run again,
+    ' Database Updater: a script that fails in sqlcmd stays in the Database folder to run again,
     ' and the catalog's version is not raised as if it had run.
     <Fact>
     Public Sub DatabaseUpdaterKeepsAFailingScriptAndTheVersion()

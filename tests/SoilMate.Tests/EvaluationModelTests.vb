@@ -1,7 +1,7 @@
 Imports SoilMate.Data
 
 ''' <summary>
-''' J25/J29: the Soil - Wheat evaluation runs the grain N model on the lab test's nitrate and ammonium
+''' The Soil - Wheat evaluation runs the grain N model on the lab test's nitrate and ammonium
 ''' N, and its model window (frmEvalModelSMNPlanNGrain) opens on the recommendation and saves; the
 ''' Soil - Amendments evaluation runs the soil amendments model and its window (frmEvalModelSMSoilAmendments).
 ''' </summary>
@@ -86,7 +86,7 @@ Public Class EvaluationModelTests
         Return S.Rows("SELECT rea.AnalyteID, rea.AnalyteResult, rea.ActualApplyAmount, rea.AdjustedApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 7 AND re.RecommendationID = " & recommendationID).Rows.Cast(Of DataRow)().Single().ItemArray
     End Function
 
-    ' J25: the N rate written on the nitrate analyte is the crop's N demand less the soil's mineral N:
+    ' The N rate written on the nitrate analyte is the crop's N demand less the soil's mineral N:
     ' 2.5 t/ha x 11 % x 10 / 6.25 = 44 kg grain N, / 0.45 transfer = 97.8; less 1 x 1.3 x (12 + (5 - 3))
     ' = 18.2 kg/ha in the 0-10 cm layer; 79.6 rounds to 80.
     <Fact>
@@ -97,7 +97,7 @@ Public Class EvaluationModelTests
         Assert.True(CBool(S.Rows("SELECT RunNModel FROM RecommendationSoilMate WHERE RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
-    ' J25 (issue 50): at location 1 (Vertosol), with a pulse a year ago and 2.5 t/ha of feedlot manure spread
+    ' At location 1 (Vertosol), with a pulse a year ago and 2.5 t/ha of feedlot manure spread
     ' on the surface a year ago, the N rate also takes off the pulse's rotation credit 20 and the manure credit
     ' 2 / 100 x 2.5 x 0.8 x 1000 x 0.3 = 12: 97.8 - 18.2 - 20 - 12 = 47.6 rounds to 48.
     <Fact>
@@ -114,7 +114,7 @@ Public Class EvaluationModelTests
         Assert.Equal(48.0, CDbl(NitrateRow(id)(2)))
     End Sub
 
-    ' J25: with "Run GrainN Plan Model" left unticked the grain N model is not run (the wizard asks none of
+    ' With "Run GrainN Plan Model" left unticked the grain N model is not run (the wizard asks none of
     ' its inputs): nitrate N keeps its lab value and gets no N rate.
     <Fact>
     Public Sub UntickedGrainNModelIsNotRun()
@@ -124,7 +124,7 @@ Public Class EvaluationModelTests
         Assert.True(IsDBNull(NitrateRow(id)(2)))
     End Sub
 
-    ' J29: the grain N model window opens from the recommendation with its figures, takes a new
+    ' The grain N model window opens from the recommendation with its figures, takes a new
     ' target yield of 3 t/ha (52.8 / 0.45 - 18.2 = 99), and the recommendation saves the adjusted rate.
     <Fact>
     Public Sub GrainNModelWindowRecalculatesAndSaves()
@@ -165,7 +165,7 @@ Public Class EvaluationModelTests
         Assert.Equal(3D, CDec(S.Rows("SELECT TargetYield FROM RecommendationSoilMate WHERE RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
-    ' J29: the soil amendments model (LimeMate) of the Soil - Amendments evaluation, on pH 4.5 and
+    ' The soil amendments model (LimeMate) of the Soil - Amendments evaluation, on pH 4.5 and
     ' organic carbon 1.2 % of a loam (clay 0 %, the texture's default): eCEC estimated 0.0204 x (87.5 +
     ' 20.8 x 4.5) = 3.69, buffer (0.31 + 0.282 x 1.56 + 0.0546 x 3.69) x 0.857 = 0.815, lime to the
     ' default target pH 5.2 (5.2 - 4.5) x 1.632 x 0.815 x 100 / 85 (default NV) x 1000 = 1095.8 kg/ha,
@@ -206,7 +206,7 @@ Public Class EvaluationModelTests
         Assert.Equal(12.5, CDbl(S.Rows("SELECT ps.Area FROM PaddockSection ps INNER JOIN LabTest lt ON lt.PaddockSectionID = ps.PaddockSectionID INNER JOIN RecommendationEvaluation re ON re.LabTestID = lt.LabTestID WHERE re.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
-    ' J29: the cotton petiole model (22) of the Petiole - Cotton evaluation rates petiole phosphorus against
+    ' The cotton petiole model (22) of the Petiole - Cotton evaluation rates petiole phosphorus against
     ' its range at 60 days after sowing (3 Jan to the sample's 4 Mar): middle (3772 - 5.69 x 60) / 10000 =
     ' 0.343, low 0.343 - 0.08 = 0.263, high 0.343 + 0.3 = 0.643, so P 0.2 rates Low (status 10); its
     ' window shows the range 0.26 - 0.64.
@@ -239,7 +239,7 @@ Public Class EvaluationModelTests
         Assert.Contains(" P 0.26 0.64 %", shown)
     End Sub
 
-    ' J29: the cotton N model (18) of the Soil - Cotton evaluation, 0-30 cm at bulk density 1.3 on the
+    ' The cotton N model (18) of the Soil - Cotton evaluation, 0-30 cm at bulk density 1.3 on the
     ' Vertosol of location 1 (C:N 12), 10 bales/ha after cotton (0.5 + 0.1 x 10 = 1.5), all N preplant:
     ' 10 x 13.5 / 1.5 = 90 less soil mineral N 3 x (10 + (5 - 3)) x 1.3 = 46.8 and the mineralisation
     ' credit 1.2 / 12 x 0.02 x 1 x 10000 = 20: 23.2, written on the nitrate analyte as 23.
@@ -267,7 +267,7 @@ Public Class EvaluationModelTests
         Assert.Equal({7.0, 10.0, 23.0, 23.0}, NitrateRow(id).Select(Function(v) CDbl(v)).ToArray())
     End Sub
 
-    ' J29: the sugarcane model (20) of the Soil - Sugarcane evaluation, for a plant crop after grass in
+    ' The sugarcane model (20) of the Soil - Sugarcane evaluation, for a plant crop after grass in
     ' the Herbert district (baseline 160 kg/ha N at yield potential 120): organic carbon 1.0 % takes
     ' 20 off (160 - (120 - 120) - 20 = 140) and the grass credit 30 more, so the plant crop's N rate
     ' written on nitrate is 110.
@@ -282,7 +282,7 @@ Public Class EvaluationModelTests
         Assert.Equal({7.0, 10.0, 110.0, 110.0}, NitrateRow(id).Select(Function(v) CDbl(v)).ToArray())
     End Sub
 
-    ' J30: the Sugarcane report with "Sugarcane Nutrient Credits" ticked prints the model's credits per
+    ' The Sugarcane report with "Sugarcane Nutrient Credits" ticked prints the model's credits per
     ' cycle: for the plant crop after grass above, the plant type credit row reads 30 under Plant and 0
     ' under the four ratoons.
     <Fact>
@@ -308,7 +308,7 @@ Public Class EvaluationModelTests
         Assert.Equal({"Plant Type Credit N", "30.00", "0.00", "0.00", "0.00", "0.00"}, texts.Skip(caption).Take(6).Where(Function(m) m.Groups(2).Value = texts(caption).Groups(2).Value).Select(Function(m) m.Groups(3).Value).ToArray())
     End Sub
 
-    ' J29: the generic lookup model (21) of the Soil - Pasture (lookup) evaluation, for a licence whose
+    ' The generic lookup model (21) of the Soil - Pasture (lookup) evaluation, for a licence whose
     ' primary enterprise is 16: the calcium deficit is the lab's desired less found calcium, 1800 - 1500
     ' = 300, written as the rate on calcium; the statuses it rates have graph lines under enterprise 16.
     <Fact>
@@ -324,7 +324,7 @@ Public Class EvaluationModelTests
                                                          wizard.Controls.Find("text_ExchangeableHydrogen", True)(0).Text = "10"
                                                      End Sub)
             Assert.Equal(300.0, CDbl(S.Rows("SELECT rea.ActualApplyAmount FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID WHERE rea.AnalyteID = 384 AND re.RecommendationID = " & id).Rows(0)(0)))
-            ' J30: the Status preview draws the rated analytes under enterprise 16's graph lines, calcium among the nutrients.
+            ' The Status preview draws the rated analytes under enterprise 16's graph lines, calcium among the nutrients.
             Dim reco As New Data.Recommendation
             Assert.True(reco.loadDetail(EditModes.Edit, id), reco.LastError)
             Dim local As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
@@ -338,7 +338,7 @@ Public Class EvaluationModelTests
         End Try
     End Sub
 
-    ' J29: the generic lookup model's MISARA spreadsheet plots a found P inside its desired range on
+    ' The generic lookup model's MISARA spreadsheet plots a found P inside its desired range on
     ' the bar graph's 85 - 115 scale: desired P 30 at pH 6.2 gives the range 20 - 130, so found P 35
     ' plots at 85 + 30 / 110 x 15 = 89.1 and Olsen P 20, at the lower limit, at 85.
     <Fact>
@@ -393,7 +393,7 @@ Public Class EvaluationModelTests
         End Try
     End Sub
 
-    ' J29: the WA grain model (23) of the Soil - WA Barley evaluation on Colwell P 20 with 25 % gravel
+    ' The WA grain model (23) of the Soil - WA Barley evaluation on Colwell P 20 with 25 % gravel
     ' (P 25) and PBI 100 (factor 0.7118 + 0.71 + 0.3 = 1.7218), barley's CstP and CFertP 0.05: b = 1 -
     ' e^(-0.05 / 1.7218 x 25) = 0.5162, c = 0.02904; 2.5 t/ha at $300/t, P $3/kg, 8 % over 12 months,
     ' 50 % future value: P rate = ln(2500 x 0.4838 x 0.3 x 0.02904 / (3 x 0.58)) / 0.02904 = 62.0 kg/ha.
@@ -410,7 +410,7 @@ Public Class EvaluationModelTests
         Assert.Equal({20.0, 62.0}, p.ItemArray.Select(Function(v) Math.Round(CDbl(v), 1)).ToArray())
     End Sub
 
-    ' J25/J29: with "Run GrainN Plan Model" ticked the WA grain page's (greyed) target yields come from the
+    ' With "Run GrainN Plan Model" ticked the WA grain page's (greyed) target yields come from the
     ' grain page, the low one too: 2.5/2.5/2.5 t/ha there and no yield variance make the recommendation,
     ' with the P rate above (62.0 kg/ha) and the low yield kept with the WA grain inputs.
     <Fact>
@@ -432,7 +432,7 @@ Public Class EvaluationModelTests
         Assert.Equal(2.5, CDbl(S.Rows("SELECT w.TargetYieldLow FROM RecommendationWBAcreGrain w INNER JOIN RecommendationSoilMate rs ON rs.RecommendationSoilMateID = w.RecommendationSoilMateID WHERE rs.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
-    ' J29: the WA pasture model (24) of the Soil - WA Pasture evaluation on Colwell P 20 and PBI 100:
+    ' The WA pasture model (24) of the Soil - WA Pasture evaluation on Colwell P 20 and PBI 100:
     ' target P 10 + 2 x 100^0.5 = 30, capital (30 - 20) x (2 x 100 + 6 x 100) / (100 + 100) = 40 kg/ha over
     ' 4 years = 10 a year, maintenance 10 DSE x 0.5 = 5: P rate 15 kg/ha.
     <Fact>
@@ -452,7 +452,7 @@ Public Class EvaluationModelTests
         Assert.Equal({420.0, 3.0, 420.0, 10.0, 10.0, 4.0}, S.Rows("SELECT w.WA_PastureCompositionID, w.SoilTextureID, w.WA_RainfallZoneID, w.StockingRateTarget, w.TargetSoilBuildUpDepth, w.BuildUpDevPeriod FROM RecommendationWBAcrePasture w INNER JOIN RecommendationSoilMate rs ON rs.RecommendationSoilMateID = w.RecommendationSoilMateID WHERE rs.RecommendationID = " & id).Rows.Cast(Of DataRow)().Single().ItemArray.Select(Function(v) CDbl(v)).ToArray())
     End Sub
 
-    ' J29: in the WA pasture model window, Calculate with the rainfall zone left on its "[Select Rainfall
+    ' In the WA pasture model window, Calculate with the rainfall zone left on its "[Select Rainfall
     ' Zone]" prompt is refused, and the saved zone stays 420.
     <Fact>
     Public Sub WAPastureWindowRefusesRainfallPrompt()
@@ -488,7 +488,7 @@ Public Class EvaluationModelTests
         Assert.Equal(420, CInt(S.Rows("SELECT w.WA_RainfallZoneID FROM RecommendationWBAcrePasture w INNER JOIN RecommendationSoilMate rs ON rs.RecommendationSoilMateID = w.RecommendationSoilMateID WHERE rs.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
-    ' J16/J30: a farm made with its paddock in the order window's paddock picker (frmDetailLocationAdd)
+    ' A farm made with its paddock in the order window's paddock picker (frmDetailLocationAdd)
     ' gets the contact it prepares, so the Full report of a grain N recommendation on it, whose GrainN
     ' section prints the farm's address, exports (it failed with "Object reference not set").
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>J29: the RALTEVIA lime model's rules (clsLime, behind EvaluationModelRALTEVIALime).</summary>
+''' <summary>The RALTEVIA lime model's rules (clsLime, behind EvaluationModelRALTEVIALime).</summary>
 Public Class EvaluationRulesTests
 
     Private Shared Function Lime(ByVal phLab As Double, ByVal phDesired As Double, ByVal nv As Double, ByVal gravel As Double) As clsLime

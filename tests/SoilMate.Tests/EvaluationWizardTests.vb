@@ -1,6 +1,6 @@
 Imports SoilMate.Data
 
-''' <summary>J25: a recommendation made by the SoilMate evaluation wizard from a matched lab test.</summary>
+''' <summary>A recommendation made by the SoilMate evaluation wizard from a matched lab test.</summary>
 <Collection("Session")>
 Public Class EvaluationWizardTests
 
@@ -89,7 +89,7 @@ Public Class EvaluationWizardTests
     End Sub
 
     ' Sample Detail's Evaluation > Select of "Soil - Wheat" opens the evaluation parameters on a
-    ' logged sample saved without a manure rate: the window opens with the rate box empty (issue 50).
+    ' logged sample saved without a manure rate: the window opens with the rate box empty.
     <Fact>
     Public Sub ParameterWindowOpensOnSampleWithoutManureRate()
         Dim name As String = "Manure " & Environment.TickCount Mod 1000000

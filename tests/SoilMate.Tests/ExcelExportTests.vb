@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Reflection
 Imports SoilMate.Data
 
-''' <summary>J40, J41: the cotton petiole and DorviRen reports through Excel automation, where the runtime has no COM.</summary>
+''' <summary>The cotton petiole and DorviRen reports through Excel automation, where the runtime has no COM.</summary>
 <Collection("Session")>
 Public Class ExcelExportTests
 

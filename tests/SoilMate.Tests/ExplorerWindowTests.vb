@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>J7 main window and dashboard, J8 explorer windows, J24 recommendation search; under Xvfb.</summary>
+''' <summary>Main window and dashboard, explorer windows, recommendation search; under Xvfb.</summary>
 <Collection("Session")>
 Public Class ExplorerWindowTests
 
@@ -25,7 +25,7 @@ Public Class ExplorerWindowTests
         End Using
     End Sub
 
-    ' J7: the main window opens the dashboard; its Recommendations (J24) and Management (J8)
+    ' The main window opens the dashboard; its Recommendations and Management
     ' buttons open their windows inside it.
     <Fact>
     Public Sub MainWindowDashboardOpensItsWindows()
@@ -48,7 +48,7 @@ Public Class ExplorerWindowTests
         main.Hide()
     End Sub
 
-    ' J8: a list's filter on its first column (Surname) finds a name with a percent sign inside it.
+    ' A list's filter on its first column (Surname) finds a name with a percent sign inside it.
     <Fact>
     Public Sub ListFilterFindsTextWithPercentSign()
         Dim contact As New SoilMate.Data.Contact

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports SoilMate.Data
 
-''' <summary>Farm reports: J15 paddock plan, J35 fertiliser summary, J36 analyte summary, J42 SST export.</summary>
+''' <summary>Farm reports: paddock plan, fertiliser summary, analyte summary, SST export.</summary>
 <Collection("Session")>
 Public Class FarmReportTests
 
@@ -35,7 +35,7 @@ Public Class FarmReportTests
         End Using
     End Sub
 
-    ' J15: the paddock plan report lists a paddock that has only a plan in a later season, with the
+    ' The paddock plan report lists a paddock that has only a plan in a later season, with the
     ' plan comment typed on the paddock (kept as RTF).
     <Fact>
     Public Sub PaddockPlanPrintsPlanComments()
@@ -65,7 +65,7 @@ Public Class FarmReportTests
         Assert.Contains("Page 2 of 2", pdf)
     End Sub
 
-    ' J35: the fertiliser summary of a farm and season prints the whole heading and the volume of
+    ' The fertiliser summary of a farm and season prints the whole heading and the volume of
     ' each product of its recommendations; on the section a sample order makes (no area of its own)
     ' the volume is taken on the paddock's area, as the recommendation takes it.
     <Fact>
@@ -103,7 +103,7 @@ Public Class FarmReportTests
         Assert.Contains("2.0t", pdf)
     End Sub
 
-    ' J42: ticking a trading name in the SST export wizard and pressing Next lists the lab tests of
+    ' Ticking a trading name in the SST export wizard and pressing Next lists the lab tests of
     ' its paddocks, each with the recommendations made from it to choose from.
     <Fact>
     Public Sub SstExportListsTheTickedTradingNamesLabTests()
@@ -130,7 +130,7 @@ Public Class FarmReportTests
         End Using
     End Sub
 
-    ' J42: Finish writes one SST file per paddock into the zip chosen, holding the lab test's values
+    ' Finish writes one SST file per paddock into the zip chosen, holding the lab test's values
     ' and the recommendation chosen for it, valid against the schema it is checked with.
     <Fact>
     Public Sub SstExportWritesTheLabTestsAndRecommendation()
@@ -187,7 +187,7 @@ Public Class FarmReportTests
         Assert.True(New SSTExporter(New List(Of Linq.LabTest)).ValidateXML(xml), String.Join(" / ", DialogWatchdog.Closed))
     End Sub
 
-    ' J42: a result held as text only (as the NAS import keeps it), such as "<0.5", is written
+    ' A result held as text only (as the NAS import keeps it), such as "<0.5", is written
     ' escaped, so the paddock's file stays well-formed and is kept.
     <Fact>
     Public Sub SstExportEscapesTextResults()
@@ -219,7 +219,7 @@ Public Class FarmReportTests
         archive.Close()
     End Sub
 
-    ' J36: two soil tests of a farm imported from a RALTEVIA lab file, which keeps their sample
+    ' Two soil tests of a farm imported from a RALTEVIA lab file, which keeps their sample
     ' depths, print side by side in the farm's analyte summary, and its spreadsheet holds their values.
     <Fact>
     Public Sub AnalyteSummaryPrintsRalteviaSoilTests()

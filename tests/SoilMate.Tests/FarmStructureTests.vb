@@ -1,7 +1,7 @@
 Imports System.IO
 Imports SoilMate.Data
 
-''' <summary>J8-J13: the Trading Names explorer and its trading names, farms, paddocks and seasons.</summary>
+''' <summary>The Trading Names explorer and its trading names, farms, paddocks and seasons.</summary>
 <Collection("Session")>
 Public Class FarmStructureTests
 
@@ -11,7 +11,7 @@ Public Class FarmStructureTests
         S = session
     End Sub
 
-    ' J9 (and J8 list): add, rename, list and delete a trading name through the explorer class.
+    ' Add, rename, list and delete a trading name through the explorer class.
     <Fact>
     Public Sub TradingNameAddEditListDelete()
         Dim org As New Organisation
@@ -34,7 +34,7 @@ Public Class FarmStructureTests
         Assert.False(New Organisation().loadDetail(EditModes.Edit, id))
     End Sub
 
-    ' J9: a blank name is refused and nothing is written.
+    ' A blank name is refused and nothing is written.
     <Fact>
     Public Sub TradingNameNeedsAName()
         Dim before As Integer = S.Rows("SELECT COUNT(*) FROM Organisation").Rows(0)(0)
@@ -45,7 +45,7 @@ Public Class FarmStructureTests
         Assert.Equal(before, CInt(S.Rows("SELECT COUNT(*) FROM Organisation").Rows(0)(0)))
     End Sub
 
-    ' J10: a farm is saved under its trading name and listed there; an unnamed farm is refused.
+    ' A farm is saved under its trading name and listed there; an unnamed farm is refused.
     <Fact>
     Public Sub FarmIsSavedUnderItsTradingName()
         Dim farm As Farm = S.NewFarm("Bellevue")
@@ -61,7 +61,7 @@ Public Class FarmStructureTests
         Assert.Equal("Farm Name must not be blank", blank.LastError)
     End Sub
 
-    ' J11: paddock add with area rule; delete removes it and queues the deletion for CornerPost.
+    ' Paddock add with area rule; delete removes it and queues the deletion for CornerPost.
     <Fact>
     Public Sub PaddockAddDeleteQueuesDeletion()
         Dim farm As Farm = S.NewFarm("Riverside")
@@ -81,7 +81,7 @@ Public Class FarmStructureTests
         Assert.Contains(DeletionFiles(), Function(f) File.ReadAllText(f).Contains("<TableName>Paddock</TableName><RecordID>" & pad.ID & "</RecordID>"))
     End Sub
 
-    ' J11 (issue 52): a paddock with zones in three seasons is listed once in its farm's list, and under each season.
+    ' A paddock with zones in three seasons is listed once in its farm's list, and under each season.
     <Fact>
     Public Sub PaddockWithZonesInSeveralSeasonsListedOnce()
         Dim farm As Farm = S.NewFarm("Seasoned")
@@ -106,7 +106,7 @@ Public Class FarmStructureTests
         Return Directory.GetFiles(S.AppFolder, "*.xml", SearchOption.AllDirectories)
     End Function
 
-    ' J12: move a paddock to another farm, then combine the farms (paddocks go along, the farm goes).
+    ' Move a paddock to another farm, then combine the farms (paddocks go along, the farm goes).
     <Fact>
     Public Sub PaddockMoveAndFarmCombine()
         Dim farmA As Farm = S.NewFarm("Hillcrest")
@@ -122,7 +122,7 @@ Public Class FarmStructureTests
         Assert.Equal(0, S.Rows("SELECT * FROM Farm WHERE FarmID = " & farmA.ID).Rows.Count)
     End Sub
 
-    ' J10: a farm without paddocks is deleted at once and queued for CornerPost.
+    ' A farm without paddocks is deleted at once and queued for CornerPost.
     <Fact>
     Public Sub EmptyFarmDeletes()
         Dim farm As Farm = S.NewFarm("Emptyfield")
@@ -131,7 +131,7 @@ Public Class FarmStructureTests
         Assert.Contains(DeletionFiles(), Function(f) File.ReadAllText(f).Contains("<TableName>Farm</TableName><RecordID>" & farm.ID & "</RecordID>"))
     End Sub
 
-    ' J14: a management zone for a paddock and season, and a paddock section in it, with their rules.
+    ' A management zone for a paddock and season, and a paddock section in it, with their rules.
     <Fact>
     Public Sub ManagementZoneAndPaddockSection()
         Dim farm As Farm = S.NewFarm("Zoned")
@@ -160,7 +160,7 @@ Public Class FarmStructureTests
         Assert.Equal(zone.ID, CInt(S.Rows("SELECT ManagementZoneID FROM PaddockSection WHERE PaddockSectionID = " & section.ID).Rows(0)(0)))
     End Sub
 
-    ' J14 (issue 57): Add Management Zone from a farm's season offers the farm's paddocks and saves the one chosen.
+    ' Add Management Zone from a farm's season offers the farm's paddocks and saves the one chosen.
     <Fact>
     Public Sub ZoneAddedFromFarmSeasonTakesItsPaddock()
         Dim farm As Farm = S.NewFarm("Seasonal")
@@ -181,7 +181,7 @@ Public Class FarmStructureTests
         Assert.Single(New ManagementZone(ManagementZone.KeyCols.SeasonYearID_FarmID, seasonYear, farm.ID).getListRows().Rows.Cast(Of DataRow)(), Function(r) CInt(r("ManagementZoneID")) = zone.ID)
     End Sub
 
-    ' J15: a paddock plan is saved for a paddock and season, listed under the paddock, and deleted.
+    ' A paddock plan is saved for a paddock and season, listed under the paddock, and deleted.
     <Fact>
     Public Sub PaddockPlanSavedListedDeleted()
         Dim farm As Farm = S.NewFarm("Planned")

@@ -1,6 +1,6 @@
 Imports SoilMate.Data
 
-''' <summary>J22: Move Lab Test Group, through the move wizard, under Xvfb.</summary>
+''' <summary>Move Lab Test Group, through the move wizard, under Xvfb.</summary>
 <Collection("Session")>
 Public Class LabTestGroupMoveTests
 

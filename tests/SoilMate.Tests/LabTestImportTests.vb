@@ -3,7 +3,7 @@ Imports System.Xml.Serialization
 Imports SoilMate.Data
 Imports SoilMate.LabTest
 
-''' <summary>J23 SoilMate LDF document and J63 import of lab results from it.</summary>
+''' <summary>SoilMate LDF document and import of lab results from it.</summary>
 <Collection("Session")>
 Public Class LabTestImportTests
 
@@ -41,7 +41,7 @@ Public Class LabTestImportTests
         End Using
     End Function
 
-    ' J63: the file is recognised as a SoilMate LDF, imported into a new lab test with its analytes,
+    ' The file is recognised as a SoilMate LDF, imported into a new lab test with its analytes,
     ' and a second import of the same sample is refused.
     <Fact>
     Public Sub LdfImportsOnceOnly()
@@ -83,7 +83,7 @@ Public Class LabTestImportTests
         Assert.Equal(1, S.Rows("SELECT * FROM LabTest WHERE Barcode = '" & barcode & "'").Rows.Count)
     End Sub
 
-    ' J22: a lab test group with its imported test is deleted with its tests and queued for CornerPost.
+    ' A lab test group with its imported test is deleted with its tests and queued for CornerPost.
     <Fact>
     Public Sub LabTestGroupDeletesWithItsTests()
         Dim barcode As String = "GD" & Environment.TickCount Mod 1000000
@@ -110,7 +110,7 @@ Public Class LabTestImportTests
                         Function(f) IO.File.ReadAllText(f).Contains("<TableName>LabTestGroup</TableName><RecordID>" & groupID & "</RecordID>"))
     End Sub
 
-    ' J63: how lab values are read: flagged "*", "Insufficient Sample", "<" halves, descriptive text, bad IDs.
+    ' How lab values are read: flagged "*", "Insufficient Sample", "<" halves, descriptive text, bad IDs.
     <Fact>
     Public Sub AnalyteValueRules()
         Dim util As New LabTestImportSoilMateUtil
@@ -137,7 +137,7 @@ Public Class LabTestImportTests
         Assert.EndsWith("is duplicated ", message)
     End Sub
 
-    ' J63: a soil colour the lab gives as text is stored with that text.
+    ' A soil colour the lab gives as text is stored with that text.
     <Fact>
     Public Sub SoilColourKeepsItsText()
         Dim barcode As String = "SC" & Environment.TickCount Mod 1000000
@@ -145,7 +145,7 @@ Public Class LabTestImportTests
         Assert.Equal("Brown", Convert.ToString(S.Rows("SELECT ResultText FROM LabTestAnalyte WHERE AnalyteID = 1 AND LabTestID = " & labTestID).Rows(0)(0)))
     End Sub
 
-    ' J63: a RALTEVIA file whose middle test is already stored imports the other two, each into its own paddock.
+    ' A RALTEVIA file whose middle test is already stored imports the other two, each into its own paddock.
     <Fact>
     Public Sub RalteviaTestsAfterAStoredOneKeepTheirPaddocks()
         SetWindowGlobals()
@@ -171,7 +171,7 @@ Public Class LabTestImportTests
         Assert.Equal({ref & "1=Creek", ref & "2=Creek", ref & "3=Hill"}, paddocks.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "=" & r(1)).ToArray())
     End Sub
 
-    ' J63: a file in neither lab format is rejected by the loader (the program then reports the errors).
+    ' A file in neither lab format is rejected by the loader (the program then reports the errors).
     <Fact>
     Public Sub ForeignXmlIsNotALabResult()
         Dim errors As New ArrayList

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Xml.Serialization
 Imports SoilMate.Data
 
-''' <summary>Management panel: J43 other products, J46 contacts, J49 adviser comments.</summary>
+''' <summary>Management panel: other products, contacts, adviser comments.</summary>
 <Collection("Session")>
 Public Class ManagementTests
 
@@ -12,7 +12,7 @@ Public Class ManagementTests
         S = session
     End Sub
 
-    ' J46: a contact is saved, needs a surname, and cannot go while an adviser names it.
+    ' A contact is saved, needs a surname, and cannot go while an adviser names it.
     <Fact>
     Public Sub ContactRulesAndDeletion()
         Dim contact As New Contact
@@ -33,7 +33,7 @@ Public Class ManagementTests
         Assert.Equal(1, S.Rows("SELECT * FROM Contact WHERE ContactID = " & adviser.ContactID).Rows.Count)
     End Sub
 
-    ' J43: an other product is saved, validated, and written to the export document the XML export serialises.
+    ' An other product is saved, validated, and written to the export document the XML export serialises.
     <Fact>
     Public Sub OtherProductSavedAndExported()
         Dim bad As New OtherBlend
@@ -65,7 +65,7 @@ Public Class ManagementTests
         Assert.Contains(back.OtherBlendDetails, Function(d) d.OtherBlendName = name AndAlso d.FPDApplicationTypeID = 1)
     End Sub
 
-    ' J49: an adviser comment needs name and category and is listed under its adviser.
+    ' An adviser comment needs name and category and is listed under its adviser.
     <Fact>
     Public Sub AdviserCommentSavedUnderAdviser()
         Dim comment As New AdviserComment(AdviserComment.KeyCols.AdviserID, S.AdviserID)
@@ -82,7 +82,7 @@ Public Class ManagementTests
         Assert.Empty(New AdviserComment(AdviserComment.KeyCols.AdviserID, S.AdviserID + 1000).getListRows().Rows)
     End Sub
 
-    ' J51: an evaluation model parameter set is validated, saved and read back.
+    ' An evaluation model parameter set is validated, saved and read back.
     <Fact>
     Public Sub EvaluationModelParameterSavedAndRead()
         Dim param As New EvaluationModelParameter
@@ -103,7 +103,7 @@ Public Class ManagementTests
         Assert.Equal(310.0, again.Price, 6)
     End Sub
 
-    ' J50: application comments: only the signed-in adviser's own list may add and delete.
+    ' Application comments: only the signed-in adviser's own list may add and delete.
     <Fact>
     Public Sub ApplicationCommentsOwnListOnly()
         Dim own As New ApplicationComment(ApplicationComment.KeyCols.AdviserID, S.AdviserID)

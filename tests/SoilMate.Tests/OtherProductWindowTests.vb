@@ -1,6 +1,6 @@
 Imports SoilMate.Data
 
-''' <summary>J43: Other Products > Add, through the product's own detail window.</summary>
+''' <summary>Other Products > Add, through the product's own detail window.</summary>
 <Collection("Session")>
 Public Class OtherProductWindowTests
 
@@ -42,7 +42,7 @@ Public Class OtherProductWindowTests
         Assert.Equal({"1 1 4 12.5"}, saved.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & r(1) & " " & r(2) & " " & CDbl(r(3))).ToArray())
     End Sub
 
-    ' Issue 52: an existing product edited in its window keeps its nutrient rows on their product and nutrient.
+    ' An existing product edited in its window keeps its nutrient rows on their product and nutrient.
     <Fact>
     Public Sub OtherProductEditKeepsNutrientRows()
         Dim name As String = "Kelp " & Environment.TickCount Mod 1000000

@@ -3,7 +3,7 @@ Imports SoilMate.Data
 Imports SoilMate.Recommendation
 
 ''' <summary>
-''' J29: the evaluation models of lab tests imported from a RALTEVIA file (RalteviaSoil.xml, RalteviaPlant.xml):
+''' The evaluation models of lab tests imported from a RALTEVIA file (RalteviaSoil.xml, RalteviaPlant.xml):
 ''' a recommendation generated as the evaluation wizard's Finish does, and each model's window opened from it.
 ''' </summary>
 <Collection("Session")>
@@ -128,7 +128,7 @@ Public Class RalteviaModelTests
         Assert.Equal(20, CInt(S.Rows("SELECT rea.ActualAnalyteStatus FROM RecommendationEvaluationAnalyte rea INNER JOIN RecommendationEvaluation re ON re.RecommendationEvaluationID = rea.RecommendationEvaluationID INNER JOIN LabTest lt ON lt.LabTestID = re.LabTestID WHERE rea.AnalyteID = 9 AND lt.ReportRef = 'RM101' AND re.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
-    ' J29: a phosphorus rate adjusted on the recommendation (15.5 kg/ha) is the BNS soil window's rate, as an
+    ' A phosphorus rate adjusted on the recommendation (15.5 kg/ha) is the BNS soil window's rate, as an
     ' adjusted nitrogen rate is (the window showed the model's rate instead).
     <Fact>
     Public Sub BnsSoilWindowShowsAdjustedPhosphorusRate()
@@ -155,7 +155,7 @@ Public Class RalteviaModelTests
         Assert.Contains("Zone=Zone 2", shown)
     End Sub
 
-    ' J29: the BNS soil model's DSELink window opens a plan file of eleven months: the missing December
+    ' The BNS soil model's DSELink window opens a plan file of eleven months: the missing December
     ' starts empty and every month row takes its month (the plan stayed eleven months long and the window
     ' failed on December).
     <Fact>

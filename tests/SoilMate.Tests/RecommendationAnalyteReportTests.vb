@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text.RegularExpressions
 Imports SoilMate.Data
 
-''' <summary>J30: the report of a recommendation made from a lab test shows its analyte values and products; J29: a range analyte's status; J27: its copies keep the products' rates.</summary>
+''' <summary>The report of a recommendation made from a lab test shows its analyte values and products; a range analyte's status; its copies keep the products' rates.</summary>
 <Collection("Session")>
 Public Class RecommendationAnalyteReportTests
 
@@ -96,7 +96,7 @@ Public Class RecommendationAnalyteReportTests
         window.Dispose()
     End Sub
 
-    ' J27: a copy made with Save As keeps its product's rate on its own evaluation.
+    ' A copy made with Save As keeps its product's rate on its own evaluation.
     <Fact>
     Public Sub SaveAsCopyKeepsProductRates()
         Dim barcode As String = "SA" & Environment.TickCount Mod 1000000
@@ -116,7 +116,7 @@ Public Class RecommendationAnalyteReportTests
         Assert.Equal(100.0, copied.localRecommendationBlendCollection(0).Rate(0))
     End Sub
 
-    ' J27: the copy made by "Recommendation from Recommendation..." keeps its product's and actual application's rates on its own evaluation.
+    ' The copy made by "Recommendation from Recommendation..." keeps its product's and actual application's rates on its own evaluation.
     <Fact>
     Public Sub RecommendationFromRecommendationKeepsProductRates()
         Dim barcode As String = "RR" & Environment.TickCount Mod 1000000
@@ -141,7 +141,7 @@ Public Class RecommendationAnalyteReportTests
         Assert.Equal(90.0, copied.localRecommendationBlendActualCollection(0).Rate(0))
     End Sub
 
-    ' J29: pH 5.6 lies in the evaluation's 5-7 range, so the generated pH analyte carries that range's status and
+    ' pH 5.6 lies in the evaluation's 5-7 range, so the generated pH analyte carries that range's status and
     ' graph range, which the Status preview draws as a soil health line.
     <Fact>
     Public Sub RangeAnalyteCarriesItsRangeStatus()

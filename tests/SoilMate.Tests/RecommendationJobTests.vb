@@ -1,6 +1,6 @@
 Imports SoilMate.Data
 
-''' <summary>Recommendations made without a lab test: J26/J28 save, J27 copy, J33 move (and the move of a lab test recommendation's copy).</summary>
+''' <summary>Recommendations made without a lab test: save, copy, move (and the move of a lab test recommendation's copy).</summary>
 <Collection("Session")>
 Public Class RecommendationJobTests
 
@@ -11,7 +11,7 @@ Public Class RecommendationJobTests
         SetWindowGlobals()
     End Sub
 
-    ''' <summary>J26: frmWizardRecommendationBlank opened on a paddock section, finished with a name.</summary>
+    ''' <summary>frmWizardRecommendationBlank opened on a paddock section, finished with a name.</summary>
     Private Function BlankRecommendation(ByVal name As String, ByVal sectionID As Integer) As Integer
         Using wizard As New frmWizardRecommendationBlank(New PaddockSection, sectionID)
             wizard.Show()
@@ -24,7 +24,7 @@ Public Class RecommendationJobTests
         End Using
     End Function
 
-    ' J28: a nutrient balance file of one fertiliser (Urea), opened twice in the Nutrient Balance window, lists it
+    ' A nutrient balance file of one fertiliser (Urea), opened twice in the Nutrient Balance window, lists it
     ' once (the second opening added it again and the balance counted it twice).
     <Fact>
     Public Sub NutrientBalanceFileOpenedTwiceListsItsFertiliserOnce()
@@ -44,7 +44,7 @@ Public Class RecommendationJobTests
         End Using
     End Sub
 
-    ' J26/J28: a recommendation without a lab test saves from its window (Save runs doSave).
+    ' A recommendation without a lab test saves from its window (Save runs doSave).
     <Fact>
     Public Sub RecommendationWithoutLabTestSaves()
         Dim name As String = "Saved " & Environment.TickCount Mod 1000000
@@ -59,7 +59,7 @@ Public Class RecommendationJobTests
         Assert.Equal(name & " edited", CStr(S.Rows("SELECT RecommendationName FROM Recommendation WHERE RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
-    ' J28: implementation comments 2 to 4 (filled by a synchronisation) stay when the window saves.
+    ' Implementation comments 2 to 4 (filled by a synchronisation) stay when the window saves.
     <Fact>
     Public Sub SaveKeepsImplementationComments()
         Dim name As String = "Comments " & Environment.TickCount Mod 1000000
@@ -75,7 +75,7 @@ Public Class RecommendationJobTests
         Assert.Equal({"Second", "Third", "Fourth"}, row.ItemArray.Select(Function(v) v.ToString()).ToArray())
     End Sub
 
-    ' J24: a paddock's Recommendations folder lists a recommendation made without a lab test.
+    ' A paddock's Recommendations folder lists a recommendation made without a lab test.
     <Fact>
     Public Sub PaddockFolderListsRecommendationWithoutLabTest()
         Dim name As String = "Folder " & Environment.TickCount Mod 1000000
@@ -85,7 +85,7 @@ Public Class RecommendationJobTests
         Assert.Contains(id, rows.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("RecommendationID"))))
     End Sub
 
-    ' J27: Finish with the name emptied keeps the wizard open; with a name it writes a copy whose
+    ' Finish with the name emptied keeps the wizard open; with a name it writes a copy whose
     ' evaluation is on the row's paddock section, and the copy opens in its window.
     <Fact>
     Public Sub RecommendationFromRecommendationCopiesOntoItsSection()
@@ -118,7 +118,7 @@ Public Class RecommendationJobTests
         window.Dispose()
     End Sub
 
-    ' J33: the move wizard finds the recommendation's farm and moves its evaluation to a new
+    ' The move wizard finds the recommendation's farm and moves its evaluation to a new
     ' section of another paddock of that farm.
     <Fact>
     Public Sub RecommendationMovesToAnotherPaddockOfItsFarm()
@@ -138,7 +138,7 @@ Public Class RecommendationJobTests
                                           "JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE re.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
-    ' J33: the target paddock's "All" zone holds a section of the same name, so the move first maps
+    ' The target paddock's "All" zone holds a section of the same name, so the move first maps
     ' onto it; the user then names a new zone instead, and Finish moves the evaluation into a new
     ' section of that new zone.
     <Fact>
@@ -164,7 +164,7 @@ Public Class RecommendationJobTests
                                           "JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE re.RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
-    ' J33: a copy made by "Recommendation from Recommendation" of a recommendation made from a lab
+    ' A copy made by "Recommendation from Recommendation" of a recommendation made from a lab
     ' test (its evaluation holds the lab test and a section) moves to another paddock with the lab test.
     <Fact>
     Public Sub CopyOfLabTestRecommendationMovesWithItsLabTest()
@@ -201,7 +201,7 @@ Public Class RecommendationJobTests
         Assert.Equal(target.ID, CInt(S.Rows("SELECT mz.PaddockID FROM LabTest x" & onPaddock & "x.LabTestID = " & evaluation.LabTestID).Rows(0)(0)))
     End Sub
 
-    ' J31: two recommendations made without a lab test export to one combined PDF holding both.
+    ' Two recommendations made without a lab test export to one combined PDF holding both.
     <Fact>
     Public Sub BatchCombinedExportHoldsBothRecommendations()
         Dim name As String = "Batch " & Environment.TickCount Mod 1000000

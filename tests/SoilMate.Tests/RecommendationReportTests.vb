@@ -1,7 +1,7 @@
 Imports System.IO
 Imports SoilMate.Data
 
-''' <summary>Recommendations: J24 find and open, J27 Save As, J30 report as PDF, J32 delete, J34 favourites, J36 analyte summary, J37 count extract.</summary>
+''' <summary>Recommendations: find and open, Save As, report as PDF, delete, favourites, analyte summary, count extract.</summary>
 <Collection("Session")>
 Public Class RecommendationReportTests
 
@@ -14,7 +14,7 @@ Public Class RecommendationReportTests
 
     ''' <summary>
     ''' A recommendation of one lab test: the test imported from a SoilMate LDF for a sample logged
-    ''' on a paddock section (J63), then the rows frmWizardRecommendationBlank.createBlankRecommendation
+    ''' on a paddock section, then the rows frmWizardRecommendationBlank.createBlankRecommendation
     ''' writes, with the evaluation on the lab test as the evaluation wizards' tested evaluations are.
     ''' </summary>
     Private Function NewRecommendation(ByVal name As String, ByVal barcode As String) As Integer
@@ -50,7 +50,7 @@ Public Class RecommendationReportTests
         evaluation.TargetYield = 0.0
         evaluation.Sequence = 1
         Assert.True(evaluation.updateDetail(Nothing), evaluation.LastError)
-        ' The logged sample the SoilMate interpretation wizard (J25) keeps with its recommendation.
+        ' The logged sample the SoilMate interpretation wizard keeps with its recommendation.
         Dim soilMate As New RecommendationSoilMate(RecommendationSoilMate.KeyCols.RecommendationID, reco.ID)
         Assert.True(soilMate.loadDetail(EditModes.Add, 0), soilMate.LastError)
         soilMate.RecommendationID = reco.ID
@@ -76,7 +76,7 @@ Public Class RecommendationReportTests
         Return reco.ID
     End Function
 
-    ' J24/J30: a recommendation of a logged sample is listed, opens in its detail window, and its
+    ' A recommendation of a logged sample is listed, opens in its detail window, and its
     ' report exports to a PDF holding its paddock and lab report number.
     <Fact>
     Public Sub RecommendationOpensAndPrintsToPdf()
@@ -117,7 +117,7 @@ Public Class RecommendationReportTests
         Assert.Contains(title, pdf)
     End Sub
 
-    ' J30: a lab test's stored position shows in the report as the farm's Easting/Northing format
+    ' A lab test's stored position shows in the report as the farm's Easting/Northing format
     ' gives it: the MGA northing and easting of its latitude and longitude.
     <Fact>
     Public Sub ReportShowsStoredPositionAsEastingNorthing()
@@ -150,7 +150,7 @@ Public Class RecommendationReportTests
         Assert.Contains("392259.36", pdf)
     End Sub
 
-    ' J27/J32: "Save As" copies a recommendation with its evaluations as a new draft; deleting the
+    ' "Save As" copies a recommendation with its evaluations as a new draft; deleting the
     ' copy leaves the original and queues the deletion for CornerPost.
     <Fact>
     Public Sub RecommendationSavedAsCopyThenDeleted()
@@ -185,7 +185,7 @@ Public Class RecommendationReportTests
                         Function(f) IO.File.ReadAllText(f).Contains("<TableName>Recommendation</TableName><RecordID>" & copyID & "</RecordID>"))
     End Sub
 
-    ' J37: the count extract lists this adviser's recommended lab tests of the period in an .xls.
+    ' The count extract lists this adviser's recommended lab tests of the period in an .xls.
     <Fact>
     Public Sub CountExtractListsRecommendedLabTests()
         Dim barcode As String = "CX" & Environment.TickCount Mod 1000000
@@ -220,7 +220,7 @@ Public Class RecommendationReportTests
         Return list.Items.Cast(Of ListViewItem)().Single(Function(i) CLng(i.Tag) = id)
     End Function
 
-    ' J34: ticking a recommendation in the adviser's favourites window stores it as a favourite (it
+    ' Ticking a recommendation in the adviser's favourites window stores it as a favourite (it
     ' shows ticked when the window opens again); another adviser's list cannot be changed.
     <Fact>
     Public Sub FavouriteRecommendationsOfTheSignedInAdviser()
@@ -254,7 +254,7 @@ Public Class RecommendationReportTests
         Assert.Empty(New AdviserRecommendation(AdviserRecommendation.KeyCols.AdviserID, S.AdviserID + 1000).getListRows().Rows)
     End Sub
 
-    ' J34: ticking an evaluation favourite leaves another adviser's favourites alone, also one for an
+    ' Ticking an evaluation favourite leaves another adviser's favourites alone, also one for an
     ' evaluation in development, which this adviser's licence does not show.
     <Fact>
     Public Sub EvaluationFavouriteKeepsOtherAdvisersFavourites()
@@ -280,7 +280,7 @@ Public Class RecommendationReportTests
         Assert.Equal(1, S.Rows("SELECT * FROM AdviserEvaluation WHERE AdviserID = " & S.AdviserID + 1000 & " AND EvaluationID = " & devID).Rows.Count)
     End Sub
 
-    ' J36: the Analyte Summary of a farm and season, exported to .xls, lists the paddocks and sections
+    ' The Analyte Summary of a farm and season, exported to .xls, lists the paddocks and sections
     ' of its RALTEVIA soil tests with their depth.
     <Fact>
     Public Sub AnalyteSummaryExportListsPaddocksAndSections()

@@ -1,6 +1,6 @@
 Imports SoilMate.Data
 
-''' <summary>J16 the Sample Logging list of a paddock (Lab Test Processing): its Add, Edit and Delete.</summary>
+''' <summary>The Sample Logging list of a paddock (Lab Test Processing): its Add, Edit and Delete.</summary>
 <Collection("Session")>
 Public Class SampleLoggingTests
 
@@ -29,7 +29,7 @@ Public Class SampleLoggingTests
         End Try
     End Sub
 
-    ' J16: Add opens a new order, Edit opens the logged sample's own order with its sample, Delete removes the sample with its GPS point.
+    ' Add opens a new order, Edit opens the logged sample's own order with its sample, Delete removes the sample with its GPS point.
     <Fact>
     Public Sub SampleLoggingAddEditDelete()
         Dim po As String = "SL" & Environment.TickCount Mod 1000000
@@ -68,7 +68,7 @@ Public Class SampleLoggingTests
         Assert.Equal(0, S.Rows("SELECT * FROM LabTestGP WHERE LabTestPreloggedID = " & id).Rows.Count)
     End Sub
 
-    ' J16: a deeper sample saved with its parent's barcode keeps the link, also when the order lists it
+    ' A deeper sample saved with its parent's barcode keeps the link, also when the order lists it
     ' before its parent, and the reopened order window shows that parent on its row again.
     <Fact>
     Public Sub DeepSampleKeepsItsParent()
@@ -91,7 +91,7 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
-    ' J16: a sample ordered for an evaluation of the grain N model whose Options were never opened
+    ' A sample ordered for an evaluation of the grain N model whose Options were never opened
     ' is saved with its evaluation.
     <Fact>
     Public Sub SampleForGrainNEvaluationWithoutOptionsIsSaved()
@@ -103,7 +103,7 @@ Public Class SampleLoggingTests
         Assert.Equal(1, CInt(S.Rows("SELECT EvaluationID FROM LabTestPrelogged WHERE PurchaseOrderNo = '" & po & "'").Rows(0)(0)))
     End Sub
 
-    ' J16: the options of an ordered soil sample with an evaluation but no depth yet open without a warning.
+    ' The options of an ordered soil sample with an evaluation but no depth yet open without a warning.
     <Fact>
     Public Sub OptionsOfSampleWithoutDepthOpen()
         Dim po As String = "ND" & Environment.TickCount Mod 1000000
@@ -121,7 +121,7 @@ Public Class SampleLoggingTests
         Assert.DoesNotContain(DialogWatchdog.Closed, Function(text) text.Contains("Could not load PO item details"))
     End Sub
 
-    ' J16: in an order opened for a paddock, the first row (prefilled with the paddock) whose product is
+    ' In an order opened for a paddock, the first row (prefilled with the paddock) whose product is
     ' picked with the grid's search button and which has no depths is saved on the paddock's section,
     ' and the saved order loads back into the window.
     <Fact>
@@ -151,7 +151,7 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
-    ' J16: a soil row typed under a soil row (its barcode typed into the grid's new row, which copies the
+    ' A soil row typed under a soil row (its barcode typed into the grid's new row, which copies the
     ' product and starts at the row above's Depth To) is saved with the row above, both on the paddock's section,
     ' and stays editable once the order is loaded back.
     <Fact>
@@ -191,7 +191,7 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
-    ' J20: a sample detached from its lab test and attached again stays in its paddock's Lab Tests
+    ' A sample detached from its lab test and attached again stays in its paddock's Lab Tests
     ' Matched list (attaching moves its section onto the lab test).
     <Fact>
     Public Sub DetachedSampleAttachedAgainStaysInItsPaddockList()
@@ -283,7 +283,7 @@ Public Class SampleLoggingTests
                End Sub
     End Function
 
-    ' J16: in the Sample Logging window of a batch over several farms (type 3), a sample added with Add Sample
+    ' In the Sample Logging window of a batch over several farms (type 3), a sample added with Add Sample
     ' on a paddock of another farm is saved into the batch on that paddock's section.
     <Fact>
     Public Sub SampleAddedToMultiFarmBatchIsSaved()
@@ -305,7 +305,7 @@ Public Class SampleLoggingTests
         Assert.Equal({3, batch, sectionB, 0, 20}, added.ItemArray.Select(Function(v) CInt(v)).ToArray())
     End Sub
 
-    ' J16: in the same window, a sample added and then opened with its row's "..." before the first save (its
+    ' In the same window, a sample added and then opened with its row's "..." before the first save (its
     ' Depth To changed in Sample Detail) is still saved as a row of the window's type with a batch.
     <Fact>
     Public Sub SampleOpenedBeforeSaveInMultiFarmBatchIsSaved()
@@ -327,7 +327,7 @@ Public Class SampleLoggingTests
         Assert.Equal(30, CInt(added("SampleDepthTo")))
     End Sub
 
-    ' J16: Save Changes in a sample's Sample Detail with a mistyped Depth To ("3O") keeps the dialog open with the
+    ' Save Changes in a sample's Sample Detail with a mistyped Depth To ("3O") keeps the dialog open with the
     ' entries, and the corrected depth is then saved (the dialog closed as cancelled and the edits were lost).
     <Fact>
     Public Sub MistypedDepthKeepsSampleDetailOpen()
@@ -353,7 +353,7 @@ Public Class SampleLoggingTests
         Assert.Equal(30, CInt(S.Rows("SELECT SampleDepthTo FROM LabTestPrelogged WHERE Barcode = '" & po & "A'").Rows(0)(0)))
     End Sub
 
-    ' J16: in the same window, a batch holding a plant sample (no depths) beside its soil sample still saves a sample
+    ' In the same window, a batch holding a plant sample (no depths) beside its soil sample still saves a sample
     ' added with Add Sample: only soil rows need depths.
     <Fact>
     Public Sub PlantSampleWithoutDepthsDoesNotBlockMultiFarmSave()
@@ -377,7 +377,7 @@ Public Class SampleLoggingTests
         Assert.Equal(1, S.Rows("SELECT * FROM LabTestPrelogged WHERE Barcode = '" & po & "C'").Rows.Count)
     End Sub
 
-    ' J16: in the Sample Logging window of a single-depth batch (type 1), a sample added with Add Sample without an
+    ' In the Sample Logging window of a single-depth batch (type 1), a sample added with Add Sample without an
     ' evaluation (Sample Detail's 0, as for a user who never picked one) is saved without one, and the order opens again.
     <Fact>
     Public Sub SampleAddedWithoutEvaluationKeepsOrderOpenable()
@@ -407,7 +407,7 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
-    ' J16: in the single-depth Sample Logging window (type 1), a sample added with Add Sample and opened again with
+    ' In the single-depth Sample Logging window (type 1), a sample added with Add Sample and opened again with
     ' its "..." before the save is saved with type 1, a batch (its own ID, the window's util being the new row's) and
     ' the depth set in that "...".
     <Fact>
@@ -429,7 +429,7 @@ Public Class SampleLoggingTests
         Assert.Equal(New Integer?() {1, added.LabTestPreloggedID, 40}, {added.PreLogTypeID, added.LabTestPreloggedIDBatch, CType(added.SampleDepthTo, Integer?)})
     End Sub
 
-    ' J16: in the single-depth Sample Logging window, Select of the farm cancelled in the farm picker keeps the rows'
+    ' In the single-depth Sample Logging window, Select of the farm cancelled in the farm picker keeps the rows'
     ' paddocks and leaves Select open for another try.
     <Fact>
     Public Sub FarmPickerCancelledKeepsPaddocks()
@@ -460,7 +460,7 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
-    ' J16: in the single-depth Sample Logging window, the samples' product list offers the products of the laboratory
+    ' In the single-depth Sample Logging window, the samples' product list offers the products of the laboratory
     ' picked after a new order number freed the choice (Export Laboratory: S9 only, not Soil and Plant Laboratory's S1,
     ' P1, PT1).
     <Fact>
@@ -480,7 +480,7 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
-    ' J16: an order row's grain evaluation parameters (frmEvaluationParameter2, as the order detail opens
+    ' An order row's grain evaluation parameters (frmEvaluationParameter2, as the order detail opens
     ' them) save with in-crop N off and the optional low and high protein, harvest index and uptake
     ' efficiency left blank.
     <Fact>

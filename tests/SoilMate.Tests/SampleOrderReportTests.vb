@@ -2,7 +2,7 @@ Imports System.IO
 Imports SoilMate.Data
 Imports SoilMate.LabTest
 
-''' <summary>J16 sample orders, J17 sample order form and J21 lab results report of a matched sample.</summary>
+''' <summary>Sample orders, sample order form and lab results report of a matched sample.</summary>
 <Collection("Session")>
 Public Class SampleOrderReportTests
 
@@ -61,7 +61,7 @@ Public Class SampleOrderReportTests
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function
 
-    ' J16: an order's samples are saved under its number, load again as that order, and the order is deleted.
+    ' An order's samples are saved under its number, load again as that order, and the order is deleted.
     <Fact>
     Public Sub SampleOrderSavedLoadedDeleted()
         Dim po As String = "PO" & Environment.TickCount Mod 1000000
@@ -107,7 +107,7 @@ Public Class SampleOrderReportTests
         Assert.Equal(0, S.Rows("SELECT * FROM LabTestPrelogged WHERE Barcode = '" & po & "A'").Rows.Count)
     End Sub
 
-    ' J16/J7: the section a sample order makes for its paddock loads again, as the recommendation wizard loads it.
+    ' The section a sample order makes for its paddock loads again, as the recommendation wizard loads it.
     <Fact>
     Public Sub OrderedPaddockSectionLoads()
         Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Zoned").ID, "Zoned paddock")
@@ -117,7 +117,7 @@ Public Class SampleOrderReportTests
         Assert.True(section.loadDetail(EditModes.Edit, sectionID.Value), section.LastError)
     End Sub
 
-    ' J17: "Print SOF/SIF" on logged samples previews one form per order, holding its samples.
+    ' "Print SOF/SIF" on logged samples previews one form per order, holding its samples.
     <Fact>
     Public Sub SampleOrderFormListsTheOrdersSamples()
         Dim po As String = "SOF" & Environment.TickCount Mod 1000000
@@ -134,7 +134,7 @@ Public Class SampleOrderReportTests
         Assert.DoesNotContain(po & "Q", pdf)
     End Sub
 
-    ' J21: a lab test imported for a logged sample is matched to it, and "Preview Lab Results" shows its values.
+    ' A lab test imported for a logged sample is matched to it, and "Preview Lab Results" shows its values.
     <Fact>
     Public Sub LabResultsReportOfAMatchedSample()
         Dim barcode As String = "LR" & Environment.TickCount Mod 1000000
@@ -156,7 +156,7 @@ Public Class SampleOrderReportTests
         Assert.InRange(Double.Parse(value.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), 0, Double.Parse(width.Groups(1).Value, Globalization.CultureInfo.InvariantCulture) - 1)
     End Sub
 
-    ' J21: "Print Lab Results" prints the page as the preview shows it. Printed to a file, the title
+    ' "Print Lab Results" prints the page as the preview shows it. Printed to a file, the title
     ' is set in the report's 14 pt at the page's top left (it came out two to four times too large).
     <Fact>
     Public Sub PrintedLabResultsKeepTheirSize()

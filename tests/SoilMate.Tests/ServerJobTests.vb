@@ -1,8 +1,8 @@
 Imports System.IO
 
 ''' <summary>
-''' Jobs that reach the other servers (stubs/WebServer/start.sh, data folder data/webserver): J19 barcodes from
-''' the lab's web service, J53 database upload to the support FTP site, J30 e-mail of a report, J2 the update
+''' Jobs that reach the other servers (stubs/WebServer/start.sh, data folder data/webserver): barcodes from
+''' the lab's web service, database upload to the support FTP site, e-mail of a report, the update
 ''' offer at the start.
 ''' </summary>
 <Collection("Session")>
@@ -24,7 +24,7 @@ Public Class ServerJobTests
         Return Path.Combine(folder.FullName, "data", "webserver")
     End Function
 
-    ' J19: each download through the web service brings a page of barcodes never handed out before.
+    ' Each download through the web service brings a page of barcodes never handed out before.
     <Fact>
     Public Sub BarcodeDownloadsBringNewBarcodesEachTime()
         Dim batches As New List(Of String())
@@ -43,7 +43,7 @@ Public Class ServerJobTests
         Assert.Empty(batches(0).Intersect(batches(1)))
     End Sub
 
-    ' J53: Tools > Upload Database, answered Yes, closes the open pages but keeps the dashboard, and the
+    ' Tools > Upload Database, answered Yes, closes the open pages but keeps the dashboard, and the
     ' upload form sends the chosen backup to the support site under the adviser's name.
     <Fact>
     Public Sub UploadDatabasePutsTheBackupOnTheSupportSite()
@@ -91,7 +91,7 @@ Public Class ServerJobTests
         main.Hide()
     End Sub
 
-    ' J30: e-mailing a report sends the report file, attached, to the address typed in the e-mail dialog.
+    ' E-mailing a report sends the report file, attached, to the address typed in the e-mail dialog.
     <Fact>
     Public Sub EmailedReportArrivesWithThePdfAttached()
         Dim pdf As String = Path.Combine(S.AppFolder, "report.pdf")
@@ -116,7 +116,7 @@ Public Class ServerJobTests
         Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("%PDF-1.4 report")), message)
     End Sub
 
-    ' J30: a mistyped second address in the e-mail dialog ("adviser@@farm.example") keeps the dialog open, and once
+    ' A mistyped second address in the e-mail dialog ("adviser@@farm.example") keeps the dialog open, and once
     ' corrected the report goes to both addresses (it went to the first one only, without a word).
     <Fact>
     Public Sub MistypedSecondAddressKeepsEmailDialogOpen()
@@ -143,7 +143,7 @@ Public Class ServerJobTests
         Assert.Contains("adviser@farm.example", message)
     End Sub
 
-    ' J2: an Updater.xml on the update server that names a newer version makes the start offer it.
+    ' An Updater.xml on the update server that names a newer version makes the start offer it.
     <Fact>
     Public Sub UpdaterXmlOfANewerVersionIsOffered()
         Dim updater As String = Path.Combine(ServerData(), "www", "SoilMate", "Updater.xml")

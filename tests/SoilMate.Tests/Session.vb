@@ -258,7 +258,7 @@ Public Class SessionFixture
     End Function
 
     ''' <summary>
-    ''' The lab results of a logged sample imported from a SoilMate LDF (J63): the new lab test is
+    ''' The lab results of a logged sample imported from a SoilMate LDF: the new lab test is
     ''' matched to the sample and lies on its paddock section. Returns the lab test's ID.
     ''' </summary>
     Public Function ImportLabTest(ByVal sample As LabTestPrelogged, ParamArray analytes() As String) As Integer

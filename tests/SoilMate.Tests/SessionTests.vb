@@ -1,6 +1,6 @@
 Imports SoilMate.Data
 
-''' <summary>J1 start and database, J3 logon (licence and password), J47 adviser status.</summary>
+''' <summary>Start and database, logon (licence and password), adviser status.</summary>
 <Collection("Session")>
 Public Class SessionTests
 
@@ -10,7 +10,7 @@ Public Class SessionTests
         S = session
     End Sub
 
-    ' J1: the registry override gives the connection, and the version check passes on the schema as loaded.
+    ' The registry override gives the connection, and the version check passes on the schema as loaded.
     <Fact>
     Public Sub StartFindsTheDatabaseAndAcceptsItsVersion()
         Assert.True(DatabaseHelper.determineConectionString())
@@ -19,7 +19,7 @@ Public Class SessionTests
         Assert.Equal(47, CInt(S.Rows("SELECT Version FROM DBVersion").Rows(0)("Version")))
     End Sub
 
-    ' J3: no key is held, so a stored licence never decrypts and a missing one fails cleanly.
+    ' No key is held, so a stored licence never decrypts and a missing one fails cleanly.
     <Fact>
     Public Sub LogonRefusesEveryLicence()
         Dim util As New SoilMate.Licence.LicenceUtil
@@ -34,7 +34,7 @@ Public Class SessionTests
         Assert.Null(util.getLicenceDetail(adviser.Licence))
     End Sub
 
-    ' J3: the stored password hash matches only the same password.
+    ' The stored password hash matches only the same password.
     <Fact>
     Public Sub PasswordMatchesOnlyItsOwnHash()
         Dim util As New SoilMate.Licence.LicenceUtil
@@ -46,7 +46,7 @@ Public Class SessionTests
         Assert.False(util.comparePassword(Nothing, util.hashPassword("secret")))
     End Sub
 
-    ' J47: "Make Adviser Inactive" / "Make Active Adviser" change the stored flag.
+    ' "Make Adviser Inactive" / "Make Active Adviser" change the stored flag.
     <Fact>
     Public Sub AdviserActiveFlagIsStored()
         Dim adviser As New Adviser
@@ -58,7 +58,7 @@ Public Class SessionTests
         Assert.True(adviser.Active)
     End Sub
 
-    ' J3/J47: an adviser without login or password is refused before anything is written.
+    ' An adviser without login or password is refused before anything is written.
     <Fact>
     Public Sub AdviserNeedsLoginAndPassword()
         Dim before As Integer = S.Rows("SELECT COUNT(*) FROM Contact").Rows(0)(0)

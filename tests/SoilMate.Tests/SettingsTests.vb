@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 
-''' <summary>J58 report settings and J59 adviser graphics on the main window's ribbon; under Xvfb.</summary>
+''' <summary>Report settings and adviser graphics on the main window's ribbon; under Xvfb.</summary>
 <Collection("Session")>
 Public Class SettingsTests
 
@@ -16,7 +16,7 @@ Public Class SettingsTests
         Return GetType(form_MainRibbon).GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(main)
     End Function
 
-    ' J58: the margins read at the start come back in the ribbon, and the High and Too High
+    ' The margins read at the start come back in the ribbon, and the High and Too High
     ' colour pickers show their graph ranges' colours.
     <Fact>
     Public Sub SavedMarginsAndRangeColoursComeBack()
@@ -35,7 +35,7 @@ Public Class SettingsTests
         SetGlobal("g_TopMargin", before)
     End Sub
 
-    ' J59: a bitmap chosen as Dealer Bitmap 1 shows on its button, and the main window starts
+    ' A bitmap chosen as Dealer Bitmap 1 shows on its button, and the main window starts
     ' again with it.
     <Fact>
     Public Sub AdviserBitmapShowsAndTheWindowStartsAgain()

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports DevComponents.DotNetBar
 
-''' <summary>J45: Data Import/Export - import trading names, farms, paddocks and farm contacts from CSV.</summary>
+''' <summary>Data Import/Export - import trading names, farms, paddocks and farm contacts from CSV.</summary>
 <Collection("Session")>
 Public Class TradingNameImportTests
 
@@ -65,7 +65,7 @@ Public Class TradingNameImportTests
         End Using
     End Sub
 
-    ' J9: a grower account emptied in the trading name window (Edit Trading Name) is deleted by OK; the other stays.
+    ' A grower account emptied in the trading name window (Edit Trading Name) is deleted by OK; the other stays.
     <Fact>
     Public Sub ClearedGrowerAccountIsDeletedOnOK()
         Dim org As New SoilMate.Data.Organisation
@@ -93,7 +93,7 @@ Public Class TradingNameImportTests
         Assert.Equal({"G100", "G200"}.Where(Function(a) a <> cleared).ToArray(), S.Rows("SELECT Reference FROM OrganisationReference WHERE OrganisationID = " & org.ID).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 
-    ' J9: a grower account typed into Add Trading Name is saved with the new trading name.
+    ' A grower account typed into Add Trading Name is saved with the new trading name.
     <Fact>
     Public Sub GrowerAccountTypedInNewTradingNameIsSaved()
         Dim name As String = "New accounts " & Environment.TickCount Mod 100000

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports SoilMate.Data
 
-''' <summary>J39: trend analysis of test results to an .xls (the export without Excel installed).</summary>
+''' <summary>Trend analysis of test results to an .xls (the export without Excel installed).</summary>
 <Collection("Session")>
 Public Class TrendAnalysisExportTests
 

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports SoilMate.Data
 
-''' <summary>Issue 15, J11 and J49: windows the dashboard opens, and a detail dialog's OK; under Xvfb.</summary>
+''' <summary>Windows the dashboard opens, and a detail dialog's OK; under Xvfb.</summary>
 <Collection("Session")>
 Public Class WindowTests
 
@@ -32,7 +32,7 @@ Public Class WindowTests
         main.Hide()
     End Sub
 
-    ' J60: View > Maximize All maximizes each window in turn: the last fills the MDI area and those it
+    ' View > Maximize All maximizes each window in turn: the last fills the MDI area and those it
     ' covers keep their own size to come back to; Minimize All then leaves each window as an icon.
     <Fact>
     Public Sub MaximizeAllThenMinimizeAllKeepsEveryWindowUsable()
@@ -57,7 +57,7 @@ Public Class WindowTests
         main.Hide()
     End Sub
 
-    ' J11: OK with an empty name and a negative area keeps the dialog open with its input; OK with
+    ' OK with an empty name and a negative area keeps the dialog open with its input; OK with
     ' valid input then saves the paddock and closes the dialog with OK.
     <Fact>
     Public Sub PaddockDetailStaysOpenOnValidationError()
@@ -91,7 +91,7 @@ Public Class WindowTests
         Assert.Equal(1, CInt(S.Rows("SELECT COUNT(*) FROM Paddock WHERE FarmID = " & farm.ID & " AND PaddockName = 'North' AND Area = 12").Rows(0)(0)))
     End Sub
 
-    ' J49: OK on an adviser comment with a name and category but no comment text marks the comment and
+    ' OK on an adviser comment with a name and category but no comment text marks the comment and
     ' saves nothing; with text typed it saves the comment and closes with OK.
     <Fact>
     Public Sub AdviserCommentNeedsCommentText()
