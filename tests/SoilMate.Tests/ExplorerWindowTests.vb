@@ -43,7 +43,7 @@ Public Class ExplorerWindowTests
         Application.DoEvents()
         AssertNoUiErrors()
         Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmRecommendationSearch AndAlso f.Visible)
-        Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmTradingName AndAlso CType(f, frmTradingName).TreeListType = 2 AndAlso f.Visible)
+        Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmTradingName AndAlso CType(f, frmTradingName).TreeListType = frmTradingName.ENUM_TreeListType.Management AndAlso f.Visible)
         ' Closing the dashboard ends the application, so the window is only hidden here.
         main.Hide()
     End Sub

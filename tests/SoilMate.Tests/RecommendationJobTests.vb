@@ -110,7 +110,7 @@ Public Class RecommendationJobTests
         End Using
         Assert.NotEqual(CLng(id), copyID)
         Assert.Equal(section.ID, CInt(S.Rows("SELECT PaddockSectionID FROM RecommendationEvaluation WHERE RecommendationID = " & copyID).Rows(0)(0)))
-        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, CInt(copyID))
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, copyID)
         window.Show()
         Application.DoEvents()
         AssertNoUiErrors()

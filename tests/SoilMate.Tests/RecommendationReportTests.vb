@@ -36,7 +36,7 @@ Public Class RecommendationReportTests
         reco.AdviserID = S.AdviserID
         reco.EvaluationComments = ""
         reco.RecommendationComments = ""
-        reco.RecommendationStatusID = 1
+        reco.RecommendationStatusID = Data.Recommendation.RecommendationStatusIDs.Draft
         reco.BaseRecommendationID = DBNull.Value
         reco.RecommendationVersion = 2
         Assert.True(reco.updateDetail(Nothing), reco.LastError)

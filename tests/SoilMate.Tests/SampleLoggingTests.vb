@@ -98,7 +98,7 @@ Public Class SampleLoggingTests
         Dim po As String = "GN" & Environment.TickCount Mod 1000000
         Dim section As Integer = S.NewSection(S.NewPaddock(S.NewFarm("Grain N").ID, "Grain N paddock").ID).ID
         Dim order As New SoilMate.Data.PurchaseOrder With {.PONo = po, .LabID = 1}
-        order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "A", .TestTypeID = 1, .PaddockSectionID = section, .SampleDate = New Date(2025, 3, 4), .EvaluationID = 1, .EvalModel = 17})
+        order.AddItem(New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.BarCode = po & "A", .TestTypeID = 1, .PaddockSectionID = section, .SampleDate = New Date(2025, 3, 4), .EvaluationID = 1, .EvalModel = Recommendation.EvalModels.SoilMate_NPlanNGrain})
         order.SaveOrder()
         Assert.Equal(1, CInt(S.Rows("SELECT EvaluationID FROM LabTestPrelogged WHERE PurchaseOrderNo = '" & po & "'").Rows(0)(0)))
     End Sub
@@ -291,7 +291,7 @@ Public Class SampleLoggingTests
         Dim sectionA As Integer = S.NewSection(S.NewPaddock(S.NewFarm("Farm A " & po).ID, "Paddock A").ID).ID
         Dim paddockB As Paddock = S.NewPaddock(S.NewFarm("Farm B " & po).ID, "Paddock B")
         Dim sectionB As Integer = S.NewSection(paddockB.ID).ID
-        Dim batch As Integer = LoggedBatch(po, 3, sectionA, sectionB)
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiFarm, sectionA, sectionB)
 
         Dim list As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddockB.ID)
         Using window As frmDetailLabTestPrelogged3 = CType(list.formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
@@ -311,7 +311,7 @@ Public Class SampleLoggingTests
     Public Sub SampleOpenedBeforeSaveInMultiFarmBatchIsSaved()
         Dim po As String = "MO" & Environment.TickCount Mod 1000000
         Dim paddockB As Paddock = S.NewPaddock(S.NewFarm("Farm B " & po).ID, "Paddock B")
-        Dim batch As Integer = LoggedBatch(po, 3, S.NewSection(S.NewPaddock(S.NewFarm("Farm A " & po).ID, "Paddock A").ID).ID, S.NewSection(paddockB.ID).ID)
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiFarm, S.NewSection(S.NewPaddock(S.NewFarm("Farm A " & po).ID, "Paddock A").ID).ID, S.NewSection(paddockB.ID).ID)
 
         Using window As frmDetailLabTestPrelogged3 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddockB.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
             window.Show()
@@ -333,7 +333,7 @@ Public Class SampleLoggingTests
     Public Sub MistypedDepthKeepsSampleDetailOpen()
         Dim po As String = "MD" & Environment.TickCount Mod 1000000
         Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Mistyped " & po).ID, "Mistyped paddock")
-        Dim batch As Integer = LoggedBatch(po, 3, S.NewSection(paddock.ID).ID)
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiFarm, S.NewSection(paddock.ID).ID)
         Dim kept As String = Nothing
         Using window As frmDetailLabTestPrelogged3 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
             window.Show()
@@ -359,7 +359,7 @@ Public Class SampleLoggingTests
     Public Sub PlantSampleWithoutDepthsDoesNotBlockMultiFarmSave()
         Dim po As String = "MP" & Environment.TickCount Mod 1000000
         Dim paddockB As Paddock = S.NewPaddock(S.NewFarm("Farm B " & po).ID, "Paddock B")
-        Dim batch As Integer = LoggedBatch(po, 3, S.NewSection(S.NewPaddock(S.NewFarm("Farm A " & po).ID, "Paddock A").ID).ID, S.NewSection(paddockB.ID).ID)
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiFarm, S.NewSection(S.NewPaddock(S.NewFarm("Farm A " & po).ID, "Paddock A").ID).ID, S.NewSection(paddockB.ID).ID)
         Dim db As New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString")))
         Dim plant As Linq.LabTestPrelogged = db.LabTestPreloggeds.Single(Function(p) p.Barcode = po & "B")
         plant.TestTypeID = 2
@@ -383,7 +383,7 @@ Public Class SampleLoggingTests
     Public Sub SampleAddedWithoutEvaluationKeepsOrderOpenable()
         Dim po As String = "NE" & Environment.TickCount Mod 1000000
         Dim paddock As Paddock = S.NewPaddock(S.NewFarm("No eval " & po).ID, "No eval paddock")
-        Dim batch As Integer = LoggedBatch(po, 1, S.NewSection(paddock.ID).ID)
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiPaddock, S.NewSection(paddock.ID).ID)
 
         Dim list As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID)
         Using window As frmDetailLabTestPrelogged1 = CType(list.formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged1)
@@ -414,7 +414,7 @@ Public Class SampleLoggingTests
     Public Sub SampleOpenedBeforeSaveInSingleDepthBatchIsSaved()
         Dim po As String = "SD" & Environment.TickCount Mod 1000000
         Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Single " & po).ID, "Single paddock")
-        Dim batch As Integer = LoggedBatch(po, 1, S.NewSection(paddock.ID).ID)
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiPaddock, S.NewSection(paddock.ID).ID)
 
         Dim list As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID)
         Using window As frmDetailLabTestPrelogged1 = CType(list.formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged1)
@@ -435,7 +435,7 @@ Public Class SampleLoggingTests
     Public Sub FarmPickerCancelledKeepsPaddocks()
         Dim po As String = "FC" & Environment.TickCount Mod 1000000
         Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Cancel " & po).ID, "Cancel paddock")
-        Dim batch As Integer = LoggedBatch(po, 1, S.NewSection(paddock.ID).ID)
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiPaddock, S.NewSection(paddock.ID).ID)
 
         Using window As frmDetailLabTestPrelogged1 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged1)
             window.Show()
@@ -467,7 +467,7 @@ Public Class SampleLoggingTests
     Public Sub ProductListHoldsThePickedLaboratorysProducts()
         Dim po As String = "PL" & Environment.TickCount Mod 1000000
         Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Products " & po).ID, "Products paddock")
-        Dim batch As Integer = LoggedBatch(po, 1, S.NewSection(paddock.ID).ID)
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiPaddock, S.NewSection(paddock.ID).ID)
 
         Using window As frmDetailLabTestPrelogged1 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged1)
             window.Show()
@@ -485,9 +485,9 @@ Public Class SampleLoggingTests
     ' efficiency left blank.
     <Fact>
     Public Sub GrainParametersSaveWithOptionalBoxesBlank()
-        Dim item As New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.EvaluationID = 1, .EvalModel = 17}
+        Dim item As New SoilMate.Data.PurchaseOrder.PurchaseOrderItem With {.EvaluationID = 1, .EvalModel = Recommendation.EvalModels.SoilMate_NPlanNGrain}
         item.GrainData = New GrainNData With {.PlantingDate = New Date(2025, 4, 1), .HarvestDate = New Date(2025, 11, 1), .TargetYield = 2.5D, .TargetProtein = 11, .LocationID = 1, .LocationSoilID = 210, .InCropN = False}
-        Using parameters As New frmEvaluationParameter2(17, 1, item)
+        Using parameters As New frmEvaluationParameter2(Recommendation.EvalModels.SoilMate_NPlanNGrain, 1, item)
             parameters.Show()
             Application.DoEvents()
             For Each box In {"text_GrainTargetProteinLow", "text_GrainTargetProteinHigh", "text_HarvestIndex", "text_UptakeEfficiency"}

@@ -41,8 +41,7 @@ Public Module Program
     ''' tests, since its unhandled-exception handler would end the test run.
     ''' </summary>
     Public Sub SetWindowGlobals()
-        Dim modMain As Type = Friendly("SoilMate.modMain")
-        For Each f As FieldInfo In modMain.GetFields(BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static)
+        For Each f As FieldInfo In s_modMain.GetFields(BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static)
             If f.FieldType Is GetType(Icon) AndAlso f.GetValue(Nothing) Is Nothing Then f.SetValue(Nothing, SystemIcons.Application)
         Next
         If GetGlobal("g_imageMain") Is Nothing Then SetGlobal("g_imageMain", New Bitmap(16, 16))
