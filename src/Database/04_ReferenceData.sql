@@ -466,7 +466,7 @@ INSERT INTO [Ref_ManureApplication] ([ManureApplicationID], [Description], [Appl
 INSERT INTO [Ref_ManureApplication] ([ManureApplicationID], [Description], [ApplicationIndexN]) VALUES (2, 'Surface spread', 0.8)
 GO
 
--- RALTEVIA evaluations (issue 34): one per model of the RALTEVIA path, open to the RALTEVIA enterprise, for
+-- RALTEVIA evaluations: one per model of the RALTEVIA path, open to the RALTEVIA enterprise, for
 -- lab tests imported from a RALTEVIA file (Home > Import Lab Result). The import stores a result as a number
 -- only for a Nutrient analyte, and every Nutrient analyte needs a NutrientID (the recommendation's nutrient
 -- grid and reports convert it): the soil amendment inputs carry the amendment's nutrient (pH and organic
@@ -577,7 +577,7 @@ INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalMode
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (669, 410, 14, 2, 6)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (670, 46, 14, 2, 19)
 INSERT INTO [Ref_EvalModelAnalyte] ([EvalModelAnalyteID], [AnalyteID], [EvalModelID], [EvalModelIOModeID], [EvalModelParameterID]) VALUES (671, 7, 14, 2, 1)
--- Plant tests (issue 40): one evaluation per plant test model of frmEvalModelCSBPPT besides 14, each for its crop
+-- Plant tests: one evaluation per plant test model of frmEvalModelCSBPPT besides 14, each for its crop
 -- and plant samples, open to the RALTEVIA enterprise. The whole tops models (5, 7, 8, 10) rate N, P, K, S, Ca, Mg,
 -- Cu, Zn, Mn, Fe, B and (but lupins) nitrate; the YEB, leaf/petiole and grain models (6, 9, 11, 12, 13, 15) N, P,
 -- K, S, Cu, Zn and Mn. Each reads the plant analytes under its own model ID and writes its status (IO) on them.
