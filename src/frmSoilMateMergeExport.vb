@@ -171,7 +171,7 @@ Public Class frmSoilMateMergeExport
         End If
 
         For Each dr As DataRow In table.Rows
-            populateTreeNodeAdd(dr.Item(explorer.getColumnID), CType(dr.Item(explorer.getColumnName) & "", String), nodes, explorer, [checked])
+            populateTreeNodeAdd(dr.Item(explorer.getColumnID), dr.Item(explorer.getColumnName) & "", nodes, explorer, [checked])
         Next
     End Sub
 

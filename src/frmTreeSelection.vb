@@ -217,7 +217,7 @@ Public Class frmTreeSelection
 
         For Each eRow As DataRow In eRows.Rows
             'add the node
-            populateTreeNodeAdd(CLng(eRow.Item(explorer.getColumnID)), CStr(eRow.Item(explorer.getColumnName) & ""), nodes, explorer)
+            populateTreeNodeAdd(CLng(eRow.Item(explorer.getColumnID)), eRow.Item(explorer.getColumnName) & "", nodes, explorer)
         Next
     End Sub
 
