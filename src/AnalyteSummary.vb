@@ -47,8 +47,8 @@ Public Class AnalyteSummary
              Where x.LabTest.PaddockSection.ManagementZone.Paddock.FarmID = Farm.FarmID _
                 And x.LabTest.PaddockSection.ManagementZone.SeasonYearID = SeasonYear.SeasonYearID _
                 And (ReportTestType = ReportTestTypes.All _
-                     Or (ReportTestType = ReportTestTypes.Soil And x.LabTest.TestType.SampleTypeID = 1) _
-                     Or (ReportTestType = ReportTestTypes.Plant And (x.LabTest.TestType.SampleTypeID = 2 Or x.LabTest.TestType.SampleTypeID = 3))) _
+                     Or (ReportTestType = ReportTestTypes.Soil And x.LabTest.TestType.SampleTypeID = Data.AnalyteTypes.Soil) _
+                     Or (ReportTestType = ReportTestTypes.Plant And (x.LabTest.TestType.SampleTypeID = Data.AnalyteTypes.Plant Or x.LabTest.TestType.SampleTypeID = Data.AnalyteTypes.PlantSap))) _
              Order By x.LabTest.PaddockSection.ManagementZone.Paddock.PaddockName, x.LabTest.PaddockSection.ManagementZone.PaddockID, _
                       x.LabTest.PaddockSectionID, x.LabTestID, x.Ref_Analyte.AnalyteOrder _
              Select x).ToList

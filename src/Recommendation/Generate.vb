@@ -139,7 +139,7 @@ Public Class Generate
                 .RecommendationName = name
                 .AdviserID = g_currentUserAdviserID
                 .RecommendationComments = RecommendationComments
-                .RecommendationStatusID = 1
+                .RecommendationStatusID = Data.Recommendation.RecommendationStatusIDs.Draft
                 .RecommendationVersion = 2
             End With
 
