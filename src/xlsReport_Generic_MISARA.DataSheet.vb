@@ -49,7 +49,7 @@ Partial Public Class xlsReport_Generic_MISARA
         ' Getting DATA FROM RULES SETUP TABLE
         rgl = (From x In dc.Ref_Generic_Lookups
                           Where x.CropID = m_localRecommendationEvaluation.Evaluation.CropID And _
-                          x.AnalyteID = 46
+                          x.AnalyteID = BORON
                           Select x).FirstOrDefault
         ' With no lookup row for this crop, the B range collapses to 0–0, but the row is still
         ' written.
@@ -61,7 +61,7 @@ Partial Public Class xlsReport_Generic_MISARA
             lHigh = 0
         End If
 
-        WriteBarGraphRowData("B", lLow, lHigh, m_localRecommendationEvaluation.getAnalyteValue(46, Nothing).Value, iRow, sheet)
+        WriteBarGraphRowData("B", lLow, lHigh, m_localRecommendationEvaluation.getAnalyteValue(BORON, Nothing).Value, iRow, sheet)
         iRow += 1
         ' The row is advanced even when Co has no value. The Co row is then left blank, and every
         ' later row keeps its fixed position.
@@ -108,10 +108,10 @@ Partial Public Class xlsReport_Generic_MISARA
         Dim lPFound_per As Double : lPFound_per = 0
         Dim hPFound_per As Double : hPFound_per = 0
         lBase = m_localRecommendationEvaluation.getAnalyteValue(P_DESIRED, Nothing) - 10
-        ' Analyte 3 is the value written as pH further down. When it is above 7.5 the P upper
+        ' PH_WATER is the value written as pH further down. When it is above 7.5 the P upper
         ' limit is desired + 10; otherwise (including no value) it is desired + 100. The lower
         ' limit is always desired - 10.
-        If m_localRecommendationEvaluation.getAnalyteValue(3, Nothing) > 7.5 Then : hBase = m_localRecommendationEvaluation.getAnalyteValue(P_DESIRED, Nothing) + 10
+        If m_localRecommendationEvaluation.getAnalyteValue(PH_WATER, Nothing) > 7.5 Then : hBase = m_localRecommendationEvaluation.getAnalyteValue(P_DESIRED, Nothing) + 10
         Else : hBase = m_localRecommendationEvaluation.getAnalyteValue(P_DESIRED, Nothing) + 100
         End If
         iRow += 1
@@ -129,10 +129,10 @@ Partial Public Class xlsReport_Generic_MISARA
             lPFound_per = 85 + (30 / (hBase - lBase)) * (lPFoundW - lBase)
         End If
 
-        ' This is a second P reading (analyte 14) scored against the same lower and upper limits
+        ' This is a second P reading (POLSEN) scored against the same lower and upper limits
         ' as the first. The two scores are written to the "P<7.5" and "P>7.5" rows.
         lPFound = 0
-        lPFound = m_localRecommendationEvaluation.getAnalyteValue(14, Nothing).Value
+        lPFound = m_localRecommendationEvaluation.getAnalyteValue(POLSEN, Nothing).Value
         If lPFound < lBase Then
             hPFound_per = (lPFound / lBase) * 85
         ElseIf lPFound > hBase Then
@@ -140,9 +140,9 @@ Partial Public Class xlsReport_Generic_MISARA
         Else
             hPFound_per = 85 + (30 / (hBase - lBase)) * (lPFound - lBase)
         End If
-        iRow += 1 : WriteBarGraphRowData("S", 20, 60, m_localRecommendationEvaluation.getAnalyteValue(9, Nothing).Value, iRow, sheet)
+        iRow += 1 : WriteBarGraphRowData("S", 20, 60, m_localRecommendationEvaluation.getAnalyteValue(SULPHATES, Nothing).Value, iRow, sheet)
         iRow += 1 : WriteBarGraphRowData("N", 90, 120, m_localRecommendationEvaluation.getAnalyteValue(NITROGEN, Nothing).Value, iRow, sheet)
-        iRow += 1 : WriteBarGraphRowData("pH", 6, 6.5, m_localRecommendationEvaluation.getAnalyteValue(3, Nothing).Value, iRow, sheet)
+        iRow += 1 : WriteBarGraphRowData("pH", 6, 6.5, m_localRecommendationEvaluation.getAnalyteValue(PH_WATER, Nothing).Value, iRow, sheet)
         iRow += 1 : WriteBarGraphRowData("OM", 4, 6, m_localRecommendationEvaluation.getAnalyteValue(COLLOIDAL_ORGANIC_MATTER, Nothing).Value, iRow, sheet)
         iRow += 1
         If m_localRecommendationEvaluation.getAnalyteValue(TOTAL_EXCH_CAPACITY, Nothing).HasValue Then

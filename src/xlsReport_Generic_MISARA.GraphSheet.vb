@@ -137,7 +137,7 @@ Partial Public Class xlsReport_Generic_MISARA
         WriteBarChartData(sheet, rowIndex, "ph (Water)", _
                               "", _
                               "6.0 - 6.5", _
-                          m_localRecommendationEvaluation.getAnalyteValue(3).Value)
+                          m_localRecommendationEvaluation.getAnalyteValue(PH_WATER).Value)
         rowIndex = rowIndex + 1
         sheet.Rows(rowIndex).rowHeight = 6
         rowIndex = rowIndex + 1
@@ -154,8 +154,8 @@ Partial Public Class xlsReport_Generic_MISARA
 
         ' A missing NO3, or one no larger than 0.001, is shown as "*". The footnote below explains
         ' that mark as a test not requested by the client.
-        If m_localRecommendationEvaluation.getAnalyteValue(7).HasValue Then
-            dblNO3 = m_localRecommendationEvaluation.getAnalyteValue(7).Value
+        If m_localRecommendationEvaluation.getAnalyteValue(NO3).HasValue Then
+            dblNO3 = m_localRecommendationEvaluation.getAnalyteValue(NO3).Value
         End If
         If dblNO3 > 0.001 Then
             WriteBarChartData(sheet, rowIndex, "   NO3", _
@@ -190,7 +190,7 @@ Partial Public Class xlsReport_Generic_MISARA
         WriteBarChartData(sheet, rowIndex, "Sulphate (S)", _
                               "mg/kg", _
                               "20-30", _
-                          m_localRecommendationEvaluation.getAnalyteValue(9).Value)
+                          m_localRecommendationEvaluation.getAnalyteValue(SULPHATES).Value)
         rowIndex = rowIndex + 1
         sheet.Rows(rowIndex).rowHeight = 6
         rowIndex = rowIndex + 1
@@ -200,7 +200,7 @@ Partial Public Class xlsReport_Generic_MISARA
         Dim crop As SoilMate.Linq.Ref_Generic_Lookup = ( _
             From x In dataContext.Ref_Generic_Lookups _
             Where x.CropID = m_localRecommendationEvaluation.Evaluation.CropID _
-            And x.AnalyteID = 14).FirstOrDefault()
+            And x.AnalyteID = POLSEN).FirstOrDefault()
 
         If crop IsNot Nothing Then
             Dim targetMin As Double = 0
@@ -214,7 +214,7 @@ Partial Public Class xlsReport_Generic_MISARA
         End If
 
         Dim dblPOlsen As Double
-        dblPOlsen = m_localRecommendationEvaluation.getAnalyteValue(14).Value
+        dblPOlsen = m_localRecommendationEvaluation.getAnalyteValue(POLSEN).Value
         sheet.Rows(rowIndex).rowHeight = 14.25
         ' A zero Olsen value writes nothing, but rowIndex still advances. That leaves an empty row
         ' so the rows below keep their positions.
@@ -383,7 +383,7 @@ Partial Public Class xlsReport_Generic_MISARA
         phaseChartTarget = ""
         ' The boron target is ">" followed by the crop's desired level. It is blank when the crop
         ' has no row for this analyte.
-        crop = (From x In dataContext.Ref_Generic_Lookups Where x.CropID = m_localRecommendationEvaluation.Evaluation.CropID And x.AnalyteID = 46).FirstOrDefault()
+        crop = (From x In dataContext.Ref_Generic_Lookups Where x.CropID = m_localRecommendationEvaluation.Evaluation.CropID And x.AnalyteID = BORON).FirstOrDefault()
         If crop IsNot Nothing Then
             phaseChartTarget = ">" & crop.Desired
         End If
@@ -391,7 +391,7 @@ Partial Public Class xlsReport_Generic_MISARA
                               "Boron (B)", _
                               "ppm", _
                               phaseChartTarget, _
-                              m_localRecommendationEvaluation.getAnalyteValue(46).Value)
+                              m_localRecommendationEvaluation.getAnalyteValue(BORON).Value)
 
         rowIndex = rowIndex + 1
         sheet.Rows(rowIndex).rowHeight = 6
@@ -522,7 +522,7 @@ Partial Public Class xlsReport_Generic_MISARA
         sheet.Cells(rowIndex, 7).Value = "The following show the kg/ha of deficient elements required to bring the soil to the ideal level:"
 
 
-        Dim dblPBsES As Double = m_localRecommendationEvaluation.getAnalyteValue(3).Value
+        Dim dblPBsES As Double = m_localRecommendationEvaluation.getAnalyteValue(PH_WATER).Value
 
         Dim dblP As Double
         If m_evaluationModelSMGeneric.Generic_P.HasValue Then
@@ -536,7 +536,7 @@ Partial Public Class xlsReport_Generic_MISARA
         Dim dblMg As Double = (m_evaluationModelSMGeneric.Generic_Mg * 2).Value
         Dim dblK As Double = m_evaluationModelSMGeneric.Generic_K.Value
         Dim dblCa As Double = m_evaluationModelSMGeneric.Generic_Ca.Value
-        Dim dblS As Double = m_localRecommendationEvaluation.getAnalyteValue(9).Value
+        Dim dblS As Double = m_localRecommendationEvaluation.getAnalyteValue(SULPHATES).Value
         Dim dblSDif As Double
         ' The sulphur shortfall is measured against 30 and never goes below 0. A reading of 22
         ' gives 8, and 35 gives 0.

@@ -100,7 +100,7 @@ Partial Public Class xlsReport_Generic_MISARA
             'pH 
             rowNum += 2
             WriteCommentRow(CType(_oWorkbook.Sheets(2), Excel.Worksheet), "pH (In Water)", rowNum, _
-                            m_localRecommendationEvaluation.getAnalyteValue(3, Nothing).Value, "", _
+                            m_localRecommendationEvaluation.getAnalyteValue(PH_WATER, Nothing).Value, "", _
                             m_evaluationModelSMGeneric.Comment_pH, "Ideal 6.5")
 
             'Colloidal Organic Matter
@@ -119,7 +119,7 @@ Partial Public Class xlsReport_Generic_MISARA
             'Sulphates
             rowNum += 1
             WriteCommentRow(CType(_oWorkbook.Sheets(2), Excel.Worksheet), "SULPHATES", rowNum, _
-                           m_localRecommendationEvaluation.getAnalyteValue(9, Nothing).Value, "", _
+                           m_localRecommendationEvaluation.getAnalyteValue(SULPHATES, Nothing).Value, "", _
                            m_evaluationModelSMGeneric.Comment_S, "Ideal  15 - 20")
             ' The Sulphates comment covers three rows. The += 3 below steps past them, so the next
             ' written row starts after the merged block.
@@ -130,10 +130,10 @@ Partial Public Class xlsReport_Generic_MISARA
             ' A zero Olsen P reading counts as not recorded, so the row is left out. The extra
             ' increment inside keeps one blank row between the sulphate block and Olsen P when the
             ' row is present.
-            If m_localRecommendationEvaluation.getAnalyteValue(14, Nothing) <> 0 Then
+            If m_localRecommendationEvaluation.getAnalyteValue(POLSEN, Nothing) <> 0 Then
                 rowNum += 1
                 WriteCommentRow(CType(_oWorkbook.Sheets(2), Excel.Worksheet), "Olsen P recorded when pH >7.5", rowNum, _
-                                m_localRecommendationEvaluation.getAnalyteValue(14, Nothing).Value, "", _
+                                m_localRecommendationEvaluation.getAnalyteValue(POLSEN, Nothing).Value, "", _
                                 m_evaluationModelSMGeneric.Comment_POlsen, "")
             End If
 
@@ -314,14 +314,14 @@ Partial Public Class xlsReport_Generic_MISARA
             ' The Boron target is looked up by crop and by analyte 46, the same ID read for the
             ' Boron row below. Only the first match is used. When there is no match the range cell
             ' shows ">" alone.
-            B = (From x In c.Ref_Generic_Lookups Where x.CropID = m_localRecommendationEvaluation.Evaluation.CropID And x.AnalyteID = 46 Select x).FirstOrDefault
+            B = (From x In c.Ref_Generic_Lookups Where x.CropID = m_localRecommendationEvaluation.Evaluation.CropID And x.AnalyteID = BORON Select x).FirstOrDefault
             If B IsNot Nothing Then
                 ' Math.Round uses banker's rounding, so 2.5 becomes 2 and 1.6 becomes 2, giving
                 ' ">2". The rounded Double is stored as text.
                 boronDesired = Math.Round(Convert.ToDouble(B.Desired.Value))
             End If
             WriteCommentRow(CType(_oWorkbook.Sheets(2), Excel.Worksheet), "Boron ", rowNum, _
-                            m_localRecommendationEvaluation.getAnalyteValue(46, Nothing).Value, "", _
+                            m_localRecommendationEvaluation.getAnalyteValue(BORON, Nothing).Value, "", _
                             m_evaluationModelSMGeneric.Comment_B, ">" & boronDesired)
 
             rowNum += 1
