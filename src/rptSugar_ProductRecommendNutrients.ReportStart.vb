@@ -93,114 +93,114 @@ Partial Public Class rptSugar_ProductRecommendNutrients
                         text_Cycle.Text = "Plant"
                         ' A NutrientID not listed here is skipped, and no column shows it.
                         Select Case NutrientID
-                            Case 4 ' N
+                            Case NITROGEN
                                 text_N.Text = strValue
-                            Case 6 'P
+                            Case PHOSPHORUS
                                 text_P.Text = strValue
-                            Case 7 'K
+                            Case POTASSIUM
                                 text_K.Text = strValue
-                            Case 5 'S
+                            Case SULFUR
                                 text_S.Text = strValue
-                            Case 8 'Ca
+                            Case CALCIUM
                                 text_Ca.Text = strValue
-                            Case 9 'Mg
+                            Case MAGNESIUM
                                 text_Mg.Text = strValue
-                            Case 2 'Zn
+                            Case ZINC
                                 text_Zn.Text = strValue
-                            Case 1 'Cu
+                            Case COPPER
                                 text_Cu.Text = strValue
-                            Case 14 'Si
+                            Case SILICON
                                 text_Si.Text = strValue
                         End Select
                     ElseIf localRecommendationBlend.CropCycleID = 2 Then
                         text_Cycle2.Text = "Ratoon 1"
                         Select Case NutrientID
-                            Case 4 ' N
+                            Case NITROGEN
                                 text_N2.Text = strValue
-                            Case 6 'P
+                            Case PHOSPHORUS
                                 text_P2.Text = strValue
-                            Case 7 'K
+                            Case POTASSIUM
                                 text_K2.Text = strValue
-                            Case 5 'S
+                            Case SULFUR
                                 text_S2.Text = strValue
-                            Case 8 'Ca
+                            Case CALCIUM
                                 text_Ca2.Text = strValue
-                            Case 9 'Mg
+                            Case MAGNESIUM
                                 text_Mg2.Text = strValue
-                            Case 2 'Zn
+                            Case ZINC
                                 text_Zn2.Text = strValue
-                            Case 1 'Cu
+                            Case COPPER
                                 text_Cu2.Text = strValue
-                            Case 14 'Si
+                            Case SILICON
                                 text_Si2.Text = strValue
                         End Select
 
                     ElseIf localRecommendationBlend.CropCycleID = 3 Then
                         text_Cycle3.Text = "Ratoon 2"
                         Select Case NutrientID
-                            Case 4 ' N
+                            Case NITROGEN
                                 text_N3.Text = strValue
-                            Case 6 'P
+                            Case PHOSPHORUS
                                 text_P3.Text = strValue
-                            Case 7 'K
+                            Case POTASSIUM
                                 text_K3.Text = strValue
-                            Case 5 'S
+                            Case SULFUR
                                 text_S3.Text = strValue
-                            Case 8 'Ca
+                            Case CALCIUM
                                 text_Ca3.Text = strValue
-                            Case 9 'Mg
+                            Case MAGNESIUM
                                 text_Mg3.Text = strValue
-                            Case 2 'Zn
+                            Case ZINC
                                 text_Zn3.Text = strValue
-                            Case 1 'Cu
+                            Case COPPER
                                 text_Cu3.Text = strValue
-                            Case 14 'Si
+                            Case SILICON
                                 text_Si3.Text = strValue
                         End Select
 
                     ElseIf localRecommendationBlend.CropCycleID = 4 Then
                         text_Cycle4.Text = "Ratoon 3"
                         Select Case NutrientID
-                            Case 4 ' N
+                            Case NITROGEN
                                 text_N4.Text = strValue
-                            Case 6 'P
+                            Case PHOSPHORUS
                                 text_P4.Text = strValue
-                            Case 7 'K
+                            Case POTASSIUM
                                 text_K4.Text = strValue
-                            Case 5 'S
+                            Case SULFUR
                                 text_S4.Text = strValue
-                            Case 8 'Ca
+                            Case CALCIUM
                                 text_Ca4.Text = strValue
-                            Case 9 'Mg
+                            Case MAGNESIUM
                                 text_Mg4.Text = strValue
-                            Case 2 'Zn
+                            Case ZINC
                                 text_Zn4.Text = strValue
-                            Case 1 'Cu
+                            Case COPPER
                                 text_Cu4.Text = strValue
-                            Case 14 'Si
+                            Case SILICON
                                 text_Si4.Text = strValue
                         End Select
 
                     ElseIf localRecommendationBlend.CropCycleID = 5 Then
                         text_Cycle5.Text = "Ratoon 4"
                         Select Case NutrientID
-                            Case 4 ' N
+                            Case NITROGEN
                                 text_N5.Text = strValue
-                            Case 6 'P
+                            Case PHOSPHORUS
                                 text_P5.Text = strValue
-                            Case 7 'K
+                            Case POTASSIUM
                                 text_K5.Text = strValue
-                            Case 5 'S
+                            Case SULFUR
                                 text_S5.Text = strValue
-                            Case 8 'Ca
+                            Case CALCIUM
                                 text_Ca5.Text = strValue
-                            Case 9 'Mg
+                            Case MAGNESIUM
                                 text_Mg5.Text = strValue
-                            Case 2 'Zn
+                            Case ZINC
                                 text_Zn5.Text = strValue
-                            Case 1 'Cu
+                            Case COPPER
                                 text_Cu5.Text = strValue
-                            Case 14 'Si
+                            Case SILICON
                                 text_Si5.Text = strValue
                         End Select
 
