@@ -144,19 +144,19 @@ Partial Public Class rptHortiNutrientTiming
 
             Me.Fields(c_timing).Value = m_reportRow.captionTiming
             Me.Fields(c_product).Value = m_reportRow.captionProduct
-            Me.Fields("Rate").Value = m_reportRow.rowCells(12).cellValue
-            Me.Fields("N").Value = m_reportRow.rowCells(0).cellValue
-            Me.Fields("P").Value = m_reportRow.rowCells(1).cellValue
-            Me.Fields("K").Value = m_reportRow.rowCells(2).cellValue
-            Me.Fields("S").Value = m_reportRow.rowCells(3).cellValue
-            Me.Fields("Ca").Value = m_reportRow.rowCells(4).cellValue
-            Me.Fields("Mg").Value = m_reportRow.rowCells(5).cellValue
-            Me.Fields("Zn").Value = m_reportRow.rowCells(6).cellValue
-            Me.Fields("Cu").Value = m_reportRow.rowCells(7).cellValue
-            Me.Fields("Mn").Value = m_reportRow.rowCells(8).cellValue
-            Me.Fields("Fe").Value = m_reportRow.rowCells(9).cellValue
-            Me.Fields("Mo").Value = m_reportRow.rowCells(10).cellValue
-            Me.Fields("B").Value = m_reportRow.rowCells(11).cellValue
+            Me.Fields("Rate").Value = m_reportRow.rowCells(ReportCellIndex.Rate).cellValue
+            Me.Fields("N").Value = m_reportRow.rowCells(ReportCellIndex.N).cellValue
+            Me.Fields("P").Value = m_reportRow.rowCells(ReportCellIndex.P).cellValue
+            Me.Fields("K").Value = m_reportRow.rowCells(ReportCellIndex.K).cellValue
+            Me.Fields("S").Value = m_reportRow.rowCells(ReportCellIndex.S).cellValue
+            Me.Fields("Ca").Value = m_reportRow.rowCells(ReportCellIndex.Ca).cellValue
+            Me.Fields("Mg").Value = m_reportRow.rowCells(ReportCellIndex.Mg).cellValue
+            Me.Fields("Zn").Value = m_reportRow.rowCells(ReportCellIndex.Zn).cellValue
+            Me.Fields("Cu").Value = m_reportRow.rowCells(ReportCellIndex.Cu).cellValue
+            Me.Fields("Mn").Value = m_reportRow.rowCells(ReportCellIndex.Mn).cellValue
+            Me.Fields("Fe").Value = m_reportRow.rowCells(ReportCellIndex.Fe).cellValue
+            Me.Fields("Mo").Value = m_reportRow.rowCells(ReportCellIndex.Mo).cellValue
+            Me.Fields("B").Value = m_reportRow.rowCells(ReportCellIndex.B).cellValue
         End If
     End Sub
 
