@@ -137,7 +137,7 @@ Partial Public Class rptNPlanNGrain2
         Me.text_S1BulkDensity.Text = Me.m_localRecommendationSoilMate.BulkDensity & ""
         Me.text_S1NO3.Text = Me.getAnalyteValue(Recommendation.EvalModelParameters.NO3_LAB)
         'Target Oil For Canola
-        If Me.m_localRecommendationEvaluation.Evaluation.CropID = 6 Then
+        If Me.m_localRecommendationEvaluation.Evaluation.CropID = GRAIN_CROP_TYPE.Canola Then
             Me.lblTargetOil.Visible = True
             Me.text_TargetOilLow.Visible = True
             Me.text_TargetOil.Visible = True
