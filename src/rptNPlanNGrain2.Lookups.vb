@@ -39,28 +39,21 @@ Partial Public Class rptNPlanNGrain2
 #Region "Protein to N Conversion"
 
     Private Function getPtoN(ByVal CropID As Integer, ByVal LocationID As Integer, ByVal EnterpriseID As Integer) As Decimal?
-        Dim cropParam As New tp
-        cropParam.cdp = CropID
         Dim result As Decimal?
         result = Nothing
         Dim db As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
-        Dim cropLocations As System.Data.Linq.Table(Of SoilMate.Linq.CropLocation) = db.CropLocations
         Dim foundLocation As SoilMate.Linq.CropLocation
         ' The first CropLocation row for the crop supplies the factor; a crop with no row
         ' gives Nothing.
-        foundLocation = (From x In cropLocations Where x.CropID = cropParam.cdp Select x).FirstOrDefault()
-        If foundLocation IsNot Nothing Then result = New Decimal?(foundLocation.ProteinToNConversion)
+        foundLocation = (From x In db.CropLocations Where x.CropID = CropID Select x).FirstOrDefault()
+        If foundLocation IsNot Nothing Then result = foundLocation.ProteinToNConversion
         Return result
     End Function
-
-    Private NotInheritable Class tp
-        Public cdp As Integer
-    End Class
 
 #End Region
 
     Private Function getAnalyteValue(ByVal EvalModelParameter As SoilMate.Recommendation.EvalModelParameters) As String
-        Dim value As Double? = m_localRecommendationEvaluation.getAnalyteValue(SoilMate.Recommendation.EvalModels.SoilMate_NPlanNGrain, EvalModelParameter, CType(Nothing, List(Of SoilMate.Linq.LabTestAnalyte)))
+        Dim value As Double? = m_localRecommendationEvaluation.getAnalyteValue(SoilMate.Recommendation.EvalModels.SoilMate_NPlanNGrain, EvalModelParameter, Nothing)
         If value.HasValue Then
             ' Formats with thousands separators and two decimals, so 1234.5 prints as
             ' "1,234.50". A missing value prints as an empty string.

@@ -30,7 +30,7 @@ Partial Public Class rptNPlanNGrain2
 
 
         'set print margins
-        modMain.SetPrinterMargins(CType(Me, DataDynamics.ActiveReports.ActiveReport3), -1)
+        modMain.SetPrinterMargins(Me, -1)
 
         'set main line length   ( page margins are Auto adjusted)
         Me.lineHoriz.Width = Me.PrintWidth
@@ -123,7 +123,7 @@ Partial Public Class rptNPlanNGrain2
         ' With no soil ID, the soil text keeps its designer value.
         If Not m_localRecommendationSoilMate.LocationSoilID Is Nothing Then
 
-            text_LocationSoil.Text = getDBText("LocationSoil", Data.DataUtil.NullableIntToNull(CInt(m_localRecommendationSoilMate.LocationSoilID)), "SoilName")
+            text_LocationSoil.Text = getDBText("LocationSoil", Data.DataUtil.NullableIntToNull(m_localRecommendationSoilMate.LocationSoilID), "SoilName")
         End If
         ''********
         Me.text_SampleDate.Text = Me.getDateText(Me.m_localRecommendationSoilMate.SampleDate)
