@@ -386,7 +386,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
 
 
 	Private Sub combo_ProductionType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_ProductionType.SelectedIndexChanged
-		'changed to load based on Productio type- as described on Issue 195
+		'changed to load based on Productio type
 
 		If (combo_ProductionType.SelectedValue IsNot Nothing AndAlso combo_ProductionType.SelectedValue.GetType.Name.ToLower = "datarowview") Then
 			If combo_ProductionType.SelectedValue.item(0) IsNot DBNull.Value Then
