@@ -19,7 +19,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
   End Property
 #Region "Form Load"
   Private Sub frmEvalModelSMNPlanNCotton_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-     Me.Text = "Evaluation Model: " & m_dataUtil.getRefText("Ref_EvalModel", 18L)
+     Me.Text = "Evaluation Model: " & m_dataUtil.getRefText("Ref_EvalModel", EvalModels.SoilMate_NPlanNCotton)
 
      ' The Advanced tab is hidden whenever the form loads.
      TabItem_Advanced.Visible = False

@@ -44,7 +44,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
             ' the screen.
             If Not (myN Is Nothing) Then
                 Try
-                    m_oN = m_localRecommendationEvaluation.getApplyAmount(myN.AnalyteID, 4)
+                    m_oN = m_localRecommendationEvaluation.getApplyAmount(myN.AnalyteID, NUTRIENT_N)
                 Catch ex As Exception
                     m_oN = Nothing
                 End Try
@@ -53,7 +53,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
             myP = m_localRecommendationEvaluation.getLabTestAnalyte(EvalModels.SoilMate_NPlanNCotton, EvalModelParameters.P_LAB, Nothing)
             If Not (myP Is Nothing) Then
                 Try
-                    m_oP = m_localRecommendationEvaluation.getApplyAmount(myP.AnalyteID, 6)
+                    m_oP = m_localRecommendationEvaluation.getApplyAmount(myP.AnalyteID, NUTRIENT_P)
                 Catch ex As Exception
                     m_oP = Nothing
                 End Try
@@ -62,7 +62,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
             myK = m_localRecommendationEvaluation.getLabTestAnalyte(EvalModels.SoilMate_NPlanNCotton, EvalModelParameters.K_LAB, Nothing)
             If Not (myK Is Nothing) Then
                 Try
-                    m_oK = m_localRecommendationEvaluation.getApplyAmount(myK.AnalyteID, 7)
+                    m_oK = m_localRecommendationEvaluation.getApplyAmount(myK.AnalyteID, NUTRIENT_K)
                 Catch ex As Exception
                     m_oK = Nothing
                 End Try
@@ -71,7 +71,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
             myS = m_localRecommendationEvaluation.getLabTestAnalyte(EvalModels.SoilMate_NPlanNCotton, EvalModelParameters.S_LAB, Nothing)
             If Not (myS Is Nothing) Then
                 Try
-                    m_oS = m_localRecommendationEvaluation.getApplyAmount(myS.AnalyteID, 5)
+                    m_oS = m_localRecommendationEvaluation.getApplyAmount(myS.AnalyteID, NUTRIENT_S)
                 Catch ex As Exception
                     m_oS = Nothing
                 End Try
