@@ -136,7 +136,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
         End If
         ' Crop IDs 6 and 252 use oil targets in place of protein targets. The oil boxes are only
         ' filled when a value is stored; otherwise they keep their current text.
-        If Me.m_localRecommendationEvaluation.Evaluation.CropID = 6 Or Me.m_localRecommendationEvaluation.Evaluation.CropID = 252 Then
+        If Me.m_localRecommendationEvaluation.Evaluation.CropID = GRAIN_CROP_TYPE.Canola Or Me.m_localRecommendationEvaluation.Evaluation.CropID = GRAIN_CROP_TYPE.WACanola Then
             Me.label_TargetProtein.ForeColor = Color.Gray
             Me.text_KRateModel.Enabled = False
             Me.text_TargetProtein.Enabled = False

@@ -108,10 +108,10 @@ Partial Public Class frmEvalModelSMNPlanNGrain
             myCropTypeID = m_localRecommendationEvaluation.Evaluation.CropTypeID
             ' Crop types 2 and 10 get a fixed harvest index; any other type gets the last
             ' looked-up value.
-            If myCropTypeID = 2 Then 'Canola
+            If myCropTypeID = Recommendation.CropTypes.Winter_Cereal Then
                 text_HarvestIndex.Text = 45
             Else
-                If myCropTypeID = 10 Then 'WA Canola
+                If myCropTypeID = Recommendation.CropTypes.Legume_Oilseeds_Fibres Then
                     text_HarvestIndex.Text = 30
                 Else
                     text_HarvestIndex.Text = m_tmpHI

@@ -6,7 +6,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
     Inherits System.Windows.Forms.Form
 
     Private Sub frmEvalModelSMNPlanNGrain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        Me.Text = "Evaluation Model: " + m_dataUtil.getRefText("Ref_EvalModel", 17)
+        Me.Text = "Evaluation Model: " + m_dataUtil.getRefText("Ref_EvalModel", SoilMate.Recommendation.EvalModels.SoilMate_NPlanNGrain)
 
         ' Hidden on every load.
         TabItem_Advanced.Visible = False
