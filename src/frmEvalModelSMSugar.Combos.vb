@@ -195,7 +195,7 @@ Partial Public Class frmEvalModelSMSugar
         If m_localRecommendationSoilMate.Sugar_CropClassID IsNot Nothing Then
             ' Only crop class 3 uses plant type, legume crop, harvest and dry-mass rating. Every
             ' other class, or no class at all, disables all four.
-            If m_localRecommendationSoilMate.Sugar_CropClassID = 3 Then
+            If m_localRecommendationSoilMate.Sugar_CropClassID = CROP_CLASS.CROP_PLANT Then
                 enablePlantType(True)
                 enableLegume(True)
                 enableHarvested(True)

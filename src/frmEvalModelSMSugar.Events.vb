@@ -7,7 +7,7 @@ Partial Public Class frmEvalModelSMSugar
 
 
     Private Sub frmEvalModelSMSugar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Text = "Evaluation Model: " & m_dataUtil.getRefText("Ref_EvalModel", 20)
+        Me.Text = "Evaluation Model: " & m_dataUtil.getRefText("Ref_EvalModel", Recommendation.EvalModels.SoilMate_Sugarcane)
 
 
         ' The advanced tab is kept hidden on this form.
