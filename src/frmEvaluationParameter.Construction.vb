@@ -60,12 +60,12 @@ Partial Public Class frmEvaluationParameter
 
         ' Each model shows only its own tabs. Any ID other than 17, 18 or 20 leaves the visibility
         ' set in the designer. A Nothing ID compares as false in every branch.
-        If m_evalModelID = 17 Then
+        If m_evalModelID = Recommendation.EvalModels.SoilMate_NPlanNGrain Then
             TabItem_Grain.Visible = True
             TabItem_Model.Visible = True
             TabItem_Cotton.Visible = False
             tabItem_Sugar.Visible = False
-        ElseIf m_evalModelID = 18 Then
+        ElseIf m_evalModelID = Recommendation.EvalModels.SoilMate_NPlanNCotton Then
             TabItem_Grain.Visible = False
             TabItem_Model.Visible = True
             ' For model 18 the past-paddock-crop group is hidden inside the model tab, which stays
@@ -73,7 +73,7 @@ Partial Public Class frmEvaluationParameter
             group_PastPaddockCrop.Visible = False
             TabItem_Cotton.Visible = True
             tabItem_Sugar.Visible = False
-        ElseIf m_evalModelID = 20 Then
+        ElseIf m_evalModelID = Recommendation.EvalModels.SoilMate_Sugarcane Then
             TabItem_Grain.Visible = False
             ' Model 20 is the only one that also hides the shared model tab.
             TabItem_Model.Visible = False

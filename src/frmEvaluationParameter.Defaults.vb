@@ -43,9 +43,9 @@ Partial Public Class frmEvaluationParameter
         ' Only models 17 and 18 have warning text. Any other model still shows the box, but with
         ' an empty message.
         Select Case m_evalModelID
-            Case 17
+            Case Recommendation.EvalModels.SoilMate_NPlanNGrain
                 warning = "WARNING!" + vbCrLf + "Proceeding will overwrite data entered for bulk densities, yields, proteins." + vbCrLf + "OK to proceed?"
-            Case 18
+            Case Recommendation.EvalModels.SoilMate_NPlanNCotton
                 warning = "WARNING!" + vbCrLf + "Proceeding will overwrite data entered for bulk densities and yields." + vbCrLf + "OK to proceed?"
         End Select
         Dim yield As Decimal
@@ -220,7 +220,7 @@ Partial Public Class frmEvaluationParameter
         If combo_growthStage.SelectedItem Is Nothing Then Return
 
         Select Case m_evalModelID
-            Case 17
+            Case Recommendation.EvalModels.SoilMate_NPlanNGrain
                 ' Uptake efficiency follows the growth stage only for model 17. Other models keep
                 ' the entered value.
                 Me.text_UptakeEfficiency.Text = GrainN.returnNTEFromGrowthStage(combo_growthStage)

@@ -15,7 +15,7 @@ Partial Public Class frmEvaluationParameter
 
         Dim evalModuleOfModuleID = m_evalModelID
         ' A local copy of m_evalModelID chooses the branch once for the whole method.
-        If (evalModuleOfModuleID = 17) Then
+        If (evalModuleOfModuleID = Recommendation.EvalModels.SoilMate_NPlanNGrain) Then
 
             ' In add mode each field uses the record's value when present. Otherwise it falls back
             ' to the last-used value saved under this form's name.
@@ -338,7 +338,7 @@ Partial Public Class frmEvaluationParameter
             End If
 
 
-        ElseIf (evalModuleOfModuleID = 18) Then
+        ElseIf (evalModuleOfModuleID = Recommendation.EvalModels.SoilMate_NPlanNCotton) Then
 
             ' In add mode the cotton fields come only from the last-used settings, never from the
             ' record. All five reads share one Try, so a failure shows message [0] and skips the
@@ -551,7 +551,7 @@ Partial Public Class frmEvaluationParameter
 
             displayPastPaddockDetails()
 
-        ElseIf (evalModuleOfModuleID = 20) Then
+        ElseIf (evalModuleOfModuleID = Recommendation.EvalModels.SoilMate_Sugarcane) Then
 
             ' The sugarcane combos must be loaded before the SelectedValue assignments below, or
             ' those values have no items to match.

@@ -13,7 +13,7 @@ Partial Public Class frmEvaluationParameter
 
             ' Grain uses model 17, cotton 18 and cane 20. Any other model ID still passes through
             ' to Me.Close, so the form closes with nothing stored.
-            If m_evalModelID = 17 Then
+            If m_evalModelID = Recommendation.EvalModels.SoilMate_NPlanNGrain Then
 
                 ' save grain predictor input parameters to LabTestPrelogged table, which eventualy transfer to LabTest
                 m_labTestPreloggedUtil.LabTestPrelogged.SampleDate = date_GrainSampleDate.Value
@@ -107,7 +107,7 @@ Partial Public Class frmEvaluationParameter
                 End If
                 SaveSetting(ApplicationTitle, Me.Name, "Grain_LocationSoil", DataUtil.comboValue(combo_LocationSoil))
 
-            ElseIf m_evalModelID = 18 Then
+            ElseIf m_evalModelID = Recommendation.EvalModels.SoilMate_NPlanNCotton Then
 
                 ' save cotton predictor input parameters to LabTestPrelogged table, which eventualy transfer to LabTest
                 m_labTestPreloggedUtil.LabTestPrelogged.SampleDate = date_CottonSampleDate.Value
@@ -162,7 +162,7 @@ Partial Public Class frmEvaluationParameter
                 SaveSetting(ApplicationTitle, Me.Name, "Cotton_BuildUpPeriodP", text_BuildUpPeriod_P.Text)
                 SaveSetting(ApplicationTitle, Me.Name, "Cotton_BuildUpPeriodK", text_BuildUpPeriod_K.Text)
 
-            ElseIf (m_evalModelID = 20) Then
+            ElseIf (m_evalModelID = Recommendation.EvalModels.SoilMate_Sugarcane) Then
                 ' An empty selection list gives an empty paddock list, not Nothing.
                 Dim paddocks As New List(Of Integer)
 

@@ -150,7 +150,7 @@ Partial Public Class frmEvaluationParameter
         Select Case m_evalModelID
             ' Model 17 uses the first location box and soil combo. Model 18 uses the ones suffixed
             ' 1.
-            Case 17
+            Case Recommendation.EvalModels.SoilMate_NPlanNGrain
                 'is a date entered?
                 If Me.date_GrainPlantingDate.IsEmpty Or Me.date_GrainPlantingDate.Value > Me.date_GrainHarvestDate.Value Then
                     ' The data layer's lastError is added to each message so a pending data error
@@ -213,7 +213,7 @@ Partial Public Class frmEvaluationParameter
 
             ' Model 18 requires dates, yield, preplant N, location, production type, all regional
             ' factors and both build-up periods.
-            Case 18
+            Case Recommendation.EvalModels.SoilMate_NPlanNCotton
 
 
                 'is a date entered?
@@ -337,7 +337,7 @@ Partial Public Class frmEvaluationParameter
 
             ' Model 20 performs no checks and never sets the result to False. It copies the
             ' sugar-crop inputs into LabTestPrelogged and returns True.
-            Case 20
+            Case Recommendation.EvalModels.SoilMate_Sugarcane
                 ' A combo value of 0 means nothing was chosen. In that case the existing value on
                 ' LabTestPrelogged is left unchanged rather than set to 0.
                 If (Me.combo_District.SelectedValue <> 0) Then
