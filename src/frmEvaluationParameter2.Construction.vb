@@ -49,7 +49,7 @@ Partial Public Class frmEvaluationParameter2
     Private Sub frmEvaluationParameter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Model 17 is grain, 18 is cotton and 20 is sugarcane. Any other ID keeps the designer's
         ' tab visibility and loads no model lists, but displayDetails still runs.
-        If m_evalModelID = 17 Then
+        If m_evalModelID = Recommendation.EvalModels.SoilMate_NPlanNGrain Then
             TabItem_Grain.Visible = True
             TabItem_Model.Visible = True
             TabItem_Cotton.Visible = False
@@ -57,7 +57,7 @@ Partial Public Class frmEvaluationParameter2
 
             loadGrowthStages()
             displayPastPaddockDetails()
-        ElseIf m_evalModelID = 18 Then
+        ElseIf m_evalModelID = Recommendation.EvalModels.SoilMate_NPlanNCotton Then
             TabItem_Grain.Visible = False
             TabItem_Model.Visible = True
             ' For cotton the past paddock crop group is hidden, but displayPastPaddockDetails is
@@ -68,7 +68,7 @@ Partial Public Class frmEvaluationParameter2
 
             loadCottonCombos()
             displayPastPaddockDetails()
-        ElseIf m_evalModelID = 20 Then
+        ElseIf m_evalModelID = Recommendation.EvalModels.SoilMate_Sugarcane Then
             TabItem_Grain.Visible = False
             TabItem_Model.Visible = False
             TabItem_Cotton.Visible = False

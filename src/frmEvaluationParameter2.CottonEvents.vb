@@ -107,7 +107,7 @@ Partial Public Class frmEvaluationParameter2
         End If
         ' Only model 17 fills uptake efficiency from the growth stage. When m_evalModelID has no
         ' value the test is not true, so the box is left unchanged.
-        If m_evalModelID = 17 Then
+        If m_evalModelID = Recommendation.EvalModels.SoilMate_NPlanNGrain Then
             text_UptakeEfficiency.Text = Data.GrainN.returnNTEFromGrowthStage(combo_growthStage)
         End If
     End Sub

@@ -18,7 +18,7 @@ Partial Public Class frmEvaluationParameter2
     Private Sub displayDetails()
 
 
-        If m_evalModelID = 17 Then
+        If m_evalModelID = Recommendation.EvalModels.SoilMate_NPlanNGrain Then
             Dim grainData As GrainNData = mPOItem.GrainData
             If grainData.PlantingDate IsNot Nothing Then
                 date_GrainPlantingDate.Value = grainData.PlantingDate.Value
@@ -216,7 +216,7 @@ Partial Public Class frmEvaluationParameter2
 
             End Try
 
-        ElseIf m_evalModelID = 18 Then
+        ElseIf m_evalModelID = Recommendation.EvalModels.SoilMate_NPlanNCotton Then
             Dim cotton As CotNData = mPOItem.CottonData
             If cotton.PlantingDate IsNot Nothing Then
                 date_CottonPlantingDate.Value = cotton.PlantingDate.Value
@@ -365,7 +365,7 @@ Partial Public Class frmEvaluationParameter2
             displayPastPaddockDetails()
 
 
-        ElseIf m_evalModelID = 20 Then
+        ElseIf m_evalModelID = Recommendation.EvalModels.SoilMate_Sugarcane Then
             ' Runs before the record values are copied and also when there is no sugarcane data,
             ' so the combos are always loaded.
             loadSugarcaneCombos()

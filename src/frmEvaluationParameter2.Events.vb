@@ -244,9 +244,9 @@ Partial Public Class frmEvaluationParameter2
         Dim sMsg As String = ""
         ' The warning text depends on the evaluation model.
         Select Case m_evalModelID
-            Case Is = 17 '- potato change
+            Case Is = Recommendation.EvalModels.SoilMate_NPlanNGrain '- potato change
                 sMsg = "WARNING!" + vbCrLf + "Proceeding will overwrite data entered for bulk densities, yields, proteins." + vbCrLf + "OK to proceed?"
-            Case Is = 18 '- potato change
+            Case Is = Recommendation.EvalModels.SoilMate_NPlanNCotton '- potato change
                 sMsg = "WARNING!" + vbCrLf + "Proceeding will overwrite data entered for bulk densities and yields." + vbCrLf + "OK to proceed?"
         End Select
         ' Cancel leaves every field and bulk density unchanged.

@@ -244,9 +244,9 @@ Partial Public Class frmEvaluationParameter2
 
         ' The fixed wheat and triticale values replace myHI on screen only. The returned value
         ' still comes from the protein lookup.
-        If CropType = 2 Then ' Wheat
+        If CropType = Recommendation.CropTypes.Winter_Cereal Then
             text_HarvestIndex.Text = 45
-        ElseIf CropType = 10 Then ' Triticale
+        ElseIf CropType = Recommendation.CropTypes.Legume_Oilseeds_Fibres Then
             text_HarvestIndex.Text = 30
         Else
             text_HarvestIndex.Text = myHI

@@ -12,7 +12,7 @@ Partial Public Class frmEvaluationParameter2
 
             ' now modify our data object
             Select Case m_evalModelID
-                Case 17 'grain
+                Case Recommendation.EvalModels.SoilMate_NPlanNGrain 'grain
                     'associate GrainData
                     mPOItem.GrainData = New GrainNData
                     With mPOItem.GrainData
@@ -98,7 +98,7 @@ Partial Public Class frmEvaluationParameter2
 
                     ' DialogResult is set before Close so the calling code sees OK.
                     Me.DialogResult = Windows.Forms.DialogResult.OK
-                Case 18 'cotton
+                Case Recommendation.EvalModels.SoilMate_NPlanNCotton 'cotton
                     mPOItem.CottonData = New CotNData
                     With mPOItem.CottonData
                         .PlantingDate = date_CottonPlantingDate.Value
@@ -173,7 +173,7 @@ Partial Public Class frmEvaluationParameter2
                     End Try
 
                     Me.DialogResult = Windows.Forms.DialogResult.OK
-                Case 20 'sugarcane
+                Case Recommendation.EvalModels.SoilMate_Sugarcane 'sugarcane
                     mPOItem.SugarcaneData = New SugarcaneData
                     With mPOItem.SugarcaneData
                         ' Paddock ids are collected in list-box order. An empty list box gives an
