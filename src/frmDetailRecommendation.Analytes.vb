@@ -168,7 +168,7 @@ Partial Public Class frmDetailRecommendation
                         'there is no need to display the seed .  Just set it to null so it gets
                         'removed.
                         '--------------------------------------------------------------------------
-                        If analyteID = 216 Then
+                        If analyteID = HideGroup.NitrateN Then
                             ' This runs after the adjusted cell has been filled, so it overrides
                             ' it. The cell is cleared only when there is more than one evaluation.
                             If m_localRecommendation.localRecommendationEvaluationCollection.Count > 1 Then

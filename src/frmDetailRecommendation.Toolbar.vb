@@ -92,7 +92,7 @@ Partial Public Class frmDetailRecommendation
                     ' 7 and 11 the Interpreted report is added and becomes the default.
                     If m_localRecommendation.localRecommendationEvaluationCollection(0).Evaluation IsNot Nothing Then
                         Select Case m_localRecommendation.localRecommendationEvaluationCollection(0).Evaluation.CropTypeID
-                            Case 5, 6, 7, 11
+                            Case CropTypes.Horticulture, CropTypes.Pasture, CropTypes.Other, CropTypes.Horticulture_Tree_Crop
                                 m_reportTypeItem = New ReportTypeItem(ReportTypes.HortiPlantTissue, "Interpreted")
                                 combo_ReportType.Items.Add(m_reportTypeItem)
                         End Select
