@@ -130,7 +130,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
         ' A weighting of zero or none is shown as 1. Comparing Nothing to 0 gives Nothing, and
         ' Nothing Or True is True, so a missing value also takes this branch.
         If m_localRecommendationSoilMate.DepthWeighting = 0 Or m_localRecommendationSoilMate.DepthWeighting Is Nothing Then
-            Me.text_DepthWeighting.Text = CStr(1)
+            Me.text_DepthWeighting.Text = "1"
         Else
             Me.text_DepthWeighting.Text = CStr(m_localRecommendationSoilMate.DepthWeighting)
         End If

@@ -172,10 +172,10 @@ Partial Public Class frmEvalModelSMNPlanNGrain
     ''' not overwritten.
     ''' </summary>
     Private Sub text_OverrideNTransferEfficiency_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles text_OverrideNTransferEfficiency.TextChanged
-        If text_OverrideNTransferEfficiencyLow.Text.ToString = "" Then
+        If text_OverrideNTransferEfficiencyLow.Text = "" Then
             text_OverrideNTransferEfficiencyLow.Text = text_OverrideNTransferEfficiency.Text
         End If
-        If text_OverrideNTransferEfficiencyHigh.Text.ToString = "" Then
+        If text_OverrideNTransferEfficiencyHigh.Text = "" Then
             text_OverrideNTransferEfficiencyHigh.Text = text_OverrideNTransferEfficiency.Text
         End If
     End Sub

@@ -200,7 +200,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
                 ' calling saveDetail or recalcWithDM.
                 report = New rptNPlanNGrain2(m_localRecommendationEvaluationCollection, m_scenario)
                 report.Run(False)
-                objPDF.Version = CType(2, DataDynamics.ActiveReports.Export.Pdf.PdfVersion)
+                objPDF.Version = DataDynamics.ActiveReports.Export.Pdf.PdfVersion.PDF13
                 objPDF.Export(report.Document, filename)
             Catch ex As Exception
                 MsgBox("Error exporting PDF file: " + ex.Message)
@@ -230,7 +230,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
             ' Like Export, this uses the current state without saveDetail or recalcWithDM.
             report = New rptNPlanNGrain2(m_localRecommendationEvaluationCollection, m_scenario)
             report.Run(False)
-            objPDF.Version = CType(2, DataDynamics.ActiveReports.Export.Pdf.PdfVersion)
+            objPDF.Version = DataDynamics.ActiveReports.Export.Pdf.PdfVersion.PDF13
 
             objPDF.Export(report.Document, filename)
             objPDF = Nothing

@@ -172,7 +172,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
         m_localRecommendationSoilMate.NonTestedOrganicC = DataUtil.convNullableDecimal(text_NonTestedOrganicC.Text)
 
         ' A blank override is stored as Nothing rather than passed through the decimal conversion.
-        If text_OverrideNTransferEfficiency.Text.ToString = "" Then
+        If text_OverrideNTransferEfficiency.Text = "" Then
             m_localRecommendationSoilMate.OverrideNTransferEfficiency = Nothing
         Else
             m_localRecommendationSoilMate.OverrideNTransferEfficiency = DataUtil.convNullableDecimal(text_OverrideNTransferEfficiency.Text)
@@ -200,12 +200,12 @@ Partial Public Class frmEvalModelSMNPlanNGrain
             End If
         End If
 
-        If text_OverrideNTransferEfficiencyLow.Text.ToString = "" Then
+        If text_OverrideNTransferEfficiencyLow.Text = "" Then
             m_localRecommendationSoilMate.OverrideNTransferEfficiencyLow = Nothing
         Else
             m_localRecommendationSoilMate.OverrideNTransferEfficiencyLow = DataUtil.convNullableDecimal(text_OverrideNTransferEfficiencyLow.Text)
         End If
-        If text_OverrideNTransferEfficiencyHigh.Text.ToString = "" Then
+        If text_OverrideNTransferEfficiencyHigh.Text = "" Then
             m_localRecommendationSoilMate.OverrideNTransferEfficiencyHigh = Nothing
         Else
             m_localRecommendationSoilMate.OverrideNTransferEfficiencyHigh = DataUtil.convNullableDecimal(text_OverrideNTransferEfficiencyHigh.Text)
