@@ -178,7 +178,7 @@ Partial Public Class frmDetailRecommendation
         Dim curRow As Integer = 0
         ' With evaluation model 20, only products on the selected crop cycle are listed; with
         ' nothing selected, cycle 1 is used.
-        If hasEval(20) Then
+        If hasEval(Recommendation.EvalModels.SoilMate_Sugarcane) Then
 
             If (cboiCropCycle.SelectedItem IsNot Nothing) Then
                 cropCyleID = DirectCast(cboiCropCycle.SelectedItem, Object).name
