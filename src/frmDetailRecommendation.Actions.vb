@@ -529,7 +529,7 @@ Partial Public Class frmDetailRecommendation
             rpt = getRecomendationReport()
             If rpt Is Nothing Then Exit Sub
             rpt.Run(False)
-            eds.Version = CType(2, DataDynamics.ActiveReports.Export.Pdf.PdfVersion)
+            eds.Version = DataDynamics.ActiveReports.Export.Pdf.PdfVersion.PDF13
             eds.Export(rpt.Document, filePath)
         Catch ex As Exception
             MsgBox("Error exporting PDF file: " & ex.Message)
@@ -564,7 +564,7 @@ Partial Public Class frmDetailRecommendation
                 rpt = getRecomendationReport()
                 If rpt Is Nothing Then Exit Sub
                 rpt.Run(False)
-                econv.Version = CType(2, DataDynamics.ActiveReports.Export.Pdf.PdfVersion)
+                econv.Version = DataDynamics.ActiveReports.Export.Pdf.PdfVersion.PDF13
                 econv.Export(rpt.Document, filePath)
             Catch ex As Exception
                 MsgBox("Error exporting PDF file - " & ex.Message)

@@ -52,7 +52,7 @@ Partial Public Class frmDetailRecommendation
                 Dim cropCycleID As Integer = 1
                 ' The crop cycle is taken from the combo's name only while the sugar group is
                 ' visible; otherwise amounts are read for cycle 1.
-                If ebgSugar.Visible And cboiCropCycle.SelectedItem IsNot Nothing Then cropCycleID = DirectCast(cboiCropCycle.SelectedItem, Object).name
+                If ebgSugar.Visible And cboiCropCycle.SelectedItem IsNot Nothing Then cropCycleID = cboiCropCycle.SelectedItem.name
                 For Each localRecommendationEvaluation As Recommendation.localRecommendationEvaluation In m_localRecommendation.localRecommendationEvaluationCollection
                     .Item(curRow, fillCol) = localRecommendationEvaluation.getApplyAmount(dr("AnalyteID"), dr("NutrientID"), cropCycleID)
                     If .Item(curRow, fillCol) IsNot DBNull.Value Then .Item(curRow, fillCol) = Format(.Item(curRow, fillCol), formatString)
@@ -181,7 +181,7 @@ Partial Public Class frmDetailRecommendation
         If hasEval(Recommendation.EvalModels.SoilMate_Sugarcane) Then
 
             If (cboiCropCycle.SelectedItem IsNot Nothing) Then
-                cropCyleID = DirectCast(cboiCropCycle.SelectedItem, Object).name
+                cropCyleID = cboiCropCycle.SelectedItem.name
             Else
                 cropCyleID = 1
             End If
