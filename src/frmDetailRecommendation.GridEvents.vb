@@ -168,7 +168,7 @@ Partial Public Class frmDetailRecommendation
     Private Function getAllowEditTY(ByVal localRecommendationEvaluation As Recommendation.localRecommendationEvaluation, ByVal localRecommendationEvaluationAnalyte As Recommendation.localRecommendationEvaluationAnalyte, ByVal row As Integer) As Boolean
         ' Returns True only when AnalyteTypeID is 3 and the analyte is not an Input to the
         ' evaluation model. It reads the same row - 1 offset as getEvaluationAnalytePos.
-        If localRecommendationEvaluation.localRecommendation.dtRecommendationAnalytes.Rows(row - 1)("AnalyteTypeID") <> 3 Then Return False 'gets here if grid is not resized to left
+        If localRecommendationEvaluation.localRecommendation.dtRecommendationAnalytes.Rows(row - 1)("AnalyteTypeID") <> Data.AnalyteTypes.Nutrient Then Return False 'gets here if grid is not resized to left
         If localRecommendationEvaluationAnalyte.evalModelIOMode = Recommendation.EvalModelIOModes.Input Then Return False
         Return True
     End Function
