@@ -113,14 +113,14 @@ Partial Public Class frmDetailRecommendation
 
                     ' The result is compared as text with 9999999. A match leaves both cells
                     ' untouched.
-                    If recEvAnalyte.analyteResult.ToString <> 9999999.ToString Then
+                    If recEvAnalyte.analyteResult.ToString <> g_invalidAnalyteValue.ToString Then
 
                         Dim analyteResult As Object = Nothing
                         If analyteTypeID = AnalyteTypes.Calculated Then
                             ' Appending "" turns Nothing or DBNull into an empty string, so an
                             ' empty calculated result leaves analyteResult as Nothing.
                             If recEvAnalyte.analyteResult & "" <> "" Then
-                                If recEvAnalyte.analyteResult & "" = 9999999.ToString Then
+                                If recEvAnalyte.analyteResult & "" = g_invalidAnalyteValue.ToString Then
                                     analyteResult = recEvAnalyte.analyteResult
                                 Else
                                     analyteResult = Format(recEvAnalyte.analyteResult, numericFormat)
