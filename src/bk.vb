@@ -1,7 +1,7 @@
 ''' <summary>
 ''' An ID with its description, as the reference lists project them for the combo boxes.
 ''' </summary>
-Public Class bk(Of T1, T2)
+Public Class IDDescription(Of T1, T2)
 
     Private m_ID As T1
     Private m_Description As T2

@@ -14,15 +14,15 @@ Partial Public Class frmDetailLabTestPrelogged2
     Private Sub LoadSugarCombos()
         Dim dc As New Linq.SoilMate_LinqDataContext(g_connectionString)
         'Get lists
-        Dim sugarDistricts As List(Of bk(Of Integer, String)) = (From x In dc.Ref_SugarDistricts Order By x.DistrictName Select New bk(Of Integer, String)(x.SugarDistrictID, x.DistrictName)).ToList
-        Dim cropClasses As List(Of bk(Of Integer, String)) = (From x In dc.Ref_Sugar_CropClasses Order By x.Description Select New bk(Of Integer, String)(x.Sugar_CropClassID, x.Description)).ToList
-        Dim plantTypes As List(Of bk(Of Integer, String)) = (From x In dc.Ref_Sugar_PlantTypes Order By x.Description Select New bk(Of Integer, String)(x.Sugar_PlantTypeID, x.Description)).ToList
-        Dim legumeCrops As List(Of bk(Of Integer, String)) = (From x In dc.Ref_Sugar_LegumeCrops Order By x.Description Select New bk(Of Integer, String)(x.Sugar_LegumeCropID, x.Description)).ToList
+        Dim sugarDistricts As List(Of IDDescription(Of Integer, String)) = (From x In dc.Ref_SugarDistricts Order By x.DistrictName Select New IDDescription(Of Integer, String)(x.SugarDistrictID, x.DistrictName)).ToList
+        Dim cropClasses As List(Of IDDescription(Of Integer, String)) = (From x In dc.Ref_Sugar_CropClasses Order By x.Description Select New IDDescription(Of Integer, String)(x.Sugar_CropClassID, x.Description)).ToList
+        Dim plantTypes As List(Of IDDescription(Of Integer, String)) = (From x In dc.Ref_Sugar_PlantTypes Order By x.Description Select New IDDescription(Of Integer, String)(x.Sugar_PlantTypeID, x.Description)).ToList
+        Dim legumeCrops As List(Of IDDescription(Of Integer, String)) = (From x In dc.Ref_Sugar_LegumeCrops Order By x.Description Select New IDDescription(Of Integer, String)(x.Sugar_LegumeCropID, x.Description)).ToList
         ' The list is sorted by the numeric rate rather than by its text. The display joins
         ' description and rate with no space, so "Low" with a rate of 5 shows as "Low(5)".
-        Dim dryMassRate As List(Of bk(Of Integer, String)) = (From x In dc.Ref_Sugar_DryMass_Rates Order By x.DryMassRate Select New bk(Of Integer, String)(x.Sugar_DryMass_RateID, x.Description & "(" & x.DryMassRate.ToString & ")")).ToList
+        Dim dryMassRate As List(Of IDDescription(Of Integer, String)) = (From x In dc.Ref_Sugar_DryMass_Rates Order By x.DryMassRate Select New IDDescription(Of Integer, String)(x.Sugar_DryMass_RateID, x.Description & "(" & x.DryMassRate.ToString & ")")).ToList
         ' This list is ordered by ID, not by description like the other lists.
-        Dim millByProduct As List(Of bk(Of Integer, String)) = (From x In dc.Ref_Sugar_MillByProducts Order By x.Sugar_MillByProductID Select New bk(Of Integer, String)(x.Sugar_MillByProductID, x.Description)).ToList
+        Dim millByProduct As List(Of IDDescription(Of Integer, String)) = (From x In dc.Ref_Sugar_MillByProducts Order By x.Sugar_MillByProductID Select New IDDescription(Of Integer, String)(x.Sugar_MillByProductID, x.Description)).ToList
         ' This is reused for every lookup combo and is reset to 0 before each one when no saved ID
         ' exists.
         Dim selected As Integer = 0

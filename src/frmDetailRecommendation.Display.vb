@@ -290,8 +290,8 @@ Partial Public Class frmDetailRecommendation
             ebgSugar.Visible = True
             Dim db As New Linq.SoilMate_LinqDataContext(g_connectionString)
             ' Ordered by ID, so index 0 below selects the lowest cycle ID.
-            Dim cropCycles = (From x In db.Ref_Sugar_CropCycles Order By x.Sugar_CropCycleID Select New bk(Of Integer, String)(x.Sugar_CropCycleID, x.Description)).ToList
-            For Each cropCycle As bk(Of Integer, String) In cropCycles
+            Dim cropCycles = (From x In db.Ref_Sugar_CropCycles Order By x.Sugar_CropCycleID Select New IDDescription(Of Integer, String)(x.Sugar_CropCycleID, x.Description)).ToList
+            For Each cropCycle As IDDescription(Of Integer, String) In cropCycles
                 cboiCropCycle.Items.Add(New DevComponents.DotNetBar.ComboBoxItem(cropCycle.ID, cropCycle.Description))
             Next
             ' Throws if Ref_Sugar_CropCycles has no rows.

@@ -30,9 +30,9 @@ Partial Public Class frmEvalModelSMSugar
         Dim db As New Linq.SoilMate_LinqDataContext(g_connectionString)
 
         'load data entry combo - District
-        Dim dc_Sug As List(Of bk(Of Integer, String)) = (From x In db.Ref_SugarDistricts
+        Dim dc_Sug As List(Of IDDescription(Of Integer, String)) = (From x In db.Ref_SugarDistricts
                                                      Order By x.DistrictName
-                                                     Select New bk(Of Integer, String)(x.SugarDistrictID, x.DistrictName)).ToList()
+                                                     Select New IDDescription(Of Integer, String)(x.SugarDistrictID, x.DistrictName)).ToList()
 
         ' When no value is saved, 0 is passed as the selected value together with the placeholder
         ' text.
@@ -42,9 +42,9 @@ Partial Public Class frmEvalModelSMSugar
             PopulateSugarCombo(dc_Sug, combo_District, 0, "[Select]")
         End If
 
-        Dim dcCropClass As List(Of bk(Of Integer, String)) = (From x In db.Ref_Sugar_CropClasses
+        Dim dcCropClass As List(Of IDDescription(Of Integer, String)) = (From x In db.Ref_Sugar_CropClasses
                                                           Order By x.Description
-                                                          Select New bk(Of Integer, String)(x.Sugar_CropClassID, x.Description)).ToList()
+                                                          Select New IDDescription(Of Integer, String)(x.Sugar_CropClassID, x.Description)).ToList()
 
         If m_localRecommendationSoilMate.Sugar_CropClassID IsNot Nothing Then
             PopulateSugarCombo(dcCropClass, Combo_CropClass, m_localRecommendationSoilMate.Sugar_CropClassID, "[Select]")
@@ -52,9 +52,9 @@ Partial Public Class frmEvalModelSMSugar
             PopulateSugarCombo(dcCropClass, Combo_CropClass, 0, "[Select]")
         End If
 
-        Dim dcPlantType As List(Of bk(Of Integer, String)) = (From x In db.Ref_Sugar_PlantTypes
+        Dim dcPlantType As List(Of IDDescription(Of Integer, String)) = (From x In db.Ref_Sugar_PlantTypes
                                                           Order By x.Description
-                                                          Select New bk(Of Integer, String)(x.Sugar_PlantTypeID, x.Description)).ToList()
+                                                          Select New IDDescription(Of Integer, String)(x.Sugar_PlantTypeID, x.Description)).ToList()
 
         If m_localRecommendationSoilMate.Sugar_PlantTypeID IsNot Nothing Then
             PopulateSugarCombo(dcPlantType, Combo_PlantType, m_localRecommendationSoilMate.Sugar_PlantTypeID, "[Select]")
@@ -62,9 +62,9 @@ Partial Public Class frmEvalModelSMSugar
             PopulateSugarCombo(dcPlantType, Combo_PlantType, 0, "[Select]")
         End If
 
-        Dim dcLegume As List(Of bk(Of Integer, String)) = (From x In db.Ref_Sugar_LegumeCrops
+        Dim dcLegume As List(Of IDDescription(Of Integer, String)) = (From x In db.Ref_Sugar_LegumeCrops
                                                           Order By x.Description
-                                                          Select New bk(Of Integer, String)(x.Sugar_LegumeCropID, x.Description)).ToList()
+                                                          Select New IDDescription(Of Integer, String)(x.Sugar_LegumeCropID, x.Description)).ToList()
 
         If m_localRecommendationSoilMate.Sugar_LegumeCropID IsNot Nothing Then
             PopulateSugarCombo(dcLegume, Combo_LegumeCrop, m_localRecommendationSoilMate.Sugar_LegumeCropID, "[Select]")
@@ -98,9 +98,9 @@ Partial Public Class frmEvalModelSMSugar
 
         ' Each item shows the description followed by the rate in brackets. Items are sorted by
         ' the numeric rate, not by the text.
-        Dim dcDryMass As List(Of bk(Of Integer, String)) = (From x In db.Ref_Sugar_DryMass_Rates
+        Dim dcDryMass As List(Of IDDescription(Of Integer, String)) = (From x In db.Ref_Sugar_DryMass_Rates
                                                           Order By x.DryMassRate
-                                                          Select New bk(Of Integer, String)(x.Sugar_DryMass_RateID, String.Concat(x.Description, "(", x.DryMassRate.ToString, ")"))).ToList()
+                                                          Select New IDDescription(Of Integer, String)(x.Sugar_DryMass_RateID, String.Concat(x.Description, "(", x.DryMassRate.ToString, ")"))).ToList()
 
         If m_localRecommendationSoilMate.Sugar_DryMass_RateID IsNot Nothing Then
             PopulateSugarCombo(dcDryMass, Combo_DryMassRating, m_localRecommendationSoilMate.Sugar_DryMass_RateID, "[Select]")
@@ -133,9 +133,9 @@ Partial Public Class frmEvalModelSMSugar
         End If
 
         ' This list is ordered by ID, not by description like the other reference lists.
-        Dim dcm As List(Of bk(Of Integer, String)) = (From x In db.Ref_Sugar_MillByProducts
+        Dim dcm As List(Of IDDescription(Of Integer, String)) = (From x In db.Ref_Sugar_MillByProducts
                                                            Order By x.Sugar_MillByProductID
-                                                           Select New bk(Of Integer, String)(x.Sugar_MillByProductID, x.Description)).ToList()
+                                                           Select New IDDescription(Of Integer, String)(x.Sugar_MillByProductID, x.Description)).ToList()
 
         If m_localRecommendationSoilMate.Sugar_MillByProductID IsNot Nothing Then
             ' The mill by-product is optional, so its placeholder reads "[None]" rather than
@@ -224,10 +224,10 @@ Partial Public Class frmEvalModelSMSugar
 
         ' This query stays an IQueryable, so it runs only when PopulateSugarCombo enumerates it.
         ' db must still be open at that point.
-        Dim dcf As IQueryable(Of bk(Of Integer, String)) = From x In db.Farms
+        Dim dcf As IQueryable(Of IDDescription(Of Integer, String)) = From x In db.Farms
                                                           Where x.Organisation.OrganisationID = OrganisationID
                                                           Order By x.FarmName
-                                                          Select New bk(Of Integer, String)(x.FarmID, x.FarmName)
+                                                          Select New IDDescription(Of Integer, String)(x.FarmID, x.FarmName)
 
         Dim FarmID As Integer? = (From y In db.ManagementZones
                                   Where y.ManagementZoneID = m_localRecommendationEvaluation.PaddockSection.ManagementZoneID

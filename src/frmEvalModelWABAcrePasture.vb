@@ -212,15 +212,15 @@ Public Class frmEvalModelWABAcrePasture
 
         ' The join with Ref_WA_TextureKFactors lists only textures that have a row there, and a
         ' texture appears once for each matching row.
-        Dim listSoilTexture As List(Of bk(Of Integer, String)) = (From st In listTK
-                                                        Select New bk(Of Integer, String)(st.x.SoilTextureID, st.y.Description)).ToList
+        Dim listSoilTexture As List(Of IDDescription(Of Integer, String)) = (From st In listTK
+                                                        Select New IDDescription(Of Integer, String)(st.x.SoilTextureID, st.y.Description)).ToList
 
         Dim tblSoilTextureSelect As New DataTable
         tblSoilTextureSelect.Columns.Add("ID", System.Type.GetType("System.Int32"))
         tblSoilTextureSelect.Columns.Add("Description", System.Type.GetType("System.String"))
         Dim rowSoilTexture As DataRow
 
-        For Each itemBK As bk(Of Integer, String) In listSoilTexture
+        For Each itemBK As IDDescription(Of Integer, String) In listSoilTexture
 
             rowSoilTexture = tblSoilTextureSelect.NewRow
             rowSoilTexture("ID") = itemBK.ID
@@ -246,15 +246,15 @@ Public Class frmEvalModelWABAcrePasture
         Dim listPC = From x In wabDB.Ref_WA_PastureCompositions
                     Order By x.WA_PastureCompositionID
 
-        Dim listPastureComposition As List(Of bk(Of Integer, String)) = (From pc In listPC
-                                                        Select New bk(Of Integer, String)(pc.WA_PastureCompositionID, pc.Description)).ToList
+        Dim listPastureComposition As List(Of IDDescription(Of Integer, String)) = (From pc In listPC
+                                                        Select New IDDescription(Of Integer, String)(pc.WA_PastureCompositionID, pc.Description)).ToList
 
         Dim tblPastureCompositionSelect As New DataTable
         tblPastureCompositionSelect.Columns.Add("ID", System.Type.GetType("System.Int32"))
         tblPastureCompositionSelect.Columns.Add("Description", System.Type.GetType("System.String"))
         Dim rowPastureComposition As DataRow
 
-        For Each itemBK As bk(Of Integer, String) In listPastureComposition
+        For Each itemBK As IDDescription(Of Integer, String) In listPastureComposition
 
             rowPastureComposition = tblPastureCompositionSelect.NewRow
             rowPastureComposition("ID") = itemBK.ID
@@ -278,15 +278,15 @@ Public Class frmEvalModelWABAcrePasture
         Dim listRZ = From x In wabDB.Ref_WA_RainfallZones
                         Order By x.WA_RainfallZoneID
 
-        Dim listRainfallZone As List(Of bk(Of Integer, String)) = (From rz In listRZ
-                                                        Select New bk(Of Integer, String)(rz.WA_RainfallZoneID, rz.Description)).ToList
+        Dim listRainfallZone As List(Of IDDescription(Of Integer, String)) = (From rz In listRZ
+                                                        Select New IDDescription(Of Integer, String)(rz.WA_RainfallZoneID, rz.Description)).ToList
 
         Dim tblRainfallZoneSelect As New DataTable
         tblRainfallZoneSelect.Columns.Add("ID", System.Type.GetType("System.Int32"))
         tblRainfallZoneSelect.Columns.Add("Description", System.Type.GetType("System.String"))
         Dim rowRainfallZone As DataRow
 
-        For Each itemBK As bk(Of Integer, String) In listRainfallZone
+        For Each itemBK As IDDescription(Of Integer, String) In listRainfallZone
 
             rowRainfallZone = tblRainfallZoneSelect.NewRow
             rowRainfallZone("ID") = itemBK.ID

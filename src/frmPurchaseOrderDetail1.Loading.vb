@@ -310,20 +310,20 @@ Partial Public Class frmPurchaseOrderDetail1
 
         ' ToList runs each query now, while smData is in scope.
         Dim qrySugarDistricts = (From x In smData.Ref_SugarDistricts Select x).OrderBy(Function(x) x.DistrictName)
-        Dim SugarDistricts = (From x In qrySugarDistricts Select New bk(Of Integer, String)(x.SugarDistrictID, x.DistrictName)).ToList
+        Dim SugarDistricts = (From x In qrySugarDistricts Select New IDDescription(Of Integer, String)(x.SugarDistrictID, x.DistrictName)).ToList
         If m_labTestPreloggedUtil.LabTestPrelogged.DistrictID IsNot Nothing Then _myDefault = CInt(m_labTestPreloggedUtil.LabTestPrelogged.DistrictID)
 
 
         Dim qrySugarCropClasses = (From x In smData.Ref_Sugar_CropClasses Select x).OrderBy(Function(x) x.Description)
-        Dim SugarCropClasses = (From x In qrySugarCropClasses Select New bk(Of Integer, String)(x.Sugar_CropClassID, x.Description)).ToList
+        Dim SugarCropClasses = (From x In qrySugarCropClasses Select New IDDescription(Of Integer, String)(x.Sugar_CropClassID, x.Description)).ToList
         If m_labTestPreloggedUtil.LabTestPrelogged.CropClassID IsNot Nothing Then _myDefault = CInt(m_labTestPreloggedUtil.LabTestPrelogged.CropClassID)
 
         Dim qrySugarPlantType = (From x In smData.Ref_Sugar_PlantTypes Select x).OrderBy(Function(x) x.Description)
-        Dim SugarPlantType = (From x In qrySugarPlantType Select New bk(Of Integer, String)(x.Sugar_PlantTypeID, x.Description)).ToList
+        Dim SugarPlantType = (From x In qrySugarPlantType Select New IDDescription(Of Integer, String)(x.Sugar_PlantTypeID, x.Description)).ToList
         If m_labTestPreloggedUtil.LabTestPrelogged.PlantTypeID IsNot Nothing Then _myDefault = CInt(m_labTestPreloggedUtil.LabTestPrelogged.PlantTypeID)
 
         Dim qrySugarLegumeCrops = (From x In smData.Ref_Sugar_LegumeCrops Select x).OrderBy(Function(x) x.Description)
-        Dim SugarLegumeCrops = (From x In qrySugarLegumeCrops Select New bk(Of Integer, String)(x.Sugar_LegumeCropID, x.Description)).ToList
+        Dim SugarLegumeCrops = (From x In qrySugarLegumeCrops Select New IDDescription(Of Integer, String)(x.Sugar_LegumeCropID, x.Description)).ToList
         If m_labTestPreloggedUtil.LabTestPrelogged.LegumeCropID IsNot Nothing Then _myDefault = CInt(m_labTestPreloggedUtil.LabTestPrelogged.LegumeCropID)
 
         If m_labTestPreloggedUtil.LabTestPrelogged.LegumeCropID IsNot Nothing Then
@@ -360,7 +360,7 @@ Partial Public Class frmPurchaseOrderDetail1
         Dim qrySugarDryMass_Rate = (From x In smData.Ref_Sugar_DryMass_Rates Select x).OrderBy(Function(x) x.DryMassRate)
         ' The text shows the rate in brackets, e.g. Description "Light" with rate 1.5 gives
         ' "Light(1.5)".
-        Dim SugarDryMass_Rate = (From x In qrySugarDryMass_Rate Select New bk(Of Integer, String)(x.Sugar_DryMass_RateID, x.Description & "(" & x.DryMassRate.ToString() & ")")).ToList
+        Dim SugarDryMass_Rate = (From x In qrySugarDryMass_Rate Select New IDDescription(Of Integer, String)(x.Sugar_DryMass_RateID, x.Description & "(" & x.DryMassRate.ToString() & ")")).ToList
         If m_labTestPreloggedUtil.LabTestPrelogged.DryMassRateID IsNot Nothing Then _myDefault = CInt(m_labTestPreloggedUtil.LabTestPrelogged.DryMassRateID)
 
         Dim dYesNo2 As New DataTable
@@ -379,7 +379,7 @@ Partial Public Class frmPurchaseOrderDetail1
         dYesNo2.AcceptChanges()
 
         Dim qrySugarMillByProducts = (From x In smData.Ref_Sugar_MillByProducts Select x).OrderBy(Function(x) x.Sugar_MillByProductID)
-        Dim SugarMillByProducts = (From x In qrySugarMillByProducts Select New bk(Of Integer, String)(x.Sugar_MillByProductID, x.Description)).ToList
+        Dim SugarMillByProducts = (From x In qrySugarMillByProducts Select New IDDescription(Of Integer, String)(x.Sugar_MillByProductID, x.Description)).ToList
         If m_labTestPreloggedUtil.LabTestPrelogged.MillByProductID IsNot Nothing Then _myDefault = CInt(m_labTestPreloggedUtil.LabTestPrelogged.MillByProductID)
 
 
