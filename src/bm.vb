@@ -2,7 +2,7 @@
 ''' A key and a name kept together, e.g. a lab's ID and name for the Lab Label menu
 ''' (form_MainRibbon.loadLabLabel).
 ''' </summary>
-Public Class bm(Of K, V)
+Public Class LabIDName(Of K, V)
 
     Private m_labID As K
     Private m_labName As V

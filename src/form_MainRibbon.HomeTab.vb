@@ -110,12 +110,12 @@ Partial Public Class form_MainRibbon
 
   Private Sub loadLabLabel()
     Using dc As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
-    Dim items As List(Of bm(Of Integer, String)) = (From x In dc.Ref_Labs
+    Dim items As List(Of LabIDName(Of Integer, String)) = (From x In dc.Ref_Labs
                                                     Where x.Active = True
                                                     Order By x.LabName
-                                                    Select New bm(Of Integer, String)(x.LabID, x.LabName)).ToList
+                                                    Select New LabIDName(Of Integer, String)(x.LabID, x.LabName)).ToList
     Me.rbmReportsLabLabel.Items.ClearAndDisposeItems()
-    For Each item As bm(Of Integer, String) In items
+    For Each item As LabIDName(Of Integer, String) In items
       Dim rbtn As New C1.Win.C1Ribbon.RibbonButton
       With rbtn
         .Text = item.LabName
