@@ -1,7 +1,7 @@
 ''' <summary>
 ''' A paddock ID with the paddock's name.
 ''' </summary>
-Public Class cc(Of T1, T2)
+Public Class PaddockIDName(Of T1, T2)
 
     Private m_PaddockID As T1
     Private m_PaddockName As T2

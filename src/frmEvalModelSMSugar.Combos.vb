@@ -242,12 +242,12 @@ Partial Public Class frmEvalModelSMSugar
         If recommandationTypePaddockID.Count > 0 Then
             ' Contains becomes an IN list in SQL. The paddocks come back in database order, not by
             ' name.
-            Dim dcPaddock As List(Of cc(Of Integer, String)) = (From x In db.Paddocks
+            Dim dcPaddock As List(Of PaddockIDName(Of Integer, String)) = (From x In db.Paddocks
                                                                     Where recommandationTypePaddockID.Contains(x.PaddockID)
-                                                                    Select New cc(Of Integer, String)(x.PaddockID, x.PaddockName)).ToList()
+                                                                    Select New PaddockIDName(Of Integer, String)(x.PaddockID, x.PaddockName)).ToList()
 
             Dim OK As ValueAndText
-            For Each rb As cc(Of Integer, String) In dcPaddock
+            For Each rb As PaddockIDName(Of Integer, String) In dcPaddock
                 OK = New ValueAndText(rb.PaddockID, rb.PaddockName)
                 lbxSelectedPaddocks.Items.Add(OK)
             Next
