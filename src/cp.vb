@@ -1,7 +1,7 @@
 ''' <summary>
 ''' A prelogged lab test ID with its barcode.
 ''' </summary>
-Public Class cp(Of T1, T2)
+Public Class PreloggedIDBarcode(Of T1, T2)
 
     Private m_LabTestPreloggedID As T1
     Private m_Barcode As T2

@@ -92,7 +92,7 @@ Partial Public Class frmPurchaseOrderDetail1
 
 
             Dim barcodesLoad = (From x In barcodes _
-                                Select New cp(Of Integer, String)(x.LabTestPreloggedID, x.Barcode)).ToList
+                                Select New PreloggedIDBarcode(Of Integer, String)(x.LabTestPreloggedID, x.Barcode)).ToList
 
             For Each _cp In barcodesLoad
                 ' The barcode serves as both the value and the display text, so the prelogged ID
