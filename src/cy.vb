@@ -1,7 +1,7 @@
 ''' <summary>
 ''' A test type ID with the test type's code.
 ''' </summary>
-Public Class cy(Of T1, T2)
+Public Class TestTypeIDCode(Of T1, T2)
 
     Private m_TestTypeID As T1
     Private m_Code As T2

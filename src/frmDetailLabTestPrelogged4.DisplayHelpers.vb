@@ -332,7 +332,7 @@ Partial Public Class frmDetailLabTestPrelogged4
         Dim returnList As String
         Dim productSeparator As String = "|"
 
-        Dim filterList As New List(Of cy(Of Integer, String))
+        Dim filterList As New List(Of TestTypeIDCode(Of Integer, String))
         returnList = ""
         If cboLaboratory.SelectedValue IsNot DBNull.Value And _
     cboLaboratory.SelectedValue IsNot Nothing Then
@@ -342,9 +342,9 @@ Partial Public Class frmDetailLabTestPrelogged4
                            Where x.LabID = CType(CType(cboLaboratory.SelectedValue, Integer), Integer?) _
                                And x.Active = True _
                            Order By x.Code _
-                           Select New cy(Of Integer, String)(x.TestTypeID, x.Code)).ToList
+                           Select New TestTypeIDCode(Of Integer, String)(x.TestTypeID, x.Code)).ToList
             If filterList.Count > 0 Then
-                For Each ser As cy(Of Integer, String) In filterList
+                For Each ser As TestTypeIDCode(Of Integer, String) In filterList
                     If returnList = "" Then
                         ' A Nothing code is skipped only while the list is still empty. The next
                         ' code then becomes the first entry.
