@@ -152,9 +152,9 @@ Partial Class frmPurchaseOrder
     End Function
 
     Private Sub grid_Samples_BeforeEdit(ByVal sender As Object, ByVal e As RowColEventArgs) Handles grid_Samples.BeforeEdit
-        Dim oBarCodePaddockProduct As lm
-        oBarCodePaddockProduct = New lm
-        oBarCodePaddockProduct.bpd = grid_Samples.Rows.Item(e.Row)
+        Dim oBarCodePaddockProduct As BarcodePaddockProduct
+        oBarCodePaddockProduct = New BarcodePaddockProduct
+        oBarCodePaddockProduct.Row = grid_Samples.Rows.Item(e.Row)
         ' BeforeEdit can fire several times for one click into a cell, so the row index is
         ' recorded on every call.
         m_currentRow = e.Row
@@ -163,9 +163,9 @@ Partial Class frmPurchaseOrder
                 grid_Samples.ComboList = Nothing
                 ' The barcode can only be typed while labtestpreloggedid is Nothing or blank. Once
                 ' it has a value the row has been submitted and the edit is cancelled.
-                If Not (oBarCodePaddockProduct.bpd.Item("labtestpreloggedid") Is Nothing) Then
+                If Not (oBarCodePaddockProduct.Row.Item("labtestpreloggedid") Is Nothing) Then
                     'if the User just adds a new row, we want to be able to start typing the barcode, but we don't want to be able to edit submitted rows.
-                    If oBarCodePaddockProduct.bpd.Item("labtestpreloggedid").ToString <> "" Then
+                    If oBarCodePaddockProduct.Row.Item("labtestpreloggedid").ToString <> "" Then
                         e.Cancel = True
                     Else
                         Exit Sub
@@ -177,17 +177,17 @@ Partial Class frmPurchaseOrder
             ' parent barcode and depths cleared and the edit cancelled. If no test type matches
             ' the product, or SampleTypeID is Nothing, the edit goes ahead.
             Case grid_Samples.Cols("depthFrom").Index, grid_Samples.Cols("depthTo").Index
-                If Not oBarCodePaddockProduct.bpd.Item("product") Is Nothing Then
+                If Not oBarCodePaddockProduct.Row.Item("product") Is Nothing Then
                     Dim tTT As Linq.TestType
                     With _smDB
-                        tTT = (From tt In .TestTypes Where tt.Code = oBarCodePaddockProduct.bpd.Item("product").ToString() Take 1).FirstOrDefault
+                        tTT = (From tt In .TestTypes Where tt.Code = oBarCodePaddockProduct.Row.Item("product").ToString() Take 1).FirstOrDefault
                     End With
                     grid_Samples.ComboList = Nothing
                     If Not tTT Is Nothing Then
                         If Not tTT.SampleTypeID Is Nothing Then
                             If Not tTT.SampleTypeID = SAMPLE_TYPE.SOIL Then
-                                oBarCodePaddockProduct.bpd.Item("parentBarCode") = ""
-                                oBarCodePaddockProduct.bpd.Item("depthFrom") = "" : oBarCodePaddockProduct.bpd.Item("depthTo") = ""
+                                oBarCodePaddockProduct.Row.Item("parentBarCode") = ""
+                                oBarCodePaddockProduct.Row.Item("depthFrom") = "" : oBarCodePaddockProduct.Row.Item("depthTo") = ""
                                 e.Cancel = True
                             Else
                                 Exit Sub
@@ -199,17 +199,17 @@ Partial Class frmPurchaseOrder
                 End If
                 Exit Sub
             Case grid_Samples.Cols("parentBarcode").Index
-                If Not oBarCodePaddockProduct.bpd.Item("product") Is Nothing Then
+                If Not oBarCodePaddockProduct.Row.Item("product") Is Nothing Then
                     Dim tTT As Linq.TestType
                     With _smDB
-                        tTT = (From tt In .TestTypes Where tt.Code = oBarCodePaddockProduct.bpd.Item("product").ToString() Take 1).FirstOrDefault
+                        tTT = (From tt In .TestTypes Where tt.Code = oBarCodePaddockProduct.Row.Item("product").ToString() Take 1).FirstOrDefault
                     End With
                     If Not tTT Is Nothing Then
                         ' The parent barcode dropdown is offered only for SampleTypeID 1 rows with
                         ' depthFrom above zero. An unknown product cancels the edit, while a
                         ' Nothing product leaves the edit and the ComboList untouched.
-                        If tTT.SampleTypeID = SAMPLE_TYPE.SOIL And oBarCodePaddockProduct.bpd.Item("depthFrom") > 0 Then
-                            grid_Samples.ComboList = getParentBarcodes(oBarCodePaddockProduct.bpd.Item("paddockID"), oBarCodePaddockProduct.bpd.Item("barcode"))
+                        If tTT.SampleTypeID = SAMPLE_TYPE.SOIL And oBarCodePaddockProduct.Row.Item("depthFrom") > 0 Then
+                            grid_Samples.ComboList = getParentBarcodes(oBarCodePaddockProduct.Row.Item("paddockID"), oBarCodePaddockProduct.Row.Item("barcode"))
                         Else
                             grid_Samples.ComboList = Nothing
                             e.Cancel = True
@@ -219,10 +219,10 @@ Partial Class frmPurchaseOrder
                     End If
                 End If
             Case grid_Samples.Cols("statusID").Index
-                If Not oBarCodePaddockProduct.bpd.Item("statusid") Is Nothing Then
+                If Not oBarCodePaddockProduct.Row.Item("statusid") Is Nothing Then
                     ' The status picks the cell button image: 1 shows the result attachment, 2 the
                     ' test tubes, 0 the information icon, and any other value shows no image.
-                    Select Case CInt(oBarCodePaddockProduct.bpd.Item("statusid"))
+                    Select Case CInt(oBarCodePaddockProduct.Row.Item("statusid"))
                         Case 1 'Sample_Result
                             grid_Samples.CellButtonImage = My.Resources.result_attach
                         Case 2 'Sample_Box

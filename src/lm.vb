@@ -1,8 +1,8 @@
 ''' <summary>
 ''' Holds the sample grid row being edited (barcode, paddock and product).
 ''' </summary>
-Public Class lm
+Public Class BarcodePaddockProduct
 
-    Public bpd As C1.Win.C1FlexGrid.Row
+    Public Row As C1.Win.C1FlexGrid.Row
 
 End Class
