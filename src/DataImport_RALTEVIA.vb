@@ -35,7 +35,7 @@ Partial Class rptWABAcreGrain
   ''' </summary>
   Private Sub rptWABAcreGrain_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
 
-    Dim vm As vm = New vm()
+    Dim vm As LoadedModel = New LoadedModel()
 
     '  page setup
     Me.Document.Printer.PrinterName = ""
@@ -86,7 +86,7 @@ Partial Class rptWABAcreGrain
     ' description looked up from the model's CropType overwrites it.
     Me.text_Crop.Text = m_localRecommendationEvaluation.Evaluation.CropText
 
-    vm.cil = New SoilMate.EvaluationModel.EvaluationModelWABAcreGrain
+    vm.Model = New SoilMate.EvaluationModel.EvaluationModelWABAcreGrain
 
 
     ' The model for the scenario at index 1 of this evaluation is the one printed. Other scenarios
@@ -95,18 +95,18 @@ Partial Class rptWABAcreGrain
 
     ' The loaded model replaces the empty one created above. CType throws if the model is of
     ' another type but passes Nothing through, and the check below handles Nothing.
-    vm.cil = CType(localEvalationScenario.loadEvaluationModel(Recommendation.EvalModels.SoilMate_WABAcreGrain), EvaluationModel.EvaluationModelWABAcreGrain)
+    vm.Model = CType(localEvalationScenario.loadEvaluationModel(Recommendation.EvalModels.SoilMate_WABAcreGrain), EvaluationModel.EvaluationModelWABAcreGrain)
 
-    'Post processing of any vm.cil variables for presentation purposes
+    'Post processing of any vm.Model variables for presentation purposes
     Dim db As New WABroadacre.linq.WABroadacre_linqDataContext(g_connectionString)
 
     ' Every model-based box and the PBI value are filled only when a model loaded. Otherwise those
     ' boxes are left as they were.
-    If Not vm.cil Is Nothing Then
+    If Not vm.Model Is Nothing Then
       ' The query runs at FirstOrDefault. If several rows share the crop ID, only the first
       ' description is used.
       Dim crops As String = (From x In db.Ref_RALTEVIABacreCrops
-                            Where x.RALTEVIABacreCropID = vm.cil.CropType
+                            Where x.RALTEVIABacreCropID = vm.Model.CropType
                            Select x.Description).FirstOrDefault()
 
       ' This replaces the crop text set from the evaluation above. When no crop row matches
@@ -116,55 +116,55 @@ Partial Class rptWABAcreGrain
 
       ' Prices, residual values, interest and yields are turned into text without a format string.
       ' They show as many decimals as the value holds, written in the current culture.
-      Me.text_ExpectedKPrice.Text = vm.cil.ExpectedKPrice
-      Me.text_ExpectedPPrice.Text = vm.cil.ExpectedPPrice
-      Me.text_ExpGrainPrice.Text = vm.cil.ExpectedGrainPrice
+      Me.text_ExpectedKPrice.Text = vm.Model.ExpectedKPrice
+      Me.text_ExpectedPPrice.Text = vm.Model.ExpectedPPrice
+      Me.text_ExpGrainPrice.Text = vm.Model.ExpectedGrainPrice
 
-      Me.text_FutureKPrice.Text = vm.cil.ResidualValueK
-      Me.text_FuturePPrice.Text = vm.cil.ResidualValueP
+      Me.text_FutureKPrice.Text = vm.Model.ResidualValueK
+      Me.text_FuturePPrice.Text = vm.Model.ResidualValueP
 
-      Me.text_InterestPeriod.Text = vm.cil.InterestPeriod
-      Me.text_InterestRate.Text = vm.cil.InterestRate
+      Me.text_InterestPeriod.Text = vm.Model.InterestPeriod
+      Me.text_InterestRate.Text = vm.Model.InterestRate
       ' "#,##0" groups thousands and drops decimals, so 1234.6 prints as "1,235" and zero still
       ' prints as "0".
-      Me.text_KAdjusted.Text = Format(vm.cil.KAdjusted, "#,##0")
+      Me.text_KAdjusted.Text = Format(vm.Model.KAdjusted, "#,##0")
 
       ' Math.Round with no digits rounds halves to the even whole number, so 12.5 shows as 12 and
       ' 13.5 as 14. All eighteen K, P and S rate boxes use this same rounding.
-      Me.text_KRateModelLow.Text = Math.Round(vm.cil.KRateLow)
-      Me.text_KRateRemovalLow.Text = Math.Round(vm.cil.KRate_CropRemovalLow)
+      Me.text_KRateModelLow.Text = Math.Round(vm.Model.KRateLow)
+      Me.text_KRateRemovalLow.Text = Math.Round(vm.Model.KRate_CropRemovalLow)
 
-      Me.text_KRateModel.Text = Math.Round(vm.cil.KRate)
-      Me.text_KRateRemoval.Text = Math.Round(vm.cil.KRate_CropRemoval)
+      Me.text_KRateModel.Text = Math.Round(vm.Model.KRate)
+      Me.text_KRateRemoval.Text = Math.Round(vm.Model.KRate_CropRemoval)
 
-      Me.text_KRateModelHigh.Text = Math.Round(vm.cil.KRateHigh)
-      Me.text_KRateRemovalHigh.Text = Math.Round(vm.cil.KRate_CropRemovalHigh)
+      Me.text_KRateModelHigh.Text = Math.Round(vm.Model.KRateHigh)
+      Me.text_KRateRemovalHigh.Text = Math.Round(vm.Model.KRate_CropRemovalHigh)
 
       ' Unlike KAdjusted, this value goes to the page unformatted, so any decimals show in full.
-      Me.text_PAdjusted.Text = vm.cil.PAdjusted
+      Me.text_PAdjusted.Text = vm.Model.PAdjusted
 
-      Me.text_PRateModelLow.Text = Math.Round(vm.cil.PRateLow)
-      Me.text_PRateRemovalLow.Text = Math.Round(vm.cil.PRate_CropRemovalLow)
+      Me.text_PRateModelLow.Text = Math.Round(vm.Model.PRateLow)
+      Me.text_PRateRemovalLow.Text = Math.Round(vm.Model.PRate_CropRemovalLow)
 
-      Me.text_PRateModel.Text = Math.Round(vm.cil.PRate)
-      Me.text_PRateRemoval.Text = Math.Round(vm.cil.PRate_CropRemoval)
+      Me.text_PRateModel.Text = Math.Round(vm.Model.PRate)
+      Me.text_PRateRemoval.Text = Math.Round(vm.Model.PRate_CropRemoval)
 
-      Me.text_PRateModelHigh.Text = Math.Round(vm.cil.PRateHigh)
-      Me.text_PRateRemovalHigh.Text = Math.Round(vm.cil.PRate_CropRemovalHigh)
+      Me.text_PRateModelHigh.Text = Math.Round(vm.Model.PRateHigh)
+      Me.text_PRateRemovalHigh.Text = Math.Round(vm.Model.PRate_CropRemovalHigh)
 
-      Me.text_SRateModelLow.Text = Math.Round(vm.cil.SRateLow)
-      Me.text_SRateRemovalLow.Text = Math.Round(vm.cil.SRate_CropRemovalLow)
+      Me.text_SRateModelLow.Text = Math.Round(vm.Model.SRateLow)
+      Me.text_SRateRemovalLow.Text = Math.Round(vm.Model.SRate_CropRemovalLow)
 
-      Me.text_SRateModel.Text = Math.Round(vm.cil.SRate)
-      Me.text_SRateRemoval.Text = Math.Round(vm.cil.SRate_CropRemoval)
+      Me.text_SRateModel.Text = Math.Round(vm.Model.SRate)
+      Me.text_SRateRemoval.Text = Math.Round(vm.Model.SRate_CropRemoval)
 
-      Me.text_SRateModelHigh.Text = Math.Round(vm.cil.SRateHigh)
-      Me.text_SRateRemovalHigh.Text = Math.Round(vm.cil.SRate_CropRemovalHigh)
+      Me.text_SRateModelHigh.Text = Math.Round(vm.Model.SRateHigh)
+      Me.text_SRateRemovalHigh.Text = Math.Round(vm.Model.SRate_CropRemovalHigh)
 
-      Me.text_SWeightedMean.Text = vm.cil.SWeightedMean
-      Me.text_TargetYield.Text = vm.cil.TargetYield
-      Me.text_TargetYieldLow.Text = vm.cil.TargetYieldLow
-      Me.text_TargetYieldHigh.Text = vm.cil.TargetYieldHigh
+      Me.text_SWeightedMean.Text = vm.Model.SWeightedMean
+      Me.text_TargetYield.Text = vm.Model.TargetYield
+      Me.text_TargetYieldLow.Text = vm.Model.TargetYieldLow
+      Me.text_TargetYieldHigh.Text = vm.Model.TargetYieldHigh
 
       ' With "#,###" a value of 1500 prints as "1,500", but zero prints as an empty box. The
       ' "#,##0" pattern used for KAdjusted would print "0".
@@ -178,8 +178,8 @@ Partial Class rptWABAcreGrain
   ''' <summary>
   ''' Holds the evaluation model loaded for one report run.
   ''' </summary>
-  Friend NotInheritable Class vm
-    Public cil As EvaluationModel.EvaluationModelWABAcreGrain
+  Friend NotInheritable Class LoadedModel
+    Public Model As EvaluationModel.EvaluationModelWABAcreGrain
   End Class
 End Class
 
