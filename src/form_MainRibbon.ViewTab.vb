@@ -141,14 +141,14 @@ Partial Public Class form_MainRibbon
                 End If
 
                 Dim tmpLtPrel As New LabTest.LabTestPreloggedUtil
-                Dim bid As String = ""
+                Dim orderNo As String = ""
                 For Each poID As String In soPo
-                    bid = poID
+                    orderNo = poID
                     Dim prelID As Integer = 0
                     ' FirstOrDefault takes one prelogged record per order number and returns 0
                     ' when none matches.
                     prelID = (From x As Linq.LabTestPrelogged In DB.LabTestPreloggeds
-                              Where x.PurchaseOrderNo = bid
+                              Where x.PurchaseOrderNo = orderNo
                               Select x.LabTestPreloggedID).FirstOrDefault
 
                     ' The record is loaded in edit mode before the web order is created from it.
