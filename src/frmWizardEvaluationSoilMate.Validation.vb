@@ -438,12 +438,12 @@ Partial Class frmWizardEvaluationSoilMate
     ''' </summary>
     Private Sub AssignCropDefaults(ByVal myEvalID As Integer)
 
-        Dim bwo As Integer = myEvalID
+        Dim evaluationID As Integer = myEvalID
         Dim dc As New SoilMate.Linq.SoilMate_LinqDataContext(g_connectionString)
         Dim myCropLocation As SoilMate.Linq.CropLocation
 
         myCropLocation = (From x As SoilMate.Linq.Evaluation In dc.Evaluations _
-                Where x.EvaluationID = bwo _
+                Where x.EvaluationID = evaluationID _
                     Select x.Ref_Crop.CropLocations.FirstOrDefault).FirstOrDefault
 
         If Not myCropLocation Is Nothing Then
