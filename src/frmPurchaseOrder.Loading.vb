@@ -287,14 +287,14 @@ Partial Public Class frmPurchaseOrder
         Dim n As String = Nothing
         For Each item As Data.PurchaseOrder.PurchaseOrderItem In m_PO.POItemCollection
             With item
-                Dim bmh As String = .BarCode
-                If Data.DataUtil.isBlank(bmh) Then
+                Dim barcode As String = .BarCode
+                If Data.DataUtil.isBlank(barcode) Then
 
                 Else
                     Dim LabTestPrelogged = (From x As SoilMate.Linq.LabTestPrelogged In _smDB.LabTestPreloggeds _
-                                             Where x.Barcode = bmh).FirstOrDefault
+                                             Where x.Barcode = barcode).FirstOrDefault
                     If Not LabTestPrelogged Is Nothing Then
-                        s &= n & "Barcode '" & bmh & "' already exists."
+                        s &= n & "Barcode '" & barcode & "' already exists."
                         n = vbCrLf
                     End If
                 End If
