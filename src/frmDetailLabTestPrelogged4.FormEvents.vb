@@ -566,17 +566,17 @@ Partial Public Class frmDetailLabTestPrelogged4
   ''' reloaded for that type.
   ''' </summary>
   Private Sub resetEvaluationFromSampleType(ByVal myGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal myRow As C1.Win.C1FlexGrid.Row)
-    Dim bpu As String = ""
+    Dim productCode As String = ""
 
     Dim oTS As TestType
 
     ' We need to store the SampleTypeID to retrieve the Products. Get it from the newly set TestTypeCode
     ' The link is defined in tblTestTypeGroup table. It is similar to sub getProductID.
-    bpu = CStr(myRow("Product"))
+    productCode = CStr(myRow("Product"))
     ' The first TestType with a matching Code gives the sample type. With no match, m_sampleTypeID
     ' and the product list are left unchanged.
     oTS = (From x In _smDB.TestTypes
-           Where x.Code = bpu).FirstOrDefault()
+           Where x.Code = productCode).FirstOrDefault()
 
     If oTS IsNot Nothing Then
       m_sampleTypeID = oTS.SampleTypeID
