@@ -195,15 +195,15 @@ Partial Public Class frmDetailLabTestPrelogged3
 
     Private Sub resetEvaluationFromSampleType(ByVal myGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal myRow As C1.Win.C1FlexGrid.Row)
 
-        Dim btv As String = ""
+        Dim productCode As String = ""
 
-        btv = CType(myRow.Item("Product"), String)
+        productCode = CType(myRow.Item("Product"), String)
 
         'check for a match
         Dim sampleType As Linq.TestType
         ' The product text must equal a TestType Code. With no match, FirstOrDefault gives Nothing
         ' and the lists are left unchanged.
-        sampleType = (From ct In _smDB.TestTypes Where ct.Code = btv Select ct).FirstOrDefault()
+        sampleType = (From ct In _smDB.TestTypes Where ct.Code = productCode Select ct).FirstOrDefault()
 
         If sampleType Is Nothing Then
             Exit Sub
