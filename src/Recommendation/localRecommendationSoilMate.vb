@@ -659,7 +659,7 @@ Public Class localRecommendationSoilMate
 
     Public Sub displayLabResults(ByVal grid_LabResults As C1FlexGrid)
 
-        Dim cbm As New Dictionary(Of Int32, Int32)
+        Dim labTestColumns As New Dictionary(Of Int32, Int32)
 
         ' Rows and columns are set to 0 first so nothing from an earlier sample stays in the grid.
         grid_LabResults.Rows.Count = 0
@@ -678,16 +678,16 @@ Public Class localRecommendationSoilMate
         grid_LabResults.Cols(0).WidthDisplay = Math.Max(20, colWidth - 20)
 
         Dim i As Integer = 1
-        ' cbm maps each LabTestID to its grid column. CInt needs the ID to fit in Int32.
-        cbm.Add(CInt(LabTestID), i)
+        ' labTestColumns maps each LabTestID to its grid column. CInt needs the ID to fit in Int32.
+        labTestColumns.Add(CInt(LabTestID), i)
         grid_LabResults(0, i) = Barcode
         For Each x As localRecommendationSoilMateAssociated In localRecommendationSoilMateAssociatedCollection
             i += 1
             Try
-                ' If a LabTestID is already in cbm, Add throws. That column keeps an empty header,
+                ' If a LabTestID is already in labTestColumns, Add throws. That column keeps an empty header,
                 ' and the test's results go to the column it was first mapped to. i still
                 ' advances, so later columns stay in collection order.
-                cbm.Add(CInt(x.LabTestID), i)
+                labTestColumns.Add(CInt(x.LabTestID), i)
                 grid_LabResults(0, i) = x.Barcode
             Catch ex As Exception
                 'dont care
@@ -706,7 +706,7 @@ Public Class localRecommendationSoilMate
         ' The loop below opens a new grid row only when AnalyteID changes, so any other order
         ' would split one analyte over several rows.
         Dim labTestAnalytes As List(Of LabTestAnalyte) = (From LabTestAnalyte In db.LabTestAnalytes _
-                Where cbm.Keys.Contains(LabTestAnalyte.LabTestID) _
+                Where labTestColumns.Keys.Contains(LabTestAnalyte.LabTestID) _
                 Order By LabTestAnalyte.Ref_Analyte.AnalyteOrder, LabTestAnalyte.AnalyteID).ToList()
 
         ' row holds the last AnalyteID seen, not a grid row index. Starting at -1 makes the first
@@ -727,9 +727,9 @@ Public Class localRecommendationSoilMate
                 numFormat = "#,##0"
                 If RoundTo > 0 Then numFormat = numFormat & "." & StrDup(RoundTo, "0")
             End If
-            ' The query only returns tests whose IDs are keys of cbm, so this lookup always finds
+            ' The query only returns tests whose IDs are keys of labTestColumns, so this lookup always finds
             ' a column.
-            Dim j As Int32 = cbm.Item(dr.LabTestID)
+            Dim j As Int32 = labTestColumns.Item(dr.LabTestID)
             txt = ""
             Analyte = Nothing
             ' Column 1 takes its values from the first evaluation's analytes rather than from the
