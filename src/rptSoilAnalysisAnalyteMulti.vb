@@ -74,12 +74,12 @@ Public Class rptSoilAnalysisAnalyteMulti
         Dim SoilColourAnalyteIDImport As Integer = -1
         Dim SoilColourAnalyteIDExport As Integer = -1
         Dim dc As New Linq.SoilMate_LinqDataContext(g_connectionString)
-        Dim cif As Linq.Ref_Lab = m_labTest.getLabTestLab()
-        If cif IsNot Nothing Then
-            SoilTextureAnalyteIDImport = Data.DataUtil.getNullableInteger(cif.AnalyteID_SoilTextureIn, -1)
-            SoilTextureAnalyteIDExport = Data.DataUtil.getNullableInteger(cif.AnalyteID_SoilTextureOut, -1)
-            SoilColourAnalyteIDImport = Data.DataUtil.getNullableInteger(cif.AnalyteID_SoilColourIn, -1)
-            SoilColourAnalyteIDExport = Data.DataUtil.getNullableInteger(cif.AnalyteID_SoilColourOut, -1)
+        Dim lab As Linq.Ref_Lab = m_labTest.getLabTestLab()
+        If lab IsNot Nothing Then
+            SoilTextureAnalyteIDImport = Data.DataUtil.getNullableInteger(lab.AnalyteID_SoilTextureIn, -1)
+            SoilTextureAnalyteIDExport = Data.DataUtil.getNullableInteger(lab.AnalyteID_SoilTextureOut, -1)
+            SoilColourAnalyteIDImport = Data.DataUtil.getNullableInteger(lab.AnalyteID_SoilColourIn, -1)
+            SoilColourAnalyteIDExport = Data.DataUtil.getNullableInteger(lab.AnalyteID_SoilColourOut, -1)
         End If
 
         'Seperate out calculated and non-calculated
@@ -170,7 +170,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         ' ID itself. For example, alias "5" with no mapping becomes ID 5.
                         textureColourID =
                         (From x In dc.AnalyteSoilTextureImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilTextureID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -187,7 +187,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("B_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilTextureImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilTextureID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -203,7 +203,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("C_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilTextureImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilTextureID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -220,7 +220,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("D_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilTextureImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilTextureID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -236,7 +236,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("E_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilTextureImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilTextureID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -252,7 +252,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("F_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilTextureImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilTextureID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -274,7 +274,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilColourImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilColourID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -290,7 +290,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("B_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilColourImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilColourID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -307,7 +307,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("C_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilColourImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilColourID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -324,7 +324,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("D_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilColourImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilColourID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -340,7 +340,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("E_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilColourImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilColourID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
@@ -356,7 +356,7 @@ Public Class rptSoilAnalysisAnalyteMulti
                         importRAlias = myDR("F_ResultText")
                         textureColourID =
                         (From x In dc.AnalyteSoilColourImports
-                        Where x.LabID = cif.LabID And x.ImportAlias = importRAlias
+                        Where x.LabID = lab.LabID And x.ImportAlias = importRAlias
                         Select x.SoilColourID).FirstOrDefault
                         If textureColourID = 0 Then
                             If IsNumeric(importRAlias) Then textureColourID = CInt(importRAlias)
