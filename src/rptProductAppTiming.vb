@@ -697,10 +697,10 @@ Inherits DataDynamics.ActiveReports.ActiveReport3
                     reportCell = reportRow.rowCells(ckr)
                     reportCell.cellValue = lrbApplyRate.ToString
 
-                    Dim cie As Recommendation.localRecommendationEvaluation = m_localRecommendation.localRecommendationEvaluationCollection.Item(ckr)
-                    If cie IsNot Nothing Then
+                    Dim evaluation As Recommendation.localRecommendationEvaluation = m_localRecommendation.localRecommendationEvaluationCollection.Item(ckr)
+                    If evaluation IsNot Nothing Then
 
-                        blendArea = Data.DataUtil.convDouble(cie.PaddockSection.Area, 0)
+                        blendArea = Data.DataUtil.convDouble(evaluation.PaddockSection.Area, 0)
 
                         ' Only under ShowSMEA, a zero section area is replaced by the area of the
                         ' first paddock with the same name. With no match, or no area, it stays
@@ -709,7 +709,7 @@ Inherits DataDynamics.ActiveReports.ActiveReport3
                             If g_currentUserLicenceDetail.ShowSMEA Then
                                 Dim dt As Linq.SoilMate_LinqDataContext = New Linq.SoilMate_LinqDataContext(g_connectionString)
                                 Dim myPaddock As Linq.Paddock = (From x In dt.Paddocks
-                                                                 Where x.PaddockName = cie.PaddockName).FirstOrDefault()
+                                                                 Where x.PaddockName = evaluation.PaddockName).FirstOrDefault()
                                 If myPaddock IsNot Nothing Then
                                     If myPaddock.Area.HasValue Then
                                         blendArea = myPaddock.Area.Value
