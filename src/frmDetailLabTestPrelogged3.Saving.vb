@@ -233,9 +233,9 @@ Partial Public Class frmDetailLabTestPrelogged3
 
         ' Moves the linked lab test onto the same paddock section as the new sample.
         If Not ltpctr Is Nothing Then
-          Dim dclr As Linq.LabTest = (From x In _smDB.LabTests Where x.LabTestID = ltpctr.Value).FirstOrDefault
-          If Not dclr Is Nothing Then
-            dclr.PaddockSectionID = drn.PaddockSectionID
+          Dim linkedLabTest As Linq.LabTest = (From x In _smDB.LabTests Where x.LabTestID = ltpctr.Value).FirstOrDefault
+          If Not linkedLabTest Is Nothing Then
+            linkedLabTest.PaddockSectionID = drn.PaddockSectionID
             _smDB.SubmitChanges()
           End If
         End If
