@@ -780,13 +780,13 @@ Public Class frmSoilMateMergeImportFinish
                     ' A fresh data context is created per record and used only for the barcode
                     ' check. The write itself goes through Data.LabTestPrelogged.
                     Dim linqContext As New Linq.SoilMate_LinqDataContext(g_connectionString)
-                    Dim bDi As Linq.LabTestPrelogged = (From x In linqContext.LabTestPreloggeds _
+                    Dim existingPrelogged As Linq.LabTestPrelogged = (From x In linqContext.LabTestPreloggeds _
                                                         Where x.Barcode = preloggedi.Barcode _
                                                         Select x).FirstOrDefault
 
                     ' A record whose barcode already exists locally is skipped entirely, updates
                     ' included, and gets no new MatchID here.
-                    If bDi Is Nothing Then
+                    If existingPrelogged Is Nothing Then
 
                         If tableValue.MatchFound Then
                             If tableValue.MatchUpdated Then
