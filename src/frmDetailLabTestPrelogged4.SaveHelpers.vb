@@ -25,7 +25,7 @@ Partial Public Class frmDetailLabTestPrelogged4
         For rowIndex As Integer = grid_AssociatedProfile.Rows.Fixed To grid_AssociatedProfile.Rows.Count - 1
 
             ' Every data row is expected to carry a LabTestPreloggedChild in UserData.
-            Dim brt As LabTest.LabTestPreloggedChild = grid_AssociatedProfile.Rows(rowIndex).UserData
+            Dim child As LabTest.LabTestPreloggedChild = grid_AssociatedProfile.Rows(rowIndex).UserData
 
             'get all the data - validate
             'package it up into an LabTestPrelogged
@@ -37,32 +37,32 @@ Partial Public Class frmDetailLabTestPrelogged4
             If Data.DataUtil.isBlank(r1("BarCode")) = False Then
 
                 'either add or edit LabTestPrelogged depending on if it's been saved/loaded or not
-                If Not brt.LabTestPrelogged.EditMode = Data.EditModes.Edit Then brt.LabTestPrelogged.loadDetail(Data.EditModes.Add, 0)
+                If Not child.LabTestPrelogged.EditMode = Data.EditModes.Edit Then child.LabTestPrelogged.loadDetail(Data.EditModes.Add, 0)
                 'set parent details
-                brt.LabTestPrelogged.ParentLabTestPreloggedID = m_labTestPreloggedUtil.LabTestPrelogged.ID
+                child.LabTestPrelogged.ParentLabTestPreloggedID = m_labTestPreloggedUtil.LabTestPrelogged.ID
                 ' Sequence is the grid row index, so with one fixed row the first data row gets 1.
                 ' Blank-barcode rows still use up an index, so sequences can have gaps.
-                brt.LabTestPrelogged.Sequence = rowIndex
-                brt.LabTestPrelogged.Description = m_labTestPreloggedUtil.LabTestPrelogged.Description
-                brt.LabTestPrelogged.Barcode = r1("BarCode")
+                child.LabTestPrelogged.Sequence = rowIndex
+                child.LabTestPrelogged.Description = m_labTestPreloggedUtil.LabTestPrelogged.Description
+                child.LabTestPrelogged.Barcode = r1("BarCode")
                 ' CInt raises OverflowException when the Long section ID is beyond Integer range.
-                brt.LabTestPrelogged.PaddockSectionID = CInt(PaddockSectionID)
+                child.LabTestPrelogged.PaddockSectionID = CInt(PaddockSectionID)
 
                 'see if there is an existing LabTest
-                Dim lt = _smDB.LabTests.Where(Function(x) x.Barcode = brt.LabTestPrelogged.Barcode).Select(Function(x) x).FirstOrDefault 'find matching labtest by barcode
+                Dim lt = _smDB.LabTests.Where(Function(x) x.Barcode = child.LabTestPrelogged.Barcode).Select(Function(x) x).FirstOrDefault 'find matching labtest by barcode
                 ' Clearing LabTestID when nothing matches removes any earlier link on a resave.
                 If lt IsNot Nothing Then
-                    brt.LabTestPrelogged.LabTestID = lt.LabTestID
-                Else : brt.LabTestPrelogged.LabTestID = Nothing
+                    child.LabTestPrelogged.LabTestID = lt.LabTestID
+                Else : child.LabTestPrelogged.LabTestID = Nothing
                 End If
-                brt.LabTestPrelogged.SampleDepthFrom = Data.DataUtil.convNullableDecimal(r1("SampleDepthFrom"))
-                brt.LabTestPrelogged.SampleDepthTo = Data.DataUtil.convNullableDecimal(r1("SampleDepthTo"))
-                brt.LabTestPrelogged.BulkDensity = Data.DataUtil.convNullableDecimal(r1("BulkDensity"))
-                brt.LabTestPrelogged.PurchaseOrderNo = Me.txtPurchaseOrderNo.Text
-                brt.LabTestPrelogged.LabID = Data.DataUtil.convNullableInteger(Me.cboLaboratory.SelectedValue)
+                child.LabTestPrelogged.SampleDepthFrom = Data.DataUtil.convNullableDecimal(r1("SampleDepthFrom"))
+                child.LabTestPrelogged.SampleDepthTo = Data.DataUtil.convNullableDecimal(r1("SampleDepthTo"))
+                child.LabTestPrelogged.BulkDensity = Data.DataUtil.convNullableDecimal(r1("BulkDensity"))
+                child.LabTestPrelogged.PurchaseOrderNo = Me.txtPurchaseOrderNo.Text
+                child.LabTestPrelogged.LabID = Data.DataUtil.convNullableInteger(Me.cboLaboratory.SelectedValue)
 
                 'TestType/Product
-                If r1("Product").ToString <> "" Then brt.LabTestPrelogged.TestTypeID = getProductID(r1("Product")) : m_lastError = ""
+                If r1("Product").ToString <> "" Then child.LabTestPrelogged.TestTypeID = getProductID(r1("Product")) : m_lastError = ""
                 ' A missing product stops the whole save. Rows before this one have already been
                 ' written through trn.
                 If r1("Product").ToString = "" Then m_lastError = "Associated Error (" & rowIndex & "): No product specified." : Return False
@@ -71,25 +71,25 @@ Partial Public Class frmDetailLabTestPrelogged4
                 If r1("Evaluation") IsNot Nothing Then
                     ' Any evaluation text containing "[0]" (no profile samples) is ignored.
                     ' EvaluationID is then left at its current value, not cleared.
-                    If r1("Evaluation").ToString <> "" And r1("evaluation") <> "<No Evaluation> [0]" And r1("Evaluation").ToString.Contains("[0]") = False Then brt.LabTestPrelogged.EvaluationID = getEvalIDFromRow(r1("Evaluation"))
+                    If r1("Evaluation").ToString <> "" And r1("evaluation") <> "<No Evaluation> [0]" And r1("Evaluation").ToString.Contains("[0]") = False Then child.LabTestPrelogged.EvaluationID = getEvalIDFromRow(r1("Evaluation"))
                 End If
 
                 'save LabTestPrelogged
-                brt.LabTestPrelogged.UpdateDateModified(dateModified)
-                If brt.LabTestPrelogged.updateDetail(trn) = False Then
-                    m_lastError = "Associated Error (" & rowIndex & "):" & brt.LabTestPrelogged.LastError
+                child.LabTestPrelogged.UpdateDateModified(dateModified)
+                If child.LabTestPrelogged.updateDetail(trn) = False Then
+                    m_lastError = "Associated Error (" & rowIndex & "):" & child.LabTestPrelogged.LastError
                     Return False
                 Else
                     'add the ID in
-                    currentIDs &= delim & brt.LabTestPrelogged.ID
+                    currentIDs &= delim & child.LabTestPrelogged.ID
                     delim = ","
                 End If
 
                 'if there is a match with the BarCode
                 'then update the PaddockSectionID of the matched lab test
-                If brt.MatchedLabTest = True Then
+                If child.MatchedLabTest = True Then
                     Dim lts As New Data.LabTest(Data.LabTest.ResultSources.SoilMate)
-                    If lts.loadDetail(Data.EditModes.Edit, brt.MatchedLabTestID) = False Then
+                    If lts.loadDetail(Data.EditModes.Edit, child.MatchedLabTestID) = False Then
                         m_lastError = "Error loading associated (" & rowIndex & ") Lab Test - " & lts.LastError
                         Return False
                     Else
