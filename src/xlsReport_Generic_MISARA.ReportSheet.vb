@@ -50,12 +50,12 @@ Partial Public Class xlsReport_Generic_MISARA
 
             ' The lab test is read again by ID to reach the paddock section and then the farm. The
             ' Client cell stays empty if either lookup finds nothing.
-            Dim cdl As SoilMate.Linq.LabTest = (From x In c.LabTests
+            Dim labTest As SoilMate.Linq.LabTest = (From x In c.LabTests
                                      Where x.LabTestID = m_localRecommendationEvaluation.LabTest.ID
             Select x).FirstOrDefault
-            If cdl IsNot Nothing Then
+            If labTest IsNot Nothing Then
 
-                Dim s As Linq.Farm = (From x In c.PaddockSections Where x.PaddockSectionID = cdl.PaddockSection.PaddockSectionID
+                Dim s As Linq.Farm = (From x In c.PaddockSections Where x.PaddockSectionID = labTest.PaddockSection.PaddockSectionID
                             Select x.ManagementZone.Paddock.Farm).FirstOrDefault
 
                 If s IsNot Nothing Then
