@@ -138,25 +138,25 @@ Partial Public Class frmDetailLabTestPrelogged2
         grid_AssociatedProfile.Rows.Count = m_associatedProfileDefaultRowCount
 
         ' display each row in the grid
-        For Each bxb As SoilMate.LabTest.LabTestPreloggedChild In m_labTestPreloggedChild
+        For Each child As SoilMate.LabTest.LabTestPreloggedChild In m_labTestPreloggedChild
             Dim row As Row = grid_AssociatedProfile.Rows(startRow)
             ' setAssociatedEditing and other handlers read the child object back from UserData.
-            row.UserData = bxb
+            row.UserData = child
             ' map the fields from the product bucket object into the flexgrid
-            If bxb.LabTestPrelogged.EditMode = Data.EditModes.Edit Then
-                row("BarCode") = bxb.LabTestPrelogged.Barcode
-                row("SampleDepthFrom") = bxb.LabTestPrelogged.SampleDepthFrom
-                row("SampleDepthTo") = bxb.LabTestPrelogged.SampleDepthTo
-                row("BulkDensity") = bxb.LabTestPrelogged.BulkDensity
-                row("Product") = getProductCode(bxb.LabTestPrelogged.TestTypeID)
+            If child.LabTestPrelogged.EditMode = Data.EditModes.Edit Then
+                row("BarCode") = child.LabTestPrelogged.Barcode
+                row("SampleDepthFrom") = child.LabTestPrelogged.SampleDepthFrom
+                row("SampleDepthTo") = child.LabTestPrelogged.SampleDepthTo
+                row("BulkDensity") = child.LabTestPrelogged.BulkDensity
+                row("Product") = getProductCode(child.LabTestPrelogged.TestTypeID)
 
-                If Not bxb.LabTestPrelogged.EvaluationID Is Nothing Then
-                    row("Evaluation") = getEvaluation(bxb.LabTestPrelogged.EvaluationID)
+                If Not child.LabTestPrelogged.EvaluationID Is Nothing Then
+                    row("Evaluation") = getEvaluation(child.LabTestPrelogged.EvaluationID)
 
                     ' Typical yield is queried on its own. A Nothing result leaves the cell as it
                     ' is.
                     Dim s As String = (From x In _smDB.Evaluations _
-                                       Where x.EvaluationID = bxb.LabTestPrelogged.EvaluationID _
+                                       Where x.EvaluationID = child.LabTestPrelogged.EvaluationID _
                                        Select x.TypicalYield).FirstOrDefault
 
                     If Not s Is Nothing Then row("TypicalYield") = s
