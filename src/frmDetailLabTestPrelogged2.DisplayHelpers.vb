@@ -445,12 +445,12 @@ Partial Public Class frmDetailLabTestPrelogged2
                         Select New CodeValue(Of Integer, String)(x.TestTypeID, x.Code)).ToList
 
             If l.Count > 0 Then
-                For Each bxb As CodeValue(Of Integer, String) In l
+                For Each testType As CodeValue(Of Integer, String) In l
                     ' A Nothing code is not allowed to start the list.
                     If acc = "" Then
-                        If Not bxb.Code Is Nothing Then acc = bxb.Code
+                        If Not testType.Code Is Nothing Then acc = testType.Code
                     Else
-                        acc = acc & "|" & bxb.Code
+                        acc = acc & "|" & testType.Code
                     End If
                 Next
 
