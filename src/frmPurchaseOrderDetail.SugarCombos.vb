@@ -271,8 +271,8 @@ Partial Public Class frmPurchaseOrderDetail
             Dim cboPaddocks = (From x In query _
                                Select x.PaddockID, x.PaddockName).ToList()
             For Each itm In cboPaddocks
-                Dim cbv As New ValueAndText(itm.PaddockID, itm.PaddockName)
-                lbxSelectedPaddocks.Items.Add(cbv)
+                Dim paddockItem As New ValueAndText(itm.PaddockID, itm.PaddockName)
+                lbxSelectedPaddocks.Items.Add(paddockItem)
             Next
         End If
     End Sub
