@@ -59,7 +59,7 @@ Partial Public Class frmDetailLabTestPrelogged1
         Dim rowStart = Me.grdSamples.Rows.Fixed
         Dim barcode As String = Nothing
         Dim newLabTestId As Long? = Nothing
-        Dim cks As Long
+        Dim matchedLabTestID As Long
         Dim detailClass As New LabTest.LabTestPreloggedUtil
         For Each sampleRow As C1.Win.C1FlexGrid.Row In Me.grdSamples.Rows
             'only for editable rows
@@ -76,14 +76,14 @@ Partial Public Class frmDetailLabTestPrelogged1
                 If detailClass Is Nothing Then
                     Continue For
                 End If
-                ' A child with no lab result yet is matched by barcode. On success cks holds the
+                ' A child with no lab result yet is matched by barcode. On success matchedLabTestID holds the
                 ' lab test ID. On failure the ID becomes Nothing and that is written to the
                 ' record.
                 If Not detailClass.AttachedLabResult Then
 
-                    If Me.m_labTestPreloggedUtil.matchBarcodeLabTest(sampleRow("Barcode"), cks, barcode) Then
+                    If Me.m_labTestPreloggedUtil.matchBarcodeLabTest(sampleRow("Barcode"), matchedLabTestID, barcode) Then
                         success = True
-                        newLabTestId = cks
+                        newLabTestId = matchedLabTestID
                         detailClass.LabTestPrelogged.LabTestID = newLabTestId
                     Else
                         success = False
