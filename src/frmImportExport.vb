@@ -42,14 +42,14 @@ Public Class frmImportExport
 
         Dim db As New SoilMate_LinqDataContext(g_connectionString)
 
-        Dim bes = (From x In db.TestTypes
+        Dim testTypeIDs = (From x In db.TestTypes
              Where x.LabID = 9 Or False
              Select x.TestTypeID).ToList
 
         ' The lab test query runs only when such test types exist.
-        If bes.Count > 0 Then
+        If testTypeIDs.Count > 0 Then
             Dim wes = (From x In db.LabTests
-                                     Where bes.Contains(x.TestTypeID)
+                                     Where testTypeIDs.Contains(x.TestTypeID)
                                      Select x).ToList
 
             If wes.Count > 0 Then
