@@ -48,11 +48,11 @@ Public Class frmImportExport
 
         ' The lab test query runs only when such test types exist.
         If testTypeIDs.Count > 0 Then
-            Dim wes = (From x In db.LabTests
+            Dim labTests = (From x In db.LabTests
                                      Where testTypeIDs.Contains(x.TestTypeID)
                                      Select x).ToList
 
-            If wes.Count > 0 Then
+            If labTests.Count > 0 Then
                 btnDorviRen.Visible = True
             End If
         End If
