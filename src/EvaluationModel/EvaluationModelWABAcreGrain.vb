@@ -643,9 +643,9 @@ Namespace EvaluationModel
             Dim m_CropType As Integer?
             m_CropType = Nothing
             Dim wabdc As New SoilMate_LinqDataContext(g_connectionString)
-            ' A missing evaluation leaves cet as Nothing, and the next line throws.
-            Dim cet = wabdc.Evaluations.Where(Function(x) x.EvaluationID = pEvalID).FirstOrDefault
-            Select Case cet.CropID
+            ' A missing evaluation leaves evaluation as Nothing, and the next line throws.
+            Dim evaluation = wabdc.Evaluations.Where(Function(x) x.EvaluationID = pEvalID).FirstOrDefault
+            Select Case evaluation.CropID
                 Case 248, 249, 250 'Barley
                     m_CropType = 1
                 Case 251 ' Canola
@@ -654,12 +654,12 @@ Namespace EvaluationModel
                 ' matching none returns Nothing, as does any CropID not listed.
                 Case 194 ' pulse
                     'need to get from Evaltype
-                    If cet.EvaluationName.ToLower.Contains("chickpea") Then
+                    If evaluation.EvaluationName.ToLower.Contains("chickpea") Then
                         m_CropType = 14
-                    ElseIf cet.EvaluationName.ToLower.Contains("fababean") Then
+                    ElseIf evaluation.EvaluationName.ToLower.Contains("fababean") Then
                         m_CropType = 15
                     Else
-                        If cet.EvaluationName.ToLower.Contains("field pea") Then
+                        If evaluation.EvaluationName.ToLower.Contains("field pea") Then
                             m_CropType = 13
                         End If
                     End If
