@@ -47,14 +47,14 @@ Partial Public Class xlsReport_Generic_MISARA
         myTargetSheet.Cells(rowNum, 4).value = "CLIENT:"
         'Get the lab test
         Dim slmDataContext As New Linq.SoilMate_LinqDataContext(modMain.g_connectionString)
-        Dim cdm = (From x In slmDataContext.LabTests
+        Dim labTest = (From x In slmDataContext.LabTests
                    Where x.LabTestID = m_localRecommendationEvaluation.LabTest.ID
                    Select x).FirstOrDefault
         ' If the lab test or its farm is not found, the client cell stays empty.
-        If cdm IsNot Nothing Then
+        If labTest IsNot Nothing Then
             'Get the farm.. only way to accss this
             Dim farm As Linq.Farm = (From x In slmDataContext.PaddockSections
-                                     Where x.PaddockSectionID = cdm.PaddockSection.PaddockSectionID
+                                     Where x.PaddockSectionID = labTest.PaddockSection.PaddockSectionID
                                      Select f = x.ManagementZone.Paddock.Farm).FirstOrDefault
             If farm IsNot Nothing Then
                 myTargetSheet.Cells(rowNum, 5).Value = farm.Contact.FirstName + " " + farm.Contact.Surname + "(" + farm.FarmName + ")"
