@@ -84,7 +84,7 @@ Module modMain
 
     Public g_iconXml As Icon
 
-    'dcr#1666 System.Configuration Error on Startup
+    'System.Configuration Error on Startup
     ' -------------- System.Configuration Error fix --------------
     Public g_connectionString As String = ""
 
@@ -225,8 +225,6 @@ Module modMain
     End Function
 
     Public Sub ShowForm(ByVal _form As Form)
-        'fix dcr#867
-        'by adding the if statement
         Dim primaryScreen As Screen = Screen.PrimaryScreen
 
         _form.WindowState = FormWindowState.Maximized
@@ -238,7 +236,6 @@ Module modMain
         ' Maximized.
         If g_currentUserLicenceDetail.ShowSMEA() Then
             For Each frm As Form In g_frmMainRibbon.MdiChildren
-                'fix dcr#867
                 frm.WindowState = FormWindowState.Minimized
                 frm.WindowState = FormWindowState.Maximized
             Next

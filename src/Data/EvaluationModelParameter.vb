@@ -230,7 +230,7 @@ Public Class EvaluationModelParameter
         ' IDCollection must hold at least one ID, or IDCollection(0) throws. Only the first record
         ' is loaded here; the form gets the whole list.
         If loadDetail(editMode, IDCollection(0)) Then
-            ' needs to be first item, otherwise can cause duplicate records - bug 781
+            ' needs to be first item, otherwise can cause duplicate records
             formDetailMulti = New SoilMate.frmDetailEvaluationModelParameter(Me, IDCollection)
         Else
             formDetailMulti = Nothing
