@@ -331,7 +331,12 @@ Public Class SeasonYear
                 sql = sql & "INSERT INTO SeasonYear (SeasonYearID, GrowingYear, SeasonID) "
                 sql = sql & " VALUES (" & growingSeasonID.ToString & "," & m_growingYear.ToString & "," & m_seasonID.ToString & ") "
                 sql = sql & " SET IDENTITY_INSERT SeasonYear OFF "
-                m_dataUtil.ExecuteNonQuery(sql, transaction)
+                ' An edit left unchanged inserts its own row again, which fails, so only a new
+                ' season year's failed insert is reported.
+                If m_dataUtil.ExecuteNonQuery(sql, transaction) = False AndAlso m_editMode = EditModes.Add Then
+                    m_lastError = m_dataUtil.lastError
+                    Return False
+                End If
                 m_seasonYearID = growingSeasonID.Value
 
                 Return True

@@ -68,6 +68,19 @@ Public Class CornerPostTests
         Assert.Equal(serverID.Value, CInt(saved.Rows(0)(0)))
     End Sub
 
+    ' A growing season whose insert fails (its server ID is already stored) is not reported saved.
+    <Fact>
+    Public Sub GrowingSeasonFailedInsertReported()
+        Dim year As Integer = 2200 + Unique() Mod 700
+        For Each expected In {True, False}
+            Dim season As New SeasonYear
+            season.loadDetail(EditModes.Add, 0)
+            season.GrowingYear = year
+            season.SeasonID = 2
+            Assert.Equal(expected, season.updateDetail())
+        Next
+    End Sub
+
     ' The growing seasons list shows a season once however many farms use it; a farm's list
     ' holds only the seasons that farm uses.
     <Fact>
