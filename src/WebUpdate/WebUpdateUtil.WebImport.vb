@@ -617,13 +617,13 @@ Partial Public Class WebUpdateUtil : Implements IDisposable
                         End Try
                         Try
                             restoreData(pdata, documentsFolder, frmCaller, documentName)
+                            setLastDownload()
                         Catch ex As Exception
                             Synchroniser.writeToLog(cornerPostLog, Format(Now(), "yyyy-MM-dd hh:mm:ss tt") & " ERROR : Failed to restore data from CornerPost " & ex.Message & vbCrLf)
                         Finally
-                            ' The file is removed and the last-download time is recorded whether
-                            ' or not the restore succeeded.
+                            ' The file is removed whether or not the restore succeeded; the
+                            ' last-download time is recorded only when it did not throw.
                             File.Delete(pdata)
-                            setLastDownload()
                         End Try
                     Else
                         fs.Close()

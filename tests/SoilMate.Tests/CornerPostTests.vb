@@ -147,6 +147,28 @@ Public Class CornerPostTests
         Assert.Contains(ds.Tables("Farm").Rows.Cast(Of DataRow), Function(r) CInt(r("FarmID")) = farm.ID)
     End Sub
 
+    ' A download whose restore throws leaves the last-download time where it was, so the same
+    ' changes are asked for again.
+    <Fact>
+    Public Sub FailedRestoreKeepsLastDownload()
+        Dim adviser As SoilMateWeb.LicenceAdviser = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail).licenceAdviser
+        Dim email As String = adviser.email
+        Dim title As String = CStr(CallMember(Friendly("SoilMate.modMain"), "ApplicationTitle"))
+        Dim before As String = GetSetting(title, "System", "CornerPost_LastDownload", "")
+        Try
+            adviser.email = "dl" & Unique() & "@dl" & Unique() & ".test"
+            S.NewFarm("CP download " & Unique())
+            Call New WebUpdate.WebUpdateUtil().uploadToCP(Nothing, 0)
+            SaveSetting(title, "System", "CornerPost_LastDownload", "01-Jan-2001")
+            ' With no logon form to report progress on, the restore throws.
+            Call New WebUpdate.WebUpdateUtil().autosyncCP(Nothing, 0)
+            Assert.Equal(#1/1/2001#, CDate(GetSetting(title, "System", "CornerPost_LastDownload", "")))
+        Finally
+            adviser.email = email
+            If before <> "" Then SaveSetting(title, "System", "CornerPost_LastDownload", before)
+        End Try
+    End Sub
+
     ' The live update loads the server's reference rows over local changes, stamps the date and,
     ' every table loaded, says so.
     <Fact>
