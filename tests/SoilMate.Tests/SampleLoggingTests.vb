@@ -501,4 +501,13 @@ Public Class SampleLoggingTests
         End Using
     End Sub
 
+    ' A reopened order gives its rows' cotton inputs their own high target yield.
+    <Fact>
+    Public Sub ReopenedOrderKeepsCottonHighTargetYield()
+        Dim po As String = "CN" & Environment.TickCount Mod 1000000
+        S.NewLoggedSample(po, po & "A", S.NewSection(S.NewPaddock(S.NewFarm("Cotton N").ID, "Cotton N paddock").ID).ID)
+        Call New DataUtil().ExecuteNonQuery("UPDATE LabTestPrelogged SET TargetYieldHigh = 12, TargetProteinHigh = 3 WHERE PurchaseOrderNo = '" & po & "'", Nothing)
+        Assert.Equal(12D, New SoilMate.Data.PurchaseOrder(po).POItemCollection(0).CottonData.TargetYieldHigh.Value)
+    End Sub
+
 End Class
