@@ -322,7 +322,7 @@ Partial Public Class frmEvalModelSMNPlanNGrain
                     grid_AssociatedProfile(2, "BulkDensity") = soilRecord.DefaultBulkDensity3
                 End If
                 If grid_AssociatedProfile.Rows.Count > 3 Then
-                    grid_AssociatedProfile(3, "BulkDensity") = soilRecord.DefaultBulkDensity2
+                    grid_AssociatedProfile(3, "BulkDensity") = soilRecord.DefaultBulkDensity4
                 End If
 
 

@@ -165,6 +165,43 @@ Public Class EvaluationModelTests
         Assert.Equal(3D, CDec(S.Rows("SELECT TargetYield FROM RecommendationSoilMate WHERE RecommendationID = " & id).Rows(0)(0)))
     End Sub
 
+    ' Choosing a soil in the grain N model window puts its default bulk densities 2, 3 and 4 on the
+    ' profile's first three depth rows.
+    <Fact>
+    Public Sub GrainNModelWindowTakesSoilBulkDensityPerDepth()
+        Dim soilID As Integer = 5000 + Environment.TickCount Mod 1000000
+        Using cn As New SqlClient.SqlConnection(CStr(GetGlobal("g_connectionString")))
+            cn.Open()
+            Call New SqlClient.SqlCommand("INSERT INTO LocationSoil (LocationSoilID, LocationID, SoilName, defaultBulkDensity1, defaultBulkDensity2, defaultBulkDensity3, defaultBulkDensity4) VALUES (" & soilID & ", 1, 'Layered', 1.1, 1.2, 1.3, 1.4)", cn).ExecuteNonQuery()
+        End Using
+        Dim id As Integer = WizardRecommendation("N soil " & Environment.TickCount Mod 1000000)
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        Dim densities As Decimal() = Nothing
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name.Contains("MessageBox")) Then Return
+                                    Dim model As Form = Application.OpenForms.OfType(Of frmEvalModelSMNPlanNGrain)().FirstOrDefault()
+                                    If model Is Nothing OrElse Not model.Visible Then Return
+                                    answer.Stop()
+                                    Dim profile As C1.Win.C1FlexGrid.C1FlexGrid = CType(model.Controls.Find("grid_AssociatedProfile", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+                                    profile.Rows.Count = 4
+                                    model.GetType().GetField("m_locationSoilID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(model, CType(soilID, Integer?))
+                                    CallMember(model, "GetDefaultBulkDensity")
+                                    densities = {1, 2, 3}.Select(Function(r) CDec(profile(r, "BulkDensity"))).ToArray()
+                                    CallMember(model, "button_Close_Click", model, EventArgs.Empty)
+                                End Sub
+        Try
+            answer.Start()
+            CallMember(window, "loadEvalModel", Recommendation.EvalModels.SoilMate_NPlanNGrain)
+        Finally
+            answer.Dispose()
+        End Try
+        window.Dispose()
+        Assert.Equal({1.2D, 1.3D, 1.4D}, densities)
+    End Sub
+
     ' The soil amendments model (LimeMate) of the Soil - Amendments evaluation, on pH 4.5 and
     ' organic carbon 1.2 % of a loam (clay 0 %, the texture's default): eCEC estimated 0.0204 x (87.5 +
     ' 20.8 x 4.5) = 3.69, buffer (0.31 + 0.282 x 1.56 + 0.0546 x 3.69) x 0.857 = 0.815, lime to the
