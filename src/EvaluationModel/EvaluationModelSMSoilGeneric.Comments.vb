@@ -121,9 +121,9 @@ Partial Public Class EvaluationModelSMSoilGeneric
         _strComments += " levels in the soil. Crops establish quicker increasing yield potential." + vbNewLine + vbNewLine
 
         _strComments += "Fertiliser: Apply at seeding." + vbNewLine + vbNewLine
-        ' .Value throws if m_Generic_K is empty. A magnitude above 80 adds no follow-up potassium
-        ' line.
-        If Math.Abs(m_Generic_K.Value) > 80 Then
+        ' .Value throws if m_Generic_K is empty. No deficit adds no follow-up potassium line; a
+        ' deficit below 81 gets 75kg/ha and a larger one 100kg/ha.
+        If Math.Abs(m_Generic_K.Value) = 0 Then
         Else
             If Math.Abs(m_Generic_K.Value) < 81 Then
                 _strComments += "Potassium: Apply a further 75kg/ha of Sulphate of Potash following tillering or mid growth" + vbNewLine
