@@ -11,7 +11,7 @@ Partial Public Class EvaluationModelSMSoilGeneric
     ''' <summary>
     ''' Fills the m_Comment_ fields from the analyte values on m_localRecommendationEvaluation. Most
     ''' fields are set only when their analyte has a value, so a missing result leaves the field as
-    ''' it was before the call. The N, K, BS_Ca, BS_K and BS_H comments are always set.
+    ''' it was before the call. The N, K, BS_K and BS_H comments are always set.
     ''' </summary>
     Private Sub BuildReportComments()
 
@@ -425,7 +425,7 @@ Partial Public Class EvaluationModelSMSoilGeneric
             m_Comment_BS_Ca = "Low for this TEC soil."
         ElseIf Ca < 75 Then
             m_Comment_BS_Ca = "Normal."
-        Else
+        ElseIf Ca >= 75 Then
             m_Comment_BS_Ca = "High for this TEC soil."
         End If
 

@@ -400,6 +400,31 @@ Public Class EvaluationModelTests
         End Try
     End Sub
 
+    ' Without a calcium base saturation result (390) the model gives no calcium base-saturation comment.
+    <Fact>
+    Public Sub GenericLookupSkipsCalciumBaseSaturationCommentWithoutCalcium()
+        Dim licence As SoilMateWeb.LicenceDetail = CType(GetGlobal("g_currentUserLicenceDetail"), SoilMateWeb.LicenceDetail)
+        Dim primary As Integer = licence.licenceAdviser.primaryEnterpriseID
+        licence.licenceAdviser.primaryEnterpriseID = 16
+        Try
+            Dim lab As String() = {"3=6.2", "380=10", "400=5", "402=80", "401=60", "9=15", "14=20", "406=20", "382=30", "383=20", "415=1800", "416=1500", "417=240", "418=200", "419=300", "420=250", "403=40", "395=8", "391=12", "392=4", "393=1.5"}
+            Dim id As Integer = WizardRecommendation("No Ca " & Environment.TickCount Mod 1000000, 350, lab,
+                                                     Sub(wizard)
+                                                         wizard.Controls.Find("text_SodiumBaseSaturation", True)(0).Text = "1"
+                                                         wizard.Controls.Find("text_ExchangeableHydrogen", True)(0).Text = "10"
+                                                     End Sub)
+            Dim reco As New Data.Recommendation
+            Assert.True(reco.loadDetail(EditModes.Edit, id), reco.LastError)
+            Dim local As New SoilMate.Recommendation.localRecommendation(SoilMate.Recommendation.RecommendationTypes.RALTEVIA)
+            Assert.True(local.loadRecommendation(reco), local.LastError)
+            Dim model As EvaluationModel.EvaluationModelSMSoilGeneric = CType(local.localRecommendationEvaluationCollection(0).Extra.loadEvaluationModel(SoilMate.Recommendation.EvalModels.SoilMate_SoilGenericLookup), EvaluationModel.EvaluationModelSMSoilGeneric)
+            model.calculateModel()
+            Assert.Equal("", model.Comment_BS_Ca)
+        Finally
+            licence.licenceAdviser.primaryEnterpriseID = primary
+        End Try
+    End Sub
+
     ' The generic lookup model's MISARA spreadsheet plots a found P inside its desired range on
     ' the bar graph's 85 - 115 scale: desired P 30 at pH 6.2 gives the range 20 - 130, so found P 35
     ' plots at 85 + 30 / 110 x 15 = 89.1 and Olsen P 20, at the lower limit, at 85.
