@@ -622,7 +622,7 @@ Public Class clsCanolaWholeTops
         End If
 
         '--Critical Values Calculated Using PW Values
-        dCaC1 = -0.2188 * dTmp1
+        dCaC1 = -0.2188 * dTmp1 + 3.5001
         dCaC2 = -0.0625 * dTmp1 + 1.001
         dCaC3 = -0.125 * dTmp1 + 2.0001
 

@@ -1,4 +1,4 @@
-''' <summary>The RALTEVIA lime model's rules (clsLime, behind EvaluationModelRALTEVIALime).</summary>
+''' <summary>The RALTEVIA lime model's rules (clsLime, behind EvaluationModelRALTEVIALime) and its canola whole tops scores (clsCanolaWholeTops).</summary>
 Public Class EvaluationRulesTests
 
     Private Shared Function Lime(ByVal phLab As Double, ByVal phDesired As Double, ByVal nv As Double, ByVal gravel As Double) As clsLime
@@ -30,6 +30,16 @@ Public Class EvaluationRulesTests
         Assert.Equal(25.0, Lime(6.0, 5.5, 100, 0).PHSTATUS())
         Assert.Equal(35.0, Lime(7.5, 5.5, 100, 0).PHSTATUS())
         Assert.Equal(45.0, Lime(8.2, 5.5, 100, 0).PHSTATUS())
+    End Sub
+
+    ' At 1 tDM/ha the canola calcium bands are 0.94, 1.88 and 3.28, so Ca 2.5 scores
+    ' 30 + (2.5 - 1.8751) / (3.2813 - 1.8751) x 10 = 34.4, rounded to 34.
+    <Fact>
+    Public Sub CanolaCalciumScoresInsideItsTopBand()
+        Dim canola As New clsCanolaWholeTops
+        canola.PlantWeight = 1
+        canola.Ca_LAB = 2.5
+        Assert.Equal(34, canola.Ca_STATUS())
     End Sub
 
 End Class
