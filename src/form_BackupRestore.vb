@@ -213,8 +213,8 @@ Public Class form_BackupRestore
             If dbHelper.RestoreDatabase(Me, backupDetail.filename, m_c1ZipFile) Then ' w\ c1ZipFile object as argument
                 m_showLogon = True
                 Try
-                    Process.Start("C:\WINDOWS\System32\cacls.exe", "C:\SoilMate\Database\SoilMate.mdf /E /G Everyone:F")
-                    Process.Start("C:\WINDOWS\System32\cacls.exe", "C:\SoilMate\Database\SoilMate_Log.ldf /E /G Everyone:F")
+                    Process.Start("C:\WINDOWS\System32\cacls.exe", "C:\SoilMate\Database\SoilMate.mdf /E /G ""NT SERVICE\MSSQL$SOILMATE08"":F """ + Environment.UserDomainName + "\" + Environment.UserName + """:F")
+                    Process.Start("C:\WINDOWS\System32\cacls.exe", "C:\SoilMate\Database\SoilMate_Log.ldf /E /G ""NT SERVICE\MSSQL$SOILMATE08"":F """ + Environment.UserDomainName + "\" + Environment.UserName + """:F")
                 Catch ex As Exception
                     MessageBox.Show("Error: " + ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End Try
