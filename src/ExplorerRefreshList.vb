@@ -133,14 +133,15 @@ Public Class ExplorerRefreshList
     End Sub
     Private Sub refreshListView()
         ' The lock serialises redraws. The list view is touched only on its own thread, so a call
-        ' from a worker is passed through Invoke.
-        SyncLock Me
-            If m_lvwExplorer.InvokeRequired Then
-                m_lvwExplorer.Invoke(New MethodInvoker(AddressOf refreshListView_Threadsafe))
-            Else
+        ' from a worker is passed through Invoke and takes the lock there, never waiting on that
+        ' thread while it holds the lock.
+        If m_lvwExplorer.InvokeRequired Then
+            m_lvwExplorer.Invoke(New MethodInvoker(AddressOf refreshListView))
+        Else
+            SyncLock Me
                 refreshListView_Threadsafe()
-            End If
-        End SyncLock
+            End SyncLock
+        End If
     End Sub
     Private Sub refreshListView_Threadsafe()
         If m_dt Is Nothing Then

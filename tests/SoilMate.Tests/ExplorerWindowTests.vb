@@ -69,4 +69,34 @@ Public Class ExplorerWindowTests
         End Using
     End Sub
 
+    ' A list refreshed on a worker thread waits for the window's thread to draw its rows; a column
+    ' header clicked on that thread meanwhile sorts the list, and the worker then finishes.
+    <Fact>
+    Public Sub ListSortsWhileWorkerWaitsToDrawRows()
+        Using window As New Form
+            Dim tree As New TreeView, list As New ListView, bar As New StatusBar
+            window.Controls.AddRange({tree, list, bar})
+            window.Show()
+            Dim contact As New SoilMate.Data.Contact
+            Dim node As New TreeNode With {.Tag = New SoilMate.Data.ExplorerNode With {.NodeObject = contact}}
+            Dim refreshList As New ExplorerRefreshList(window, tree, list, bar)
+            refreshList.setNode(node, contact.getListRowsColumns(), Nothing)
+            refreshList.refresh(False, True)
+            Dim worker As Threading.Thread = CType(GetType(ExplorerRefreshList).GetField("m_listThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(refreshList), Threading.Thread)
+            ' The rows are loaded and the worker waits on this thread (which does not pump meanwhile).
+            Threading.Thread.Sleep(3000)
+            ' Should the sort hang on the worker, the worker is stopped so that the run goes on.
+            Using watchdog As New Threading.Timer(Sub(o) worker.Abort(), Nothing, 10000, Threading.Timeout.Infinite)
+                refreshList.setSort("Surname")
+            End Using
+            Do While worker.IsAlive
+                Application.DoEvents()
+            Loop
+            Assert.Equal(Threading.ThreadState.Stopped, worker.ThreadState)
+            Assert.True(list.Items.Count > 0)
+            refreshList.Dispose()
+        End Using
+        AssertNoUiErrors()
+    End Sub
+
 End Class
