@@ -199,14 +199,19 @@ Partial Public Class frmWizardEvaluationSoilMate
                 intPaddockHistoryPageIndex = wizard_Main.WizardPages.IndexOf(WizardPage_PaddockHistory) + 1
             End If
 
-            ' Grain takes precedence over pasture, so at most one broadacre page is inserted.
+            ' Grain takes precedence over pasture, so at most one broadacre page is inserted, and
+            ' only when it is not already there.
             If recommendationEvaluation.EvalModelExists(SoilMate.Recommendation.EvalModels.SoilMate_WABAcreGrain) Then
                 displayDetailEvaluationRemovePage(WizardPage_WAPasture)
-                wizard_Main.WizardPages.Insert(intPaddockHistoryPageIndex, WizardPage_WAGrain)
+                If wizard_Main.WizardPages.Contains(WizardPage_WAGrain) = False Then
+                    wizard_Main.WizardPages.Insert(intPaddockHistoryPageIndex, WizardPage_WAGrain)
+                End If
                 initWABAcreGrain()
             ElseIf recommendationEvaluation.EvalModelExists(SoilMate.Recommendation.EvalModels.SoilMate_WABAcrePasture) Then
                 displayDetailEvaluationRemovePage(WizardPage_WAGrain)
-                wizard_Main.WizardPages.Insert(intPaddockHistoryPageIndex, WizardPage_WAPasture)
+                If wizard_Main.WizardPages.Contains(WizardPage_WAPasture) = False Then
+                    wizard_Main.WizardPages.Insert(intPaddockHistoryPageIndex, WizardPage_WAPasture)
+                End If
                 initWABAcrePasture()
             Else
                 displayDetailEvaluationRemovePage(WizardPage_WAGrain)
