@@ -466,17 +466,19 @@ Partial Public Class frmDetailLabTestPrelogged
       If objEval IsNot Nothing Then
 
         ' Sugarcane only. Adds a link row for each selected paddock that lacks one, then deletes
-        ' link rows for paddocks in the unselected list. These changes go through _smDB and
-        ' SubmitChanges, not the trans object used by the rest of this method.
+        ' link rows for paddocks in the unselected list. These changes go through a context on
+        ' trans's connection, so they commit or roll back with the rest of this method.
         If objEval.EvalModelExists(EvalModels.SoilMate_Sugarcane) Then
 
           '' sugarcane specific - update multiple paddock reference if any
+          Dim linkDB As New System.Data.Linq.DataContext(trans.Connection)
+          linkDB.Transaction = trans
 
           '' first add record for any old references
           For Each item In lbxSelectedPaddocks.Items
             Dim intValue As Integer = 0
             intValue = CInt(item.value)
-            Dim objPaddock = (From mb In _smDB.LabTestPreloggedPaddocks
+            Dim objPaddock = (From mb In linkDB.GetTable(Of LabTestPreloggedPaddock)()
                               Where mb.LabTestPreloggedID = m_labTestPreloggedUtil.LabTestPrelogged.ID And _
                                     mb.PaddockID = intValue
                               Select mb).FirstOrDefault
@@ -489,8 +491,8 @@ Partial Public Class frmDetailLabTestPrelogged
                 .LabTestPreloggedID = m_labTestPreloggedUtil.LabTestPrelogged.ID
                 .PaddockID = intValue
               End With
-              _smDB.LabTestPreloggedPaddocks.InsertOnSubmit(objMB)
-              _smDB.SubmitChanges()
+              linkDB.GetTable(Of LabTestPreloggedPaddock)().InsertOnSubmit(objMB)
+              linkDB.SubmitChanges()
             End If
           Next
 
@@ -498,14 +500,14 @@ Partial Public Class frmDetailLabTestPrelogged
           For Each item In lbxPaddocks.Items
             Dim intValue As Integer = 0
             intValue = CInt(item.value)
-            Dim objPaddock = (From mb In _smDB.LabTestPreloggedPaddocks
+            Dim objPaddock = (From mb In linkDB.GetTable(Of LabTestPreloggedPaddock)()
                               Where mb.LabTestPreloggedID = m_labTestPreloggedUtil.LabTestPrelogged.ID And _
                                     mb.PaddockID = intValue
                               Select mb).FirstOrDefault
 
             If objPaddock IsNot Nothing Then
-              _smDB.LabTestPreloggedPaddocks.DeleteOnSubmit(objPaddock)
-              _smDB.SubmitChanges()
+              linkDB.GetTable(Of LabTestPreloggedPaddock)().DeleteOnSubmit(objPaddock)
+              linkDB.SubmitChanges()
             End If
 
           Next
