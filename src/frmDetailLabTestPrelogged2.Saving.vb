@@ -411,18 +411,21 @@ Partial Public Class frmDetailLabTestPrelogged2
             If Not evaluation Is Nothing Then
                 ' Associated paddocks are synced only for the sugarcane model.
                 If evaluation.EvalModelExists(SoilMate.Recommendation.EvalModels.SoilMate_Sugarcane) Then
+                    ' The links are written on trn's connection, so they commit or roll back with it.
+                    Dim linkDB As New System.Data.Linq.DataContext(trn.Connection)
+                    linkDB.Transaction = trn
 
                     'Firstly, DELETE any removed associated paddocks
-                    Dim delPaddocksSQLLinq = (From x In _smDB.LabTestPreloggedPaddocks _
+                    Dim delPaddocksSQLLinq = (From x In linkDB.GetTable(Of Linq.LabTestPreloggedPaddock)() _
                                      Where (x.LabTestPreloggedID = m_labTestPreloggedUtil.LabTestPrelogged.ID And _
                                      Not m_labTestPreloggedUtil.LabTestPrelogged.AssociatedPaddocks.Contains(x.PaddockID)) Select x)
 
-                    _smDB.LabTestPreloggedPaddocks.DeleteAllOnSubmit(Of Linq.LabTestPreloggedPaddock)(delPaddocksSQLLinq)
-                    _smDB.SubmitChanges()
+                    linkDB.GetTable(Of Linq.LabTestPreloggedPaddock)().DeleteAllOnSubmit(Of Linq.LabTestPreloggedPaddock)(delPaddocksSQLLinq)
+                    linkDB.SubmitChanges()
 
                     'Secondly, Update/Insert the newly associated ones
                     For Each idx_x1 As Integer In m_labTestPreloggedUtil.LabTestPrelogged.AssociatedPaddocks
-                        Dim linqPaddock As Linq.LabTestPreloggedPaddock = (From x In _smDB.LabTestPreloggedPaddocks _
+                        Dim linqPaddock As Linq.LabTestPreloggedPaddock = (From x In linkDB.GetTable(Of Linq.LabTestPreloggedPaddock)() _
                                     Where (x.LabTestPreloggedID = m_labTestPreloggedUtil.LabTestPrelogged.ID And _
                                     x.PaddockID = idx_x1) Select x).FirstOrDefault()
 
@@ -432,8 +435,8 @@ Partial Public Class frmDetailLabTestPrelogged2
                                 .LabTestPreloggedID = m_labTestPreloggedUtil.LabTestPrelogged.ID
                                 .PaddockID = idx_x1
                             End With
-                            _smDB.LabTestPreloggedPaddocks.InsertOnSubmit(newPaddockSC)
-                            _smDB.SubmitChanges()
+                            linkDB.GetTable(Of Linq.LabTestPreloggedPaddock)().InsertOnSubmit(newPaddockSC)
+                            linkDB.SubmitChanges()
                         End If
                     Next
                 End If
