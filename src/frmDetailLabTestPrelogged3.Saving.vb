@@ -59,6 +59,7 @@ Partial Public Class frmDetailLabTestPrelogged3
 
       ' Matches by barcode, or by ID when the ID is non-zero, because unsaved children have ID 0.
       ' The first match wins.
+      lptm = Nothing
       For Each ltp As LabTest.LabTestPreloggedUtil In m_labTestPreloggedChild
         If ltp.LabTestPrelogged.Barcode = gdrw("barcode") Or (ltp.LabTestPrelogged.ID = gdrw("id") And ltp.LabTestPrelogged.ID <> 0) Then
           lptm = ltp

@@ -377,6 +377,26 @@ Public Class SampleLoggingTests
         Assert.Equal(1, S.Rows("SELECT * FROM LabTestPrelogged WHERE Barcode = '" & po & "C'").Rows.Count)
     End Sub
 
+    ' In the same window, the barcode of the second of two new samples retyped in the grid before the save (its
+    ' row then matches no sample) does not save the first new sample twice.
+    <Fact>
+    Public Sub RetypedBarcodeOfNewSampleDoesNotSaveRowAboveTwice()
+        Dim po As String = "RB" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Retyped " & po).ID, "Retyped paddock")
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiFarm, S.NewSection(paddock.ID).ID)
+
+        Using window As frmDetailLabTestPrelogged3 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
+            window.Show()
+            Application.DoEvents()
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddock, po & "B"), Nothing, EventArgs.Empty)
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddock, po & "C"), Nothing, EventArgs.Empty)
+            CType(window.Controls.Find("grdSamples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)(3, "barcode") = po & "X"
+            CallMember(window, "ebgButtonSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Assert.Equal(1, S.Rows("SELECT * FROM LabTestPrelogged WHERE Barcode = '" & po & "B'").Rows.Count)
+    End Sub
+
     ' In the Sample Logging window of a single-depth batch (type 1), a sample added with Add Sample without an
     ' evaluation (Sample Detail's 0, as for a user who never picked one) is saved without one, and the order opens again.
     <Fact>
