@@ -64,6 +64,7 @@ Partial Public Class frmDetailLabTestPrelogged1
         For Each sampleRow As C1.Win.C1FlexGrid.Row In Me.grdSamples.Rows
             'only for editable rows
             If sampleRow.Index >= rowStart Then
+                detailClass = Nothing
                 For Each _LabTestPreloggedUtil As LabTest.LabTestPreloggedUtil In Me.m_labTestPreloggedChild
                     ' And binds tighter than Or. A row matches a child on barcode alone, or on ID
                     ' only when that ID is nonzero.

@@ -449,6 +449,26 @@ Public Class SampleLoggingTests
         Assert.Equal(New Integer?() {1, added.LabTestPreloggedID, 40}, {added.PreLogTypeID, added.LabTestPreloggedIDBatch, CType(added.SampleDepthTo, Integer?)})
     End Sub
 
+    ' In the same window, the barcode of the second of two new samples retyped in the grid before the save does
+    ' not save the first new sample twice.
+    <Fact>
+    Public Sub RetypedBarcodeInSingleDepthBatchDoesNotSaveRowAboveTwice()
+        Dim po As String = "RS" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Retyped " & po).ID, "Retyped paddock")
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiPaddock, S.NewSection(paddock.ID).ID)
+
+        Using window As frmDetailLabTestPrelogged1 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged1)
+            window.Show()
+            Application.DoEvents()
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddock, po & "B"), Nothing, EventArgs.Empty)
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddock, po & "C"), Nothing, EventArgs.Empty)
+            CType(window.Controls.Find("grdSamples", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)(3, "barcode") = po & "X"
+            CallMember(window, "btnSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Assert.Equal(1, S.Rows("SELECT * FROM LabTestPrelogged WHERE Barcode = '" & po & "B'").Rows.Count)
+    End Sub
+
     ' In the single-depth Sample Logging window, Select of the farm cancelled in the farm picker keeps the rows'
     ' paddocks and leaves Select open for another try.
     <Fact>
