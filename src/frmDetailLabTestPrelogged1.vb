@@ -107,5 +107,5 @@ Partial Public Class frmDetailLabTestPrelogged1
     ''' </summary>
     Private Const BARCODE_COL As Integer = 8
     Private Const PRODUCT_COL As Integer = 12
-    Private Const SELECTED_COL As Integer = 8
+    Private Const SELECTED_COL As Integer = 1
 End Class
