@@ -77,7 +77,7 @@ Partial Public Class frmDetailLabTestPrelogged3
     Private Const TRADINGNAME_COL As Integer = 2
     Private Const FARM_COL As Integer = 3
     Private Const PADDOCK_COL As Integer = 4
-    Private Const SELECTED_COL As Integer = 8
+    Private Const SELECTED_COL As Integer = 1
 
     Private Function getEvalIDFromRow(ByVal rowString As String) As Nullable(Of Integer)
         ' A row label that is empty, or that has nothing between "[" and the final character,
