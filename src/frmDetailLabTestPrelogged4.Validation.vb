@@ -134,7 +134,7 @@ Partial Public Class frmDetailLabTestPrelogged4
     #Region "Validation"
 
         Private Function validateBarcode() As Boolean
-            Dim barcodeText As String = ""
+            Dim barcodeText As String = txtBarcode.Text
             If barcodeText = "" Then
                 error_Detail.SetError(Me.GroupBox6, "A Barcode must be entered" & vbNewLine & m_dataUtil.lastError)
                 Return False
