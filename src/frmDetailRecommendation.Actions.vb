@@ -310,7 +310,7 @@ Partial Public Class frmDetailRecommendation
                         .OtherBlendID = sourceBlend.OtherBlendID
                 End Select
                 .FPDApplicationTypeID = sourceBlend.FPDApplicationTypeID
-                For i = 0 To m_localRecommendation.localRecommendationEvaluationCollection.Count
+                For i = 0 To m_localRecommendation.localRecommendationEvaluationCollection.Count - 1
                     .Rate(i) = sourceBlend.Rate(i)
                 Next
             End With
