@@ -835,23 +835,21 @@ Public Class frmBatchRecommendationPrint
                 messageExtra = vbNewLine & "The following errors were encountered during the " & PrintType.ToString & " process." & vbNewLine & ErrorMessage
                 messageIcon = Windows.Forms.MessageBoxIcon.Warning
             Else
+                message = "Reports printed (" & CStr(lngIndex) & ")"
+            End If
 
-                ' export combined report out
-                If rptCombinedRecommend Is Nothing Then
-                    message = "Reports printed (" & CStr(lngIndex) & ")"
-                Else
-                    Try
-                        Dim PdfExport As New DataDynamics.ActiveReports.Export.Pdf.PdfExport()
-                        PdfExport.Version = DataDynamics.ActiveReports.Export.Pdf.PdfVersion.Two
-                        PdfExport.Export(rptCombinedRecommend.Document, ExportFile)
-                        message = "Reports printed (" & CStr(lngIndex) & ")"
-                    Catch ex As Exception
-                        message = "Error exporting combined report"
-                        messageExtra = vbNewLine & "The following error were encountered during the export." & vbNewLine & ex.Message
-                        messageIcon = Windows.Forms.MessageBoxIcon.Warning
-                    End Try
-                End If
-
+            ' export combined report out, with the pages rendered so far when an item failed or
+            ' the print was cancelled
+            If rptCombinedRecommend IsNot Nothing AndAlso rptCombinedRecommend.Document.Pages.Count > 0 Then
+                Try
+                    Dim PdfExport As New DataDynamics.ActiveReports.Export.Pdf.PdfExport()
+                    PdfExport.Version = DataDynamics.ActiveReports.Export.Pdf.PdfVersion.Two
+                    PdfExport.Export(rptCombinedRecommend.Document, ExportFile)
+                Catch ex As Exception
+                    message = "Error exporting combined report"
+                    messageExtra &= vbNewLine & "The following error were encountered during the export." & vbNewLine & ex.Message
+                    messageIcon = Windows.Forms.MessageBoxIcon.Warning
+                End Try
             End If
 
             displayPrintStatus(100, message)

@@ -227,4 +227,28 @@ Public Class RecommendationJobTests
         Assert.Contains(name & " B", pdf)
     End Sub
 
+    ' The second recommendation of a combined export is deleted before the export reaches it: the
+    ' combined PDF still holds the first one.
+    <Fact>
+    Public Sub BatchCombinedExportKeepsTheRecommendationsThatLoad()
+        Dim name As String = "Partial " & Environment.TickCount Mod 1000000
+        Dim farm As Farm = S.NewFarm(name)
+        Dim ids As Integer() = {BlankRecommendation(name & " one", S.NewSection(S.NewPaddock(farm.ID, name & " A").ID).ID),
+                                BlankRecommendation(name & " two", S.NewSection(S.NewPaddock(farm.ID, name & " B").ID).ID)}
+        Dim file As String = IO.Path.Combine(S.AppFolder, "partial" & ids(0) & ".pdf")
+        Using window As New frmBatchRecommendationPrint()
+            window.Show()
+            Application.DoEvents()
+            Dim selected As ListView = CType(window.Controls.Find("lst_selectedItems", True)(0), ListView)
+            For Each row As DataRow In New Data.Recommendation().getListRows().Rows
+                If ids.Contains(CInt(row("RecommendationID"))) Then selected.Items.Add(New ListViewItem(CStr(row("RecommendationName"))) With {.Tag = row})
+            Next
+            Assert.True(New DataUtil().ExecuteNonQuery("DELETE FROM Recommendation WHERE RecommendationID = " & ids(1), Nothing))
+            FileDialogs.AnswerNext(file)
+            CallMember(window, "button_ExportCombined_Click", window, EventArgs.Empty)
+            AssertNoUiErrors()
+        End Using
+        Assert.Contains(name & " A", System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(file)))
+    End Sub
+
 End Class
