@@ -174,8 +174,8 @@ Partial Public Class frmDetailLabTestPrelogged3
             MsgBox("Please select a Laboratory first.", MsgBoxStyle.Critical, "Laboratory")
             cboLaboratory.Focus()
         Else
-            ' Index 0 is treated as no laboratory chosen, the same as a DBNull value.
-            If cboLaboratory.SelectedIndex > 0 Then
+            ' An ID of 0 is treated as no laboratory chosen, the same as a DBNull value.
+            If cboLaboratory.SelectedValue > 0 Then
                 Dim dr As DialogResult = DialogResult.None
                 m_labTestPreloggedUtil = New SoilMate.LabTest.LabTestPreloggedUtil
                 m_labTestPreloggedUtil.LoadLabTestPrelogged(Data.EditModes.Add, 0L, Nothing, True, False)

@@ -305,6 +305,30 @@ Public Class SampleLoggingTests
         Assert.Equal({3, batch, sectionB, 0, 20}, added.ItemArray.Select(Function(v) CInt(v)).ToArray())
     End Sub
 
+    ' In the same window, Add Sample opens Sample Detail on a batch of the laboratory listed first (Export
+    ' Laboratory), as on a batch of any other.
+    <Fact>
+    Public Sub AddSampleOpensOnBatchOfFirstListedLaboratory()
+        Dim po As String = "FL" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("First lab " & po).ID, "First lab paddock")
+        Dim batch As Integer = LoggedBatch(po, LabTestPrelogged.PreLogAddMode.SingleDepthMultiFarm, S.NewSection(paddock.ID).ID)
+        Dim db As New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString")))
+        db.LabTestPreloggeds.Where(Function(p) p.PurchaseOrderNo = po).ToList().ForEach(Sub(p) p.LabID = 9)
+        db.SubmitChanges()
+
+        Dim opened As Boolean = False
+        Using window As frmDetailLabTestPrelogged3 = CType(New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged, LabTestPrelogged.KeyCols.PaddockID, paddock.ID).formDetail(EditModes.Edit, batch), frmDetailLabTestPrelogged3)
+            window.Show()
+            Application.DoEvents()
+            WithSampleDetail(window, "ButtonItem2_Click", Sub(dialog)
+                                                              opened = True
+                                                              dialog.Close()
+                                                          End Sub, Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Assert.True(opened)
+    End Sub
+
     ' In the same window, a sample added and then opened with its row's "..." before the first save (its
     ' Depth To changed in Sample Detail) is still saved as a row of the window's type with a batch.
     <Fact>
