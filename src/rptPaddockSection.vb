@@ -613,22 +613,16 @@ Public Class rptPaddockSection
         End If
 
 
-        Dim gpsCoordinateRows As ReportRow() = Nothing
+        Dim gpsCoordinateRows As New Dictionary(Of String, ReportRow)
         For xx = 0 To m_labTestCt - 1
             Dim gpsValues As Dictionary(Of String, String) = getGpsCoordinates(m_localRecommendation.localRecommendationEvaluationCollection(xx))
+            ' Samples with no coordinates are skipped and their cells stay blank.
             If gpsValues.Count = 0 Then Continue For
-            ' A VB array bound is the upper index, so this array has Count + 1 slots. It is
-            ' created once, from the first sample with coordinates. Samples with no coordinates
-            ' are skipped and their cells stay blank.
-            If gpsCoordinateRows Is Nothing Then gpsCoordinateRows = New ReportRow(gpsValues.Count) {}
-            Dim ii As Integer = 0
             For Each de As KeyValuePair(Of String, String) In gpsValues
-                ' Rows are matched to values by position, not by key. The row captions come from
-                ' the first sample that has coordinates, and later samples fill the same slots in
-                ' their own key order.
-                If gpsCoordinateRows(ii) Is Nothing Then gpsCoordinateRows(ii) = m_reportRowCollection.addRow(de.Key, False)
-                gpsCoordinateRows(ii).rowCells(xx).cellValue = de.Value
-                ii += 1
+                ' Rows are matched to values by caption. A caption is added as a row the first time
+                ' a sample has it, so a sample in another GPS format adds its own rows.
+                If Not gpsCoordinateRows.ContainsKey(de.Key) Then gpsCoordinateRows.Add(de.Key, m_reportRowCollection.addRow(de.Key, False))
+                gpsCoordinateRows(de.Key).rowCells(xx).cellValue = de.Value
             Next
         Next
 

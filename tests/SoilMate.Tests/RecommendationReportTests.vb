@@ -317,4 +317,40 @@ Public Class RecommendationReportTests
         Assert.Contains("0 - 10", column)
     End Sub
 
+    ' A recommendation of two samples, the first from a farm giving positions in degrees and the
+    ' second from one giving easting/northing, shows the second's position under its own captions.
+    <Fact>
+    Public Sub ReportShowsEachSamplesPositionUnderItsOwnCaptions()
+        Dim name As String = "Formats " & Environment.TickCount Mod 1000000
+        Dim barcode As String = "GF" & Environment.TickCount Mod 1000000
+        Dim id As Integer = NewRecommendation(name, barcode)
+        Dim other As Integer = NewRecommendation(name & "B", barcode & "B")
+        Dim util As New DataUtil
+        util.ExecuteNonQuery("UPDATE RecommendationEvaluation SET RecommendationID = " & id & ", Sequence = 2 WHERE RecommendationID = " & other, Nothing)
+        util.ExecuteNonQuery("UPDATE LabTest SET LatitudeGPS = -31.95, LongitudeGPS = 115.86 WHERE Barcode IN ('" & barcode & "', '" & barcode & "B')", Nothing)
+        util.ExecuteNonQuery("UPDATE Farm SET GPSFormatID = 1 WHERE FarmName = '" & name & " farm'", Nothing)
+        util.ExecuteNonQuery("UPDATE Farm SET GPSFormatID = 4 WHERE FarmName = '" & name & "B farm'", Nothing)
+
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        Dim titled As New Timer With {.Interval = 200}
+        AddHandler titled.Tick, Sub()
+                                    Dim dialog As Form = Application.OpenForms.OfType(Of frmDetailReportTitle)().FirstOrDefault()
+                                    If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                                    titled.Stop()
+                                    CType(dialog.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+                                End Sub
+        Dim file As String = Path.Combine(S.AppFolder, "formats" & id & ".pdf")
+        titled.Start()
+        FileDialogs.AnswerNext(file)
+        CallMember(window, "btnPDF_Click", window, EventArgs.Empty)
+        titled.Dispose()
+        AssertNoUiErrors()
+        window.Close()
+        Dim pdf As String = System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(file))
+        ' The rows of each sample's own coordinate system follow its "GPS Format" row.
+        Assert.Contains("(GPS Northing)", pdf.Substring(pdf.IndexOf("(GPS Format)")))
+    End Sub
+
 End Class
