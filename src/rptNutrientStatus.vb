@@ -128,6 +128,23 @@ Public Class rptNutrientStatus
             .Border.BottomStyle = BorderLineStyle.Solid
             '=========================================================
         End With
+
+        Dim hdr As New TextBox
+        Me.ReportHeader.Controls.Add(hdr)
+        With hdr
+            .Name = "hdr" & sFieldName
+            .Text = sFieldDscr
+            ' column header placed below the title, above the matching detail field
+            .Top = txtLabTestTitle.Top + txtLabTestTitle.Height
+            .Left = _pLeft
+            .Height = txtNutrientDesc.Height
+            .Width = m_controlWidth
+            .Alignment = TextAlignment.Center
+            .VerticalAlignment = VerticalTextAlignment.Middle
+            .CanGrow = True
+            .MultiLine = True
+            .Font = New System.Drawing.Font(txtNutrientDesc.Font, FontStyle.Bold)
+        End With
         _pLeft = _pLeft + m_controlWidth
 
     End Sub

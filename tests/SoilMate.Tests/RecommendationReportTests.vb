@@ -353,4 +353,26 @@ Public Class RecommendationReportTests
         Assert.Contains("(GPS Northing)", pdf.Substring(pdf.IndexOf("(GPS Format)")))
     End Sub
 
+    ' The nutrient status section heads each column with the paddock section of its sample.
+    <Fact>
+    Public Sub NutrientStatusHeadsEachColumnWithItsSection()
+        Dim barcode As String = "NS" & Environment.TickCount Mod 1000000
+        Dim id As Integer = NewRecommendation("Status " & barcode, barcode)
+        Dim util As New DataUtil
+        util.ExecuteNonQuery("UPDATE PaddockSection SET PaddockSectionName = 'Column " & barcode & "' WHERE PaddockSectionID = (SELECT PaddockSectionID FROM LabTest WHERE Barcode = '" & barcode & "')", Nothing)
+        Dim reco As New Data.Recommendation
+        Assert.True(reco.loadDetail(EditModes.Edit, id), reco.LastError)
+        Dim local As New Recommendation.localRecommendation(Recommendation.RecommendationTypes.RALTEVIA)
+        Assert.True(local.loadRecommendation(reco), local.LastError)
+
+        ' As rptRecommend adds it for the Evaluation Statuses section, exported as btnPDF_Click does.
+        Dim report As New rptNutrientStatus(local, 10.0F)
+        report.Run(False)
+        Dim file As String = Path.Combine(S.AppFolder, "status" & id & ".pdf")
+        Dim export As New DataDynamics.ActiveReports.Export.Pdf.PdfExport
+        export.Export(report.Document, file)
+        Dim pdf As String = System.Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(file))
+        Assert.Contains("Column " & barcode, pdf)
+    End Sub
+
 End Class
