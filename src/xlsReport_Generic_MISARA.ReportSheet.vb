@@ -271,7 +271,7 @@ Partial Public Class xlsReport_Generic_MISARA
                             m_evaluationModelSMGeneric.Comment_BS_Oth, "")
             'Desired Exchangeable H
             rowNum += 1
-            WriteCommentRow(CType(_oWorkbook.Sheets(2), Excel.Worksheet), "Exchangeable H " & Math.Round(m_evaluationModelSMGeneric.Desired_Mg_BaseSat.Value) & "%", rowNum, _
+            WriteCommentRow(CType(_oWorkbook.Sheets(2), Excel.Worksheet), "Exchangeable H " & Math.Round(m_BaseSat_H_D) & "%", rowNum, _
                           m_localRecommendationEvaluation.getAnalyteValue(EXCH_H, Nothing).Value, "", _
                           m_evaluationModelSMGeneric.Comment_BS_H, "")
             ' The Exchangeable H comment spans its own row and the spare row added next.
