@@ -136,6 +136,9 @@ Partial Public Class frmEvalModelSMNPlanNGrain
         m_localRecommendationSoilMate.TargetProteinLow = DataUtil.convNullableDecimal(text_KRateModel.Text)
         m_localRecommendationSoilMate.TargetYieldHigh = DataUtil.convNullableDecimal(text_TargetYieldHigh.Text)
         m_localRecommendationSoilMate.TargetProteinHigh = DataUtil.convNullableDecimal(text_TargetProteinHigh.Text)
+        m_localRecommendationSoilMate.targetOilLow = DataUtil.convNullableDecimal(text_TargetOilLow.Text)
+        m_localRecommendationSoilMate.targetOil = DataUtil.convNullableDecimal(text_TargetOil.Text)
+        m_localRecommendationSoilMate.targetOilHigh = DataUtil.convNullableDecimal(text_TargetOilHigh.Text)
 
         ' The first branch reads m_location.ID directly. It relies on the soil combo only holding
         ' a valid pick while a location is loaded, since displayDetailLocation clears and disables

@@ -614,4 +614,46 @@ Public Class EvaluationModelTests
         Assert.True(IO.File.Exists(file))
     End Sub
 
+    ' A canola grain N recommendation (crop 6) takes its protein targets from the oil targets (63 - oil).
+    ' A target oil of 40 typed into its model window is kept with the recommendation, beside the
+    ' protein target of 23 it gives.
+    <Fact>
+    Public Sub GrainNModelWindowKeepsCanolaTargetOil()
+        Dim data As New DataUtil
+        data.ExecuteNonQuery("INSERT INTO Evaluation (EvaluationID, EvaluationName, EvaluationRef, CropID, SampleTypeID, Active, IsDevelopment, IsTemplate, TypicalYield, IsDeleted) SELECT 9206, 'Soil - Canola', 'SC9', 6, 1, 1, 0, 0, '2', 0 WHERE NOT EXISTS (SELECT 1 FROM Evaluation WHERE EvaluationID = 9206)", Nothing)
+        data.ExecuteNonQuery("INSERT INTO EvaluationEnterprise (EvaluationEnterpriseID, EvaluationID, EnterpriseID) SELECT 9206, 9206, 1 WHERE NOT EXISTS (SELECT 1 FROM EvaluationEnterprise WHERE EvaluationEnterpriseID = 9206)", Nothing)
+        data.ExecuteNonQuery("INSERT INTO EvaluationEvalModel (EvaluationEvalModelID, EvaluationID, evalmodelid) SELECT 9206, 9206, 17 WHERE NOT EXISTS (SELECT 1 FROM EvaluationEvalModel WHERE EvaluationEvalModelID = 9206)", Nothing)
+        Dim id As Integer = WizardRecommendation("Canola " & Environment.TickCount Mod 1000000, 9206, {"3=5.6", "7=12", "423=5", "13=20"},
+                                                 Sub(wizard)
+                                                     Dim runModel As CheckBox = CType(CallMember(wizard, "get_chkRunModel"), CheckBox)
+                                                     runModel.Checked = True
+                                                     CallMember(wizard, "chkRunModel_Click", runModel, EventArgs.Empty)
+                                                     Dim surface As C1.Win.C1FlexGrid.C1FlexGrid = CType(CallMember(wizard, "get_grid_grainSurface"), C1.Win.C1FlexGrid.C1FlexGrid)
+                                                     surface(surface.Rows.Fixed, "BulkDensity") = 1.3D
+                                                 End Sub)
+        Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, id)
+        window.Show()
+        Application.DoEvents()
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name.Contains("MessageBox")) Then Return
+                                    Dim model As Form = Application.OpenForms.OfType(Of frmEvalModelSMNPlanNGrain)().FirstOrDefault()
+                                    If model Is Nothing OrElse Not model.Visible Then Return
+                                    answer.Stop()
+                                    model.Controls.Find("text_TargetOil", True)(0).Text = "40"
+                                    CallMember(model, "button_Close_Click", model, EventArgs.Empty)
+                                End Sub
+        Try
+            answer.Start()
+            CallMember(window, "loadEvalModel", Recommendation.EvalModels.SoilMate_NPlanNGrain)
+        Finally
+            answer.Dispose()
+        End Try
+        CallMember(window, "btnSave_Click", window, EventArgs.Empty)
+        AssertNoUiErrors()
+        window.Dispose()
+        Dim targets As DataRow = S.Rows("SELECT TargetOil, TargetProtein FROM RecommendationSoilMate WHERE RecommendationID = " & id).Rows(0)
+        Assert.Equal({40.0, 23.0}, targets.ItemArray.Select(Function(v) CDbl(v)).ToArray())
+    End Sub
+
 End Class
