@@ -123,7 +123,9 @@ Partial Public Class frmDetailLabTestPrelogged1
                     DataUtil.CloseTransaction(sqlt)
                     m_lastError = ""
                     sqlt = DataUtil.OpenTransaction(m_lastError)
-                    ' Links the updated record to the parent's batch ID.
+                    ' Links the updated record to the parent's batch ID. A new batch has none yet, so
+                    ' this record's own ID becomes it, as for an inserted record below.
+                    If Not oldID.HasValue OrElse oldID = 0 Then oldID = detailClass.LabTestPrelogged.ID
                     Dim sqlText As String = "Update LabTestPrelogged SET LabTestPreloggedIDBatch = " & oldID.ToString & " WHERE LabTestPreLoggedID=" & detailClass.LabTestPrelogged.ID.ToString
                     If Not m_dataUtil.ExecuteNonQuery(sqlText, sqlt) Then
                         m_lastError = "Delete Associated Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError

@@ -452,8 +452,8 @@ Public Class SampleLoggingTests
     End Sub
 
     ' In the single-depth Sample Logging window (type 1), a sample added with Add Sample and opened again with
-    ' its "..." before the save is saved with type 1, a batch (its own ID, the window's util being the new row's) and
-    ' the depth set in that "...".
+    ' its "..." before the save is saved with type 1, the window's batch (the window's util being the new row's, the
+    ' batch's own first row, saved first, gives it) and the depth set in that "...".
     <Fact>
     Public Sub SampleOpenedBeforeSaveInSingleDepthBatchIsSaved()
         Dim po As String = "SD" & Environment.TickCount Mod 1000000
@@ -470,7 +470,7 @@ Public Class SampleLoggingTests
         End Using
         AssertNoUiErrors()
         Dim added As Linq.LabTestPrelogged = New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString"))).LabTestPreloggeds.Single(Function(p) p.Barcode = po & "B")
-        Assert.Equal(New Integer?() {1, added.LabTestPreloggedID, 40}, {added.PreLogTypeID, added.LabTestPreloggedIDBatch, CType(added.SampleDepthTo, Integer?)})
+        Assert.Equal(New Integer?() {1, batch, 40}, {added.PreLogTypeID, added.LabTestPreloggedIDBatch, CType(added.SampleDepthTo, Integer?)})
     End Sub
 
     ' In the same window, the barcode of the second of two new samples retyped in the grid before the save does
@@ -572,6 +572,31 @@ Public Class SampleLoggingTests
         S.NewLoggedSample(po, po & "A", S.NewSection(S.NewPaddock(S.NewFarm("Cotton N").ID, "Cotton N paddock").ID).ID)
         Call New DataUtil().ExecuteNonQuery("UPDATE LabTestPrelogged SET TargetYieldHigh = 12, TargetProteinHigh = 3 WHERE PurchaseOrderNo = '" & po & "'", Nothing)
         Assert.Equal(12D, New SoilMate.Data.PurchaseOrder(po).POItemCollection(0).CottonData.TargetYieldHigh.Value)
+    End Sub
+
+    ' In the single-depth Sample Logging window of a new batch (Sample Orders' New, type 1), a sample whose barcode
+    ' is already in the database is saved into a batch: the first saved sample's own ID.
+    <Fact>
+    Public Sub NewBatchSampleWithKnownBarcodeGetsABatch()
+        Dim po As String = "NK" & Environment.TickCount Mod 1000000
+        Dim farm As Farm = S.NewFarm("Known " & po)
+        Dim paddock As Paddock = S.NewPaddock(farm.ID, "Known paddock")
+        S.NewLoggedSample(po, po & "A", S.NewSection(paddock.ID).ID)
+
+        Dim list As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged) With {.AddMode = LabTestPrelogged.PreLogAddMode.SingleDepthMultiPaddock}
+        Using window As frmDetailLabTestPrelogged1 = CType(list.formDetail(EditModes.Add, 0), frmDetailLabTestPrelogged1)
+            window.Show()
+            Application.DoEvents()
+            CallMember(window, "populateFarmPaddock", farm, CLng(farm.ID))
+            window.Controls.Find("text_Description", True)(0).Text = "Known"
+            window.Controls.Find("txtPurchaseOrderNo", True)(0).Text = po & "N"
+            CType(window.Controls.Find("cboLaboratory", True)(0), ComboBox).SelectedValue = 1
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddock, po & "A"), Nothing, EventArgs.Empty)
+            CallMember(window, "btnSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Dim saved As Linq.LabTestPrelogged = New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString"))).LabTestPreloggeds.Where(Function(p) p.Barcode = po & "A").OrderBy(Function(p) p.LabTestPreloggedID).ToList().Last()
+        Assert.Equal(CType(saved.LabTestPreloggedID, Integer?), saved.LabTestPreloggedIDBatch)
     End Sub
 
 End Class
