@@ -114,7 +114,9 @@ Partial Public Class frmDetailLabTestPrelogged3
         m_lastError = ""
         tran = OpenTransaction(m_lastError)
         ' The batch ID is written by direct SQL rather than through updateDetail. For example,
-        ' batchID 42 and ID 17 give "...LabTestPreloggedIDBatch = 42 WHERE LabTestPreLoggedID=17".
+        ' batchID 42 and ID 17 give "...LabTestPreloggedIDBatch = 42 WHERE LabTestPreLoggedID=17". A new
+        ' batch has no batchID yet, so this row's own ID becomes it, as for an inserted row below.
+        If Not batchID.HasValue OrElse batchID = 0 Then batchID = lptm.LabTestPrelogged.ID
         Dim updateTransQuery As String = "Update LabTestPrelogged SET LabTestPreloggedIDBatch = " & batchID.ToString() & " WHERE LabTestPreLoggedID=" & lptm.LabTestPrelogged.ID.ToString()
         Dim bitsdone As Boolean = m_dataUtil.ExecuteNonQuery(updateTransQuery, tran)
         If Not bitsdone Then

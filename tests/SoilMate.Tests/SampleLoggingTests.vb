@@ -599,4 +599,26 @@ Public Class SampleLoggingTests
         Assert.Equal(CType(saved.LabTestPreloggedID, Integer?), saved.LabTestPreloggedIDBatch)
     End Sub
 
+    ' The same in the Sample Logging window of a new batch over several farms (Sample Orders' New, type 3).
+    <Fact>
+    Public Sub NewMultiFarmBatchSampleWithKnownBarcodeGetsABatch()
+        Dim po As String = "NM" & Environment.TickCount Mod 1000000
+        Dim paddock As Paddock = S.NewPaddock(S.NewFarm("Known " & po).ID, "Known paddock")
+        S.NewLoggedSample(po, po & "A", S.NewSection(paddock.ID).ID)
+
+        Dim list As New LabTestPrelogged(LabTestPrelogged.ListModes.Prelogged) With {.AddMode = LabTestPrelogged.PreLogAddMode.SingleDepthMultiFarm}
+        Using window As frmDetailLabTestPrelogged3 = CType(list.formDetail(EditModes.Add, 0), frmDetailLabTestPrelogged3)
+            window.Show()
+            Application.DoEvents()
+            window.Controls.Find("text_Description", True)(0).Text = "Known"
+            window.Controls.Find("txtPurchaseOrderNo", True)(0).Text = po & "N"
+            CType(window.Controls.Find("cboLaboratory", True)(0), ComboBox).SelectedValue = 1
+            WithSampleDetail(window, "ButtonItem2_Click", NewSample(paddock, po & "A"), Nothing, EventArgs.Empty)
+            CallMember(window, "ebgButtonSaveDraft_Click", Nothing, EventArgs.Empty)
+        End Using
+        AssertNoUiErrors()
+        Dim saved As Linq.LabTestPrelogged = New Linq.SoilMate_LinqDataContext(CStr(GetGlobal("g_connectionString"))).LabTestPreloggeds.Where(Function(p) p.Barcode = po & "A").OrderBy(Function(p) p.LabTestPreloggedID).ToList().Last()
+        Assert.Equal(CType(saved.LabTestPreloggedID, Integer?), saved.LabTestPreloggedIDBatch)
+    End Sub
+
 End Class
