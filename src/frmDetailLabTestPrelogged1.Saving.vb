@@ -128,7 +128,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                     If Not oldID.HasValue OrElse oldID = 0 Then oldID = detailClass.LabTestPrelogged.ID
                     Dim sqlText As String = "Update LabTestPrelogged SET LabTestPreloggedIDBatch = " & oldID.ToString & " WHERE LabTestPreLoggedID=" & detailClass.LabTestPrelogged.ID.ToString
                     If Not m_dataUtil.ExecuteNonQuery(sqlText, sqlt) Then
-                        m_lastError = "Delete Associated Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
+                        lastError = "Delete Associated Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
                         successCount = False
                     End If
 
@@ -261,7 +261,7 @@ Partial Public Class frmDetailLabTestPrelogged1
                         Dim sqlText As String = "Update LabTestPrelogged SET PreLogTypeID=1,LabTestPreloggedIDBatch = " & newIdString & " WHERE LabTestPreLoggedID=" & _labTestPreloggedLinq.LabTestPreloggedID.ToString
 
                         If Not m_dataUtil.ExecuteNonQuery(sqlText, sqlt) Then
-                            m_lastError = "Update Batch ID Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
+                            lastError = "Update Batch ID Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
                             successCount = False
                         End If
 
@@ -276,7 +276,8 @@ Partial Public Class frmDetailLabTestPrelogged1
             End If
         Next
         DataUtil.CloseTransaction(sqlt)
-        Return True
+        If Not successCount Then m_lastError = lastError
+        Return successCount
 
     End Function
 #End Region

@@ -8,7 +8,8 @@ Partial Public Class frmDetailLabTestPrelogged3
 
   ''' <summary>
   ''' Saves the batch: validates, then for each sample row updates the stored row or inserts a new
-  ''' one, links it to its lab test and sets its batch ID. Returns False only when validation fails.
+  ''' one, links it to its lab test and sets its batch ID. Returns False when validation or a batch ID
+  ''' update fails.
   ''' </summary>
   Private Function saveDetail() As Boolean
     ' Moving focus away from the grid and back makes any open cell editor or text box hand over
@@ -120,7 +121,7 @@ Partial Public Class frmDetailLabTestPrelogged3
         Dim updateTransQuery As String = "Update LabTestPrelogged SET LabTestPreloggedIDBatch = " & batchID.ToString() & " WHERE LabTestPreLoggedID=" & lptm.LabTestPrelogged.ID.ToString()
         Dim bitsdone As Boolean = m_dataUtil.ExecuteNonQuery(updateTransQuery, tran)
         If Not bitsdone Then
-          m_lastError = "Delete Associated Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
+          errorMsg = "Delete Associated Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
           detailIsOK = False
         End If
 
@@ -265,7 +266,7 @@ Partial Public Class frmDetailLabTestPrelogged3
 
           Dim bitsdone As Boolean = m_dataUtil.ExecuteNonQuery(updateTransQuery, tran)
           If Not bitsdone Then
-            m_lastError = "Update Batch ID Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
+            errorMsg = "Update Batch ID Error:" & m_labTestPreloggedUtil.LabTestPrelogged.LastError
             detailIsOK = False
           End If
 
@@ -283,7 +284,8 @@ Partial Public Class frmDetailLabTestPrelogged3
 
 
     CloseTransaction(tran)
-    Return True
+    If Not detailIsOK Then m_lastError = errorMsg
+    Return detailIsOK
 
   End Function
 
