@@ -469,7 +469,7 @@ Partial Public Class frmDetailLabTestPrelogged1
         End If
 
         ' The combo list applies only to this row's Product cell, not to the whole column.
-        Row("Product").ComboList = listAssociatedProducts(EvalCode)
+        grdSamples.GetCellRange(Row.Index, grdSamples.Cols("product").Index).StyleNew.ComboList = listAssociatedProducts(EvalCode)
 
     End Sub
 

@@ -147,7 +147,7 @@ Partial Public Class frmDetailLabTestPrelogged4
 
         ' The row's product drop-down is rebuilt from the selected product's code. An unknown ID
         ' gives an empty code.
-        Row("Product").ComboList = listAssociatedProducts(Code)
+        grid_Samples.GetCellRange(Row.Index, grid_Samples.Cols("Product").Index).StyleNew.ComboList = listAssociatedProducts(Code)
 
     End Sub
 
