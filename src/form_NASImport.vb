@@ -332,7 +332,7 @@ Public Class form_NASImport
                 If m_grower.Organisation Is Nothing Then
                     m_organisation = New SoilMate.Linq.Organisation
                     m_organisation.OrganisationName = m_grower.TradingName
-                    m_organisation.UniqueRefLocal = New System.Guid
+                    m_organisation.UniqueRefLocal = System.Guid.NewGuid()
                     m_organisation.DateCreated = Now()
                     m_organisation.DateModified = m_organisation.DateCreated
 
@@ -425,7 +425,7 @@ Public Class form_NASImport
 
                                 _labTestGroup.ReportRef = m_testReport.TestReportNo
                                 _labTestGroup.SampleMonth = m_date.Month
-                                _labTestGroup.UniqueRefLocal = New Guid
+                                _labTestGroup.UniqueRefLocal = Guid.NewGuid()
                                 _labTestGroup.DateCreated = Now()
                                 _labTestGroup.DateModified = _labTestGroup.DateCreated
 
@@ -446,7 +446,7 @@ Public Class form_NASImport
                                 _labTest.CropOther = m_testReport.CropSampled
                                 _labTest.GrowthStageID = 1               'Needs to be an input from user in import wizard
                                 _labTest.GrowthStageOther = m_testReport.GrowthStage
-                                _labTest.UniqueRefLocal = New Guid
+                                _labTest.UniqueRefLocal = Guid.NewGuid()
                                 _labTest.DateCreated = _labTestGroup.DateCreated
                                 _labTest.DateModified = _labTestGroup.DateCreated
                                 _labTest.ResultSourceID = 2
@@ -510,7 +510,7 @@ Public Class form_NASImport
 
         _farm.FarmName = "Farm"
 
-        _farm.UniqueRefLocal = New Guid
+        _farm.UniqueRefLocal = Guid.NewGuid()
         _farm.DateCreated = Now()
         _farm.DateModified = _farm.DateCreated
 
@@ -572,7 +572,7 @@ Public Class form_NASImport
 
         _paddock.PaddockName = Paddock.Name
         _paddock.Area = Paddock.Area
-        _paddock.UniqueRefLocal = New Guid
+        _paddock.UniqueRefLocal = Guid.NewGuid()
         _paddock.DateCreated = Now()
         _paddock.DateModified = _paddock.DateCreated
 
@@ -589,7 +589,7 @@ Public Class form_NASImport
         _managementZone.SeasonYearID = SeasonYear.SeasonYearID
         _managementZone.ManagementZoneName = "All of " & Paddock.PaddockName
         _managementZone.Area = Paddock.Area
-        _managementZone.UniqueRefLocal = New Guid
+        _managementZone.UniqueRefLocal = Guid.NewGuid()
         _managementZone.DateCreated = Now()
         _managementZone.DateModified = _managementZone.DateCreated
 
@@ -607,7 +607,7 @@ Public Class form_NASImport
 
         _paddockSection.CropID = 1
         _paddockSection.CropOther = CropOther
-        _paddockSection.UniqueRefLocal = New Guid
+        _paddockSection.UniqueRefLocal = Guid.NewGuid()
         _paddockSection.DateCreated = Now()
         _paddockSection.DateModified = _paddockSection.DateCreated
 
