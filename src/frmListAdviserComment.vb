@@ -50,7 +50,7 @@ Public Class frmListAdviserComment
         End Get
     End Property
     ''' <summary>
-    ''' Stays Nothing unless OK is pressed while the text box holds text.
+    ''' Stays Nothing unless OK or a Select action is chosen while the text box holds text.
     ''' </summary>
     Public ReadOnly Property Comments() As String
         Get
@@ -289,6 +289,7 @@ Public Class frmListAdviserComment
         ' open.
         If rtbGeneralNotes.richtext_Detail.TextLength > 0 Then
             GetCurrent()
+            m_comments = rtbGeneralNotes.richtext_Detail.Rtf
             Me.DialogResult = Windows.Forms.DialogResult.OK
         ElseIf grdList.Selection.IsValid Then
             'Set the ID of the selected list node

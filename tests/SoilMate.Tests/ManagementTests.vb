@@ -124,4 +124,42 @@ Public Class ManagementTests
                         Function(r) CInt(r("ApplicationCommentID")) = own.ID)
     End Sub
 
+    ' A note that holds text takes the adviser comment chosen with the comment list's Select menu.
+    <Fact>
+    Public Sub NoteWithTextTakesCommentChosenBySelect()
+        SetWindowGlobals()
+        Dim comment As New AdviserComment(AdviserComment.KeyCols.AdviserID, S.AdviserID)
+        Assert.True(comment.loadDetail(EditModes.Add, 0), comment.LastError)
+        comment.AdviserCommentName = "Sowing note"
+        comment.Category = "Soil"
+        comment.Comment = "{\rtf1\ansi Sow after rain.\par}"
+        Assert.True(comment.updateDetail(), comment.LastError)
+        Using window As New Form, note As New ctlDetailText
+            window.Controls.Add(note)
+            window.Show()
+            Dim box As RichTextBox = CType(note.Controls.Find("richtext_Detail", True)(0), RichTextBox)
+            box.Text = "Paddock is wet."
+            box.SelectionStart = box.TextLength
+            Dim answer As New Timer With {.Interval = 200}
+            AddHandler answer.Tick, Sub()
+                                        Dim list As Form = Application.OpenForms.OfType(Of frmListAdviserComment)().FirstOrDefault()
+                                        If list Is Nothing OrElse Not list.Visible Then Return
+                                        answer.Stop()
+                                        Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(list.Controls.Find("grdList", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+                                        Dim row As Integer = Enumerable.Range(1, grid.Rows.Count - 1).First(Function(r) CLng(grid.Rows(r).UserData) = comment.ID)
+                                        grid.Select(row, 0, True)
+                                        CallMember(list, "menuItem_Click", list, EventArgs.Empty)
+                                    End Sub
+            answer.Start()
+            Try
+                CallMember(note, "button_Comment_Click", note, EventArgs.Empty)
+            Finally
+                answer.Dispose()
+            End Try
+            AssertNoUiErrors()
+            Assert.Contains("Paddock is wet.", box.Text)
+            Assert.Contains("Sow after rain.", box.Text)
+        End Using
+    End Sub
+
 End Class
