@@ -56,21 +56,25 @@ Public Class ExplorerRefreshList
     Public Sub setNode(ByVal activeTreeNode As TreeNode, ByVal explorerListColumnCollection As ExplorerListColumnCollection, ByVal explorerFilter As ExplorerFilter)
         m_lvwExplorer.Items.Clear()
 
-        m_explorerNode = Nothing
-        m_explorer = Nothing
-        m_explorerListColumnCollection = Nothing
-        m_explorerFilter = Nothing
-        m_dt = Nothing
-        If activeTreeNode Is Nothing Or explorerListColumnCollection Is Nothing Then
-            Exit Sub
-        End If
-        m_explorerNode = activeTreeNode.Tag
-        m_explorer = m_explorerNode.NodeObject
-        m_explorerListColumnCollection = explorerListColumnCollection
-        m_explorerFilter = explorerFilter
-        m_sortColumn = ""
-        m_sortSequence = SortSequences.ASC
-        m_rowFilter = ""
+        ' A worker loads rows under the same lock, so it never sees the node half changed; a
+        ' load already under way ends first, and its rows are cleared here.
+        SyncLock Me
+            m_explorerNode = Nothing
+            m_explorer = Nothing
+            m_explorerListColumnCollection = Nothing
+            m_explorerFilter = Nothing
+            m_dt = Nothing
+            If activeTreeNode Is Nothing Or explorerListColumnCollection Is Nothing Then
+                Exit Sub
+            End If
+            m_explorerNode = activeTreeNode.Tag
+            m_explorer = m_explorerNode.NodeObject
+            m_explorerListColumnCollection = explorerListColumnCollection
+            m_explorerFilter = explorerFilter
+            m_sortColumn = ""
+            m_sortSequence = SortSequences.ASC
+            m_rowFilter = ""
+        End SyncLock
     End Sub
     ''' <summary>
     ''' Clicking the current sort column flips between ascending and descending. A different column
@@ -121,15 +125,17 @@ Public Class ExplorerRefreshList
         refreshListView()
     End Sub
     Private Sub loadListView()
-        m_dt = Nothing
-        If m_explorer Is Nothing Then
-            Exit Sub
-        End If
-        m_dt = m_explorer.getListRows(m_explorerFilter)
-        If m_dt Is Nothing Then
-            MsgBox("Unable to display rows for object " & m_explorer.GetType.ToString & vbCrLf & "Error: " & m_explorer.LastError)
-            Exit Sub
-        End If
+        SyncLock Me
+            m_dt = Nothing
+            If m_explorer Is Nothing Then
+                Exit Sub
+            End If
+            m_dt = m_explorer.getListRows(m_explorerFilter)
+            If m_dt Is Nothing Then
+                MsgBox("Unable to display rows for object " & m_explorer.GetType.ToString & vbCrLf & "Error: " & m_explorer.LastError)
+                Exit Sub
+            End If
+        End SyncLock
     End Sub
     Private Sub refreshListView()
         ' The lock serialises redraws. The list view is touched only on its own thread, so a call
