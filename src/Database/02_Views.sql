@@ -442,10 +442,9 @@ LEFT JOIN [Ref_Crop] c ON c.[CropID] = re.[CropID]
 GO
 
 CREATE VIEW [dbo].[vw_RecommendationLabTest_List] AS
-SELECT DISTINCT lt.[LabTestGroupID], re.[LabTestID], re.[RecommendationID], r.[RecommendationName], r.[RecommendationStatusID], r.[DateCreated], r.[DateModified]
+SELECT DISTINCT v.*, re.[RecommendationID]
 FROM [RecommendationEvaluation] re
-INNER JOIN [LabTest] lt ON lt.[LabTestID] = re.[LabTestID]
-INNER JOIN [Recommendation] r ON r.[RecommendationID] = re.[RecommendationID]
+INNER JOIN [vw_LabTest_List] v ON v.[LabTestID] = re.[LabTestID]
 GO
 
 CREATE VIEW [dbo].[vw_RecommendationGroup_List] AS

@@ -220,6 +220,20 @@ Public Class RecommendationReportTests
         Return list.Items.Cast(Of ListViewItem)().Single(Function(i) CLng(i.Tag) = id)
     End Function
 
+    ' A recommendation's Lab Test Results node lists its lab test with every column the lab test
+    ' list shows.
+    <Fact>
+    Public Sub LabTestResultsNodeListsLabTestColumns()
+        Dim barcode As String = "LR" & Environment.TickCount Mod 1000000
+        Dim labTests As New RecommendationLabTest(NewRecommendation("Lab results " & barcode, barcode))
+        Dim rows As DataTable = labTests.getListRows()
+        Assert.NotNull(rows)
+        For Each column As ExplorerListColumn In labTests.getListRowsColumns()
+            Assert.True(rows.Columns.Contains(column.Column), column.Column)
+        Next
+        Assert.Single(rows.Rows)
+    End Sub
+
     ' Ticking a recommendation in the adviser's favourites window stores it as a favourite (it
     ' shows ticked when the window opens again); another adviser's list cannot be changed.
     <Fact>
