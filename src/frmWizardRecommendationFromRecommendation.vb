@@ -68,7 +68,7 @@ Public Class frmWizardRecommendationFromRecommendation
         ' The growing season defaults to the source recommendation's season.
         m_seasonYear = getSeasonYear()
         Me.txtRecommendationName.Text = m_recommendation.RecommendationName & " (Copy)"
-        Me.txtGrowingSeason.Text = m_seasonYear.SeasonYearName
+        If m_seasonYear IsNot Nothing Then Me.txtGrowingSeason.Text = m_seasonYear.SeasonYearName
         If m_localRecommendation.loadRecommendation(m_recommendation) = False Then
             MsgBox("Failure to load existing recommendation - " & m_localRecommendation.LastError)
             Me.Close()
@@ -122,7 +122,8 @@ Public Class frmWizardRecommendationFromRecommendation
 
     ''' <summary>
     ''' Reads the source recommendation's row from vw_Recommendation_list and loads the season from
-    ''' its SeasonYear ID column. Returns Nothing when there is no row or the load fails.
+    ''' its SeasonYear ID column. Returns Nothing when there is no row, the row has no season (the
+    ''' source has no evaluations) or the load fails.
     ''' </summary>
     Private Function getSeasonYear() As Data.SeasonYear
         Dim table As DataTable
@@ -131,7 +132,7 @@ Public Class frmWizardRecommendationFromRecommendation
 
         table = dataUtil.getData("vw_Recommendation_list", m_recommendation.getColumnID(), m_recommendation.ID)
 
-        If IsNothing(table) OrElse table.Rows.Count() = 0 Then
+        If IsNothing(table) OrElse table.Rows.Count() = 0 OrElse IsDBNull(table.Rows(0).Item("SeasonYearID")) Then
             Return Nothing
         End If
 
@@ -523,8 +524,8 @@ Public Class frmWizardRecommendationFromRecommendation
 
         Dim seasonYear As Data.SeasonYear = New Data.SeasonYear
 
-        If selectList(seasonYear, m_seasonYear.ID) = System.Windows.Forms.DialogResult.OK Then
-            If seasonYear.ID <> m_seasonYear.ID Then
+        If selectList(seasonYear, If(m_seasonYear Is Nothing, Nothing, CObj(m_seasonYear.ID))) = System.Windows.Forms.DialogResult.OK Then
+            If m_seasonYear Is Nothing OrElse seasonYear.ID <> m_seasonYear.ID Then
                 m_seasonYear = seasonYear
                 For Each gridRecommendation As gridRecommendation In m_gridRecommendations
                     With gridRecommendation
