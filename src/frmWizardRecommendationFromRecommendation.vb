@@ -623,6 +623,8 @@ Public Class frmWizardRecommendationFromRecommendation
     ''' </summary>
     Private Sub gridSetAllowEditing()
         With Me.grdRecommendation
+            ' No data row is current when the source has no evaluations.
+            If .Row < .Rows.Fixed Then Exit Sub
             Dim gridRecommendation As gridRecommendation = m_gridRecommendations(.Row - 1)
             Dim gridCol As C1.Win.C1FlexGrid.Column = .Cols.Item(.Col)
 

@@ -118,6 +118,26 @@ Public Class RecommendationJobTests
         window.Dispose()
     End Sub
 
+    ' A recommendation whose evaluations went with their paddock (deleted with all related
+    ' details) opens the "Recommendation from Recommendation" wizard, which copies it.
+    <Fact>
+    Public Sub RecommendationFromRecommendationOpensOnSourceWithoutEvaluations()
+        Dim name As String = "Emptied " & Environment.TickCount Mod 1000000
+        Dim id As Integer = BlankRecommendation(name, S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID).ID)
+        Assert.True(New DataUtil().ExecuteNonQuery("DELETE FROM RecommendationEvaluationAnalyte WHERE RecommendationEvaluationID IN (SELECT RecommendationEvaluationID FROM RecommendationEvaluation WHERE RecommendationID = " & id & ")"))
+        Assert.True(New DataUtil().ExecuteNonQuery("DELETE FROM RecommendationEvaluation WHERE RecommendationID = " & id))
+        Dim source As New Data.Recommendation
+        Assert.True(source.loadDetail(EditModes.Edit, id), source.LastError)
+        Using wizard As New frmWizardRecommendationFromRecommendation(source)
+            wizard.Show()
+            Application.DoEvents()
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            Assert.Equal(DialogResult.OK, wizard.DialogResult)
+            Assert.Equal(name & " (Copy)", CStr(S.Rows("SELECT RecommendationName FROM Recommendation WHERE BaseRecommendationID = " & id).Rows(0)(0)))
+        End Using
+    End Sub
+
     ' The move wizard finds the recommendation's farm and moves its evaluation to a new
     ' section of another paddock of that farm.
     <Fact>
