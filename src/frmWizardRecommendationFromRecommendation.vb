@@ -684,12 +684,13 @@ Public Class frmWizardRecommendationFromRecommendation
             Select Case gridCol.Name.ToLower()
                 Case "ManagementZone".ToLower()
 
-                ' Ticking New clears the zone so a typed name is used on Finish. Unticking it
-                ' restores the default zone and then the default section.
+                ' Ticking New clears the zone and its section so typed names are used on Finish.
+                ' Unticking it restores the default zone and then the default section.
                 Case "ManagementZoneNew".ToLower()
                     blnNew = CBool(.Item(e.Row, e.Col))
                     If blnNew Then
                         gridRecommendation.ManagementZone = Nothing
+                        gridRecommendation.PaddockSection = Nothing
                     Else
                         defaultManagementZone(gridRecommendation)
                         defaultPaddockSection(gridRecommendation)

@@ -138,6 +138,29 @@ Public Class RecommendationJobTests
         End Using
     End Sub
 
+    ' New ticked on a row's zone with a name typed: the copy's evaluation is on a section of the
+    ' new zone, not on the source's section in the old zone.
+    <Fact>
+    Public Sub RecommendationFromRecommendationCopiesIntoTheNewZoneNamed()
+        Dim name As String = "Rezone copy " & Environment.TickCount Mod 1000000
+        Dim source As New Data.Recommendation
+        Assert.True(source.loadDetail(EditModes.Edit, BlankRecommendation(name, S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name & " paddock").ID).ID)), source.LastError)
+        Dim copyID As Long
+        Using wizard As New frmWizardRecommendationFromRecommendation(source)
+            wizard.Show()
+            Application.DoEvents()
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = CType(wizard.Controls.Find("grdRecommendation", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+            grid(1, 3) = True
+            CallMember(wizard, "grdRecommendation_AfterEdit", grid, New C1.Win.C1FlexGrid.RowColEventArgs(1, 3))
+            grid(1, 2) = "Fresh"
+            CallMember(wizard, "wizard_Main_FinishButtonClick", wizard, New ComponentModel.CancelEventArgs)
+            AssertNoUiErrors()
+            copyID = wizard.newRecommendationID
+        End Using
+        Assert.Equal("Fresh", CStr(S.Rows("SELECT mz.ManagementZoneName FROM RecommendationEvaluation re JOIN PaddockSection ps ON ps.PaddockSectionID = re.PaddockSectionID " &
+                                          "JOIN ManagementZone mz ON mz.ManagementZoneID = ps.ManagementZoneID WHERE re.RecommendationID = " & copyID).Rows(0)(0)))
+    End Sub
+
     ' The move wizard finds the recommendation's farm and moves its evaluation to a new
     ' section of another paddock of that farm.
     <Fact>
