@@ -346,7 +346,7 @@ Partial Public Class frmDetailRecommendation
         'work out the maximum number of soils that can be displayed on the screen using a standard width of 70 pixels
         Dim availableGridWidth As Integer = Math.Max(grdEvaluationDetail.ClientSize.Width - (grdEvaluationDetail.Cols(0).WidthDisplay + 5), 70)
         Dim maxSoilsDisplayable As Integer = availableGridWidth \ 70
-        Dim soilsToDisplayWidth As Integer = availableGridWidth / Math.Min(m_localRecommendation.localRecommendationEvaluationCollection.Count, maxSoilsDisplayable)
+        Dim soilsToDisplayWidth As Integer = availableGridWidth / Math.Max(Math.Min(m_localRecommendation.localRecommendationEvaluationCollection.Count, maxSoilsDisplayable), 1)
 
         For col As Integer = 1 To m_localRecommendation.localRecommendationEvaluationCollection.Count
             grdEvaluationDetail.Cols(col).Width = soilsToDisplayWidth

@@ -135,6 +135,11 @@ Public Class RecommendationJobTests
             AssertNoUiErrors()
             Assert.Equal(DialogResult.OK, wizard.DialogResult)
             Assert.Equal(name & " (Copy)", CStr(S.Rows("SELECT RecommendationName FROM Recommendation WHERE BaseRecommendationID = " & id).Rows(0)(0)))
+            Dim window As Form = New Data.Recommendation().formDetail(EditModes.Edit, wizard.newRecommendationID)
+            window.Show()
+            Application.DoEvents()
+            AssertNoUiErrors()
+            window.Dispose()
         End Using
     End Sub
 
