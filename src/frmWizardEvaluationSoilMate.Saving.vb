@@ -298,7 +298,7 @@ Partial Public Class frmWizardEvaluationSoilMate
                         step_ = "[14] Cotton Model depths saved."
 
                         .CottonNAppliedPreplant = convToNullableDecimal(text_cottonNAppliedPreplant.Text)
-                        SaveSetting(ApplicationTitle(), Me.Name, "WCotton_CottonNAppliedPreplant", .CottonNAppliedPreplant)
+                        SaveSetting(ApplicationTitle(), Me.Name, "WCotton_CottonNAppliedPreplant", If(.CottonNAppliedPreplant, ""))
                         .TargetYield = convToNullableDecimal(text_CottonTargetYield.Text)
                         .TargetYieldLow = convToNullableDecimal(text_CottonTargetYieldLow.Text)
                         .TargetYieldHigh = convToNullableDecimal(text_CottonTargetYieldHigh.Text)

@@ -88,6 +88,33 @@ Public Class EvaluationWizardTests
         Assert.Equal({recommendationID & " 3"}, S.Rows("SELECT RecommendationID, SoilTextureID FROM RecommendationSoilMate WHERE LabTestPreloggedID = " & sample.ID).Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & r(1)).ToArray())
     End Sub
 
+    ' A Soil - Cotton recommendation with the cotton page's "N applied preplant" box cleared (the
+    ' page accepts a blank) is saved, without a preplant share.
+    <Fact>
+    Public Sub CottonWizardSavesWithPreplantNBlank()
+        Dim name As String = "Preplant " & Environment.TickCount Mod 1000000
+        Dim logged As LabTestPrelogged = S.NewLoggedSample("PO" & name, "EC" & Environment.TickCount Mod 1000000, S.NewSection(S.NewPaddock(S.NewFarm(name).ID, name).ID).ID)
+        logged.EvaluationID = 210
+        logged.SampleDepthFrom = 0
+        logged.SampleDepthTo = 30
+        logged.BulkDensity = 1.3D
+        logged.TargetYield = 10
+        Assert.True(logged.updateDetail(), logged.LastError)
+        S.ImportLabTest(logged, "7=10", "423=5", "6=1.2", "13=20", "440=100", "210=0.2", "600=20", "9=8")
+        Dim util As New LabTest.LabTestPreloggedUtil
+        Assert.True(util.LoadLabTestPrelogged(EditModes.Edit, logged.ID, Nothing, True, True), util.LastError)
+        Using wizard As New frmWizardEvaluationSoilMate(util)
+            wizard.Show()
+            Application.DoEvents()
+            CType(CallMember(wizard, "get_text_cottonNAppliedPreplant"), TextBox).Text = ""
+            wizard.Controls.Find("text_RecommendationName", True)(0).Text = name
+            CType(CallMember(wizard, "get_combo_SoilTexture"), ComboBox).SelectedValue = 3
+            Assert.True(CBool(CallMember(wizard, "saveEvaluation")), String.Join(" | ", DialogWatchdog.Closed))
+            AssertNoUiErrors()
+        End Using
+        Assert.True(IsDBNull(S.Rows("SELECT CottonNAppliedPreplant FROM RecommendationSoilMate WHERE LabTestPreloggedID = " & logged.ID).Rows(0)(0)))
+    End Sub
+
     ' Sample Detail's Evaluation > Select of "Soil - Wheat" opens the evaluation parameters on a
     ' logged sample saved without a manure rate: the window opens with the rate box empty.
     <Fact>
