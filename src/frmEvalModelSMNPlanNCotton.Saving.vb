@@ -204,7 +204,7 @@ Partial Public Class frmEvalModelSMNPlanNCotton
 		' OrElse matters here. CLng only runs once validateLong has accepted the text, so
 		' non-numeric input is rejected rather than throwing. Values above 100 are refused because
 		' the post-plant share is the remainder of 100.
-		If m_dataUtil.validateLong(text_cottonNAppliedPreplant.Text, True, True) = False OrElse CLng(text_cottonNAppliedPreplant.Text) > 100 Then
+		If m_dataUtil.validateLong(text_cottonNAppliedPreplant.Text, False, True) = False OrElse CLng(text_cottonNAppliedPreplant.Text) > 100 Then
 			text_cottonNAppliedPreplant.SelectAll()
 			'use applied cotton pre to set applied cotton Postplanting
 			error_Detail.SetError(text_cottonNAppliedPreplant, "A valid N applied Preplant must be entered (0-100)")

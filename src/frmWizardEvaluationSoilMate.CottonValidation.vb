@@ -58,7 +58,7 @@ Partial Public Class frmWizardEvaluationSoilMate
     End Function
     Private Function validateCottonNAppliedPreplant() As Boolean
         ' OrElse keeps CLng from running on text that failed validation.
-        If (Not m_dataUtil.validateLong(text_cottonNAppliedPreplant.Text, True, True)) OrElse CLng(text_cottonNAppliedPreplant.Text) > 100 Then
+        If (Not m_dataUtil.validateLong(text_cottonNAppliedPreplant.Text, False, True)) OrElse CLng(text_cottonNAppliedPreplant.Text) > 100 Then
             text_cottonNAppliedPreplant.SelectAll()
             error_Detail.SetError(text_cottonNAppliedPreplant, "A valid N applied Preplant must be entered (0-100)")
             ' A failed preplant entry resets the post-plant share to 0, so a stale split is not

@@ -88,8 +88,23 @@ Public Class EvaluationWizardTests
         Assert.Equal({recommendationID & " 3"}, S.Rows("SELECT RecommendationID, SoilTextureID FROM RecommendationSoilMate WHERE LabTestPreloggedID = " & sample.ID).Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & r(1)).ToArray())
     End Sub
 
-    ' A Soil - Cotton recommendation with the cotton page's "N applied preplant" box cleared (the
-    ' page accepts a blank) is saved, without a preplant share.
+    ' The cotton page refuses a cleared "N applied preplant" box with its message, as the cotton
+    ' N model window does, instead of throwing from CLng("").
+    <Fact>
+    Public Sub CottonPreplantNBoxMustBeEntered()
+        Dim logged As LabTestPrelogged = S.NewLoggedSample("POCleared", "ECL" & Environment.TickCount Mod 1000000, S.NewSection(S.NewPaddock(S.NewFarm("Cleared").ID, "Cleared").ID).ID)
+        Dim util As New LabTest.LabTestPreloggedUtil
+        Assert.True(util.LoadLabTestPrelogged(EditModes.Edit, logged.ID, Nothing, True, True), util.LastError)
+        Using wizard As New frmWizardEvaluationSoilMate(util)
+            Dim box As TextBox = CType(CallMember(wizard, "get_text_cottonNAppliedPreplant"), TextBox)
+            box.Text = ""
+            Assert.False(CBool(CallMember(wizard, "validateCottonNAppliedPreplant")))
+            Assert.Equal("A valid N applied Preplant must be entered (0-100)", CType(CallMember(wizard, "get_error_Detail"), ErrorProvider).GetError(box))
+        End Using
+    End Sub
+
+    ' A Soil - Cotton recommendation whose "N applied preplant" box is blank when it is saved is
+    ' saved, without a preplant share.
     <Fact>
     Public Sub CottonWizardSavesWithPreplantNBlank()
         Dim name As String = "Preplant " & Environment.TickCount Mod 1000000
